@@ -1,0 +1,183 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FrmPuntiRadio
+    Inherits System.Windows.Forms.Form
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla nell'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmPuntiRadio))
+		Me.Label1 = New System.Windows.Forms.Label()
+		Me.lstPunti = New System.Windows.Forms.ListBox()
+		Me.GroupOperazioni = New System.Windows.Forms.GroupBox()
+		Me.cmdCreaTuttiPunti = New System.Windows.Forms.Button()
+		Me.cmdTempi = New System.Windows.Forms.Button()
+		Me.cmdElimina = New System.Windows.Forms.Button()
+		Me.cmdModifica = New System.Windows.Forms.Button()
+		Me.cmdAggiungi = New System.Windows.Forms.Button()
+		Me.Esci = New System.Windows.Forms.Button()
+		Me.udTempoMimino = New System.Windows.Forms.NumericUpDown()
+		Me.Label2 = New System.Windows.Forms.Label()
+		Me.GroupOperazioni.SuspendLayout()
+		CType(Me.udTempoMimino, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.SuspendLayout()
+		'
+		'Label1
+		'
+		Me.Label1.AutoSize = True
+		Me.Label1.Location = New System.Drawing.Point(12, 9)
+		Me.Label1.Name = "Label1"
+		Me.Label1.Size = New System.Drawing.Size(62, 13)
+		Me.Label1.TabIndex = 0
+		Me.Label1.Text = "Punti Radio"
+		'
+		'lstPunti
+		'
+		Me.lstPunti.FormattingEnabled = True
+		Me.lstPunti.Location = New System.Drawing.Point(12, 26)
+		Me.lstPunti.Name = "lstPunti"
+		Me.lstPunti.Size = New System.Drawing.Size(238, 199)
+		Me.lstPunti.Sorted = True
+		Me.lstPunti.TabIndex = 1
+		'
+		'GroupOperazioni
+		'
+		Me.GroupOperazioni.Controls.Add(Me.cmdCreaTuttiPunti)
+		Me.GroupOperazioni.Controls.Add(Me.cmdTempi)
+		Me.GroupOperazioni.Controls.Add(Me.cmdElimina)
+		Me.GroupOperazioni.Controls.Add(Me.cmdModifica)
+		Me.GroupOperazioni.Controls.Add(Me.cmdAggiungi)
+		Me.GroupOperazioni.Location = New System.Drawing.Point(265, 8)
+		Me.GroupOperazioni.Name = "GroupOperazioni"
+		Me.GroupOperazioni.Size = New System.Drawing.Size(99, 208)
+		Me.GroupOperazioni.TabIndex = 13
+		Me.GroupOperazioni.TabStop = False
+		'
+		'cmdCreaTuttiPunti
+		'
+		Me.cmdCreaTuttiPunti.Location = New System.Drawing.Point(6, 105)
+		Me.cmdCreaTuttiPunti.Name = "cmdCreaTuttiPunti"
+		Me.cmdCreaTuttiPunti.Size = New System.Drawing.Size(85, 38)
+		Me.cmdCreaTuttiPunti.TabIndex = 13
+		Me.cmdCreaTuttiPunti.Text = "Crea tutti i punti"
+		Me.cmdCreaTuttiPunti.UseVisualStyleBackColor = True
+		'
+		'cmdTempi
+		'
+		Me.cmdTempi.Location = New System.Drawing.Point(6, 164)
+		Me.cmdTempi.Name = "cmdTempi"
+		Me.cmdTempi.Size = New System.Drawing.Size(85, 38)
+		Me.cmdTempi.TabIndex = 14
+		Me.cmdTempi.Text = "Tempi Allarmi"
+		Me.cmdTempi.UseVisualStyleBackColor = True
+		Me.cmdTempi.Visible = False
+		'
+		'cmdElimina
+		'
+		Me.cmdElimina.Location = New System.Drawing.Point(6, 76)
+		Me.cmdElimina.Name = "cmdElimina"
+		Me.cmdElimina.Size = New System.Drawing.Size(85, 23)
+		Me.cmdElimina.TabIndex = 11
+		Me.cmdElimina.Text = "Elimina"
+		Me.cmdElimina.UseVisualStyleBackColor = True
+		'
+		'cmdModifica
+		'
+		Me.cmdModifica.Location = New System.Drawing.Point(6, 47)
+		Me.cmdModifica.Name = "cmdModifica"
+		Me.cmdModifica.Size = New System.Drawing.Size(85, 23)
+		Me.cmdModifica.TabIndex = 10
+		Me.cmdModifica.Text = "Modifica"
+		Me.cmdModifica.UseVisualStyleBackColor = True
+		'
+		'cmdAggiungi
+		'
+		Me.cmdAggiungi.Location = New System.Drawing.Point(6, 18)
+		Me.cmdAggiungi.Name = "cmdAggiungi"
+		Me.cmdAggiungi.Size = New System.Drawing.Size(85, 23)
+		Me.cmdAggiungi.TabIndex = 9
+		Me.cmdAggiungi.Text = "Aggiungi"
+		Me.cmdAggiungi.UseVisualStyleBackColor = True
+		'
+		'Esci
+		'
+		Me.Esci.DialogResult = System.Windows.Forms.DialogResult.Cancel
+		Me.Esci.Location = New System.Drawing.Point(271, 231)
+		Me.Esci.Name = "Esci"
+		Me.Esci.Size = New System.Drawing.Size(85, 23)
+		Me.Esci.TabIndex = 14
+		Me.Esci.Text = "Esci"
+		Me.Esci.UseVisualStyleBackColor = True
+		'
+		'udTempoMimino
+		'
+		Me.udTempoMimino.Increment = New Decimal(New Integer() {5, 0, 0, 0})
+		Me.udTempoMimino.Location = New System.Drawing.Point(210, 230)
+		Me.udTempoMimino.Maximum = New Decimal(New Integer() {60, 0, 0, 0})
+		Me.udTempoMimino.Minimum = New Decimal(New Integer() {15, 0, 0, 0})
+		Me.udTempoMimino.Name = "udTempoMimino"
+		Me.udTempoMimino.Size = New System.Drawing.Size(40, 20)
+		Me.udTempoMimino.TabIndex = 15
+		Me.udTempoMimino.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+		Me.udTempoMimino.Value = New Decimal(New Integer() {15, 0, 0, 0})
+		'
+		'Label2
+		'
+		Me.Label2.AutoSize = True
+		Me.Label2.Location = New System.Drawing.Point(12, 232)
+		Me.Label2.Name = "Label2"
+		Me.Label2.Size = New System.Drawing.Size(172, 13)
+		Me.Label2.TabIndex = 16
+		Me.Label2.Text = "Filtro tempo doppia punzonatura (s)"
+		'
+		'FrmPuntiRadio
+		'
+		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+		Me.ClientSize = New System.Drawing.Size(372, 261)
+		Me.Controls.Add(Me.Label2)
+		Me.Controls.Add(Me.udTempoMimino)
+		Me.Controls.Add(Me.Esci)
+		Me.Controls.Add(Me.GroupOperazioni)
+		Me.Controls.Add(Me.lstPunti)
+		Me.Controls.Add(Me.Label1)
+		Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+		Me.MaximizeBox = False
+		Me.MinimizeBox = False
+		Me.Name = "FrmPuntiRadio"
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+		Me.Text = "Punti Radio"
+		Me.GroupOperazioni.ResumeLayout(False)
+		CType(Me.udTempoMimino, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.ResumeLayout(False)
+		Me.PerformLayout()
+
+	End Sub
+	Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lstPunti As System.Windows.Forms.ListBox
+	Friend WithEvents GroupOperazioni As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdElimina As System.Windows.Forms.Button
+    Friend WithEvents cmdModifica As System.Windows.Forms.Button
+    Friend WithEvents cmdAggiungi As System.Windows.Forms.Button
+	Friend WithEvents Esci As System.Windows.Forms.Button
+	Friend WithEvents udTempoMimino As System.Windows.Forms.NumericUpDown
+	Friend WithEvents Label2 As System.Windows.Forms.Label
+	Friend WithEvents cmdTempi As System.Windows.Forms.Button
+    Friend WithEvents cmdCreaTuttiPunti As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,86 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FrmSelCategorie
+#Region "Windows Form Designer generated code "
+	<System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
+		MyBase.New()
+		'This call is required by the Windows Form Designer.
+		InitializeComponent()
+	End Sub
+	'Form overrides dispose to clean up the component list.
+	<System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
+		If Disposing Then
+			If Not components Is Nothing Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(Disposing)
+	End Sub
+	'Required by the Windows Form Designer
+	Private components As System.ComponentModel.IContainer
+	Public ToolTip1 As System.Windows.Forms.ToolTip
+	Public WithEvents CmdAnnulla As System.Windows.Forms.Button
+	Public WithEvents CmdOk As System.Windows.Forms.Button
+	Public WithEvents CmbCategoria As System.Windows.Forms.ComboBox
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.
+	'Do not modify it using the code editor.
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+		Me.components = New System.ComponentModel.Container
+		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmSelCategorie))
+		Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+		Me.CmdAnnulla = New System.Windows.Forms.Button
+		Me.CmdOk = New System.Windows.Forms.Button
+		Me.CmbCategoria = New System.Windows.Forms.ComboBox
+		Me.SuspendLayout()
+		Me.CmdAnnulla.BackColor = System.Drawing.SystemColors.Control
+		Me.CmdAnnulla.Cursor = System.Windows.Forms.Cursors.Default
+		Me.CmdAnnulla.DialogResult = System.Windows.Forms.DialogResult.Cancel
+		Me.CmdAnnulla.ForeColor = System.Drawing.SystemColors.ControlText
+		Me.CmdAnnulla.Location = New System.Drawing.Point(96, 48)
+		Me.CmdAnnulla.Name = "CmdAnnulla"
+		Me.CmdAnnulla.RightToLeft = System.Windows.Forms.RightToLeft.No
+		Me.CmdAnnulla.Size = New System.Drawing.Size(57, 25)
+		Me.CmdAnnulla.TabIndex = 2
+		Me.CmdAnnulla.Text = "&Annulla"
+		Me.CmdAnnulla.UseVisualStyleBackColor = False
+		Me.CmdOk.BackColor = System.Drawing.SystemColors.Control
+		Me.CmdOk.Cursor = System.Windows.Forms.Cursors.Default
+		Me.CmdOk.ForeColor = System.Drawing.SystemColors.ControlText
+		Me.CmdOk.Location = New System.Drawing.Point(16, 48)
+		Me.CmdOk.Name = "CmdOk"
+		Me.CmdOk.RightToLeft = System.Windows.Forms.RightToLeft.No
+		Me.CmdOk.Size = New System.Drawing.Size(57, 25)
+		Me.CmdOk.TabIndex = 1
+		Me.CmdOk.Text = "&Ok"
+		Me.CmdOk.UseVisualStyleBackColor = False
+		Me.CmbCategoria.BackColor = System.Drawing.SystemColors.Window
+		Me.CmbCategoria.Cursor = System.Windows.Forms.Cursors.Default
+		Me.CmbCategoria.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+		Me.CmbCategoria.ForeColor = System.Drawing.SystemColors.WindowText
+		Me.CmbCategoria.Location = New System.Drawing.Point(16, 8)
+		Me.CmbCategoria.Name = "CmbCategoria"
+		Me.CmbCategoria.RightToLeft = System.Windows.Forms.RightToLeft.No
+		Me.CmbCategoria.Size = New System.Drawing.Size(137, 21)
+		Me.CmbCategoria.TabIndex = 0
+		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+		Me.BackColor = System.Drawing.SystemColors.Control
+		Me.ClientSize = New System.Drawing.Size(166, 84)
+		Me.Controls.Add(Me.CmdAnnulla)
+		Me.Controls.Add(Me.CmdOk)
+		Me.Controls.Add(Me.CmbCategoria)
+		Me.Cursor = System.Windows.Forms.Cursors.Default
+		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+		Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+		Me.Location = New System.Drawing.Point(3, 22)
+		Me.MaximizeBox = False
+		Me.MinimizeBox = False
+		Me.Name = "FrmSelCategorie"
+		Me.RightToLeft = System.Windows.Forms.RightToLeft.No
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+		Me.Text = "Sel. Categorie"
+		Me.ResumeLayout(False)
+
+	End Sub
+#End Region 
+End Class

@@ -1,0 +1,153 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FrmSottoClassifiche
+    Inherits System.Windows.Forms.Form
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla mediante l'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmSottoClassifiche))
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lstSottoClassifiche = New System.Windows.Forms.ListBox()
+        Me.GroupOperazioni = New System.Windows.Forms.GroupBox()
+        Me.cmdElimina = New System.Windows.Forms.Button()
+        Me.cmdModifica = New System.Windows.Forms.Button()
+        Me.cmdAggiungi = New System.Windows.Forms.Button()
+        Me.cmdImporta = New System.Windows.Forms.Button()
+        Me.cmdEsporta = New System.Windows.Forms.Button()
+        Me.Esci = New System.Windows.Forms.Button()
+        Me.GroupOperazioni.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(13, 13)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(81, 13)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = "Sottoclassifiche"
+        '
+        'lstSottoClassifiche
+        '
+        Me.lstSottoClassifiche.FormattingEnabled = True
+        Me.lstSottoClassifiche.Location = New System.Drawing.Point(13, 30)
+        Me.lstSottoClassifiche.Name = "lstSottoClassifiche"
+        Me.lstSottoClassifiche.Size = New System.Drawing.Size(378, 225)
+        Me.lstSottoClassifiche.Sorted = True
+        Me.lstSottoClassifiche.TabIndex = 1
+        '
+        'GroupOperazioni
+        '
+        Me.GroupOperazioni.Controls.Add(Me.cmdElimina)
+        Me.GroupOperazioni.Controls.Add(Me.cmdModifica)
+        Me.GroupOperazioni.Controls.Add(Me.cmdAggiungi)
+        Me.GroupOperazioni.Controls.Add(Me.cmdImporta)
+        Me.GroupOperazioni.Controls.Add(Me.cmdEsporta)
+        Me.GroupOperazioni.Location = New System.Drawing.Point(397, 12)
+        Me.GroupOperazioni.Name = "GroupOperazioni"
+        Me.GroupOperazioni.Size = New System.Drawing.Size(99, 184)
+        Me.GroupOperazioni.TabIndex = 13
+        Me.GroupOperazioni.TabStop = False
+        '
+        'cmdElimina
+        '
+        Me.cmdElimina.Location = New System.Drawing.Point(6, 153)
+        Me.cmdElimina.Name = "cmdElimina"
+        Me.cmdElimina.Size = New System.Drawing.Size(85, 23)
+        Me.cmdElimina.TabIndex = 11
+        Me.cmdElimina.Text = "Elimina"
+        Me.cmdElimina.UseVisualStyleBackColor = True
+        '
+        'cmdModifica
+        '
+        Me.cmdModifica.Location = New System.Drawing.Point(6, 124)
+        Me.cmdModifica.Name = "cmdModifica"
+        Me.cmdModifica.Size = New System.Drawing.Size(85, 23)
+        Me.cmdModifica.TabIndex = 10
+        Me.cmdModifica.Text = "Modifica"
+        Me.cmdModifica.UseVisualStyleBackColor = True
+        '
+        'cmdAggiungi
+        '
+        Me.cmdAggiungi.Location = New System.Drawing.Point(6, 95)
+        Me.cmdAggiungi.Name = "cmdAggiungi"
+        Me.cmdAggiungi.Size = New System.Drawing.Size(85, 23)
+        Me.cmdAggiungi.TabIndex = 9
+        Me.cmdAggiungi.Text = "Aggiungi"
+        Me.cmdAggiungi.UseVisualStyleBackColor = True
+        '
+        'cmdImporta
+        '
+        Me.cmdImporta.Location = New System.Drawing.Point(6, 40)
+        Me.cmdImporta.Name = "cmdImporta"
+        Me.cmdImporta.Size = New System.Drawing.Size(85, 23)
+        Me.cmdImporta.TabIndex = 8
+        Me.cmdImporta.Text = "Importa"
+        Me.cmdImporta.UseVisualStyleBackColor = True
+        '
+        'cmdEsporta
+        '
+        Me.cmdEsporta.Location = New System.Drawing.Point(6, 11)
+        Me.cmdEsporta.Name = "cmdEsporta"
+        Me.cmdEsporta.Size = New System.Drawing.Size(85, 23)
+        Me.cmdEsporta.TabIndex = 7
+        Me.cmdEsporta.Text = "Esporta"
+        Me.cmdEsporta.UseVisualStyleBackColor = True
+        '
+        'Esci
+        '
+        Me.Esci.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Esci.Location = New System.Drawing.Point(403, 232)
+        Me.Esci.Name = "Esci"
+        Me.Esci.Size = New System.Drawing.Size(85, 23)
+        Me.Esci.TabIndex = 14
+        Me.Esci.Text = "Esci"
+        Me.Esci.UseVisualStyleBackColor = True
+        '
+        'FrmSottoClassifiche
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(504, 264)
+        Me.Controls.Add(Me.Esci)
+        Me.Controls.Add(Me.GroupOperazioni)
+        Me.Controls.Add(Me.lstSottoClassifiche)
+        Me.Controls.Add(Me.Label1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "FrmSottoClassifiche"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sotto Classifiche"
+        Me.GroupOperazioni.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lstSottoClassifiche As System.Windows.Forms.ListBox
+    Friend WithEvents GroupOperazioni As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdElimina As System.Windows.Forms.Button
+    Friend WithEvents cmdModifica As System.Windows.Forms.Button
+    Friend WithEvents cmdAggiungi As System.Windows.Forms.Button
+    Friend WithEvents cmdImporta As System.Windows.Forms.Button
+    Friend WithEvents cmdEsporta As System.Windows.Forms.Button
+    Friend WithEvents Esci As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents MnuEsportaFormatoExcelFileFiso As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuEsportaFormatoExcel As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuEsportaPdfGrigliaTempi As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuEsportaPdfGrigliaCategorie As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuEsportaPdfGrigliaSocieta As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuEsportaPdfBar1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents MnuEsportaPdfClassifica As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuEsportaPdfClassificaSocieta As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuEsportaPdfClassificaSplint As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuEsportaPdf As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuEsporta As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuEseguiCrono As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuEseguiCalleRo As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuEsegui As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuOpzionBar1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents MnuOpzioniBunner As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuOpzion As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuOpzioniSocieta As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuUtilitaElencoAtleti As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuUtilitaElencoNazioni As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuOpzioniBar2 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents MnuOpzioniTempoPartenza As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuOpzioniBar3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents MnuOpzioniAssociazioneFile As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuOpzioniBar4 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents MnuOpzioniStatoGara As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuAzzeraPettorali As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuUtilitaRiassegnaPettorali As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuOpzioni As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuVisualizzaGrigliaCompleta As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuVisualizzaBar3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents MnuVisualizzaSocieta As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuVisualizzaPagamenti As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuVisualizzaBar1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents MnuVisualizzaStatistiche As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuVisualizzaClassifiche As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuVisualizzaClassSocieta As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuVisualizzaCronologico As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuVisualizzaBar2 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuViewToolbar As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuViewStatusBar As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuVisualizza As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuGuida As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuHelpBar1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents MnuHelpAttivazione As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuHelpBar2 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuHelpAbout As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+End Class

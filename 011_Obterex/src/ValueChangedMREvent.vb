@@ -1,0 +1,27 @@
+Imports SourceGrid
+
+Public Class ValueChangedMREvent
+    Inherits ValueChangedEvent
+    Public Sub New(grid As SourceGrid.DataGrid)
+        MyBase.New(grid)
+    End Sub
+
+    Public Overrides Sub OnValueChanged(sender As SourceGrid.CellContext, e As EventArgs)
+        Try
+            Select Case sender.Position.Column
+                Case 2
+                    UpdateTessera(sender.Value.ToString)
+                Case 3
+                    UpdateVacante(sender.Value.ToString)
+                ' VB Select Case does not fall through, so column 8 runs nothing here and skips
+                ' UpdateQuota. UpdateCategoria runs for every column.
+                Case 8
+                Case 9
+                    UpdateQuota()
+            End Select
+            UpdateCategoria()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmAtleti
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GridAtleti As SourceGrid.DataGrid
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents AggiungiNuovoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ControlliToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EliminaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FiltriToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ApriToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdEsci As System.Windows.Forms.Button
+    Friend WithEvents SpaziLiberiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SocietàToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CategoriaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RimuoviFiltroToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PettoraliToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TempoPartenzaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CalleRoNuoveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CategorieToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AtletiStessaSocietàToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ChiudiControlloToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdFiltro As System.Windows.Forms.Button
+    Friend WithEvents Bar As System.Windows.Forms.ProgressBar
+    Friend WithEvents AtletiGiàIscrittiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuControlloCalleRo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PercorsiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTessereMancanti As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtilita As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCercaTessereMancanti As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNomiTuttoMaiuscolo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNomiMinuscolo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRicaricaNomiDaElenco As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampaElencoVisualizzato As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblAggiungiSpaziLiberi As System.Windows.Forms.Label
+    Friend WithEvents mnuStampaStatisticheCategoriePercorsi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GridFiltro As SourceGrid.DataGrid
+    Friend WithEvents mnuRicaricaTuttiDati As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdAggiungi As System.Windows.Forms.Button
+    Friend WithEvents cmdCancella As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents cmdApri As System.Windows.Forms.Button
+    Friend WithEvents cmdSI As System.Windows.Forms.Button
+    Friend WithEvents mnuConfiguraColonne As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As ToolStripSeparator
+    Friend WithEvents mnuMainuscoloMinuscolo As ToolStripMenuItem
+    Friend WithEvents PrimoPuntoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MnuCerca As ToolStripMenuItem
+End Class

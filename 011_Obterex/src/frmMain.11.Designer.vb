@@ -1,0 +1,52 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents tbMDIscrizioni As System.Windows.Forms.ToolStripButton
+    Public WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents tbMDCerca As System.Windows.Forms.ToolStripButton
+    Public WithEvents tbMDHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents tbMDGare As ToolStripButton
+    Friend WithEvents tbMDApriGara As ToolStripButton
+    Friend WithEvents ToolStripMenuItem18 As ToolStripSeparator
+    Friend WithEvents mnuMDGestionePagamenti As ToolStripMenuItem
+    Friend WithEvents MnuMDUtilita As ToolStripMenuItem
+    Friend WithEvents mnuMDRicalcolaQuote As ToolStripMenuItem
+    Public WithEvents mnuMDStampeSocieta As ToolStripMenuItem
+    Public WithEvents mnuMDStampeSocietaTutte As ToolStripMenuItem
+    Public WithEvents mnuMDStampeSocietaSeleziona As ToolStripMenuItem
+    Public WithEvents mnuMDSocietaElenco As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents mnuMDSocietaRicevute As ToolStripMenuItem
+    Friend WithEvents ElencoWREToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnuMDImportaExcel As ToolStripMenuItem
+    Friend WithEvents mnuMDImportaExcelIscrizioni As ToolStripMenuItem
+    Friend WithEvents tsBackMD As ToolStripButton
+    Friend WithEvents mnuUtilitaModificaTempoPunto As ToolStripMenuItem
+    Friend WithEvents mnuStampaStatisticheStaffette As ToolStripMenuItem
+    Friend WithEvents sbErrori As ToolStripStatusLabel
+    Friend WithEvents sbInfo As ToolStripStatusLabel
+    Friend WithEvents mnuMDRiassegnaPettorali As ToolStripMenuItem
+    Friend WithEvents mnuMDPettoraliDisponibili As ToolStripMenuItem
+    Friend WithEvents mnuPreGaraImportaGriglieExcel As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem19 As ToolStripSeparator
+    Friend WithEvents mnuStampaListaIscritti As ToolStripMenuItem
+    Friend WithEvents mnuStampaListaIscrittiCategoria As ToolStripMenuItem
+    Friend WithEvents MnuEsportaWinSplitXML As ToolStripMenuItem
+    Friend WithEvents mnuElencoWRE As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem20 As ToolStripSeparator
+    Friend WithEvents mnuMDImportaGara As ToolStripMenuItem
+    Friend WithEvents mnuUtilitaPlugins As ToolStripMenuItem
+    Friend WithEvents mnuPluginsConfigurazione As ToolStripMenuItem
+    Friend WithEvents mnuPluginsSeparator As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem21 As ToolStripSeparator
+    Friend WithEvents cmdUtilitaPuntiRadio As ToolStripMenuItem
+    Friend WithEvents mnuMDPlugins As ToolStripMenuItem
+    Friend WithEvents mnuMDPluginsConfigurazionePlugins As ToolStripMenuItem
+    Friend WithEvents mnuMDPluginsSeparetor As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem22 As ToolStripSeparator
+    Friend WithEvents tsMancanti As ToolStripButton
+    Friend WithEvents mnuStampeCalleRoNoleggiateNomi As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem23 As ToolStripSeparator
+    Friend WithEvents mnuStampaSplitTutteLeSocieta As ToolStripMenuItem
+End Class

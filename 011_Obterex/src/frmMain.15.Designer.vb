@@ -1,0 +1,49 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuImportaIscrizioniDaExcelStaffette As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem39 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ModuliExcelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuIscrizioniModuli1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuIscrizioniModuli2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuIscrizioniModuli3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuIscrizioniModuli4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuIscrizioniModuliSTA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeGrigliaGruppiSep As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuStampeGrigliaGruppi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeClassificheISF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampaPettoraliLoghi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImportaPuntiRadio As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEsportaIofWRE As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEsportaGrigliaWRE As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEsportaClassificaWRE As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImportaIscrizioniISF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAttivazioneModuli As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMDAttivazioneModuli As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImportaOriStart As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImportaOriStartXml As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImportaOriStartLink As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEseguiObterexReader As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEseguiSFRManager As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImportaObterexReader As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuImportaObterexReaderFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMDEsportaFiso As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMDEsportaRisultatiGaraUnica As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TestBranevanToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeOris As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeOrisEntryListByNOC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeOrisStartListByNOC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeOrisStartListRelay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeOrisResult As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeOrisResultRelay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeOrisEntryListByClass As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeOrisStartListByClass As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeOrisSplitTime As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents picLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents mnuStampeOrisResultRelayPartial As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeOrisResultRelaySimple As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMDStampeDeaflympics As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampeDeaflympicsEntryList As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BranevanVideoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMDStampeClassificheClassificaPuntiCircuito As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TimerTime As System.Windows.Forms.Timer
+    Friend WithEvents ContribuisciToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FeedbackESegnalazioneErroriToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ControllaAggiornamentiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuEsportaFormatoOrigare As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuEsportaOrigareGara As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnuEsportaOrigareImpostaFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsRefresh As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsSeparatorRefresh As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnuStampeRicevute As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnuEsportaExcelPersonalizzata As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuOpzioniValuta As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuOpzionBar2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuEseguiVisual As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuImportaIof As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuImportaIofPercorsi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuImportaOcad As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuImportaOcadTxt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuImportaPursePen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuImportaCondes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuImportaSymbols As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuImportaSymbolsPercorsi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuImportaOcadXml As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuImportaPursePenPercorsi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuImportaCondesPercorsi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuEsportaFormatoIof As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuEsportaFormatoIofPercorsi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuPreGaraOrdine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuStampeGrigliaTutteSenzaVacanti As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuEsportaPdfGrigliaCategorieSenza As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuEsportaFormatoWinSplits As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuEsportaFormatoWinSplitsTxt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuElenchiUtilita As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuEsportaElenchi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuImportaElenchi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuResetElenchi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuEliminaSpaziLiberi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnuUtilitaCardNoleggio As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuStampeSegreteria As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnuStampeCalleRoNoleggiate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuStampeCalleRoDisponibili As System.Windows.Forms.ToolStripMenuItem
+End Class

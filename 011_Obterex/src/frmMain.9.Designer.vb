@@ -1,0 +1,51 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuStampeStaffetteGriglia As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuStampaStaffetteGrigliaPerFrazioni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuEsportaFormatoExcelClassificaStaffette As ToolStripMenuItem
+    Friend WithEvents MnuEsportaPdfGrigliaStaffette As ToolStripMenuItem
+    Friend WithEvents MnuEsportaPdfClassificaStaffette As ToolStripMenuItem
+    Friend WithEvents MnuStampeStaffetteSocieta As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnuStampeStaffetteSocietaSelezione As ToolStripMenuItem
+    Friend WithEvents MnuEsportaPdfStaffetteSocieta As ToolStripMenuItem
+    Friend WithEvents MnuPreGaraGrigliaGSS As ToolStripMenuItem
+    Friend WithEvents MenuMD As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDFileApri As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDFileSalva As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents MnuMDFileSalvaCon As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents MnuMDFileRecente As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDFileRecente1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDFileRecente2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDFileRecente3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDFileRecente4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDFileEsci As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDFileNuovo As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDHelp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDHelpGuida As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnuMDHelpContribuisci As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDHelpAttivazione As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuMDHelpFeedback As ToolStripMenuItem
+    Friend WithEvents MnuMDHelpAggiornamenti As ToolStripMenuItem
+    Public WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents MnuMDHelpAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuMDGare As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuMDEvento As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuMDInformazioniEvento As ToolStripMenuItem
+    Friend WithEvents MnuMDElencoAtleti As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDElencoAlteti As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDElencoSocieta As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MnuMDElencoNazioni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuMDElencoListeBase As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuMDElenchiUtilita As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuMDElencoEsporta As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuMDElencoImporta As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuMDElencoResetElenchi As ToolStripMenuItem
+    Friend WithEvents mnuEsportaFisoDelegato As ToolStripMenuItem
+End Class

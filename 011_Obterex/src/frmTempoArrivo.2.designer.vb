@@ -1,0 +1,51 @@
+Partial Class frmTempoArrivo
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents cmdSalva As System.Windows.Forms.Button
+    Public WithEvents LblSfasamento As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents PanelScore2 As System.Windows.Forms.Panel
+    Public WithEvents CL_100 As Obterex.LanternaCheckBox
+    Public WithEvents CL_99 As Obterex.LanternaCheckBox
+    Public WithEvents CL_98 As Obterex.LanternaCheckBox
+    Public WithEvents CL_97 As Obterex.LanternaCheckBox
+    Public WithEvents CL_96 As Obterex.LanternaCheckBox
+    Public WithEvents CL_95 As Obterex.LanternaCheckBox
+    Public WithEvents CL_94 As Obterex.LanternaCheckBox
+    Public WithEvents CL_93 As Obterex.LanternaCheckBox
+    Public WithEvents CL_92 As Obterex.LanternaCheckBox
+    Public WithEvents CL_91 As Obterex.LanternaCheckBox
+    Public WithEvents CL_90 As Obterex.LanternaCheckBox
+    Public WithEvents CL_89 As Obterex.LanternaCheckBox
+    Public WithEvents CL_88 As Obterex.LanternaCheckBox
+    Public WithEvents CL_87 As Obterex.LanternaCheckBox
+    Public WithEvents CL_86 As Obterex.LanternaCheckBox
+    Public WithEvents CL_85 As Obterex.LanternaCheckBox
+    Public WithEvents CL_84 As Obterex.LanternaCheckBox
+    Public WithEvents CL_83 As Obterex.LanternaCheckBox
+    Public WithEvents CL_82 As Obterex.LanternaCheckBox
+    Public WithEvents CL_81 As Obterex.LanternaCheckBox
+    Public WithEvents CL_80 As Obterex.LanternaCheckBox
+    Public WithEvents CL_79 As Obterex.LanternaCheckBox
+    Public WithEvents CL_78 As Obterex.LanternaCheckBox
+    Public WithEvents CL_77 As Obterex.LanternaCheckBox
+    Public WithEvents CL_76 As Obterex.LanternaCheckBox
+    Public WithEvents CL_75 As Obterex.LanternaCheckBox
+    Public WithEvents CL_74 As Obterex.LanternaCheckBox
+    Public WithEvents CL_73 As Obterex.LanternaCheckBox
+    Public WithEvents CL_72 As Obterex.LanternaCheckBox
+    Public WithEvents CL_71 As Obterex.LanternaCheckBox
+    Public WithEvents CL_70 As Obterex.LanternaCheckBox
+    Public WithEvents CL_69 As Obterex.LanternaCheckBox
+    Public WithEvents CL_68 As Obterex.LanternaCheckBox
+    Public WithEvents CL_67 As Obterex.LanternaCheckBox
+    Public WithEvents CL_66 As Obterex.LanternaCheckBox
+    Public WithEvents CL_65 As Obterex.LanternaCheckBox
+    Public WithEvents CL_64 As Obterex.LanternaCheckBox
+    Public WithEvents CL_63 As Obterex.LanternaCheckBox
+    Public WithEvents CL_62 As Obterex.LanternaCheckBox
+    Public WithEvents CL_61 As Obterex.LanternaCheckBox
+    Public WithEvents CL_60 As Obterex.LanternaCheckBox
+End Class

@@ -1,0 +1,55 @@
+Partial Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TimerTime As System.Windows.Forms.Timer
+    Friend WithEvents MnuGara As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuRicaricaGara As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuRistampa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PanelMain As System.Windows.Forms.Panel
+    Friend WithEvents NotifyIcon As System.Windows.Forms.NotifyIcon
+    Friend WithEvents ResetLogToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuRistampaOriginale As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnuModificaNumeroCalleRo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuModificaCategoria As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnuOpzioni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImpostazioniToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents sbMancanti As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents MnuStampaClassificaAllenamento As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtilita As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRecuperoBackup As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBar As ToolStrip
+    Friend WithEvents tbCom As ToolStripComboBox
+    Friend WithEvents tbBaudRate As ToolStripComboBox
+    Friend WithEvents tbConnetti As ToolStripButton
+    Friend WithEvents tbDisconnetti As ToolStripButton
+    Friend WithEvents tbSpegniStazione As ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents tbRicarica As ToolStripButton
+    Friend WithEvents tbModicaCallero As ToolStripButton
+    Friend WithEvents tbModificaCategoria As ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents tbConfig As ToolStripButton
+    Friend WithEvents mnuWebServer As ToolStripMenuItem
+    Friend WithEvents mnuModificaPercorso As ToolStripMenuItem
+    Friend WithEvents mnuDebug As ToolStripMenuItem
+    Friend WithEvents mnuDebugStressWebServer As ToolStripMenuItem
+    Friend WithEvents mnuUtilitaCopieFile As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TraduzioniToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnuOpzioniLanguage As ToolStripMenuItem
+    Public WithEvents Log As RichTextBox
+    Public WithEvents LblMsg As Windows.Forms.Label
+    Friend WithEvents SiComm As AxSI_Comm.AxSiComm
+    Public WithEvents UCSemaforo As UCSemaforo
+    Friend WithEvents picLogo As Windows.Forms.PictureBox
+    Friend WithEvents picSFR As Windows.Forms.PictureBox
+    Friend WithEvents mnuAttivazioneModuli As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRicaricaCardSFR As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents picLJ As Windows.Forms.PictureBox
+    Friend WithEvents TestPercorsiToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampaSeparator As Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnuStampaClassifiche As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStampaClassificheCategoria As Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,32 @@
+using System.Collections.Generic;
+using Obterex.Engine.Dati;
+
+namespace Obterex.Engine.Compare
+{
+	/// <summary>
+	/// Orders athletes by OOLStaffettaOrdine, ascending.
+	/// </summary>
+	public class OrdinaOOLStaffetta : IComparer<DatiAtleta>
+	{
+
+		public virtual int Compare(DatiAtleta x, DatiAtleta y)
+		{
+			if (x == null)
+				return -1;
+
+			if (y == null)
+				return 1;
+
+			if (ReferenceEquals(x, y))
+				return 0;
+
+
+			if (x.OOLStaffettaOrdine < y.OOLStaffettaOrdine)
+				return -1;
+			else if (x.OOLStaffettaOrdine > y.OOLStaffettaOrdine)
+				return 1;
+			else
+				return 0;
+		}
+	}
+}

@@ -1,0 +1,386 @@
+using System;
+using System.Collections.Generic;
+using Obterex.Engine.Compare;
+using Obterex.Engine.Enums;
+
+namespace Obterex.Engine.Dati;
+
+public class DatiKhockoutStampa
+{
+	private enum Fase
+	{
+		Q,
+		QF,
+		SF,
+		F
+	}
+
+	public DatiGara GaraQualificazione { get; set; }
+
+	public DatiGara GaraQuarti { get; set; }
+
+	public DatiGara GaraSemifinali { get; set; }
+
+	public DatiGara GaraFinali { get; set; }
+
+	public bool Qualificazione3Batterie { get; set; }
+
+	public DatiCategoria CatQ1 { get; set; }
+
+	public DatiCategoria CatQ2 { get; set; }
+
+	public DatiCategoria CatQ3 { get; set; }
+
+	public bool NoQuarti { get; set; }
+
+	public DatiCategoria CatQF1 { get; set; }
+
+	public DatiCategoria CatQF2 { get; set; }
+
+	public DatiCategoria CatQF3 { get; set; }
+
+	public DatiCategoria CatQF4 { get; set; }
+
+	public DatiCategoria CatQF5 { get; set; }
+
+	public DatiCategoria CatQF6 { get; set; }
+
+	public DatiCategoria CatSF1 { get; set; }
+
+	public DatiCategoria CatSF2 { get; set; }
+
+	public DatiCategoria CatSF3 { get; set; }
+
+	public DatiCategoria CatFinale { get; set; }
+
+	public bool StampaCompletaConQualificazioni { get; set; }
+
+	public bool ControllaPosizioneQualificazione { get; set; }
+
+	public TypeKnockoutExportTime ExportTimeModeXml { get; set; }
+
+	public DatiKhockoutStampa()
+	{
+	}
+
+	/// <summary>
+	/// Builds the overall knockout standings: final first, then semi-final, quarter-final and,
+	/// optionally, qualifying placings, each group ranked by the per-athlete positions gathered
+	/// across phases.
+	/// </summary>
+	public List<DatiAtleta> GetClassifica()
+	{
+		List<DatiAtleta> list = new List<DatiAtleta>();
+		Dictionary<string, DatiPosizioneKO> posizioni = new Dictionary<string, DatiPosizioneKO>();
+		List<DatiAtleta> posizioni2 = GetPosizioni(GaraFinali, CatFinale);
+		AggiornaPosizioni(posizioni, posizioni2, Fase.F);
+		List<DatiAtleta> posizioni3 = GetPosizioni(GaraSemifinali, CatSF1);
+		List<DatiAtleta> posizioni4 = GetPosizioni(GaraSemifinali, CatSF2);
+		List<DatiAtleta> posizioni5 = GetPosizioni(GaraSemifinali, CatSF3);
+		// Non-classified athletes in every semi-final heat get the largest heat size as position,
+		// so they rank equally across heats.
+		int max = Math.Max(posizioni3.Count, posizioni4.Count);
+		max = Math.Max(max, posizioni5.Count);
+		AggiornaPosizioni(posizioni, posizioni3, Fase.SF, max);
+		AggiornaPosizioni(posizioni, posizioni4, Fase.SF, max);
+		AggiornaPosizioni(posizioni, posizioni5, Fase.SF, max);
+		List<DatiAtleta> posizioni6 = null;
+		List<DatiAtleta> posizioni7 = null;
+		List<DatiAtleta> posizioni8 = null;
+		List<DatiAtleta> posizioni9 = null;
+		List<DatiAtleta> posizioni10 = null;
+		List<DatiAtleta> posizioni11 = null;
+		List<DatiAtleta> posizioni12 = null;
+		List<DatiAtleta> posizioni13 = null;
+		List<DatiAtleta> posizioni14 = null;
+		List<DatiAtleta> posizioni15 = null;
+		if (!NoQuarti)
+		{
+			posizioni6 = GetPosizioni(GaraQuarti, CatQF1);
+			posizioni7 = GetPosizioni(GaraQuarti, CatQF2);
+			posizioni8 = GetPosizioni(GaraQuarti, CatQF3);
+			posizioni9 = GetPosizioni(GaraQuarti, CatQF4);
+			posizioni10 = GetPosizioni(GaraQuarti, CatQF5);
+			posizioni11 = GetPosizioni(GaraQuarti, CatQF6);
+			max = Math.Max(posizioni6.Count, posizioni7.Count);
+			max = Math.Max(max, posizioni8.Count);
+			max = Math.Max(max, posizioni9.Count);
+			max = Math.Max(max, posizioni10.Count);
+			max = Math.Max(max, posizioni10.Count);
+			max = Math.Max(max, posizioni11.Count);
+			AggiornaPosizioni(posizioni, posizioni6, Fase.QF, max);
+			AggiornaPosizioni(posizioni, posizioni7, Fase.QF, max);
+			AggiornaPosizioni(posizioni, posizioni8, Fase.QF, max);
+			AggiornaPosizioni(posizioni, posizioni9, Fase.QF, max);
+			AggiornaPosizioni(posizioni, posizioni10, Fase.QF, max);
+			AggiornaPosizioni(posizioni, posizioni11, Fase.QF, max);
+		}
+		// Qualifying positions are recorded so tie-breaks between lower groups can use them.
+		if (StampaCompletaConQualificazioni)
+		{
+			if (Qualificazione3Batterie)
+			{
+				posizioni12 = GaraQualificazione.GetPosizioni(CatQ1, false);
+				posizioni13 = GaraQualificazione.GetPosizioni(CatQ2, false);
+				posizioni14 = GaraQualificazione.GetPosizioni(CatQ3, false);
+				max = Math.Max(posizioni12.Count, Math.Max(posizioni13.Count, posizioni14.Count));
+				AggiornaPosizioni(posizioni, posizioni12, Fase.Q, max);
+				AggiornaPosizioni(posizioni, posizioni13, Fase.Q, max);
+				AggiornaPosizioni(posizioni, posizioni14, Fase.Q, max);
+			}
+			else
+			{
+				posizioni15 = GaraQualificazione.GetPosizioni(CatQ1, false);
+				AggiornaPosizioni(posizioni, posizioni15, Fase.Q);
+			}
+		}
+		foreach (DatiAtleta item in posizioni2)
+		{
+			item.PosizioneKO = item.Posizione;
+			item.TempoKO = item.TempoTotale;
+			list.Add(item);
+		}
+		// Positions after the final continue from its size, e.g. an 8-athlete final makes the
+		// semi-final group start at 9.
+		int pos = posizioni2.Count + 1;
+		// Semi-final places start from 3rd, as the first two of each heat are taken to be in the
+		// final; max here is the semi-final maximum, or the quarter-final one when quarters ran.
+		AggiungiPosizioniSF(list, posizioni, posizioni3, posizioni4, posizioni5, 3, max, ref pos);
+		if (!NoQuarti)
+		{
+			// Quarter-final places start from 4th in each heat.
+			AggiungiPosizioniQF(list, posizioni, posizioni6, posizioni7, posizioni8, posizioni9, posizioni10, posizioni11, 4, max, ref pos);
+		}
+		if (!StampaCompletaConQualificazioni)
+		{
+			return list;
+		}
+		if (Qualificazione3Batterie)
+		{
+			pos = list.Count + 1;
+			// Qualifying rows before this index are skipped as already promoted: 6 with three
+			// heats straight to semi-finals, 12 when quarters were held.
+			int start = (NoQuarti ? 6 : 12);
+			AggiungiPosizioniQ(list, posizioni, posizioni12, posizioni13, posizioni14, start, ref pos);
+		}
+		else
+		{
+			// With a single qualifying heat, rows are taken from index equal to the athletes
+			// already listed, and tied positions share the rank of the first in the tie.
+			pos = list.Count;
+			int num = -1;
+			int num2 = 0;
+			for (int i = pos; i < posizioni15.Count; i++)
+			{
+				DatiAtleta datiAtleta = posizioni15[i];
+				if (!list.Contains(datiAtleta))
+				{
+					if (num == datiAtleta.Posizione)
+					{
+						num2++;
+					}
+					else
+					{
+						num2 = 0;
+					}
+					// e.g. rows at index 20 and 21 with the same Posizione both get PosizioneKO
+					// 21.
+					datiAtleta.PosizioneKO = i + 1 - num2;
+					list.Add(datiAtleta);
+					num = datiAtleta.Posizione;
+				}
+			}
+		}
+		return list;
+	}
+
+	private List<DatiAtleta> GetClassificaParziale(List<DatiAtleta> list, Dictionary<string, DatiPosizioneKO> posizioni, int pos)
+	{
+		return GetClassificaParziale(list, posizioni, pos, ControllaPosizioneQualificazione);
+	}
+
+	/// <summary>
+	/// Sorts the group and assigns dense ranks with ties: three athletes where the first two
+	/// compare equal get pos, pos, pos+2.
+	/// </summary>
+	private List<DatiAtleta> GetClassificaParziale(List<DatiAtleta> list, Dictionary<string, DatiPosizioneKO> posizioni, int pos, bool controllaPosizioneQualificazione)
+	{
+		list.Sort(new OrdinaPosizioneKO(posizioni, controllaPosizioneQualificazione));
+		int num = 1;
+		for (int i = 0; i < list.Count; i++)
+		{
+			list[i].PosizioneKO = pos;
+			if (i + 1 >= list.Count)
+			{
+				break;
+			}
+			if (DatiPosizioneKO.Compare(list[i], list[i + 1], posizioni, controllaPosizioneQualificazione) == 0)
+			{
+				num++;
+				continue;
+			}
+			pos += num;
+			num = 1;
+		}
+		return list;
+	}
+
+	private void AggiungiPosizioniSF(List<DatiAtleta> list, Dictionary<string, DatiPosizioneKO> posizioni, List<DatiAtleta> claSF1, List<DatiAtleta> claSF2, List<DatiAtleta> claSF3, int posizioneAtletaDa, int posizioneAtletaA, ref int pos)
+	{
+		List<DatiAtleta> list2 = new List<DatiAtleta>();
+		// Takes the same place from each heat in turn, skipping heats that have fewer athletes.
+		for (int num = posizioneAtletaDa; num <= posizioneAtletaA; num++)
+		{
+			if (num <= claSF1.Count)
+			{
+				list2.Add(claSF1[num - 1]);
+			}
+			if (num <= claSF2.Count)
+			{
+				list2.Add(claSF2[num - 1]);
+			}
+			if (num <= claSF3.Count)
+			{
+				list2.Add(claSF3[num - 1]);
+			}
+		}
+		List<DatiAtleta> claSF = GetClassificaParziale(list2, posizioni, pos);
+		list.AddRange(claSF);
+		pos += claSF.Count;
+	}
+
+	private void AggiungiPosizioniQF(List<DatiAtleta> list, Dictionary<string, DatiPosizioneKO> posizioni, List<DatiAtleta> claQF1, List<DatiAtleta> claQF2, List<DatiAtleta> claQF3, List<DatiAtleta> claQF4, List<DatiAtleta> claQF5, List<DatiAtleta> claQF6, int posizioneAtletaDa, int posizioneAtletaA, ref int pos)
+	{
+		List<DatiAtleta> list2 = new List<DatiAtleta>();
+		for (int num = posizioneAtletaDa; num <= posizioneAtletaA; num++)
+		{
+			if (num <= claQF1.Count)
+			{
+				list2.Add(claQF1[num - 1]);
+			}
+			if (num <= claQF2.Count)
+			{
+				list2.Add(claQF2[num - 1]);
+			}
+			if (num <= claQF3.Count)
+			{
+				list2.Add(claQF3[num - 1]);
+			}
+			if (num <= claQF4.Count)
+			{
+				list2.Add(claQF4[num - 1]);
+			}
+			if (num <= claQF5.Count)
+			{
+				list2.Add(claQF5[num - 1]);
+			}
+			if (num <= claQF6.Count)
+			{
+				list2.Add(claQF6[num - 1]);
+			}
+		}
+		List<DatiAtleta> claQF = GetClassificaParziale(list2, posizioni, pos);
+		list.AddRange(claQF);
+		pos += claQF.Count;
+	}
+
+	private void AggiungiPosizioniQOld(List<DatiAtleta> list, List<DatiAtleta> claQ, int posizioneAtleta, int pos)
+	{
+		if (posizioneAtleta < claQ.Count)
+		{
+			DatiAtleta datiAtleta = claQ[posizioneAtleta];
+			datiAtleta.PosizioneKO = pos;
+			list.Add(datiAtleta);
+		}
+	}
+
+	private void AggiungiPosizioniQ(List<DatiAtleta> list, Dictionary<string, DatiPosizioneKO> posizioni, List<DatiAtleta> claQ1, List<DatiAtleta> claQ2, List<DatiAtleta> claQ3, int start, ref int pos)
+	{
+		List<DatiAtleta> list2 = new List<DatiAtleta>();
+		int num = Math.Max(claQ1.Count, Math.Max(claQ2.Count, claQ3.Count));
+		// Athletes already placed in an earlier phase are matched by key, not by reference, and
+		// skipped.
+		for (int i = start; i < num; i++)
+		{
+			if (i < claQ1.Count && !AlreadyExist(list, claQ1[i]))
+			{
+				list2.Add(claQ1[i]);
+			}
+			if (i < claQ2.Count && !AlreadyExist(list, claQ2[i]))
+			{
+				list2.Add(claQ2[i]);
+			}
+			if (i < claQ3.Count && !AlreadyExist(list, claQ3[i]))
+			{
+				list2.Add(claQ3[i]);
+			}
+		}
+		// Qualifying groups always compare on qualifying position, whatever the flag says.
+		List<DatiAtleta> claQ = GetClassificaParziale(list2, posizioni, pos, controllaPosizioneQualificazione: true);
+		list.AddRange(claQ);
+		pos += claQ.Count;
+	}
+
+	/// <summary>
+	/// A max of zero means use the list's own length for non-classified athletes.
+	/// </summary>
+	private void AggiornaPosizioni(Dictionary<string, DatiPosizioneKO> posizioni, List<DatiAtleta> classifica, Fase fase, int max = 0)
+	{
+		if (max == 0)
+		{
+			max = classifica.Count;
+		}
+		foreach (DatiAtleta item in classifica)
+		{
+			string key = DatiPosizioneKO.GetKey(item);
+			DatiPosizioneKO value;
+			if (!posizioni.TryGetValue(key, out value))
+			{
+				value = new DatiPosizioneKO();
+				posizioni[key] = value;
+			}
+			// Overwrites Posizione on the athlete itself, so later reads of Posizione see the
+			// substituted value.
+			if (item.Situazione != TypeSituazione.CLA)
+			{
+				item.Posizione = max;
+			}
+			switch (fase)
+			{
+			case Fase.F:
+				value.PosizioneF = item.Posizione;
+				break;
+			case Fase.Q:
+				value.PosizioneQ = item.Posizione;
+				break;
+			case Fase.QF:
+				value.PosizioneQF = item.Posizione;
+				break;
+			case Fase.SF:
+				value.PosizioneSF = item.Posizione;
+				break;
+			}
+		}
+	}
+
+	private List<DatiAtleta> GetPosizioni(DatiGara gara, DatiCategoria categoria)
+	{
+		// Only real athletes in the listed situations are taken, so others do not enter the
+		// knockout standings.
+		return gara.GetPosizioni(gara.GetAtletiCategoria(only_real: true, categoria, TypeSituazione.PAR, TypeSituazione.DIS, TypeSituazione.GAR), categoria, false);
+	}
+
+	private bool AlreadyExist(List<DatiAtleta> list, DatiAtleta at)
+	{
+		string key = DatiPosizioneKO.GetKey(at);
+		foreach (DatiAtleta item in list)
+		{
+			string key2 = DatiPosizioneKO.GetKey(item);
+			if (key == key2)
+			{
+				return true;
+			}
+		}
+		return false;
+	}
+}

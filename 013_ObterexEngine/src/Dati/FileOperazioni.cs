@@ -1,0 +1,68 @@
+using System.Collections.Generic;
+using System.Xml;
+using Obterex.Engine.Attributes;
+
+namespace Obterex.Engine.Dati
+{
+    /// <summary>
+    /// Log of operations saved under an "operazioni" root.
+    /// </summary>
+    public class FileOperazioni : DatiSalvaBase
+    {
+        public List<DatiOperazione> Operazioni { get; set; }
+
+        public override void ToXml(XmlWriter writer)
+        {
+            writer.WriteStartElement("operazioni");
+            base.ToXml(writer);
+            // Every operation is nested in one "operazione" element, while LoadXml reads
+            // "operazione" children of the root; the two shapes must be kept in step when changing
+            // either.
+            writer.WriteStartElement("operazione");
+            foreach (var dati in Operazioni)
+            {
+                dati.ToXml(writer);
+            }
+            writer.WriteEndElement();
+            writer.WriteEndElement();
+
+        }
+
+        public FileOperazioni()
+        {
+            Operazioni = new List<DatiOperazione>();
+        }
+
+        public void LoadXml(string file)
+        {
+            // Cleared before loading, so an unreadable file or a wrong root yields an empty log
+            // without an error.
+            Operazioni.Clear();
+            XmlDocument doc = new XmlDocument();
+            try
+            {
+                doc.Load(file);
+            }
+            catch
+            {
+                return;
+            }
+
+            var node = doc.SelectSingleNode("operazioni");
+            if (node == null)
+            {
+                return;
+            }
+
+            FromXml(node);
+
+            foreach (XmlNode subNode in node.SelectNodes("operazione"))
+            {
+                DatiOperazione dt = new DatiOperazione();
+                dt.FromXml(subNode);
+                Operazioni.Add(dt);
+            }
+
+        }
+    }
+}

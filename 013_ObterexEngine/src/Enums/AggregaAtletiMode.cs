@@ -1,0 +1,11 @@
+namespace Obterex.Engine.Enums
+{
+    /// <summary>
+    /// How athletes are merged: by same name or by bib.
+    /// </summary>
+    public enum AggregaAtletiMode
+    {
+        StessoNome,
+        Pettorale
+    }
+}

@@ -1,0 +1,11 @@
+namespace Obterex.Engine.Enums
+{
+	/// <summary>
+	/// Competitive or non-competitive certificate.
+	/// </summary>
+	public enum CertificatoType
+	{
+		Ago,
+		NoAgo
+	}
+}

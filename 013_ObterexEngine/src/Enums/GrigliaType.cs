@@ -1,0 +1,12 @@
+namespace Obterex.Engine.Enums
+{
+	/// <summary>
+	/// Grid kinds: none, launch or grid.
+	/// </summary>
+	public enum GrigliaType
+	{
+		Nessuna,
+		Lancio,
+		Griglia
+	}
+}

@@ -1,0 +1,13 @@
+namespace Obterex.Engine.Enums
+{
+	/// <summary>
+	/// Course colours for the TourTrev ranking.
+	/// </summary>
+	public enum PercorsoTourTrev
+	{
+		Bianco,
+		Giallo,
+		Rosso,
+		Nero
+	}
+}

@@ -1,0 +1,13 @@
+namespace Obterex.Engine.Enums
+{
+    /// <summary>
+    /// Relay bib formats.
+    /// </summary>
+    public enum PettoraliStaffetta
+    {
+        Numero,
+        S_XXX,
+        XXX_S,
+        OcadXXXS
+    }
+}

@@ -1,0 +1,14 @@
+namespace Obterex.Engine.Enums
+{
+    /// <summary>
+    /// Battery levels, from critical up to full.
+    /// </summary>
+    public enum SiacBattery
+    {
+        Critical,
+        Low,
+        Medium,
+        Ok,
+        Full
+    }
+}

@@ -1,0 +1,13 @@
+namespace Obterex.Engine.Enums
+{
+	/// <summary>
+	/// Trail-O race modes.
+	/// </summary>
+	public enum TrailMode
+	{
+		PreO,
+		TempO,
+		Relay,
+		Sprint
+	}
+}

@@ -1,0 +1,12 @@
+namespace Obterex.Engine.Enums
+{
+	/// <summary>
+	/// Ranking kinds for the regions trophy.
+	/// </summary>
+	public enum TypeClassificaTrofeoRegioni
+	{
+		Finale,
+		Staffetta,
+		Individuale
+	}
+}

@@ -1,0 +1,12 @@
+namespace Obterex.Engine.Enums
+{
+	/// <summary>
+	/// What to do with entries on import.
+	/// </summary>
+	public enum TypeImportaIscrizioni
+	{
+		Notifica,
+		NonImportare,
+		ImportaTutto
+	}
+}

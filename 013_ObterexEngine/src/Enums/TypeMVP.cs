@@ -1,0 +1,13 @@
+namespace Obterex.Engine.Enums
+{
+    /// <summary>
+    /// MVP levels.
+    /// </summary>
+    public enum TypeMVP
+    {
+        None,
+        Bronze,
+        Silver,
+        Gold
+    }
+}

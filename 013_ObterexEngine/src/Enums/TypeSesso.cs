@@ -1,0 +1,12 @@
+namespace Obterex.Engine.Enums
+{
+	/// <summary>
+	/// Sex: unknown, female or male.
+	/// </summary>
+	public enum TypeSesso
+	{
+		U,
+		F,
+		M
+	}
+}

@@ -1,0 +1,11 @@
+namespace Obterex.Engine.Enums
+{
+	/// <summary>
+	/// Where finish times come from.
+	/// </summary>
+	public enum TypeTempoFine
+	{
+		ManualeCrono,
+		SportIdent
+	}
+}

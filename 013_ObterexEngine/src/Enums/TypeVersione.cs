@@ -1,0 +1,14 @@
+namespace Obterex.Engine.Enums
+{
+	public enum TypeVersione
+	{
+		/// <summary>
+		/// Program editions.
+		/// </summary>
+		Free,
+		Standard,
+		Test,
+		Professional,
+		Ultimate
+	}
+}

@@ -1,0 +1,7 @@
+namespace Obterex.Net{
+    public enum XmlMethods{
+        PassaAtleta,
+        PassaAtleti,
+        Libero
+    }
+}

@@ -1,0 +1,396 @@
+using Evnovo;
+using Obterex.Engine.Dati;
+using Obterex.Engine.Enums;
+using System;
+using System.Windows;
+using System.Windows.Media;
+
+namespace Obterex.TV {
+	/// <summary>
+	/// View model for one competitor row. Once started, a 100 ms timer refreshes the running time
+	/// and, through it, the status colours and position.
+	/// </summary>
+	public class AtletaTv : BaseNotification, IDisposable {
+		DatiAtleta _MyAtleta;
+		/// <summary>
+		/// Last status and sub judice flag seen by ProgressTime. Comparing against them is how
+		/// status changes reach the brushes and the position.
+		/// </summary>
+		TypeSituazione LastSituazione = TypeSituazione.NC;
+		private bool LastSJ = false;
+		NameMode _NameMode;
+		bool _ShowClass = false;
+		DatiStaffetta _MyStaffetta;
+
+		public AtletaTv() {
+
+		}
+
+		public AtletaTv( DatiAtleta atleta ) : this( atleta, NameMode.Race, false ) {
+
+		}
+
+		public AtletaTv( DatiAtleta atleta, NameMode mode, bool staffetta ) : this() {
+			MyAtleta = atleta;
+			NameMode = mode;
+			Staffetta = staffetta;
+			StartTimer();
+		}
+
+		public DatiAtleta MyAtleta {
+			get => _MyAtleta;
+			set {
+				_MyAtleta = value;
+				if ( _MyAtleta != null ) {
+					// Seeding from the new competitor stops the next refresh from reporting a
+					// status change that did not happen.
+					LastSituazione = _MyAtleta.Situazione;
+					LastSJ = _MyAtleta.SubJudice;
+				}
+				OnPropertyChanged( "MyAtleta" );
+			}
+		}
+
+		public NameMode NameMode {
+			get => _NameMode;
+			set {
+				_NameMode = value;
+				OnPropertyChanged( "NameMode" );
+			}
+		}
+
+		private bool Staffetta { get; set; }
+		public int Punto { get; set; }
+		public int PassaggioPunto { get; set; }
+
+		private Visibility StaffettaVis {
+			get {
+				if ( !Staffetta )
+					return Visibility.Collapsed;
+				else
+					return Visibility.Visible;
+			}
+		}
+
+		public bool ShowClass {
+			get => _ShowClass;
+			set {
+				_ShowClass = value;
+				OnPropertyChanged( "ShowClass" );
+			}
+		}
+
+		public string DisplayName {
+			get {
+				if ( !string.IsNullOrEmpty( CustomName ) )
+					return CustomName;
+
+				if ( MyAtleta == null )
+					return "";
+				return string.Format( "{0} {1}", Utils.Instance.FirstCharToUpper( MyAtleta.Nome ), MyAtleta.Cognome.ToUpperInvariant() );
+			}
+		}
+
+		public string DisplayDescription {
+			get {
+				if ( !string.IsNullOrEmpty( CustomDescription ) )
+					return CustomDescription;
+				if ( MyAtleta == null )
+					return "";
+				return MyAtleta.Societa.ToUpperInvariant();
+			}
+		}
+
+		public string CustomName { get; set; }
+		public string CustomDescription { get; set; }
+
+		/// <summary>
+		/// In replay the status follows the replay clock, not the stored result. Before the start
+		/// it is Attesa, before the finish InGara, and NT always stays NT. Example: clock 0:10:00
+		/// and start 0:12:00 give Attesa.
+		/// </summary>
+		public TypeSituazione Situazione {
+			get {
+				if ( TVEngine.Instance.Configuration.Mode == ApplicationMode.Replay ) {
+					if ( TVEngine.Instance.TimeProgress < MyAtleta.TempoPartenza ) {
+						if ( MyAtleta.Situazione == TypeSituazione.NT )
+							return TypeSituazione.NT;
+						return TypeSituazione.Attesa;
+					} else if ( TVEngine.Instance.TimeProgress < MyAtleta.TempoArrivo ) {
+						if ( MyAtleta.Situazione == TypeSituazione.NT )
+							return TypeSituazione.NT;
+						return TypeSituazione.InGara;
+					} else {
+						return MyAtleta.Situazione;
+					}
+				} else {
+					return MyAtleta.Situazione;
+				}
+			}
+		}
+
+		public string Position {
+			get {
+				if ( MyAtleta == null )
+					return "";
+
+				// Standings mode shows the stored grid position and never a live rank; "-" when
+				// none is stored.
+				if ( NameMode == NameMode.Classifica ) {
+					if ( MyAtleta.MyData.TryGetValue( "GridPosition", out object po ) )
+						return string.Format( "{0}", po );
+					else
+						return "-";
+				}
+
+				if ( Staffetta )
+					return "";
+
+				DatiGara gara = TVEngine.Instance.Gara;
+				if ( gara == null )
+					return "";
+
+				DatiCategoria cat = gara.GetCategoria( MyAtleta.Categoria );
+				if ( cat == null )
+					return "...";
+
+				TimeSpan time = TVEngine.Instance.TimeProgress;
+				// A rank is computed only while running or finished OK. Any other status, or a
+				// non-positive result, shows "-".
+				int pos = -1;
+				switch ( Situazione ) {
+					case TypeSituazione.Ok:
+					case TypeSituazione.InGara:
+						pos = gara.GetPosizioneProvvisoria( cat, MyAtleta, time );
+						break;
+					default:
+						break;
+				}
+
+				if ( pos <= 0 )
+					return "-";
+
+				// The asterisk appears only when sub judice display is enabled, e.g. "3*".
+				bool sj = TVEngine.Instance.Configuration.MostraSJ ? MyAtleta.SubJudice : false;
+
+				return string.Format( "{0}{1}", pos, sj ? "*" : "" );
+			}
+		}
+
+		public string ProgressTime {
+			get {
+				if ( MyAtleta == null )
+					return "";
+
+				// Standings mode shows the start time instead of a running time.
+				if ( NameMode == NameMode.Classifica )
+					return Obterex.Engine.Utils.Instance.TsToString( MyAtleta.TempoPartenza );
+
+				// The 100 ms refresh reads this getter. A change of status or sub judice is
+				// therefore pushed to the dependent bindings from here.
+				if ( LastSituazione != MyAtleta.Situazione || LastSJ != MyAtleta.SubJudice ) {
+					OnPropertyChanged( "MyAtleta" );
+					OnPropertyChanged( "TimeBrush" );
+					OnPropertyChanged( "PositionBrush" );
+					OnPropertyChanged( "PositionTextBrush" );
+					OnPropertyChanged( "Position" );
+				}
+				LastSituazione = Situazione;
+				LastSJ = MyAtleta.SubJudice;
+
+				switch ( LastSituazione ) {
+					case TypeSituazione.Ok:
+						if ( NameMode == NameMode.Point )
+							return Utils.Instance.TsToString( MyAtleta.GetTempoRadio( TVEngine.Instance.Gara, Punto, PassaggioPunto ) );
+						return Utils.Instance.TsToString( MyAtleta.TempoTotale );
+					case TypeSituazione.InGara:
+					case TypeSituazione.Attesa:
+						if ( NameMode == NameMode.Point )
+							return Utils.Instance.TsToString( MyAtleta.GetTempoRadio( TVEngine.Instance.Gara, Punto, PassaggioPunto ) );
+						// Example: clock 1:05:30 minus start 0:40:00 shows 0:25:30. In replay,
+						// before the start, this difference is negative.
+						TimeSpan t = TVEngine.Instance.TimeProgress - MyAtleta.TempoPartenza;
+						return Utils.Instance.TsToString( t );
+					case TypeSituazione.OutTime:
+						return "OT";
+					case TypeSituazione.NT:
+						return "DNS";
+					case TypeSituazione.WP:
+						return "WP";
+					case TypeSituazione.MP:
+						return "MP";
+					case TypeSituazione.NP:
+						return "DNF";
+					case TypeSituazione.SQ:
+						return "SQ";
+					case TypeSituazione.NC:
+						return "NC";
+				}
+				return "";
+			}
+		}
+
+		/// <summary>
+		/// While waiting or running there is no badge colour; otherwise it matches the time colour.
+		/// </summary>
+		public Brush PositionBrush {
+			get {
+				switch ( Situazione ) {
+					case TypeSituazione.InGara:
+					case TypeSituazione.Attesa:
+						return Brushes.Transparent;
+					default:
+						return TimeBrush;
+				}
+			}
+		}
+
+		public Brush PositionTextBrush {
+			get {
+				return Brushes.White;
+			}
+		}
+
+		/// <summary>
+		/// Standings and radio point modes never show a status colour.
+		/// </summary>
+		public Brush TimeBrush {
+			get {
+				if ( NameMode == NameMode.Classifica )
+					return Brushes.Transparent;
+
+				if ( NameMode == NameMode.Point )
+					return Brushes.Transparent;
+
+				switch ( Situazione ) {
+					case TypeSituazione.Ok:
+						// Yellow marks sub judice only when its display is enabled; otherwise a
+						// finished competitor is green.
+						if ( TVEngine.Instance.Configuration.MostraSJ && MyAtleta.SubJudice )
+							return TVEngine.Instance.Configuration.YellowBackgroundBrush;
+						return TVEngine.Instance.Configuration.GreenBackgroundBrush;
+					case TypeSituazione.Attesa:
+					case TypeSituazione.InGara:
+						return Brushes.Transparent;
+					case TypeSituazione.NP:
+					case TypeSituazione.SQ:
+						return TVEngine.Instance.Configuration.RedBackgroundBrush;
+					case TypeSituazione.OutTime:
+					case TypeSituazione.WP:
+					case TypeSituazione.MP:
+					case TypeSituazione.NC:
+						return TVEngine.Instance.Configuration.OrangeBackgroundBrush;
+					default:
+						return TVEngine.Instance.Configuration.WhiteBackgroundBrush;
+				}
+			}
+		}
+
+		public DatiStaffetta MyStaffetta {
+			get {
+				// Cached once found and not looked up again if MyAtleta changes. A null result is
+				// retried on the next read.
+				if ( _MyStaffetta == null ) {
+					DatiGara gara = TVEngine.Instance.Gara;
+					if ( MyAtleta != null && gara != null )
+						_MyStaffetta = gara.GetStaffetta( MyAtleta );
+				}
+				return _MyStaffetta;
+			}
+		}
+
+		public string StaffettaName {
+			get {
+				if ( MyStaffetta != null )
+					return MyStaffetta.Nome.ToUpperInvariant();
+				return "";
+			}
+		}
+
+		public string StaffettaFrazione {
+			get {
+				if ( MyAtleta != null )
+					return string.Format( "#{0}", MyAtleta.Frazione );
+				return "";
+			}
+		}
+
+		public string StaffettaTime {
+			get {
+				DatiStaffetta staffetta = MyStaffetta;
+				if ( staffetta == null )
+					return "";
+
+				if ( NameMode == NameMode.Classifica )
+					return "";
+
+				// Driven by the relay team's status, not the competitor's own.
+				switch ( staffetta.Situazione ) {
+					case TypeSituazione.Ok:
+					case TypeSituazione.InGara:
+					case TypeSituazione.Attesa:
+						if ( staffetta.GetTempoFrazione( MyAtleta.Frazione, out TimeSpan t ) )
+							return Utils.Instance.TsToString( t );
+						else
+							return "-:--:--";
+					case TypeSituazione.OutTime:
+						return "OT";
+					case TypeSituazione.NT:
+						return "DNS";
+					case TypeSituazione.WP:
+						return "WP";
+					case TypeSituazione.MP:
+						return "MP";
+					case TypeSituazione.NP:
+						return "DNF";
+					case TypeSituazione.SQ:
+						return "SQ";
+					case TypeSituazione.NC:
+						return "NC";
+				}
+				return "";
+			}
+		}
+
+
+		#region Timer
+
+		System.Timers.Timer Timer;
+
+		public void StartTimer() {
+			if ( Timer == null ) {
+				Timer = new System.Timers.Timer();
+				Timer.Elapsed += OnTimerElapsed;
+				Timer.Interval = 100;
+			}
+			Timer.Enabled = true;
+		}
+
+		void OnTimerElapsed( object sender, System.Timers.ElapsedEventArgs e ) {
+			// System.Timers.Timer fires on a pool thread, so notifications are raised on the UI
+			// dispatcher. Invoke blocks the timer thread until they are handled.
+			TVEngine.Instance.Dispatcher.Invoke( () => {
+				OnPropertyChanged( "ProgressTime" );
+				OnPropertyChanged( "TimeColor" );
+			} );
+		}
+
+		public void StopTimer() {
+			if ( Timer != null )
+				Timer.Enabled = false;
+		}
+		#endregion
+
+		/// <summary>
+		/// Clearing the competitor before stopping the timer leaves the row blank instead of
+		/// showing stale data.
+		/// </summary>
+		public void Dispose() {
+			MyAtleta = null;
+			StopTimer();
+			if ( Timer != null )
+				Timer.Elapsed -= OnTimerElapsed;
+			Timer = null;
+		}
+	}
+}
