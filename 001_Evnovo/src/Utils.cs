@@ -139,6 +139,24 @@ namespace Evnovo
         }
 
         /// <summary>
+        /// Converts the specified string to <typeparamref name="T"/> with the invariant culture. If the conversion fails, returns the default value.
+        /// </summary>
+        /// <param name="text">The string to convert.</param>
+        /// <param name="defaultvalue">The value to return if conversion fails.</param>
+        /// <returns>The converted value, or the default value if conversion fails.</returns>
+        public T ConvertTo<T>(string text, T defaultvalue)
+        {
+            try
+            {
+                return (T)Convert.ChangeType(text, typeof(T), CultureInfo.InvariantCulture);
+            }
+            catch
+            {
+                return defaultvalue;
+            }
+        }
+
+        /// <summary>
         /// Parses a hex string (without 0x) to integer. Returns default value on error.
         /// </summary>
         /// <param name="value">The string to convert.</param>

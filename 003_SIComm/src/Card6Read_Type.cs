@@ -5,6 +5,7 @@ namespace SI_Comm
 
     /// <summary>
     /// Values 0 to 7 name one block, 8 auto-send, and the negatives punch modes.
+    /// Card6BasicRead (012) and Rd6_ControlRemove (025) are names of other versions of the control.
     /// </summary>
     [Guid("1AD18513-3B7C-49F1-86A1-9BA3FD1E278D")]
     public enum Card6Read_Type
@@ -19,6 +20,8 @@ namespace SI_Comm
         block_6 = 6,
         block_7 = 7,
         Punch_0_blocks = -2,
-        Punch_1_blocks = -1
+        Punch_1_blocks = -1,
+        Card6BasicRead = -3,
+        Rd6_ControlRemove = -4
     }
 }

@@ -86,7 +86,11 @@ namespace Obterex.Langs
         public void Save()
         {
             if (this.CurrentConfiguration != null)
+            {
+                // On first start no pack file has been extracted yet, so the folder may be missing.
+                Directory.CreateDirectory(this.ConfigurationFolder);
                 this.CurrentConfiguration.SalvaFile(this.ConfigurationFile);
+            }
         }
         #endregion
 

@@ -58,15 +58,15 @@ namespace SFR_U5_Reader
     }
     
     /// <summary>
-    /// The runtime creates and calls this class through COM; the extern members have no managed
-    /// body, and each call is dispatched to the registered control.
+    /// There is no COM here, so the class is created as a plain one; the extern members have no
+    /// managed body and cannot be called. Open, Close, GetNumber and GetDataString
+    /// (SFR_U5_ShowClass.cs) hand on to the stand-in reader.
     /// </summary>
-    [ComImport()]
     [Guid("940ED808-8126-49F3-90CD-EEB6BD98B805")]
     [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl)]
     [ClassInterface(ClassInterfaceType.None)]
     [ComSourceInterfaces("SFR_U5_Reader.ISFR_U5_ShowEvents\0\0")]
-    public class SFR_U5_ShowClass : ISFR_U5_Show, SFR_U5_Show, ISFR_U5_ShowEvents_Event
+    public partial class SFR_U5_ShowClass : ISFR_U5_Show, SFR_U5_Show, ISFR_U5_ShowEvents_Event
     {
         
         /// <summary>

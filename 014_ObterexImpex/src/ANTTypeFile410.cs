@@ -1,4 +1,3 @@
-using Obterex.Engine.Utils;
 
 namespace Obterex.Impex
 {

@@ -56,7 +56,7 @@ namespace Obterex.Impex
             writer.WriteStartElement("ResultList");
             // Only a race whose results are published is marked "complete"; every other state of
             // the race is exported as "snapshot".
-            writer.WriteAttributeString("status", gara.StatoGara == Obterex.Engine.Enums.TypeStatoGara.ResultatiPubblicati ? "complete" : "snapshot");
+            writer.WriteAttributeString("status", gara.StatoGara == Obterex.Engine.Enums.TypeStatoGara.GaraChiusa ? "complete" : "snapshot");
             writer.WriteStartElement("IOFVersion");
             writer.WriteAttributeString("version", "2.0.3");
             writer.WriteEndElement();
@@ -77,7 +77,7 @@ namespace Obterex.Impex
             WriteNode(writer, "ClassShortName", categoria.Nome);
             // The Assente value is passed through to GetAtletiCategoria unchanged; how it filters
             // the athletes depends on that method.
-            var atleti = gara.GetAtletiCategoria(categoria, Obterex.Engine.Enums.TypeSituazione.Assente);
+            var atleti = gara.GetAtletiCategoria(categoria, Obterex.Engine.Enums.TypeSituazione.DIS);
             // The export writes athletes in the order GetPosizioni returns, so ResultPosition and
             // document order come from the same ranking.
             var atletiOrdinati = gara.GetPosizioni(atleti, categoria, true);
@@ -105,7 +105,7 @@ namespace Obterex.Impex
         private void WritePerson(XmlWriter writer, DatiAtleta atleta)
         {
             writer.WriteStartElement("Person");
-            writer.WriteAttributeString("sex", atleta.Sesso == Obterex.Engine.Enums.TypeSesso.Femminile ? "F" : "M");
+            writer.WriteAttributeString("sex", atleta.Sesso == Obterex.Engine.Enums.TypeSesso.F ? "F" : "M");
             writer.WriteStartElement("PersonName");
             WriteNode(writer, "Family", atleta.Cognome);
             WriteNode(writer, "Given", atleta.Nome);
@@ -208,7 +208,7 @@ namespace Obterex.Impex
             }
             // In these race types a punch counts only at the same position as on the course: if
             // punch i has a different code, no Time is written for that control.
-            if (type == Obterex.Engine.Enums.TypeGara.IndAlCronometro || type == Obterex.Engine.Enums.TypeGara.TempoReale)
+            if (type == Obterex.Engine.Enums.TypeGara.Normale || type == Obterex.Engine.Enums.TypeGara.Staffetta)
             {
                 if (atleta.CodicePunto[id] == code)
                 {
@@ -255,27 +255,27 @@ namespace Obterex.Impex
         {
             switch (type)
             {
-                case Obterex.Engine.Enums.TypeSituazione.NonPartito:
+                case Obterex.Engine.Enums.TypeSituazione.PAR:
                     return "Inactive";
-                case Obterex.Engine.Enums.TypeSituazione.ClassificatoOK:
+                case Obterex.Engine.Enums.TypeSituazione.CLA:
                     return "OK";
-                case Obterex.Engine.Enums.TypeSituazione.ClassificatoOverTime:
+                case Obterex.Engine.Enums.TypeSituazione.FTM:
                     return "OverTime";
-                case Obterex.Engine.Enums.TypeSituazione.RitiratoPartenza:
+                case Obterex.Engine.Enums.TypeSituazione.NPA:
                     return "DidNotStart";
-                case Obterex.Engine.Enums.TypeSituazione.RitiratoMisPunch:
+                case Obterex.Engine.Enums.TypeSituazione.ERR:
                     return "MisPunch";
                 // RitiratoFineCorsa is reported as MisPunch, the same as RitiratoMisPunch.
-                case Obterex.Engine.Enums.TypeSituazione.RitiratoFineCorsa:
+                case Obterex.Engine.Enums.TypeSituazione.MAN:
                     return "MisPunch";
                 // RitiratoMisMP is reported as DidNotFinish, not MisPunch.
-                case Obterex.Engine.Enums.TypeSituazione.RitiratoMisMP:
+                case Obterex.Engine.Enums.TypeSituazione.RIT:
                     return "DidNotFinish";
-                case Obterex.Engine.Enums.TypeSituazione.Squalificato:
+                case Obterex.Engine.Enums.TypeSituazione.SQU:
                     return "Disqualified";
-                case Obterex.Engine.Enums.TypeSituazione.Assente:
+                case Obterex.Engine.Enums.TypeSituazione.DIS:
                     return "NotCompeting";
-                case Obterex.Engine.Enums.TypeSituazione.InGara:
+                case Obterex.Engine.Enums.TypeSituazione.GAR:
                     return "Active";
                 // Any status not listed above, including values added later, is exported as
                 // "Cancelled".

@@ -4,7 +4,6 @@ using Evnovo.Xml;
 using Obterex.Engine.Compare;
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
-using Obterex.Engine.Enums.xml;
 using Obterex.Engine.Helpers;
 using System;
 using System.Collections.Generic;
@@ -186,7 +185,7 @@ namespace Obterex.Impex
             writer.WriteAttributeString("iofVersion", "3.0");
             writer.WriteAttributeString("createTime", FormatDateEx(DateTime.Now, false));
             writer.WriteAttributeString("creator", "Obterex " + MyEngine.Instance.GetVersioneAggiornamento());
-            writer.WriteAttributeString("status", gara.StatoGara == TypeStatoGara.TuttiPartiti ? "Complete" : "Snapshot");
+            writer.WriteAttributeString("status", gara.StatoGara == TypeStatoGara.Partenza ? "Complete" : "Snapshot");
         }
 
         private void WriteEvent(XmlWriter writer, DatiGara gara)
@@ -324,7 +323,7 @@ namespace Obterex.Impex
             // entries (no WRE id, vacant) never become the reference for TimeBehind.
             Boolean primo = true;
             Double tempoPrimo = 0;
-            var atleti = gara.GetAtletiCategoria(categoria, TypeSituazione.NonInGara);
+            var atleti = gara.GetAtletiCategoria(categoria, TypeSituazione.DIS);
             // Ranking order decides which athlete sets tempoPrimo, so sorting must happen before
             // the loop.
             if (gara.TipoGara == TypeGara.Trail) atleti = gara.GetPosizioniTrail(atleti, categoria); else atleti = gara.GetPosizioni(atleti, categoria, true);
@@ -394,15 +393,15 @@ namespace Obterex.Impex
                 // Ripescate stores 1, written as Time 1. TempoTotale stores the real seconds.
                 switch (dati.ExportTimeModeXml)
                 {
-                    case TypeKnockoutExportTime.Standard:
+                    case TypeKnockoutExportTime.No:
                         // The value is stored as Double because WriteResult unboxes it with a
                         // Double cast; storing an int would throw.
                         atl.MyData["KnockoutTime"] = 0D;
                         break;
-                    case TypeKnockoutExportTime.Ripescate:
+                    case TypeKnockoutExportTime.Time01:
                         atl.MyData["KnockoutTime"] = 1D;
                         break;
-                    case TypeKnockoutExportTime.TempoTotale:
+                    case TypeKnockoutExportTime.LastTime:
                         atl.MyData["KnockoutTime"] = atl.TempoTotaleD.TotalSeconds;
                         break;
                 }
@@ -436,7 +435,7 @@ namespace Obterex.Impex
             writer.WriteEndElement();
             Boolean primo = true;
             Double tempoPrimo = 0;
-            var atleti = gara.GetAtletiCategoria(categoria, TypeSituazione.NonInGara);
+            var atleti = gara.GetAtletiCategoria(categoria, TypeSituazione.DIS);
             if (gara.TipoGara == TypeGara.Trail) atleti = gara.GetPosizioniTrail(atleti, categoria); else atleti = gara.GetPosizioni(atleti);
             foreach (DatiAtleta atl in atleti)
             {
@@ -486,7 +485,7 @@ namespace Obterex.Impex
             Boolean write = true;
             if (extension == IofExtension.EmmaClient)
             {
-                if (atleta.Situazione != TypeSituazione.OK) write = false;
+                if (atleta.Situazione != TypeSituazione.CLA) write = false;
             }
             else if (extension == IofExtension.Knockout)
             {
@@ -498,7 +497,7 @@ namespace Obterex.Impex
                 WriteNode(writer, "FinishTime", FormatDateEx(GetFullTime(gara.DataGara, atleta.TempoArrivo, gara), gara.ImportaDecimi));
                 if (gara.TipoGara == TypeGara.Trail)
                 {
-                    if (gara.TrailMode == TrailMode.TempoMassimoAttivo)
+                    if (gara.TrailMode == TrailMode.Sprint)
                     {
                         // In this trail mode TempoTrail is scaled by 60 and floored to whole units
                         // for both Time and TimeBehind; e.g. 12.51 becomes 750, and with a leader
@@ -523,7 +522,7 @@ namespace Obterex.Impex
                         WriteNodeType(writer, "TimeBehind", "Course", "{0}", staffetta.TempoTotale.TotalSeconds - timeFirst);
                         // For WRE the positions are written only when the non-competitive-aware
                         // status is OK, so non-classified runners carry no Position.
-                        if (extension != IofExtension.Wre || atleta.GetSituazioneNC(gara, extension == IofExtension.EventorTeamNC) == TypeSituazione.OK)
+                        if (extension != IofExtension.Wre || atleta.GetSituazioneNC(gara, extension == IofExtension.EventorTeamNC) == TypeSituazione.CLA)
                         {
                             WriteNodeType(writer, "Position", "Leg", "{0}", atleta.PosizioneFrazione);
                             WriteNodeType(writer, "Position", "Course", "{0}", staffetta.Posizione);
@@ -534,7 +533,7 @@ namespace Obterex.Impex
                         // TimeBehind is taken against timeFirst, the first listed competitor's
                         // time; a runner ahead of that one gets a negative value.
                         WriteNode(writer, "TimeBehind", "{0}", atleta.TempoTotaleD.TotalSeconds - timeFirst);
-                        if (extension != IofExtension.Wre || atleta.GetSituazioneNC(gara, extension == IofExtension.EventorTeamNC) == TypeSituazione.OK)
+                        if (extension != IofExtension.Wre || atleta.GetSituazioneNC(gara, extension == IofExtension.EventorTeamNC) == TypeSituazione.CLA)
                         {
                             WriteNode(writer, "Position", "{0}", atleta.Posizione);
                         }
@@ -568,7 +567,7 @@ namespace Obterex.Impex
             {
                 WriteNode(writer, "Position", "{0}", atleta.PosizioneKO);
                 // Knockout entries are always reported as OK; the real situation is not used.
-                WriteNode(writer, "Status", GetResultStatus(TypeSituazione.OK));
+                WriteNode(writer, "Status", GetResultStatus(TypeSituazione.CLA));
             }
             else if (extension == IofExtension.Wre)
             {
@@ -589,7 +588,7 @@ namespace Obterex.Impex
             }
             else if (gara.TipoGara == TypeGara.Trail)
             {
-                if (gara.TrailMode == TrailMode.PunteggioMassimo || gara.TrailMode == TrailMode.TempoMassimoAttivo)
+                if (gara.TrailMode == TrailMode.PreO || gara.TrailMode == TrailMode.Sprint)
                 {
                     WriteNode(writer, "Score", "{0}", atleta.PunteggioTrail);
                 }
@@ -710,7 +709,7 @@ namespace Obterex.Impex
                 // Splits can be shorter than the course; an index past the end writes no Time,
                 // leaving an empty SplitTime for that control.
                 if (id >= atleta.Splits.Count) { return; }
-                if (type == TypeGara.Gambe || type == TypeGara.Staffetta)
+                if (type == TypeGara.Normale || type == TypeGara.Staffetta)
                 {
                     if (atleta.Splits[id].Punto == code) WriteNode(writer, "Time", "{0}", atleta.Splits[id].TimeProgress.TotalSeconds);
                 }
@@ -732,7 +731,7 @@ namespace Obterex.Impex
             // Fallback when Splits is null: the parallel CodicePunto/TempoSplit arrays are used
             // with the same matching rules.
             if (id >= atleta.NumeroPunti) { return; }
-            if (type == TypeGara.Gambe || type == TypeGara.Staffetta)
+            if (type == TypeGara.Normale || type == TypeGara.Staffetta)
             {
                 if (atleta.CodicePunto[id] == code) WriteNode(writer, "Time", "{0}", atleta.TempoSplit[id].TotalSeconds);
             }
@@ -1343,34 +1342,34 @@ namespace Obterex.Impex
             IofResultStatus result;
             switch (type)
             {
-                case TypeSituazione.NonPartito:
+                case TypeSituazione.PAR:
                     result = IofResultStatus.Inactive;
                     break;
-                case TypeSituazione.OK:
+                case TypeSituazione.CLA:
                     result = IofResultStatus.OK;
                     break;
-                case TypeSituazione.FuoriTempo:
+                case TypeSituazione.FTM:
                     result = IofResultStatus.OverTime;
                     break;
-                case TypeSituazione.NonPartitoSquadrato:
+                case TypeSituazione.NPA:
                     result = IofResultStatus.DidNotStart;
                     break;
-                case TypeSituazione.MancatoControllo:
+                case TypeSituazione.ERR:
                     result = IofResultStatus.MissingPunch;
                     break;
-                case TypeSituazione.NonSegnato:
+                case TypeSituazione.MAN:
                     result = IofResultStatus.MissingPunch;
                     break;
-                case TypeSituazione.NonPartitoConSquadretta:
+                case TypeSituazione.RIT:
                     result = IofResultStatus.DidNotFinish;
                     break;
-                case TypeSituazione.Squalificato:
+                case TypeSituazione.SQU:
                     result = IofResultStatus.Disqualified;
                     break;
-                case TypeSituazione.NonInGara:
+                case TypeSituazione.DIS:
                     result = IofResultStatus.NotCompeting;
                     break;
-                case TypeSituazione.Partito:
+                case TypeSituazione.GAR:
                     result = IofResultStatus.Active;
                     break;
                 default:

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.IO;
 using System.Text;
 using System.Globalization;
-using Obterex.Engine.Utils;
 using Obterex.Engine.Enums;
 using Obterex.Engine.Dati;
 
@@ -50,7 +49,7 @@ namespace Obterex.Impex
             }
 
             //calcola tempi massimi
-            if ( gara.AlertTimeMode == AlertTimeMode.MaxTime )
+            if ( gara.AlertTimeMode == AlertTimeMode.Automatic )
                 CalcolaMassimi( gara );
 
             // The writer is returned rather than disposed, because disposing it would also close
@@ -151,7 +150,7 @@ namespace Obterex.Impex
                 writer.Write( "\"country\":\"{0}\"", societa.Nazione );
                 writer.Write( ",\"countryId\":\"{0}\"", societa.Codice );
                 writer.Write( ",\"name\":\"{0}\"", SostituisciCaratteri( societa.Nome ) );
-                writer.Write( ",\"shortName\":\"{0}\"", SostituisciCaratteri( Engine.Utils.Instance.NormalizzaNomeSocieta( societa.Nome, ModNomiSocieta.Breve ) ) );
+                writer.Write( ",\"shortName\":\"{0}\"", SostituisciCaratteri( Engine.Utils.Instance.NormalizzaNomeSocieta( societa.Nome, ModNomiSocieta.AbbreviaMinuscolo ) ) );
                 writer.Write( "}" );
             }
             writer.Write( " ]" );
@@ -292,9 +291,9 @@ namespace Obterex.Impex
                     TimeSpan tempoPartenza = gara.TempoPartenza + atleta.TempoPartenza + gara.GetTempoSfasamento();
                     TimeSpan tempoArrivo = tempoPartenza + atleta.TempoTotale;
                     if ( tempoPartenza > TimeNow )
-                        sit = TypeSituazione.NonPartito;
+                        sit = TypeSituazione.PAR;
                     else if ( tempoArrivo > TimeNow )
-                        sit = TypeSituazione.InGara;
+                        sit = TypeSituazione.GAR;
                 }
 
                 writer.Write( ",\"status\":\"{0}\"", Engine.Utils.Instance.GetSituazioneString( sit ) );
@@ -361,7 +360,7 @@ namespace Obterex.Impex
                             // No warning or alert is raised for manual status or for a competitor
                             // who is already finished.
                             bool est = true;
-                            if ( sit == TypeSituazione.Manuale )
+                            if ( sit == TypeSituazione.NPA )
                                 est = false;
                             if ( IsArrived( sit ) )
                                 est = false;
@@ -508,10 +507,10 @@ namespace Obterex.Impex
         /// </summary>
         bool IsArrived( TypeSituazione sit ) {
             switch ( sit ) {
-                case TypeSituazione.Manuale:
-                case TypeSituazione.NonPartito:
-                case TypeSituazione.InGara:
-                case TypeSituazione.NonArrivato:
+                case TypeSituazione.NPA:
+                case TypeSituazione.PAR:
+                case TypeSituazione.GAR:
+                case TypeSituazione.DIS:
                     return false;
                 default:
                     return true;

@@ -1,5 +1,4 @@
 using Obterex.Engine;
-using Obterex.Engine.Core;
 using System;
 using System.Xml;
 

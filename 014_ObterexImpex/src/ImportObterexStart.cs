@@ -1,7 +1,6 @@
 using Obterex.Engine;
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
-using Obterex.Engine.Sems;
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -81,7 +80,7 @@ namespace Obterex.Impex
 					if (item.Type > SLChanges.Class)
 					{
 						var k1 = string.Format("{0}: {1}", MyEngine.Instance.LM.T("MODIFICA IGNORATA"), item.Descrizione(ath));
-						errors.Add(new DatiErrore(TypeErrore.ImportLine, k1));
+						errors.Add(new DatiErrore(TypeErrore.Warning, k1));
 					}
 				}
 				else
@@ -114,7 +113,7 @@ namespace Obterex.Impex
 							TypeSituazione os = SLChange.ParseStatus(item.OldValue);
 							TypeSituazione ns = SLChange.ParseStatus(item.NewValue);
 							// A change whose new status is NonPartito is never applied.
-							if (os == ath.Situazione && ns != TypeSituazione.NonPartito)
+							if (os == ath.Situazione && ns != TypeSituazione.NPA)
 							{
 								ath.Situazione = ns;
 								err = false;
@@ -161,10 +160,10 @@ namespace Obterex.Impex
 					if (err)
 					{
 						var k1 = string.Format("{0}: {1}", MyEngine.Instance.LM.T("MODIFICA IGNORATA"), item.Descrizione(ath));
-						errors.Add(new DatiErrore(TypeErrore.ImportLine, k1));
+						errors.Add(new DatiErrore(TypeErrore.Warning, k1));
 					}
 					else
-						errors.Add(new DatiErrore(TypeErrore.ImportLineOK, item.Descrizione(ath)));
+						errors.Add(new DatiErrore(TypeErrore.Info, item.Descrizione(ath)));
 				}
 			}
 

@@ -52,7 +52,7 @@ namespace Obterex.Impex
                             continue;
                         if (logs != null)
                         {
-                            DatiErrore err = new DatiErrore(TypeErrore.Normale, string.Format("Riga {0}: Dati mancanti Esportare il file con dislivello e numero controlli", i));
+                            DatiErrore err = new DatiErrore(TypeErrore.Errore, string.Format("Riga {0}: Dati mancanti Esportare il file con dislivello e numero controlli", i));
                             logs.Add(err);
                         }
                         return;
@@ -342,13 +342,13 @@ namespace Obterex.Impex
 
         private bool ImportaPercorso(TypeImportaPercorsi importazione)
         {
-            return importazione == TypeImportaPercorsi.TuttiIPercorsi ||
+            return importazione == TypeImportaPercorsi.Tutto ||
                 importazione == TypeImportaPercorsi.SoloPercorsi;
         }
 
         private bool ImportaCategoria(TypeImportaPercorsi importazione)
         {
-            return importazione == TypeImportaPercorsi.TuttiIPercorsi ||
+            return importazione == TypeImportaPercorsi.Tutto ||
                 importazione == TypeImportaPercorsi.SoloCategorie;
         }
 
@@ -357,7 +357,7 @@ namespace Obterex.Impex
             DatiPercorso percorso = null;
             // Reuse only happens in add mode; otherwise a new object with the same name is created
             // and added.
-            if (creazione == TypeCreazionePercorsi.Aggiungi && ImportaPercorso(importazione))
+            if (creazione == TypeCreazionePercorsi.CreaNuovo && ImportaPercorso(importazione))
             {
                 percorso = gara.GetPercorso(nome);
                 if (percorso != null)
@@ -371,7 +371,7 @@ namespace Obterex.Impex
         private DatiCategoria CreaCategoria(string nome, DatiGara gara, TypeCreazionePercorsi creazione, TypeImportaPercorsi importazione)
         {
             DatiCategoria categoria = null;
-            if (creazione == TypeCreazionePercorsi.Aggiungi && ImportaCategoria(importazione))
+            if (creazione == TypeCreazionePercorsi.CreaNuovo && ImportaCategoria(importazione))
             {
                 categoria = gara.GetCategoria(nome);
                 if (categoria != null)

@@ -1,9 +1,7 @@
 using System.IO.Compression;
 using Obterex.Engine;
-using Obterex.Engine.Utils;
 using Obterex.Engine.Enums;
 using Obterex.Engine.Dati;
-using Obterex.Interface.BELNONO;
 
 namespace Obterex.Impex
 {

@@ -1,4 +1,3 @@
-using Obterex.Impex.Ocad;
 
 namespace Obterex.Impex
 {

@@ -1,7 +1,5 @@
 using Obterex.Engine;
 using Obterex.Engine.Dati;
-using Obterex.Engine.Logger;
-using Obterex.Engine.Utils;
 
 namespace Obterex.Impex
 {

@@ -41,15 +41,15 @@ namespace Obterex.Net
                 // value.
                 switch (State)
                 {
-                    case TypeSituazione.INGARA:
+                    case TypeSituazione.PAR:
                         state = "ip";
                         break;
 
-                    case TypeSituazione.NONPARTITO:
+                    case TypeSituazione.NPA:
                         state = "np";
                         break;
 
-                    case TypeSituazione.PARTITODAPREMIARE:
+                    case TypeSituazione.GAR:
                         state = "ga";
                         break;
                 }

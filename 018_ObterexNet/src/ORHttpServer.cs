@@ -1001,34 +1001,34 @@ namespace Obterex.Net
 				switch (val.ToUpperInvariant())
 				{
 					case "IP":
-						data.State = TypeSituazione.InGara;
+						data.State = TypeSituazione.PAR;
 						break;
 					case "GA":
-						data.State = TypeSituazione.GaraBdC;
+						data.State = TypeSituazione.GAR;
 						break;
 					case "NP":
-						data.State = TypeSituazione.NonPartito;
+						data.State = TypeSituazione.NPA;
 						break;
 					case "CL":
-						data.State = TypeSituazione.Classificato;
+						data.State = TypeSituazione.CLA;
 						break;
 					case "PE":
-						data.State = TypeSituazione.Penalizzato;
+						data.State = TypeSituazione.ERR;
 						break;
 					case "PM":
-						data.State = TypeSituazione.FuoriTempoMassimo;
+						data.State = TypeSituazione.MAN;
 						break;
 					case "DI":
-						data.State = TypeSituazione.NonClassificato;
+						data.State = TypeSituazione.DIS;
 						break;
 					case "SQ":
-						data.State = TypeSituazione.Squalificato;
+						data.State = TypeSituazione.SQU;
 						break;
 					case "RI":
-						data.State = TypeSituazione.Ritirato;
+						data.State = TypeSituazione.RIT;
 						break;
 					case "FT":
-						data.State = TypeSituazione.FalsaPartenza;
+						data.State = TypeSituazione.FTM;
 						break;
 					default:
 						return "Invalid state";
@@ -1039,13 +1039,13 @@ namespace Obterex.Net
 				switch (val.ToUpperInvariant())
 				{
 					case "IP":
-						data.State = TypeSituazione.InGara;
+						data.State = TypeSituazione.PAR;
 						break;
 					case "GA":
-						data.State = TypeSituazione.GaraBdC;
+						data.State = TypeSituazione.GAR;
 						break;
 					case "NP":
-						data.State = TypeSituazione.NonPartito;
+						data.State = TypeSituazione.NPA;
 						break;
 					default:
 						return "Invalid state";
@@ -1440,7 +1440,7 @@ namespace Obterex.Net
 				AddXmlError(writer, StatoXml.ParametroMancante);
 				return;
 			}
-			if (gara.StatoGara <= TypeStatoGara.CaricamentoCorso)
+			if (gara.StatoGara <= TypeStatoGara.PercorsiInseriti)
 			{
 				AddXmlError(writer, StatoXml.GaraNonPronta);
 				return;
@@ -1507,7 +1507,7 @@ namespace Obterex.Net
 			{
 				cat = cat.Replace("%20", " ");
 			}
-			if (gara.StatoGara <= TypeStatoGara.CaricamentoCorso)
+			if (gara.StatoGara <= TypeStatoGara.PercorsiInseriti)
 			{
 				AddXmlError(writer, StatoXml.GaraNonPronta);
 				return;
@@ -1574,7 +1574,7 @@ namespace Obterex.Net
 				AddXmlError(writer, StatoXml.GaraNonCorretta);
 				return;
 			}
-			if (gara.StatoGara <= TypeStatoGara.CaricamentoCorso)
+			if (gara.StatoGara <= TypeStatoGara.PercorsiInseriti)
 			{
 				AddXmlError(writer, StatoXml.GaraNonPronta);
 				return;
@@ -1610,7 +1610,7 @@ namespace Obterex.Net
 
 		Boolean EsportaANTConfig(HttpProcessor p, DatiGara gara, String file)
 		{
-			if (gara.TipoGara != TypeGara.ANT)
+			if (gara.TipoGara != TypeGara.Trail)
 				return false;
 
 			using (MemoryStream m = new MemoryStream())
@@ -1630,7 +1630,7 @@ namespace Obterex.Net
 
 		Boolean EsportaANTStartlist(HttpProcessor p, DatiGara gara, String file)
 		{
-			if (gara.TipoGara != TypeGara.ANT)
+			if (gara.TipoGara != TypeGara.Trail)
 				return false;
 			using (MemoryStream m = new MemoryStream())
 			{
@@ -1875,8 +1875,8 @@ namespace Obterex.Net
 
         Boolean EsportaIofXml(HttpProcessor p, String file, DatiGara gara)
         {
-            Impex.IofExport sorgente = Obterex.Impex.IofExport.Risultati;
-            Impex.IofExtension ext = Obterex.Impex.IofExtension.Fidal;
+            Impex.IofExport sorgente = (Obterex.Impex.IofExport)(-1);
+            Impex.IofExtension ext = (Obterex.Impex.IofExtension)(-1);
             using (MemoryStream m = new MemoryStream())
             {
                 Obterex.Impex.ExportIof30.Instance.ExportMS(m, sorgente, ext, gara);

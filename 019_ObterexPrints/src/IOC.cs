@@ -15,9 +15,7 @@ using Obterex.Engine.Enums;
 using Obterex.Engine.Compare;
 using System.IO;
 using System.Drawing.Text;
-using Obterex.Prints.Obterex;
 using Obterex.Engine;
-using Obterex.Prints.Oris;
 using System.Xml;
 
 namespace Obterex.Prints
@@ -454,13 +452,13 @@ namespace Obterex.Prints
                 // Other values of the option keep the order returned by GetAtletiSocieta.
                 switch (MyEngine.Instance.Opzioni.OrdineStampaGrigliaSocieta)
                 {
-                    case TypeOrdineStampaGriglia.OrarioPartenza:
+                    case TypeOrdineStampaGriglia.Tempo:
                         gara.OrdinaTempiGriglia(atleti);
                         break;
                     case TypeOrdineStampaGriglia.Pettorale:
                         atleti.Sort(new OrdinaPettorale());
                         break;
-                    case TypeOrdineStampaGriglia.Cognome:
+                    case TypeOrdineStampaGriglia.Nome:
                         {
                             atleti.Sort(new OrdinaPerNome());
                         }
@@ -535,7 +533,7 @@ namespace Obterex.Prints
                             // Official mode prints clock times: the relative start plus
                             // gara.TempoPartenzaSportIdent. For example, 0:25:30 + 10:00 gives
                             // 10:25:30.
-                            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Ufficiale)
+                            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                             {
                                 DrawTextRight(gfx, FontCol08, LEFT_MARGIN + (card2 ? GRIGLIA_START2 : GRIGLIA_START) + OFFSET_TIME_R, y, FormatStartTime(atleta.TempoPartenza + gara.TempoPartenzaSportIdent, flagFirst));
                             }
@@ -674,8 +672,8 @@ namespace Obterex.Prints
                             case TypeOrdineStampaGriglia.Pettorale:
                                 atleti.Sort(new OrdinaPettorale());
                                 break;
-                            case TypeOrdineStampaGriglia.Cognome:
-                            case TypeOrdineStampaGriglia.OrarioPartenza:
+                            case TypeOrdineStampaGriglia.Nome:
+                            case TypeOrdineStampaGriglia.Tempo:
                                 atleti.Sort(new OrdinaPerNome());
                                 break;
                         }
@@ -726,7 +724,7 @@ namespace Obterex.Prints
 
                         if (!entryList)
                         {
-                            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Ufficiale)
+                            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                             {
                                 // Start times and IOF ids are right-aligned to 19 cm.
                                 DrawTextRight(gfx, FontCol08, 19, y, FormatStartTime(atleta.TempoPartenza + gara.TempoPartenzaSportIdent, flagFirst));
@@ -808,8 +806,8 @@ namespace Obterex.Prints
                             case TypeOrdineStampaGriglia.Pettorale:
                                 atleti.Sort(new OrdinaPettorale());
                                 break;
-                            case TypeOrdineStampaGriglia.Cognome:
-                            case TypeOrdineStampaGriglia.OrarioPartenza:
+                            case TypeOrdineStampaGriglia.Nome:
+                            case TypeOrdineStampaGriglia.Tempo:
                                 atleti.Sort(new OrdinaPerNome());
                                 break;
                         }
@@ -854,7 +852,7 @@ namespace Obterex.Prints
 
                         if (!entryList)
                         {
-                            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Ufficiale)
+                            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                             {
                                 // Official start times sit 0.8 cm below the club line; the other
                                 // mode uses 0.4 cm.
@@ -957,8 +955,8 @@ namespace Obterex.Prints
                     case TypeOrdineStampaGriglia.Pettorale:
                         atleti.Sort(new OrdinaPettorale());
                         break;
-                    case TypeOrdineStampaGriglia.Cognome:
-                    case TypeOrdineStampaGriglia.OrarioPartenza:
+                    case TypeOrdineStampaGriglia.Nome:
+                    case TypeOrdineStampaGriglia.Tempo:
                         atleti.Sort(new OrdinaPerNome());
                         break;
                 }
@@ -1021,7 +1019,7 @@ namespace Obterex.Prints
                 {
                     gfx.DrawString("Time:", FontCol07, XBrushes.Black, x + 1, y, XStringFormats.TopLeft);
 
-                    if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Ufficiale)
+                    if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                     {
                         gfx.DrawString(FormatStartTime(atleta.TempoPartenza + gara.TempoPartenzaSportIdent, flagFirst), FontTestoFoto, XBrushes.Black, x + 1, y + yOffsetFont, XStringFormats.TopLeft);
                     }
@@ -1187,7 +1185,7 @@ namespace Obterex.Prints
                         }
                         gfx.DrawString(FormatBirthDate(atleta.Data), FontCol08, XBrushes.Black, GRIGLIA_EVENT_START, y, XStringFormats.TopLeft);
 
-                        if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Ufficiale)
+                        if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                         {
                             DrawTextRight(gfx, FontCol08, 19, y, FormatStartTime(atleta.TempoPartenza + gara.TempoPartenzaSportIdent, flagFirst));
                         }
@@ -1282,8 +1280,8 @@ namespace Obterex.Prints
                     case TypeOrdineStampaGriglia.Pettorale:
                         atleti.Sort(new OrdinaPettorale());
                         break;
-                    case TypeOrdineStampaGriglia.Cognome:
-                    case TypeOrdineStampaGriglia.OrarioPartenza:
+                    case TypeOrdineStampaGriglia.Nome:
+                    case TypeOrdineStampaGriglia.Tempo:
                         atleti.Sort(new OrdinaPerNome());
                         break;
                 }
@@ -1391,7 +1389,7 @@ namespace Obterex.Prints
                 {
                     gfx.DrawString("Time:", FontCol07, XBrushes.Black, x + 1, y, XStringFormats.TopLeft);
 
-                    if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Ufficiale)
+                    if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                     {
                         gfx.DrawString(FormatStartTime(atleta.TempoPartenza + gara.TempoPartenzaSportIdent, flagFirst), FontTestoFoto, XBrushes.Black, x + 1, y + spaceOffset, XStringFormats.TopLeft);
                     }
@@ -1582,7 +1580,7 @@ namespace Obterex.Prints
                         gfx.DrawString(FormatBirthDate(atleta.Data), FontCol08, XBrushes.Black, GRIGLIA_EVENT_START, y, XStringFormats.TopLeft);
 
 
-                        if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Ufficiale)
+                        if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                         {
                             DrawTextRight(gfx, FontCol08, 19, y, FormatStartTime(atleta.TempoPartenza + gara.TempoPartenzaSportIdent, flagFirst));
                         }
@@ -1776,7 +1774,7 @@ namespace Obterex.Prints
 
                             if (time)
                             {
-                                if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Ufficiale)
+                                if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                                 {
                                     gfx.DrawString(FormatStartTime(atleta.TempoPartenza + gara.TempoPartenzaSportIdent, flagFirst), FontCol07, XBrushes.Black, (SPLIT_X) + (j * wSpace), y + 0.6, XStringFormats.TopLeft);
                                 }
@@ -1802,7 +1800,7 @@ namespace Obterex.Prints
                             gfx.DrawString(GetNomeSocieta(gfx, atleta, ROW_HEIGHT_FIRMA), FontCol08, XBrushes.Black, (SPLIT_X) + (j * wSpace), y + 0.3, XStringFormats.TopLeft);
                             if (time)
                             {
-                                if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Ufficiale)
+                                if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                                 {
                                     gfx.DrawString(FormatStartTime(atleta.TempoPartenza + gara.TempoPartenzaSportIdent, flagFirst), FontCol08, XBrushes.Black, (SPLIT_X) + (j * wSpace), y + 0.6, XStringFormats.TopLeft);
                                 }
@@ -1941,7 +1939,7 @@ namespace Obterex.Prints
                     {
                         foreach (DatiAtleta atleta in gara.GetAtletiCategoria(cat))
                         {
-                            if (atleta.Situazione == TypeSituazione.NonPartito)
+                            if (atleta.Situazione == TypeSituazione.NPA)
                             {
                                 all.Add(atleta);
                             }
@@ -1986,7 +1984,7 @@ namespace Obterex.Prints
                         }
 
                         // The rank is shown only for Ok results; all others get "-".
-                        DrawTextRight(gfx, FontCol08, CLA_POS + LEFT_MARGIN + 0.5, y, atleta.Situazione == TypeSituazione.Ok ? atleta.Posizione.ToString() : "-");
+                        DrawTextRight(gfx, FontCol08, CLA_POS + LEFT_MARGIN + 0.5, y, atleta.Situazione == TypeSituazione.CLA ? atleta.Posizione.ToString() : "-");
                         gfx.DrawString(atleta.NomeCompletoOris, FontCol08, XBrushes.Black, 0.8 + 1 + 0.2, y, XStringFormats.TopLeft);
                         gfx.DrawString(GetNomeSocieta(gfx, atleta, 5.4), FontCol08, XBrushes.Black, CLA_NAZ + LEFT_MARGIN, y, XStringFormats.TopLeft);
                         DrawTextRight(gfx, FontCol08, CLA_BIB + LEFT_MARGIN + 0.5, y, atleta.Pettorale.ToString());
@@ -1994,7 +1992,7 @@ namespace Obterex.Prints
 
                         gfx.DrawString(FormatBirthDate(atleta.Data), FontCol08, XBrushes.Black, GRIGLIA_EVENT_START, y, XStringFormats.TopLeft);
 
-                        if (atleta.Situazione == TypeSituazione.Ok)
+                        if (atleta.Situazione == TypeSituazione.CLA)
                         {
                             string tempoFinale = FormatFinalTime(atleta.TempoTotale);
                             // Score races print points and time, e.g. "07 Pt / 45:12". Other races
@@ -2161,7 +2159,7 @@ namespace Obterex.Prints
                             // Only leg 1 has a start time; the other legs show "--:--".
                             if (atleta.Frazione == 1)
                             {
-                                if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Ufficiale)
+                                if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                                 {
                                     DrawTextRight(gfx, FontCol08, 19, y, FormatStartTime(atleta.TempoPartenza + gara.TempoPartenzaSportIdent, flagFirst));
                                 }
@@ -2359,7 +2357,7 @@ namespace Obterex.Prints
 
                     if (soloPrime)
                     {
-                        staffette = gara.GetStaffetteCategoria(cat, frazione, TypeSituazione.Inattivo, TypeSituazione.Escluso, TypeSituazione.Iniziato);
+                        staffette = gara.GetStaffetteCategoria(cat, frazione, TypeSituazione.PAR, TypeSituazione.DIS, TypeSituazione.GAR);
                         staffette = gara.GetClassificaStaffetteSoloPrime(cat, staffette);
                     }
                     else
@@ -2418,7 +2416,7 @@ namespace Obterex.Prints
                         string pos = staffetta.Posizione.ToString();
                         // Teams that are not Ok, or have fewer members than the class needs, get
                         // no rank.
-                        if (situazione != TypeSituazione.Ok || staffetta.NumeroAtleti < cat.Frazionisti)
+                        if (situazione != TypeSituazione.CLA || staffetta.NumeroAtleti < cat.Frazionisti)
                         {
                             pos = "-";
                         }
@@ -2467,7 +2465,7 @@ namespace Obterex.Prints
 
                             relayTime = relayTime + atleta.TempoTotale;
 
-                            if (situazione == TypeSituazione.Ok)
+                            if (situazione == TypeSituazione.CLA)
                             {
                                 DrawTextRight(gfx, FontCol08, CLA_REL_PROG + LEFT_MARGIN + OFFSET_TIME_CLA_R, y, FormatFinalTime(relayTime));
 
@@ -2490,7 +2488,7 @@ namespace Obterex.Prints
                             // Each member's own status decides between a leg time and a status
                             // text, independent of the team status.
                             TypeSituazione situazioneAtleta = atleta.GetSituazioneNC(gara, soloPrime);
-                            if (situazioneAtleta == TypeSituazione.Ok)
+                            if (situazioneAtleta == TypeSituazione.CLA)
                             {
                                 DrawTextRight(gfx, FontCol08, CLA_REL_TIME + LEFT_MARGIN + OFFSET_TIME_CLA_R, y, FormatFinalTime(atleta.TempoTotale));
 
@@ -2530,10 +2528,10 @@ namespace Obterex.Prints
                         if (staffetta.NumeroAtleti < cat.Frazionisti)
                         {
                             totText = "Incomplete";
-                            situazione = TypeSituazione.NonPartito;
+                            situazione = TypeSituazione.NPA;
                         }
 
-                        if (situazione == TypeSituazione.Ok)
+                        if (situazione == TypeSituazione.CLA)
                         {
                             DrawTextRight(gfx, FontHCol08, CLA_REL_TIME + LEFT_MARGIN + OFFSET_TIME_CLA_R, y, FormatFinalTime(totTime));
                         }
@@ -2582,7 +2580,7 @@ namespace Obterex.Prints
                     }
                     else if (soloPrime)
                     {
-                        staffette = gara.GetStaffetteCategoria(cat, 0, TypeSituazione.Inattivo, TypeSituazione.Escluso, TypeSituazione.Iniziato);
+                        staffette = gara.GetStaffetteCategoria(cat, 0, TypeSituazione.PAR, TypeSituazione.DIS, TypeSituazione.GAR);
                         staffette = gara.GetClassificaStaffetteSoloPrime(cat, staffette);
                     }
                     else
@@ -2623,7 +2621,7 @@ namespace Obterex.Prints
                         TypeSituazione situazione = staffetta.GetSituazioneNC(gara, soloPrime);
 
                         string pos = staffetta.Posizione.ToString();
-                        if (situazione != TypeSituazione.Ok || staffetta.NumeroAtleti < cat.Frazionisti)
+                        if (situazione != TypeSituazione.CLA || staffetta.NumeroAtleti < cat.Frazionisti)
                         {
                             pos = "-";
                         }
@@ -2746,7 +2744,7 @@ namespace Obterex.Prints
                             if (first)
                             {
                                 string pos = staffetta.Posizione.ToString();
-                                if (situazione != TypeSituazione.Ok || staffetta.NumeroAtleti < cat.Frazionisti)
+                                if (situazione != TypeSituazione.CLA || staffetta.NumeroAtleti < cat.Frazionisti)
                                 {
                                     pos = "-";
                                 }
@@ -2786,7 +2784,7 @@ namespace Obterex.Prints
                                 tempoFrazione = new TimeSpan(0, 0, 0);
                             }
 
-                            if (situazione == TypeSituazione.Ok)
+                            if (situazione == TypeSituazione.CLA)
                             {
                                 // A cumulative time of zero shows dashes even for Ok teams.
                                 if (relayStartTime.TotalSeconds > 0)
@@ -2803,7 +2801,7 @@ namespace Obterex.Prints
                                 gfx.DrawString("--:--:--", FontCol08, XBrushes.Black, GRIGLIA_EVENT_START, y, XStringFormats.TopLeft);
                             }
 
-                            if (atleta.Situazione == TypeSituazione.Ok)
+                            if (atleta.Situazione == TypeSituazione.CLA)
                             {
                                 if (tempoFrazione.TotalSeconds > 0)
                                 {
@@ -2841,7 +2839,7 @@ namespace Obterex.Prints
                             staffetta.GetTempoFrazioneFM(frazioneX - 1, out totTime);
                         }
 
-                        if (situazione == TypeSituazione.Ok)
+                        if (situazione == TypeSituazione.CLA)
                         {
                             DrawTextRight(gfx, FontHCol08, CLA_TIME + LEFT_MARGIN + OFFSET_TIME_CLA_R, y, FormatFinalTime(totTime));
                         }
@@ -2925,7 +2923,7 @@ namespace Obterex.Prints
                         TypeSituazione situazione = staffetta.Situazione;
 
                         string pos = staffetta.Posizione.ToString();
-                        if (situazione != TypeSituazione.Ok || staffetta.NumeroAtleti < cat.Frazionisti)
+                        if (situazione != TypeSituazione.CLA || staffetta.NumeroAtleti < cat.Frazionisti)
                         {
                             pos = "-";
                         }
@@ -3001,7 +2999,7 @@ namespace Obterex.Prints
                             y = GRIGLIA_CAT_NAZ2 + ROW_HEIGHT;
                         }
 
-                        DrawTextRight(gfx, FontCol08, CLA_POS + LEFT_MARGIN + 0.5, y, atleta.Situazione == TypeSituazione.Ok ? atleta.Posizione.ToString() : "-");
+                        DrawTextRight(gfx, FontCol08, CLA_POS + LEFT_MARGIN + 0.5, y, atleta.Situazione == TypeSituazione.CLA ? atleta.Posizione.ToString() : "-");
                         gfx.DrawString(atleta.NomeCompletoOris, FontCol08, XBrushes.Black, CLA_NAME + LEFT_MARGIN, y, XStringFormats.TopLeft);
                         gfx.DrawString(GetNomeSocieta(gfx, atleta, 5.4), FontCol08, XBrushes.Black, CLA_NAZ + LEFT_MARGIN, y, XStringFormats.TopLeft);
 
@@ -3022,7 +3020,7 @@ namespace Obterex.Prints
                             flagQualif = false;
                         }
 
-                        if (atleta.Situazione == TypeSituazione.Ok)
+                        if (atleta.Situazione == TypeSituazione.CLA)
                         {
                             DrawTextRight(gfx, FontCol08, CLA_PURSUIT_TIME + LEFT_MARGIN + OFFSET_TIME_CLA_R, y, FormatFinalTime(atleta.TempoTotale));
                         }
@@ -3100,7 +3098,7 @@ namespace Obterex.Prints
                 gfx.DrawString(FormatBirthDate(atleta.Data), FontCol08, XBrushes.Black, GRIGLIA_EVENT_START, y, XStringFormats.TopLeft);
 
                 // A time appears only for Ok athletes with a positive knockout time.
-                if (atleta.Situazione == TypeSituazione.Ok && atleta.TempoKO.TotalSeconds > 0)
+                if (atleta.Situazione == TypeSituazione.CLA && atleta.TempoKO.TotalSeconds > 0)
                 {
                     DrawTextRight(gfx, FontCol08, CLA_TIME + LEFT_MARGIN + OFFSET_TIME_CLA_R, y, FormatFinalTime(atleta.TempoKO));
                 }
@@ -4273,25 +4271,25 @@ namespace Obterex.Prints
         {
             switch (situazione)
             {
-                case TypeSituazione.Ok:
+                case TypeSituazione.CLA:
                     return FormatFinalTime(time);
-                case TypeSituazione.Inattivo:
+                case TypeSituazione.PAR:
                     return "Inactive";
-                case TypeSituazione.Overtime:
+                case TypeSituazione.FTM:
                     return "Over Time";
-                case TypeSituazione.NonPartito:
+                case TypeSituazione.NPA:
                     return "Did Not Start";
-                case TypeSituazione.ChiusuraSbagliata:
+                case TypeSituazione.ERR:
                     return "Wrong Punch";
-                case TypeSituazione.ChiusuraMancante:
+                case TypeSituazione.MAN:
                     return "Missing Punch";
-                case TypeSituazione.RitiratoPercorso:
+                case TypeSituazione.RIT:
                     return "Did Not Finish";
-                case TypeSituazione.Squalificato:
+                case TypeSituazione.SQU:
                     return "Disqualified";
-                case TypeSituazione.Escluso:
+                case TypeSituazione.DIS:
                     return "NotCompeting";
-                case TypeSituazione.Iniziato:
+                case TypeSituazione.GAR:
                     return "Active";
                 // Any status not listed prints as "Cancelled".
                 default:

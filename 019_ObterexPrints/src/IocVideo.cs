@@ -469,7 +469,7 @@ namespace Obterex.Prints
 
                     //      posizione
 
-                    var text = atl.Situazione == TypeSituazione.OK ? atl.Posizione.ToString() : "-";
+                    var text = atl.Situazione == TypeSituazione.CLA ? atl.Posizione.ToString() : "-";
                     var size = g.MeasureString(text, this.TitleFont);
                     g.DrawString(text, this.TextFont, TextBrush, X_CLA_POS - size.Width / 2, row_y + (33) - size.Height / 2);
 
@@ -490,7 +490,7 @@ namespace Obterex.Prints
                     g.DrawString(text, TextFont, TextBrush, X_NAZ, row_y + (33) - size.Height / 2);
 
                     //      tempo finale
-                    if (atl.Situazione == TypeSituazione.OK)
+                    if (atl.Situazione == TypeSituazione.CLA)
                         text = this.FormatFinalTime(atl.TempoTotale);
                     else if (multidays)
                         text = "--";
@@ -696,13 +696,13 @@ namespace Obterex.Prints
                         if (staff.NumeroAtleti < categoria.Frazionisti)
                         {
                             tempotxt = "INC";
-                            situaz = TypeSituazione.NonPartito;
+                            situaz = TypeSituazione.NPA;
                         }
 
 
                         // Only an OK entry shows position and time. Any other entry shows just its
                         // status code, right-aligned in the time column.
-                        if (situaz == TypeSituazione.OK)
+                        if (situaz == TypeSituazione.CLA)
                         {
                             //      posizione
                             size = g.MeasureString(postriptxt, TextFont);
@@ -755,7 +755,7 @@ namespace Obterex.Prints
                 {
                     var atl = list[i];
 
-                    if (atl.Situazione == TypeSituazione.OK)
+                    if (atl.Situazione == TypeSituazione.CLA)
                     {
                         var img = this.GetFlagImagePodium(atl.Nazione);
                         // Podium rows are 160 px apart from 460: y 460, 620 and 780.
@@ -836,7 +836,7 @@ namespace Obterex.Prints
                         break;
                     }
 
-                    if (atl != null && staff.Situazione == TypeSituazione.OK )
+                    if (atl != null && staff.Situazione == TypeSituazione.CLA )
                     {
 
                         var img = this.GetFlagImagePodium(atl.Nazione);
@@ -911,7 +911,7 @@ namespace Obterex.Prints
                 {
                     var atl = list[i];
 
-                    if (atl.Situazione == TypeSituazione.OK)
+                    if (atl.Situazione == TypeSituazione.CLA)
                     {
                         this.PrintPodiumFlagBig(g, atl.Nazione, i);
                     }
@@ -990,7 +990,7 @@ namespace Obterex.Prints
                     }
 
 
-                    if (atl != null && staff.Situazione == TypeSituazione.OK)
+                    if (atl != null && staff.Situazione == TypeSituazione.CLA)
                     {
                         this.PrintPodiumFlagBig(g, atl.Nazione, i);
                     }
@@ -1322,7 +1322,7 @@ namespace Obterex.Prints
         /// </summary>
         private string FormatStartTime(DatiGara gara, TimeSpan ts)
         {
-            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.SuTempoBastone)
+            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                 ts = ts + gara.TempoPartenzaSportIdent;
 
             return String.Format("{0}:{1:D2}", ts.Hours, ts.Minutes);
@@ -1352,16 +1352,16 @@ namespace Obterex.Prints
         {
             switch (situazione)
             {
-                case TypeSituazione.OK: return "";
-                case TypeSituazione.Partito: return "STA";
-                case TypeSituazione.OTempo: return "OT";
-                case TypeSituazione.NonPartito: return "DNS";
-                case TypeSituazione.RitPercorso: return "WP";
-                case TypeSituazione.SquPercorso: return "MP";
-                case TypeSituazione.Ritirato: return "DNF";
-                case TypeSituazione.Squalificato: return "SQ";
-                case TypeSituazione.NonClassificabile: return "NC";
-                case TypeSituazione.InAttesaControlloArrivo: return "ACT";
+                case TypeSituazione.CLA: return "";
+                case TypeSituazione.PAR: return "STA";
+                case TypeSituazione.FTM: return "OT";
+                case TypeSituazione.NPA: return "DNS";
+                case TypeSituazione.ERR: return "WP";
+                case TypeSituazione.MAN: return "MP";
+                case TypeSituazione.RIT: return "DNF";
+                case TypeSituazione.SQU: return "SQ";
+                case TypeSituazione.DIS: return "NC";
+                case TypeSituazione.GAR: return "ACT";
 
                 default: return "CAN";
             }
@@ -1386,7 +1386,7 @@ namespace Obterex.Prints
                 foreach (var atl in multilist)
                 {
                     if (atl.GareClassificato >= nrg)
-                        atl.Situazione = TypeSituazione.OK;
+                        atl.Situazione = TypeSituazione.CLA;
                 }
 
                 return multilist;
@@ -1461,7 +1461,7 @@ namespace Obterex.Prints
             {
                 var atl = list[i];
 
-                if (atl.Situazione == TypeSituazione.OK)
+                if (atl.Situazione == TypeSituazione.CLA)
                 {
                     var img = this.GetFlagImagePodium(atl.Nazione);
                     newrow_y = starty + (i) * ROW_HEIGHT_PODIUM_D;
@@ -1488,7 +1488,7 @@ namespace Obterex.Prints
 
                     // tempo
 
-                    if (atl.Situazione == TypeSituazione.OK)
+                    if (atl.Situazione == TypeSituazione.CLA)
                         text = this.FormatFinalTime(atl.TempoTotale);
                     else if (multidays)
                         text = "--";
@@ -1541,7 +1541,7 @@ namespace Obterex.Prints
             {
                 var atl = list[i];
 
-                if (atl.Situazione == TypeSituazione.OK)
+                if (atl.Situazione == TypeSituazione.CLA)
                 {
                     var img = this.GetFlagImagePodium(atl.Nazione);
                     newrow_y = starty + (i) * ROW_HEIGHT_PODIUM_D;
@@ -1575,7 +1575,7 @@ namespace Obterex.Prints
 
                     if (stampaTempo)
                     {
-                    if (atl.Situazione == TypeSituazione.OK)
+                    if (atl.Situazione == TypeSituazione.CLA)
                         text = this.FormatFinalTime(atl.TempoTotale);
                     else if (multidays)
                         text = "--";

@@ -107,7 +107,7 @@ namespace Obterex.UanStation
             
             while(true)
             {
-                string line = Console.ReadLine();
+                string line = Console.ReadLine() ?? "exit"; // end of input closes like "exit"
                 if (string.IsNullOrEmpty(line))
                     continue;
                 // Commands are matched case-insensitively. Lines other than exit, test and ping

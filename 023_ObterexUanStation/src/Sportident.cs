@@ -51,7 +51,7 @@ namespace Obterex.UanStation
                     CustomServer = true;
                 }
             } else {
-                if (!server.EndsWith("/"))
+                if (!server.EndsWith("/") && !IsCustomServer(server))
                 {
                     server = string.Format("{0}/", server);
                 }

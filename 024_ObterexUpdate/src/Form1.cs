@@ -48,7 +48,13 @@ namespace Obterex.Update
 			"Obterex.Chat",
 			"Obterex.Symbols",
 			"RadioSender",
-			"Obterex.CReader"
+			"Obterex.CReader",
+			"Obterex.Iscrizioni",
+			"Obterex.TV",
+			"Obterex.UanStation",
+			"Obterex.LiveCenter",
+			"Obterex.TS",
+			"VideoBrick"
 		};
 		private System.ComponentModel.IContainer components;
 		private ProgressBar Bar;
@@ -166,6 +172,7 @@ namespace Obterex.Update
 			catch (Exception ex)
 			{
 				this.AddLog(ex.Message, new object[0]);
+				this.cmdEsci.Enabled = true;
 				return;
 			}
 			this.AddLog("Estrazione completata.", new object[0]);
@@ -174,6 +181,7 @@ namespace Obterex.Update
 				if (MessageBox.Show(this.Traduci("Alcune applicazioni Obterex risultano aperte.\r\n\r\nPremere 'Ok' per chiuderle automaticamente\r\n oppure premere 'Annulla' se si vuole completare l'aggiornamento in un secondo momento.", new object[0]), "", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) == DialogResult.Cancel)
 				{
 					this.AddLog("Interrotto da utente.", new object[0]);
+					this.cmdEsci.Enabled = true;
 					return;
 				}
 				this.CloseApplications();
@@ -183,6 +191,7 @@ namespace Obterex.Update
 				if (MessageBox.Show(this.Traduci("Alcune applicazioni Obterex risultano aperte, per completare l'aggiornamento occorre chiuderle tutte.\r\n\r\nPremere 'Ok' quando tutte le applicazioni sono state chiuse.\r\n oppure premere 'Annulla' se si vuole completare l'aggiornamento in un secondo momento.", new object[0]), "", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) == DialogResult.Cancel)
 				{
 					this.AddLog("Interrotto da utente.", new object[0]);
+					this.cmdEsci.Enabled = true;
 					return;
 				}
 			}

@@ -43,5 +43,11 @@ namespace Evnovo.Windows
 
         /// <summary>The Windows logo icon.</summary>
         WinLogo = 112,
+
+        /// <summary>The same as <see cref="Error" />, for an error that ends the program.</summary>
+        Message_Fatal = MessageBoxIcon.Error,
+
+        /// <summary>The same as <see cref="Error" />.</summary>
+        Message_Error = MessageBoxIcon.Error,
     }
 }

@@ -1,5 +1,4 @@
 using Obterex.Engine.Dati;
-using Obterex.Engine.Collections;
 using Obterex.Engine.Enums;
 
 namespace Obterex.Engine.Compare

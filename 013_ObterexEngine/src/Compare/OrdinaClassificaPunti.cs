@@ -1,7 +1,5 @@
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
-using Obterex.Engine.BD;
-using Obterex.Engine.Comuni;
 
 namespace Obterex.Engine.Compare
 {

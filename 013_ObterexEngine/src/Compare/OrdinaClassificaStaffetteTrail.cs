@@ -1,8 +1,6 @@
 using System.Collections.Generic;
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
-using Obterex.Engine.BD;
-using Obterex.Engine.Comuni;
 
 namespace Obterex.Engine.Compare
 {

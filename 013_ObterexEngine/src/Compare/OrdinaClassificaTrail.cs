@@ -37,7 +37,7 @@ namespace Obterex.Engine.Compare
 
 
 			// Other modes skip the score and rank by trail time alone.
-			if (TrailMode == TrailMode.Trail || TrailMode == TrailMode.Sprint)
+			if (TrailMode == TrailMode.PreO || TrailMode == TrailMode.Sprint)
 			{
 				//poi quello con piu' punti
 				if (x.PunteggioTrail > y.PunteggioTrail)

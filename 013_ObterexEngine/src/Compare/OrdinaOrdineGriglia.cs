@@ -1,6 +1,5 @@
 using System.Collections.Generic;
 using Obterex.Engine.Dati;
-using Obterex.Engine.Collections;
 
 namespace Obterex.Engine.Compare
 {

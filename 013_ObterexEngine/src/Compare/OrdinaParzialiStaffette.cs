@@ -81,7 +81,7 @@ namespace Obterex.Engine.Compare
 
         protected int GetPriority(DatiPosizioneStaffetta posizione)
         {
-            return Tools.Utils.Instance.GetPriority(posizione.Situazione);
+            return Utils.Instance.GetPriority(posizione.Situazione);
         }
 
         #endregion

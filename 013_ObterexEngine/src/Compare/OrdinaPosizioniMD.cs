@@ -1,7 +1,5 @@
 using System.Collections.Generic;
 using Obterex.Engine.Dati;
-using Obterex.Engine.BD;
-using Obterex.Engine.Comuni;
 
 namespace Obterex.Engine.Compare
 {

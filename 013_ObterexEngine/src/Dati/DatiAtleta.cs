@@ -6,7 +6,6 @@ using Evnovo;
 using Obterex.Engine.Attributes;
 using Obterex.Engine.Compare;
 using Obterex.Engine.Enums;
-using Obterex.Engine.Interfaces;
 using Obterex.Engine.Managers;
 using System.Xml;
 using System.Reflection;
@@ -1004,9 +1003,9 @@ namespace Obterex.Engine.Dati
                     continue;
                 }
 
-                // Blitz and Sprint score one point for each answer matching the correct one,
+                // PreO and Sprint score one point for each answer matching the correct one,
                 // ignoring case.
-                if (gara.TrailMode == TrailMode.Blitz || gara.TrailMode == TrailMode.Sprint)
+                if (gara.TrailMode == TrailMode.PreO || gara.TrailMode == TrailMode.Sprint)
                 {
                     if (string.Compare(punto.Corretto, atleta.Risposta, true) == 0)
                         PunteggioTrail++;
@@ -1032,8 +1031,8 @@ namespace Obterex.Engine.Dati
                 }
             }
 
-            //Blitz mode calculation
-            if (gara.TrailMode == TrailMode.Blitz)
+            //PreO mode calculation
+            if (gara.TrailMode == TrailMode.PreO)
             {
                 CalcolaPenalitaTempoMassimoTrail(gara);
                 PunteggioTrail -= PenalitaTrail;
@@ -1067,7 +1066,7 @@ namespace Obterex.Engine.Dati
                     TempoTrail += PenalitaTrail * gara.PenalitaTrailRelayERR;
                 }
             }
-            // Only Blitz and Relay get here; Sprint has already returned.
+            // Only PreO and Relay get here; Sprint has already returned.
             TempoTrail += PenalitaExtraTrail;
             TempoAggregatoTrail += TempoTrail;
         }

@@ -63,7 +63,7 @@ namespace Obterex.Engine.Dati
             base.FromXml(data);
             // Categorie has no SaveXml attribute, so the base load does not fill it. It is read
             // here as a separate list named "Categorie".
-            this.Categorie = this.GetListString("Categorie", data);
+            this.Categorie = GetListString("Categorie", data);
         }
         // ----------------------------------------------------------------------------------
         public override void ToXml(XmlWriter writer)
@@ -76,7 +76,7 @@ namespace Obterex.Engine.Dati
             {
                 // An empty list writes no "Categorie" element at all. The loader must therefore
                 // handle a node where the element is absent.
-                this.WriterArray(writer, "Categorie", Categorie.ToArray(), Categorie.Count);
+                WriterArray(writer, "Categorie", Categorie.ToArray(), Categorie.Count);
             }
             writer.WriteEndElement();
         }

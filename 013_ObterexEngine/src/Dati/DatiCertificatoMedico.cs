@@ -1,10 +1,5 @@
 using Obterex.Engine.Attributes;
-using Obterex.Engine.Common;
-using Obterex.Engine.Data.DatiBase;
 using Obterex.Engine.Enums;
-using Obterex.Engine.Interfaces;
-using Obterex.Engine.Oro;
-using Obterex.Engine.Xml;
 using System;
 using System.Xml;
 

@@ -3383,7 +3383,7 @@ namespace Obterex.Engine.Dati
                 else
                     nonInLista.Add(atleta);
 
-                if (atleta.ModGriglia != TypeGriglia.Normale)
+                if (atleta.ModGriglia != TypeGriglia.No)
                     modGriglia = true;
             }
 

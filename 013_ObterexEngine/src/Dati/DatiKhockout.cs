@@ -1,11 +1,5 @@
 using Evnovo.Langs;
-using Obterex.Engine.Common;
-using Obterex.Engine.Data.DatiBase;
 using Obterex.Engine.Enums;
-using Obterex.Engine.Interfaces;
-using Obterex.Engine.Oro;
-using Obterex.Engine.Storici;
-using Obterex.Engine.Xml;
 using System;
 using System.Collections.Generic;
 

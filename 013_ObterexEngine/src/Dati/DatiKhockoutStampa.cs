@@ -365,9 +365,9 @@ public class DatiKhockoutStampa
 
 	private List<DatiAtleta> GetPosizioni(DatiGara gara, DatiCategoria categoria)
 	{
-		// Only real athletes in the listed situations are taken, so others do not enter the
+		// Athletes not started, lost or still racing are left out, so they do not enter the
 		// knockout standings.
-		return gara.GetPosizioni(gara.GetAtletiCategoria(only_real: true, categoria, TypeSituazione.PAR, TypeSituazione.DIS, TypeSituazione.GAR), categoria, false);
+		return gara.GetPosizioni(gara.GetAtletiCategoria(sj: true, categoria, TypeSituazione.PAR, TypeSituazione.DIS, TypeSituazione.GAR), categoria, false);
 	}
 
 	private bool AlreadyExist(List<DatiAtleta> list, DatiAtleta at)

@@ -4,7 +4,6 @@ using Obterex.Engine.Compare;
 using Obterex.Engine.Helpers;
 using Obterex.Engine.Attributes;
 using Obterex.Engine.Enums;
-using Obterex.Engine.Files;
 using System.Xml;
 
 namespace Obterex.Engine.Dati
@@ -337,7 +336,7 @@ namespace Obterex.Engine.Dati
               bool sameAth = false;
               switch (mode)
               {
-                case AggregaAtletiMode.Tessera:
+                case AggregaAtletiMode.StessoNome:
                   {
                     sameAth = atleta.StessoAtleta(a);
                   } break;

@@ -1,6 +1,5 @@
 using System.Xml;
 using Obterex.Engine.Attributes;
-using Obterex.Engine.Xml;
 
 namespace Obterex.Engine.Dati
 {

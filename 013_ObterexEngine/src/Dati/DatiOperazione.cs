@@ -1,5 +1,4 @@
 using System;
-using Obterex.Engine.Langs;
 using Obterex.Engine.Enums;
 using Obterex.Engine.Attributes;
 

@@ -4,10 +4,7 @@ using System.Windows.Forms;
 using System.Xml;
 using Obterex.Engine;
 using Obterex.Engine.Attributes;
-using Obterex.Engine.Classi;
-using Obterex.Engine.Classi.Modifiche;
 using Obterex.Engine.Enums;
-using Obterex.Engine.Interfacce;
 
 namespace Obterex.Engine.Dati
 {

@@ -58,22 +58,22 @@ namespace Obterex.Engine.Dati
 
         public bool EnableC
         {
-            get { return (int)Range >= (int)TrailRange.ABC; }
+            get { return (int)Range >= (int)TrailRange.AC; }
         }
 
         public bool EnableD
         {
-            get { return (int)Range >= (int)TrailRange.ABCD; }
+            get { return (int)Range >= (int)TrailRange.AD; }
         }
 
         public bool EnableE
         {
-            get { return (int)Range >= (int)TrailRange.ABCDE; }
+            get { return (int)Range >= (int)TrailRange.AE; }
         }
 
         public bool EnableF
         {
-            get { return (int)Range >= (int)TrailRange.ABCDEF; }
+            get { return (int)Range >= (int)TrailRange.AF; }
         }
 
         [SaveXml(Default = "True")]

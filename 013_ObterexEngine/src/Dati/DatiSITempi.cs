@@ -106,7 +106,7 @@ namespace Obterex.Engine.Dati
             // or Errore from its Corretto value.
             if (analisiExtra)
             {
-                if (tipogara == TypeGara.Individuale || tipogara == TypeGara.Staffetta) punti = Utils.Instance.VerificaSequenzaExtra(punti, percorso);
+                if (tipogara == TypeGara.Normale || tipogara == TypeGara.Staffetta) punti = Utils.Instance.VerificaSequenzaExtra(punti, percorso);
                 else if (tipogara == TypeGara.SequenzaLibera) punti = Utils.Instance.VerificaSequenzaLiberaExtra(punti, percorso);
                 else analisiExtra = false;
             }
@@ -120,7 +120,7 @@ namespace Obterex.Engine.Dati
                 codici.Add(punto.CodicePunto);
                 tempi.Add(punto.Tempo);
                 if (analisiExtra) stati.Add(punto.Stato);
-                else stati.Add(punto.Corretto ? TypeSequenza.Ok : TypeSequenza.Errore);
+                else stati.Add(punto.Corretto ? TypeSequenza.Ok : TypeSequenza.Invalid);
             }
 
             // The three Ex arrays are parallel: index k of codes, times and states describes the

@@ -4,7 +4,6 @@ using System.Linq;
 
 using Obterex.Engine.Enums;
 using Obterex.Engine.Helpers;
-using Evnovo.Util;
 
 
 namespace Obterex.Engine.Dati

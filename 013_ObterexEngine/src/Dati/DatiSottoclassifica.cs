@@ -188,14 +188,14 @@ namespace Obterex.Engine.Dati
 
 		private bool Aggiungi(DatiAtleta atleta)
 		{
-			// Absent, unfinished, no-start and disqualified athletes never enter any sub-ranking,
+			// Lost, unfinished, no-start and disqualified athletes never enter any sub-ranking,
 			// even with no filters set.
 			switch (atleta.Situazione)
 			{
-				case TypeSituazione.ASS:
+				case TypeSituazione.DIS:
 				case TypeSituazione.PAR:
 				case TypeSituazione.NPA:
-				case TypeSituazione.SQL:
+				case TypeSituazione.SQU:
 					return false;
 				default:
 					break;
@@ -279,7 +279,7 @@ namespace Obterex.Engine.Dati
 				{
 					return false;
 				}
-				if (!Maschio && !Femmina && atleta.Sesso != TypeSesso.X)
+				if (!Maschio && !Femmina && atleta.Sesso != TypeSesso.U)
 				{
 					return false;
 				}

@@ -1,6 +1,5 @@
 using System;
 using Obterex.Engine.Attributes;
-using Obterex.Engine.Xml;
 
 namespace Obterex.Engine.Dati
 {

@@ -1,8 +1,6 @@
 using System;
 using System.Xml;
 using Obterex.Engine.Attributes;
-using Obterex.Engine.Core.Dati;
-using Obterex.Engine.Xml;
 
 namespace Obterex.Engine.Dati
 {

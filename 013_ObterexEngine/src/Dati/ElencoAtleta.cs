@@ -1,7 +1,6 @@
 using System;
 using System.Data;
 using System.Data.Common;
-using System.Data.SQLite;
 using Obterex.Engine.Enums;
 
 namespace Obterex.Engine.Dati

@@ -311,7 +311,7 @@ namespace Obterex.Engine.Dati
         public override void FromXml(XmlNode data)
         {
             base.FromXml(data);
-            this.Points = this.GetListString("Points", data);
+            this.Points = GetListString("Points", data);
         }
 
         public DatiPercorsoLista()

@@ -768,7 +768,7 @@ namespace Obterex.Engine.Exports
             {
                 foreach (DatiAtleta at in gara.Atleti.Values)
                 {
-                    if (at.Situazione == TypeSituazione.NonDefinita)
+                    if (at.Situazione == TypeSituazione.PAR)
                         continue;
                     if (at.Situazione == TypeSituazione.GAR)
                         continue;
@@ -1152,7 +1152,7 @@ namespace Obterex.Engine.Exports
                 }
                 WriteAtletaFull(writer, at, gara, codiciRadio, true);
             }
-            // After the ranked list, runners whose status is PAR, NPA, DSQ or DIS are added at the
+            // After the ranked list, runners whose status is PAR, NPA, SQU or DIS are added at the
             // end. Runners with any other status are not added by this loop.
             foreach (DatiAtleta at in gara.GetAtletiCategoria(cat))
             {
@@ -1160,7 +1160,7 @@ namespace Obterex.Engine.Exports
                 {
                     case TypeSituazione.PAR:
                     case TypeSituazione.NPA:
-                    case TypeSituazione.DSQ:
+                    case TypeSituazione.SQU:
                     case TypeSituazione.DIS:
                         {
                             if (first)

@@ -73,7 +73,7 @@ namespace Obterex.Engine.Helpers
             if (type == ClassificaISF.Aggregata)
                 return true;
 
-            if (type == ClassificaISF.MaleFemale)
+            if (type == ClassificaISF.Selezioni)
                 return staffetta.Selezione;
 
             return !staffetta.Selezione;

@@ -76,9 +76,9 @@ namespace Obterex
 			get
 			{
 				if (TipoVersione != TypeVersione.Ultimate) return false;
-				if (Opzioni.Extra.Contains((int)ExtraFunctionUL.ModuliV3_V4)) return true;
-				if (Opzioni.Extra.Contains((int)ExtraFunctionUL.V4)) return true;
-				if (Opzioni.Extra.Contains((int)ExtraFunctionUL.V4PlusFunc)) return true;
+				if (Opzioni.Extra.Contains((int)ExtraFunctionUL.Upgrade3)) return true;
+				if (Opzioni.Extra.Contains((int)ExtraFunctionUL.Upgrade4)) return true;
+				if (Opzioni.Extra.Contains((int)ExtraFunctionUL.Upgrade4)) return true;
 				return false;
 			}
 		}
@@ -88,7 +88,7 @@ namespace Obterex
 			{
 				// Alert monitor is never on outside V4, even if the AlertMonitor flag is in Extra.
 				if (!IsVersioneV4) return false;
-				if (Opzioni.Extra.Contains((int)ExtraFunctionUL.ModuliV3_V4)) return true;
+				if (Opzioni.Extra.Contains((int)ExtraFunctionUL.Upgrade3)) return true;
 				if (Opzioni.Extra.Contains((int)ExtraFunctionUL.AlertMonitor)) return true;
 				return false;
 			}

@@ -46,7 +46,7 @@ namespace Obterex.Prints.STD
             {
                 // Only races at least concluded and flagged for multi-day standings count. Their
                 // order in the project sets the column order.
-                if (datiGaraHeader.StatoGara >= TypeStatoGara.Conclusa && datiGaraHeader.ClassificaMD)
+                if (datiGaraHeader.StatoGara >= TypeStatoGara.GaraChiusa && datiGaraHeader.ClassificaMD)
                 {
                     listaGare.Add(datiGaraHeader);
                     numGare++;
@@ -176,7 +176,7 @@ namespace Obterex.Prints.STD
 
                         if (atleta.Posizioni.TryGetValue(garaHeader.IdGara, out var posizione))
                         {
-                            if (posizione.Situazione == TypeSituazione.Classificato)
+                            if (posizione.Situazione == TypeSituazione.CLA)
                             {
                                 // Recreational and aggregated categories show only points or time
                                 // for each race. Other categories append the race position in
@@ -304,7 +304,7 @@ namespace Obterex.Prints.STD
             var numGare = 0;
             foreach (var datiGaraHeader in MyEngine.Instance.Progetto.Gare)
             {
-                if (datiGaraHeader.StatoGara >= TypeStatoGara.Conclusa && datiGaraHeader.ClassificaMD)
+                if (datiGaraHeader.StatoGara >= TypeStatoGara.GaraChiusa && datiGaraHeader.ClassificaMD)
                 {
                     listaGare.Add(datiGaraHeader);
                     numGare++;
@@ -404,7 +404,7 @@ namespace Obterex.Prints.STD
 
                         if (atleta.PosizioniTrail.TryGetValue(garaHeader.IdGara, out var posizione))
                         {
-                            if (posizione.Situazione == TypeSituazione.Classificato)
+                            if (posizione.Situazione == TypeSituazione.CLA)
                             {
                                 var strGruppo = string.Format("{0} ({1})", posizione.TempoTrail, posizione.Posizione);
                                 gfx.DrawString(strGruppo, FontSmall, XBrushes.Black, posX, minY);

@@ -493,7 +493,7 @@ namespace Obterex.Prints.STD
             string posizione = "";
             // Only runners who finished get a position and time; the rest show "-" and their
             // status text.
-            if (atleta.Situazione == TypeSituazione.Arrivato)
+            if (atleta.Situazione == TypeSituazione.CLA)
             {
                 posizione = atleta.Posizione.ToString();
             }
@@ -512,7 +512,7 @@ namespace Obterex.Prints.STD
             gfx.DrawString(str, Font, XBrushes.Black, 10.1, y);
             if (score) DrawTextRight(gfx, Font, 15.5, y, Utils.Instance.FormatPunteggio(atleta.PuntiTotali, Gara.TipoPunteggio));
 
-            if (atleta.Situazione == TypeSituazione.Arrivato)
+            if (atleta.Situazione == TypeSituazione.CLA)
                 gfx.DrawString(Utils.Instance.TsToString(atleta.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi), Font, XBrushes.Black, 16.1, y);
             else
                 gfx.DrawString(Utils.Instance.GetDescrizioneStato(atleta.Situazione), Font, XBrushes.Black, 16.1, y);

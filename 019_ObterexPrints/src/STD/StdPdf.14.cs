@@ -88,7 +88,7 @@ namespace Obterex.Prints.STD
                 {
                     situazione = staffetta.Parziali[frazione].Situazione;
                 }
-                if (situazione == TypeSituazione.ValidoPerClassifica)
+                if (situazione == TypeSituazione.CLA)
                 {
                     // Leg 1 puts the position in the small font on the row baseline. Every other
                     // case uses the large bold font, dropped by 0.6. A team with fewer runners
@@ -133,7 +133,7 @@ namespace Obterex.Prints.STD
                 gfx.DrawString(nome, FontSmall, XBrushes.Black, 5, y);
                 string societa = TroncaStringa(gfx, FontSmall, staffetta.GetNomeSocieta(), STAT_COL_WIDTH);
                 gfx.DrawString(societa, FontSmall, XBrushes.Black, 11, y);
-                if (situazione == TypeSituazione.ValidoPerClassifica)
+                if (situazione == TypeSituazione.CLA)
                 {
                     // The whole-team ranking prints the total time, or "Incompleta" when runners
                     // are missing; " L" is appended when the option is on and the team is marked
@@ -193,7 +193,7 @@ namespace Obterex.Prints.STD
                         gfx.DrawString(atleta.CodiceSocieta.ToString("D4"), Font, XBrushes.Black, 12, y);
                         tempo = tempo.Add(atleta.TempoTotale);
 
-                        if (situazione == TypeSituazione.ValidoPerClassifica)
+                        if (situazione == TypeSituazione.CLA)
                         {
                             string posizione = "";
                             // The split position is looked up by the runner's own Frazione, not by
@@ -208,7 +208,7 @@ namespace Obterex.Prints.STD
                         {
                             gfx.DrawString("--", FontSmall, XBrushes.Black, 16, y);
                         }
-                        if (atleta.Situazione == TypeSituazione.ValidoPerClassifica)
+                        if (atleta.Situazione == TypeSituazione.CLA)
                         {
                             string posizione = "";
                             if (parziali)
@@ -307,7 +307,7 @@ namespace Obterex.Prints.STD
                 {
                     situazione = staffetta.Parziali[frazione].Situazione;
                 }
-                if (situazione == TypeSituazione.ValidoPerClassifica)
+                if (situazione == TypeSituazione.CLA)
                 {
                     if (frazione == 1)
                     {
@@ -348,7 +348,7 @@ namespace Obterex.Prints.STD
                 gfx.DrawString(nome, FontSmall, XBrushes.Black, 5, y);
                 string societa = TroncaStringa(gfx, FontSmall, staffetta.GetNomeSocieta(), STAT_COL_WIDTH);
                 gfx.DrawString(societa, FontSmall, XBrushes.Black, 11, y);
-                if (situazione == TypeSituazione.ValidoPerClassifica)
+                if (situazione == TypeSituazione.CLA)
                 {
                     if (frazione == 0)
                     {
@@ -399,7 +399,7 @@ namespace Obterex.Prints.STD
                         gfx.DrawString(atleta.CodiceSocieta.ToString("D4"), Font, XBrushes.Black, 12, y);
                         tempo = tempo.Add(atleta.TempoTotale);
 
-                        if (situazione == TypeSituazione.ValidoPerClassifica)
+                        if (situazione == TypeSituazione.CLA)
                         {
                             gfx.DrawString(Utils.Instance.TsToString(tempo), FontSmall, XBrushes.Black, 16, y);
                         }
@@ -407,7 +407,7 @@ namespace Obterex.Prints.STD
                         {
                             gfx.DrawString("--", FontSmall, XBrushes.Black, 16, y);
                         }
-                        if (atleta.Situazione == TypeSituazione.ValidoPerClassifica)
+                        if (atleta.Situazione == TypeSituazione.CLA)
                         {
                             gfx.DrawString(Utils.Instance.TsToString(atleta.TempoTotale), Font, XBrushes.Black, 17.9, y);
 

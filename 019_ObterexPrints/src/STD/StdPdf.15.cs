@@ -7,7 +7,6 @@ using Obterex.Engine.Dati;
 using Evnovo.Langs;
 using Obterex.Engine.Enums;
 using Obterex.Engine.Helpers;
-using Obterex.Prints.Resources;
 using PdfSharp.Drawing;
 using PdfSharp.Pdf;
 
@@ -471,16 +470,16 @@ namespace Obterex.Prints.STD
 			}
 			DrawTextRight(gfx, Font, 6, y, liberi.ToString());
 			DrawTextRight(gfx, Font, 7, y, atleti.ToString());
-			DrawTextRight(gfx, Font, 8.1, y, stat[TypeSituazione.SQ_IN_PISTA].ToString());
-			DrawTextRight(gfx, Font, 9.2, y, stat[TypeSituazione.CLASSIFICATO].ToString());
-			DrawTextRight(gfx, Font, 10.3, y, stat[TypeSituazione.FUORI_TEMPO].ToString());
-			DrawTextRight(gfx, Font, 11.4, y, stat[TypeSituazione.PEN_MOD_ESTERE].ToString());
-			DrawTextRight(gfx, Font, 12.5, y, stat[TypeSituazione.PEN_MOD_TIRO].ToString());
-			DrawTextRight(gfx, Font, 13.6, y, stat[TypeSituazione.RIENTRO_LAVORI].ToString());
-			DrawTextRight(gfx, Font, 14.7, y, stat[TypeSituazione.SQUALIFICATO].ToString());
-			DrawTextRight(gfx, Font, 15.8, y, stat[TypeSituazione.DSQ_PENALE].ToString());
-			DrawTextRight(gfx, Font, 16.9, y, stat[TypeSituazione.GARA_TERMINATA].ToString());
-			DrawTextRight(gfx, Font, 18, y, stat[TypeSituazione.NP].ToString());
+			DrawTextRight(gfx, Font, 8.1, y, stat[TypeSituazione.PAR].ToString());
+			DrawTextRight(gfx, Font, 9.2, y, stat[TypeSituazione.CLA].ToString());
+			DrawTextRight(gfx, Font, 10.3, y, stat[TypeSituazione.FTM].ToString());
+			DrawTextRight(gfx, Font, 11.4, y, stat[TypeSituazione.ERR].ToString());
+			DrawTextRight(gfx, Font, 12.5, y, stat[TypeSituazione.MAN].ToString());
+			DrawTextRight(gfx, Font, 13.6, y, stat[TypeSituazione.RIT].ToString());
+			DrawTextRight(gfx, Font, 14.7, y, stat[TypeSituazione.SQU].ToString());
+			DrawTextRight(gfx, Font, 15.8, y, stat[TypeSituazione.DIS].ToString());
+			DrawTextRight(gfx, Font, 16.9, y, stat[TypeSituazione.GAR].ToString());
+			DrawTextRight(gfx, Font, 18, y, stat[TypeSituazione.NPA].ToString());
 		}
 		private void StampaStatistichePercorsiCore(PdfDocument document, bool stampaPercorsi, ref bool cambioPagina, Dictionary<string, StatCategoria> values, DateTime dataStampa, ref int offset, ref XGraphics gfx, ref PdfPage page, ref double y)
 		{
@@ -662,16 +661,16 @@ namespace Obterex.Prints.STD
 			Dictionary<TypeSituazione, int> stat = new Dictionary<TypeSituazione, int>();
 			liberi = 0;
 			atleti = 0;
-			stat[TypeSituazione.CLASSIFICATO] = 0;
-			stat[TypeSituazione.DSQ_PENALE] = 0;
-			stat[TypeSituazione.PEN_MOD_ESTERE] = 0;
-			stat[TypeSituazione.FUORI_TEMPO] = 0;
-			stat[TypeSituazione.GARA_TERMINATA] = 0;
-			stat[TypeSituazione.PEN_MOD_TIRO] = 0;
-			stat[TypeSituazione.NP] = 0;
-			stat[TypeSituazione.SQ_IN_PISTA] = 0;
-			stat[TypeSituazione.RIENTRO_LAVORI] = 0;
-			stat[TypeSituazione.SQUALIFICATO] = 0;
+			stat[TypeSituazione.CLA] = 0;
+			stat[TypeSituazione.DIS] = 0;
+			stat[TypeSituazione.ERR] = 0;
+			stat[TypeSituazione.FTM] = 0;
+			stat[TypeSituazione.GAR] = 0;
+			stat[TypeSituazione.MAN] = 0;
+			stat[TypeSituazione.NPA] = 0;
+			stat[TypeSituazione.PAR] = 0;
+			stat[TypeSituazione.RIT] = 0;
+			stat[TypeSituazione.SQU] = 0;
 			
 			if (cat == null)
 			{

@@ -8,7 +8,6 @@ using PdfSharp.Pdf.Advanced;
 using PdfSharp.Pdf;
 using PdfSharp.Drawing.Layout;
 using Obterex.Engine.Dati;
-using Obterex.Engine.OutputPdf;
 using Obterex.Engine.Enums;
 
 namespace Obterex.Prints.STD
@@ -128,7 +127,7 @@ namespace Obterex.Prints.STD
                 }
                 XPen pen = new XPen(XColors.Black, 0.025D);
                 gfx.DrawLine(pen, 1.0, y - 0.3, 20.0, y - 0.3);
-                if (staffetta.Situazione == TypeSituazione.CLASSIFICATO)
+                if (staffetta.Situazione == TypeSituazione.CLA)
                 {
                     if (frazionisti == 1)
                     {
@@ -154,7 +153,7 @@ namespace Obterex.Prints.STD
                 string NomeTroncato = this.TroncaStringa(gfx, this.FontSmall, staffetta.GetNomeSocieta(), 6.2D);
                 gfx.DrawString(NomeTroncato, this.FontSmall, XBrushes.Black, 11.0, y);
                 this.DrawTextRight(gfx, this.FontSmall, 17.4, y, staffetta.PenalitaTrail.ToString());
-                if (staffetta.Situazione == TypeSituazione.CLASSIFICATO)
+                if (staffetta.Situazione == TypeSituazione.CLA)
                 {
                     if (staffetta.NumeroAtleti < categoria.Frazionisti)
                         gfx.DrawString(this.LMP.T("Incompleta"), this.FontSmall, XBrushes.Black, 17.8, y);
@@ -186,7 +185,7 @@ namespace Obterex.Prints.STD
                         // An athlete's shown penalty is base plus extra penalty. The team line
                         // above shows the team's own PenalitaTrail.
                         this.DrawTextRight(gfx, this.Font, 17.4, y, (atleta.PenalitaTrail + atleta.PenalitaExtraTrail).ToString());
-                        if (atleta.Situazione == TypeSituazione.CLASSIFICATO)
+                        if (atleta.Situazione == TypeSituazione.CLA)
                         {
                             this.DrawTextRight(gfx, this.Font, 19.4, y, string.Format("{0:0.#}", atleta.TempoTrail));
                             // The sub judice marker appears only for classified athletes.
@@ -458,7 +457,7 @@ namespace Obterex.Prints.STD
             // which keeps the columns aligned.
             foreach (DatiGaraHeader gara in MyEngine.Instance.Progetto.Gare)
             {
-                if (gara.StatoGara >= TypeStatoGara.LISTATO && gara.ClassificaMD)
+                if (gara.StatoGara >= TypeStatoGara.GaraChiusa && gara.ClassificaMD)
                 {
                     datiGaraHeaderList.Add(gara);
                     ++numGare;

@@ -2,7 +2,6 @@ using Evnovo;
 using Obterex.Engine;
 using Obterex.Engine.Compare;
 using Obterex.Engine.Dati;
-using Obterex.Engine.Drive;
 using Obterex.Engine.Enums;
 using PdfSharp.Drawing;
 using PdfSharp.Pdf;
@@ -29,7 +28,7 @@ namespace Obterex.Prints.STD
             string pos = "";
             // A rank is shown only for a regular athlete who has a nonzero position. Everyone else
             // gets "-".
-            if (atleta.Situazione == TypeSituazione.Regolare
+            if (atleta.Situazione == TypeSituazione.CLA
                 && atleta.Posizione != 0)
             {
                 int p = atleta.Posizione;
@@ -54,7 +53,7 @@ namespace Obterex.Prints.STD
             StampaNazione(gfx, atleta, 14.1, y);
 
             // Stampo le proprietà del tempo
-            if (atleta.Situazione == TypeSituazione.Regolare)
+            if (atleta.Situazione == TypeSituazione.CLA)
             {
                 // zeroPunti prints 0 as the total while the time is still shown.
                 int ptot = (zeroPunti ? 0 : atleta.PuntiTotali);
@@ -88,7 +87,7 @@ namespace Obterex.Prints.STD
             {
                 // In group scoring, an athlete flagged GSSIndividuale shows "Ind." in place of
                 // points.
-                if (Gara.TipoPunteggio == PunteggiType.Gruppi && atleta.GSSIndividuale)
+                if (Gara.TipoPunteggio == PunteggiType.GSS && atleta.GSSIndividuale)
                 {
                     DrawTextRight(gfx, Font, 18.2, y, LMP.T("Ind."));
                 }
@@ -230,7 +229,7 @@ namespace Obterex.Prints.STD
             // Stampo la posizione
             string pos = "";
             string sposca = "";
-            if (atleta.Situazione == TypeSituazione.Regolare
+            if (atleta.Situazione == TypeSituazione.CLA
                 && atleta.Posizione != 0)
             {
                 // The "*" suffix marks a SubJudice athlete, whether placed ("12*") or not ("-*").
@@ -263,7 +262,7 @@ namespace Obterex.Prints.STD
             gfx.DrawString(TroncaStringa(gfx, Font, atleta.Categoria, 2), Font, XBrushes.Black, 15.8, y);
 
             // Stampo il tempo realizzato
-            if (atleta.Situazione == TypeSituazione.Regolare)
+            if (atleta.Situazione == TypeSituazione.CLA)
             {
                 gfx.DrawString(Obterex.Engine.Utils.Instance.TsToString(atleta.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi), Font, XBrushes.Black, 18, y);
             }
@@ -623,7 +622,7 @@ namespace Obterex.Prints.STD
             gfx.DrawString(LMP.T("Naz"), f, XBrushes.Black, 13.9, y);
             // The penalty and points columns exist only in DistanzaIndicativa and Combinazione.
             // This condition must match the one in StampaAtletaClassificaTrail.
-            if (mode == TrailMode.DistanzaIndicativa || mode == TrailMode.Combinazione)
+            if (mode == TrailMode.PreO || mode == TrailMode.Sprint)
             {
                 gfx.DrawString(LMP.T("Penalità"), f, XBrushes.Black, 14.8, y);
                 gfx.DrawString(LMP.T("Punti"), f, XBrushes.Black, 16.2, y);
@@ -640,7 +639,7 @@ namespace Obterex.Prints.STD
         {
             // Stampo la posizione
             string pos = "";
-            if (atleta.Situazione == TypeSituazione.Regolare
+            if (atleta.Situazione == TypeSituazione.CLA
                 && atleta.Posizione != 0)
             {
                 pos = atleta.Posizione.ToString();
@@ -664,14 +663,14 @@ namespace Obterex.Prints.STD
             StampaNazione(gfx, atleta, 14.1, y);
 
             // Stampo le proprietà di trail
-            if (mode == TrailMode.DistanzaIndicativa || mode == TrailMode.Combinazione)
+            if (mode == TrailMode.PreO || mode == TrailMode.Sprint)
             {
                 // Right-aligned to 15.6 and 17, under the "Penalità" and "Punti" headings.
                 DrawTextRight(gfx, Font, 15.6, y, atleta.PenalitaTrail.ToString());
                 DrawTextRight(gfx, Font, 17, y, atleta.PunteggioTrail.ToString());
             }
 
-            if (mode == TrailMode.Combinazione)
+            if (mode == TrailMode.Sprint)
             {
                 // TempoTrail is taken as minutes and converted to ticks through milliseconds. The
                 // cast to long drops any fraction of a tick.

@@ -39,7 +39,7 @@ namespace Obterex.Prints.STD
             {
                 // Posizione 0 means unranked, so it falls back to the situation label even when
                 // the athlete is valid.
-                if (atleta.Situazione == TypeSituazione.VALIDO && atleta.Posizione != 0)
+                if (atleta.Situazione == TypeSituazione.CLA && atleta.Posizione != 0)
                 {
                     strPos = atleta.Posizione.ToString();
                 }
@@ -73,7 +73,7 @@ namespace Obterex.Prints.STD
 
             // The final time is shown only for valid athletes. Others get a placeholder in the
             // small font.
-            if (atleta.Situazione == TypeSituazione.VALIDO)
+            if (atleta.Situazione == TypeSituazione.CLA)
             {
                 gfx.DrawString(Utils.Instance.TsToString(atleta.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi), Font, XBrushes.Black, 16.3, y);
             }
@@ -85,7 +85,7 @@ namespace Obterex.Prints.STD
             if (StampaPursuit == true)
             {
                 // Non-valid athletes show their state description in place of the pursuit time.
-                if (atleta.Situazione == TypeSituazione.VALIDO)
+                if (atleta.Situazione == TypeSituazione.CLA)
                 {
                     gfx.DrawString(Utils.Instance.TsToString(atleta.TempoPursuit, MyEngine.Instance.Opzioni.StampaDecimi), Font, XBrushes.Black, 18.3, y);
                 }
@@ -441,7 +441,7 @@ namespace Obterex.Prints.STD
         private void ExpPDFPosizioniSocietaInternal(PdfDocument document, ref XGraphics gfx, ref PdfPage page, string intestazione, DatiSocieta soc, ref double y, DateTime dataStampa)
         {
             // The score column exists only for biathlon.
-            bool score = Gara.TipoGara == TypeGara.Biathlon;
+            bool score = Gara.TipoGara == TypeGara.Score;
 
             if (y + ROW_HEIGHT > STOP_Y_AREA)
             {
@@ -475,7 +475,7 @@ namespace Obterex.Prints.STD
                     IntestazionePosizioniSocieta(gfx, y, score);
                     y += ROW_HEIGHT;
                 }
-                if (ata.Situazione == TypeSituazione.VALIDO)
+                if (ata.Situazione == TypeSituazione.CLA)
                 {
                     DrawTextRight(gfx, Font, 2.2, y, ata.Posizione.ToString());
                 }
@@ -499,7 +499,7 @@ namespace Obterex.Prints.STD
                     DrawTextRight(gfx, Font, 14.9, y, Utils.Instance.FormatPunteggio(ata.PuntiTotali, Gara.TipoPunteggio));
                 }
 
-                if (ata.Situazione == TypeSituazione.VALIDO)
+                if (ata.Situazione == TypeSituazione.CLA)
                 {
                     string strTempo = Utils.Instance.TsToString(ata.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi);
                     gfx.DrawString(strTempo, Font, XBrushes.Black, 15.9, y);

@@ -4,8 +4,6 @@ using PdfSharp.Pdf;
 using Obterex.Engine;
 using System.Collections.Generic;
 using Obterex.Engine.Dati;
-using QrCodeNet.ErrorCorrection;
-using QrCodeNet.Encoding;
 using Obterex.Engine.Enums;
 using Obterex.Engine.Helpers;
 using System.Windows.Forms;
@@ -70,7 +68,7 @@ namespace Obterex.Prints.STD
                 gfx.DrawLine(pen2, 1, y - 0.35, 20, y - 0.35);
 
                 TypeSituazione ss = sq.STSituazione;
-                if (ss == TypeSituazione.ARRIVATO)
+                if (ss == TypeSituazione.CLA)
                 {
                     // A place is shown only for a team that finished and has at least Frazionisti
                     // members. Short or unfinished teams get "--".
@@ -92,7 +90,7 @@ namespace Obterex.Prints.STD
                 gfx.DrawString(nome, FontHeader12B, XBrushes.Black, 5, y);
                 DrawTextRight(gfx, FontHeader12B, 17.5, y, sq.STPunti.ToString());
 
-                if (ss == TypeSituazione.ARRIVATO)
+                if (ss == TypeSituazione.CLA)
                 {
                     gfx.DrawString(Utils.Instance.TsToString(sq.STTempo), FontHeader12B, XBrushes.Black, 17.8, y);
                 }
@@ -118,7 +116,7 @@ namespace Obterex.Prints.STD
                     string soc2 = TroncaStringa(gfx, Font, soc, STAT_POS_ATLETA);
                     gfx.DrawString(soc2, Font, XBrushes.Black, 11, y);
                     tempoTotale = tempoTotale.Add(a.TempoTotale);
-                    if (a.Situazione == TypeSituazione.ARRIVATO)
+                    if (a.Situazione == TypeSituazione.CLA)
                     {
                         DrawTextRight(gfx, Font, 17.5, y, a.PuntiTotali.ToString());
                         gfx.DrawString(Utils.Instance.TsToString(a.TempoTotale), Font, XBrushes.Black, 17.9, y);
@@ -436,7 +434,7 @@ namespace Obterex.Prints.STD
             if (atleta == null)
                 return;
 
-            if (atleta.Situazione == TypeSituazione.ARRIVATO)
+            if (atleta.Situazione == TypeSituazione.CLA)
             {
                 // The better time is bold dark green when MyData holds "isf.best" set to true.
                 // That value must be a bool, or the cast throws.

@@ -156,7 +156,7 @@ namespace Obterex.Prints.STD
                 gfx.DrawString(LMP.T("Individuale"), FontSmall, XBrushes.Black, 10, posY);
                 gfx.DrawString(LMP.T("Totale"), FontSmall, XBrushes.Black, 13, posY);
                 posY += 0.5;
-                foreach (DatiPuntiArgeAlp item in manager.GetPosizioni(Engine.Enums.TypeClassificaArgeAlp.Team))
+                foreach (DatiPuntiArgeAlp item in manager.GetPosizioni(Engine.Enums.TypeClassificaArgeAlp.Finale))
                 {
                     //Nome
                     string str = TroncaStringa(gfx, FontTermica12, item.Team.Nome, TroncaNome);

@@ -310,7 +310,7 @@ namespace Obterex.Prints.STD
                 string tempoString;
                 // With TempoGara, the race's TempoPartenza is added to the athlete's own
                 // TempoPartenza before formatting.
-                if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.TempoGara)
+                if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                     tempoString = LMP.T("Part: {0}", Utils.Instance.TsToString(atleta.TempoPartenza + Gara.TempoPartenza));
                 else
                     tempoString = LMP.T("Part: {0}", Utils.Instance.TsToString(atleta.TempoPartenza));
@@ -342,7 +342,7 @@ namespace Obterex.Prints.STD
             StampaEtichettaPiccola(gfx, atleta, x + 4, y + 6, 5.9, false);
             //tempo di partenza
             string testoTempo;
-            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.TempoGara)
+            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                 testoTempo = LMP.T("Part: {0}", Utils.Instance.TsToString(atleta.TempoPartenza + Gara.TempoPartenza));
             else
                 testoTempo = LMP.T("Part: {0}", Utils.Instance.TsToString(atleta.TempoPartenza));

@@ -181,7 +181,7 @@ namespace Obterex.Prints.STD
 
                 // Later legs are dropped only for the indFrazion2 race type; other types ignore
                 // stampaSoloPrimiFrazionisti.
-                if (stampaSoloPrimiFrazionisti && Gara.TipoGara == TypeGara.indFrazion2)
+                if (stampaSoloPrimiFrazionisti && Gara.TipoGara == TypeGara.Staffetta)
                 {
                     if (atleta.Frazione > 1)
                     {
@@ -340,7 +340,7 @@ namespace Obterex.Prints.STD
                         continue;
                     }
 
-                    if (stampaSoloPrimiFrazionisti && Gara.TipoGara == TypeGara.indFrazion2)
+                    if (stampaSoloPrimiFrazionisti && Gara.TipoGara == TypeGara.Staffetta)
                     {
                         if (atleta.Frazione > 1)
                         {
@@ -473,7 +473,7 @@ namespace Obterex.Prints.STD
 
             // In anticipated mode the race start is added to the time. For example, 0:12 with a
             // race start of 10:00 prints 10:12.
-            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Anticipata)
+            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
             {
 
                 tempo = tempo.Add(Gara.TempoPartenza);
@@ -497,7 +497,7 @@ namespace Obterex.Prints.STD
         {
             double totale = 0f;
 
-            bool partenzeAnticipate = MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Anticipata;
+            bool partenzeAnticipate = MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto;
             string partenzaString = GetPartenzaIntestazione();
 
 
@@ -718,7 +718,7 @@ namespace Obterex.Prints.STD
         /// </summary>
         private string GetPartenzaIntestazione()
         {
-            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Effettiva)
+            if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Intestazione)
             {
                 return String.Format("{0}: {1}", LMP.T("Prima Partenza", null), Utils.Instance.TsToString(Gara.TempoPartenza));
             }

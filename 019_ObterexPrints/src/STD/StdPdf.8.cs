@@ -5,7 +5,6 @@ using Ionic.Zip;
 using Obterex.Engine;
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
-using Obterex.Prints.Dati;
 using PdfSharp;
 using PdfSharp.Drawing;
 using PdfSharp.Drawing.Layout;
@@ -216,7 +215,7 @@ namespace Obterex.Prints.STD
             gfx.DrawString(atleta.CalleRo.ToString(), Font, XBrushes.Black, 2.5, y);
             gfx.DrawString(TroncaStringa(gfx, Font, atleta.GetNome(), 4), Font, XBrushes.Black, 4, y);
             StampaData(gfx, atleta, 9.5, y, false, null);
-            if (atleta.GSSIndividuale && Gara.TipoPunteggio == PunteggiType.Ind)
+            if (atleta.GSSIndividuale && Gara.TipoPunteggio == PunteggiType.GSS)
             {
                 gfx.DrawString("(Ind)", Font, XBrushes.Black, 10.5, y);
             }
@@ -661,7 +660,7 @@ namespace Obterex.Prints.STD
         {
             switch (MyEngine.Instance.Opzioni.StampaAnnoMode)
             {
-                case TypeStampaAnno.Nata:
+                case TypeStampaAnno.Anno:
                     gfx.DrawString(LMP.T("Anno"), font ?? Font, XBrushes.Black, x, y);
                     break;
 
@@ -703,7 +702,7 @@ namespace Obterex.Prints.STD
 
             switch (MyEngine.Instance.Opzioni.StampaAnnoMode)
             {
-                case TypeStampaAnno.Nata:
+                case TypeStampaAnno.Anno:
                     gfx.DrawString(atleta.Data.Year.ToString(), font ?? Font, XBrushes.Black, x, y);
                     break;
 

@@ -7,12 +7,8 @@ using System.Drawing;
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
 using Obterex.Engine.Compare;
-using Obterex.Prints.Common;
 using Obterex.Engine;
-using Obterex.Prints.STD.Components;
 using PdfSharp.Pdf;
-using Evnovo.Tabelle.Style;
-using Evnovo.SmartSq.Utils;
 
 namespace Obterex.Prints.STD
 {
@@ -78,25 +74,25 @@ namespace Obterex.Prints.STD
         {
             // Sci scoring never shows points. For any other scoring, points show when the race is
             // closed or when StampaPunteggiGaraChiusa is off.
-            if (Gara.TipoPunteggio == PunteggiType.Sci)
+            if (Gara.TipoPunteggio == PunteggiType.Nessuno)
                 return false;
-            return (Gara.StatoGara == TypeStatoGara.Chiusa) || (!MyEngine.Instance.Opzioni.StampaPunteggiGaraChiusa);
+            return (Gara.StatoGara == TypeStatoGara.GaraChiusa) || (!MyEngine.Instance.Opzioni.StampaPunteggiGaraChiusa);
         }
 
         private string GetSituazione(TypeSituazione stato)
         {
             switch (stato)
             {
-                case TypeSituazione.Classificato: return LMP.T("CL");
-                case TypeSituazione.Squalificato: return LMP.T("DI");
-                case TypeSituazione.Fuori: return LMP.T("PE");
-                case TypeSituazione.Ritirato: return LMP.T("FT");
-                case TypeSituazione.PuntiMancanti: return LMP.T("PM");
-                case TypeSituazione.NoPartito: return LMP.T("NP");
-                case TypeSituazione.InPartenza: return LMP.T("IP");
-                case TypeSituazione.NoArrivato: return LMP.T("RI");
-                case TypeSituazione.SqMinuti: return LMP.T("SQ");
-                case TypeSituazione.Gpm: return LMP.T("GA");
+                case TypeSituazione.CLA: return LMP.T("CL");
+                case TypeSituazione.DIS: return LMP.T("DI");
+                case TypeSituazione.ERR: return LMP.T("PE");
+                case TypeSituazione.FTM: return LMP.T("FT");
+                case TypeSituazione.MAN: return LMP.T("PM");
+                case TypeSituazione.NPA: return LMP.T("NP");
+                case TypeSituazione.PAR: return LMP.T("IP");
+                case TypeSituazione.RIT: return LMP.T("RI");
+                case TypeSituazione.SQU: return LMP.T("SQ");
+                case TypeSituazione.GAR: return LMP.T("GA");
             }
 
             // States not listed above print as an empty string.
@@ -109,7 +105,7 @@ namespace Obterex.Prints.STD
                 return "";
             // Only classified athletes show a position number. Every other state shows its
             // translated code, and a null athlete gives "".
-            if (at.Situazione == TypeSituazione.Classificato)
+            if (at.Situazione == TypeSituazione.CLA)
                 return string.Format("{0}", at.Posizione);
             return GetSituazione(at.Situazione);
         }
@@ -362,7 +358,7 @@ namespace Obterex.Prints.STD
             {
                 // This relies on the declaration order of TypeStatoGara. Appoggio and every later
                 // state become columns.
-                if (g.StatoGara >= TypeStatoGara.Appoggio)
+                if (g.StatoGara >= TypeStatoGara.Griglie)
                     gareHeader.Add(g);
             }
 
@@ -439,7 +435,7 @@ namespace Obterex.Prints.STD
                                 {
                                     // With GaraTotale the stage's own start time is added to the
                                     // athlete's offset. Otherwise the offset is printed alone.
-                                    string tpgara = MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.GaraTotale ? Utils.Instance.TsToString(tsPartenza + hd.Partenza) : Utils.Instance.TsToString(tsPartenza);
+                                    string tpgara = MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto ? Utils.Instance.TsToString(tsPartenza + hd.Partenza) : Utils.Instance.TsToString(tsPartenza);
                                     gfx.DrawString(tpgara, FontSmall, XBrushes.Black, x, ylocale);
 
                                 }
@@ -485,7 +481,7 @@ namespace Obterex.Prints.STD
             List<DatiGaraHeader> gareHeader = new List<DatiGaraHeader>();
             foreach (DatiGaraHeader g in MyEngine.Instance.Progetto.Gare)
             {
-                if (g.StatoGara >= TypeStatoGara.Appoggio)
+                if (g.StatoGara >= TypeStatoGara.Griglie)
                     gareHeader.Add(g);
             }
 
@@ -550,7 +546,7 @@ namespace Obterex.Prints.STD
                             }
                             else
                             {
-                                string tpgara = MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.GaraTotale ? Utils.Instance.TsToString(tsPartenza + hd.Partenza) : Utils.Instance.TsToString(tsPartenza);
+                                string tpgara = MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto ? Utils.Instance.TsToString(tsPartenza + hd.Partenza) : Utils.Instance.TsToString(tsPartenza);
                                 gfx.DrawString(tpgara, FontSmall, XBrushes.Black, x, ylocale);
 
                             }

@@ -6,7 +6,6 @@ using PdfSharp.Pdf.Advanced;
 using PdfSharp.Pdf;
 using PdfSharp.Drawing.Layout;
 using Obterex.Engine.Dati;
-using Obterex.Engine.OutputPdf;
 using System.Windows.Forms;
 
 

@@ -419,7 +419,7 @@ namespace Obterex.Prints.STD
                 {
                     // Only races at least Completato and flagged for this standing count. idx is
                     // their number and sets how many point columns the header draws.
-                    if (gara.StatoGara >= TypeStatoGara.Completato && gara.ClassificaMD == true)
+                    if (gara.StatoGara >= TypeStatoGara.GaraChiusa && gara.ClassificaMD == true)
                     {
                         garecompleted.Add(gara);
                         idx++;
@@ -582,7 +582,7 @@ namespace Obterex.Prints.STD
 
             // Every state up to and including Completato prints as provisional. Only later states
             // print as definitive.
-            if (this.Gara.StatoGara <= TypeStatoGara.Completato)
+            if (this.Gara.StatoGara <= TypeStatoGara.Partenza)
                 return LMP.T("CLASSIFICA PROVVISORIA");
 
             return LMP.T("CLASSIFICA DEFINITIVA");
@@ -610,7 +610,7 @@ namespace Obterex.Prints.STD
                 return ""; //Niente statistiche sul podio
 
             // From Ufficializzata on, no finish count is printed.
-            if (this.Gara.StatoGara >= TypeStatoGara.Ufficializzata)
+            if (this.Gara.StatoGara >= TypeStatoGara.GaraChiusa)
                 return ""; //Ufficializzata
 
             List<DatiAtleta> atleti = this.Gara.GetAtletiCategoria(categoria);
@@ -623,7 +623,7 @@ namespace Obterex.Prints.STD
             if (podio)
                 return ""; //Niente statistiche sul podio
 
-            if (this.Gara.StatoGara >= TypeStatoGara.Ufficializzata)
+            if (this.Gara.StatoGara >= TypeStatoGara.GaraChiusa)
                 return ""; //Ufficializzata
 
             List<DatiAtleta> atleti = this.Gara.GetAtletiCategoria(accorpata);
@@ -651,18 +651,18 @@ namespace Obterex.Prints.STD
 
                     switch (atl.Situazione)
                     {
-                        case TypeSituazione.Arrivato:
-                        case TypeSituazione.Squalificato:
-                        case TypeSituazione.NonClassificato:
-                        case TypeSituazione.DNF:
-                        case TypeSituazione.DNS:
-                        case TypeSituazione.USUP:
+                        case TypeSituazione.CLA:
+                        case TypeSituazione.SQU:
+                        case TypeSituazione.FTM:
+                        case TypeSituazione.RIT:
+                        case TypeSituazione.ERR:
+                        case TypeSituazione.MAN:
                             atleati_arrivati++;
                             atleti_categoria++;
                             break;
 
-                        case TypeSituazione.NonPartito:
-                        case TypeSituazione.Escluso:
+                        case TypeSituazione.NPA:
+                        case TypeSituazione.DIS:
                             //No current point
                             atleti_categoria++;
                             break;
@@ -758,7 +758,7 @@ namespace Obterex.Prints.STD
             string posizione = "";
             // A rank shows only for Arrivato with a non-zero position. Everyone else gets "-". A
             // trailing "*" marks sub judice either way.
-            if (atleta.Situazione == TypeSituazione.Arrivato && atleta.Posizione != 0)
+            if (atleta.Situazione == TypeSituazione.CLA && atleta.Posizione != 0)
             {
                 posizione = string.Format("{0}{1}", atleta.Posizione, atleta.SubJudice ? "*" : "");
             }
@@ -789,7 +789,7 @@ namespace Obterex.Prints.STD
             // Time column rules: finished athletes show their time. Unranked ones (position 0)
             // show their time if it is positive, else "--:--:--". Ranked but not finished ones
             // show their status text in the small font.
-            if (atleta.Situazione == TypeSituazione.Arrivato)
+            if (atleta.Situazione == TypeSituazione.CLA)
             {
                 gfx.DrawString(Utils.Instance.TsToString(atleta.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi), this.Font, XBrushes.Black, 15.6, y);
             }

@@ -4,11 +4,6 @@ using Obterex.Engine;
 using Obterex.Engine.Compare;
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
-using Obterex.Engine.Modulitipo;
-using Obterex.Engine.Modulitipo.Giudici;
-using Obterex.Engine.Modulitipo.Punti;
-using Obterex.Engine.Modulitipo.Tempo;
-using Obterex.Engine.Sitipo;
 using Obterex.Prints.STD;
 using PdfSharp;
 using PdfSharp.Drawing;
@@ -30,7 +25,7 @@ namespace Obterex.Prints.STD
             DateTime dataStampa)
         {
             // The points column appears only for SPLIT_SOCIETY races.
-            bool stampascore = Gara.TipoGara == TypeGara.SPLIT_SOCIETY;
+            bool stampascore = Gara.TipoGara == TypeGara.Score;
             // gfx is null on the first call, so this also creates the first page; 4.8 is the room
             // kept for the club line, the column header and a runner.
             if (y + 4.8 >= this.STOP_Y_AREA || gfx == null)
@@ -110,7 +105,7 @@ namespace Obterex.Prints.STD
             string sposizione = "";
 
             // Only runners with a correct result show a position; all others get "-".
-            if (atleta.Situazione == TypeSituazione.CORRETTA)
+            if (atleta.Situazione == TypeSituazione.CLA)
                 sposizione = atleta.Posizione.ToString();
             else
                 sposizione = "-";
@@ -130,7 +125,7 @@ namespace Obterex.Prints.STD
             if (score)
                 this.DrawTextRight(gfx, this.Font, 15.5, y, Obterex.Engine.Utils.Instance.FormatPunteggio(atleta.PuntiTotali, this.Gara.TipoPunteggio));
 
-            if (atleta.Situazione == TypeSituazione.CORRETTA)
+            if (atleta.Situazione == TypeSituazione.CLA)
             {
                 gfx.DrawString(Obterex.Engine.Utils.Instance.TsToString(atleta.TempoTotale,
                     MyEngine.Instance.Opzioni.StampaDecimi), this.Font, XBrushes.Black, 16.1, y);

@@ -1,9 +1,6 @@
 using Obterex.Engine;
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
-using Obterex.Engine.Modulitipo;
-using Obterex.Engine.Modulitipo.Partenza;
-using Obterex.Engine.Sitipo;
 using PdfSharp;
 using PdfSharp.Drawing;
 using PdfSharp.Pdf;

@@ -4,8 +4,6 @@ using System.Linq;
 using Obterex.Engine.Compare;
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
-using Obterex.Engine.Modulitipo;
-using Obterex.Engine.Sitipo;
 using PdfSharp;
 using PdfSharp.Drawing;
 using PdfSharp.Pdf;
@@ -116,7 +114,7 @@ namespace Obterex.Prints.STD
 
                 // The rank is shown only for a correct result with a non-zero position; an
                 // asterisk marks SubJudice in both branches.
-                if (atleta.Situazione == TypeSituazione.CORRETTA && atleta.Posizione != 0)
+                if (atleta.Situazione == TypeSituazione.CLA && atleta.Posizione != 0)
                 {
                     string stringa = string.Format("{0}{1}", atleta.Posizione, atleta.SubJudice ? "*" : "");
                     this.DrawTextRight(gfx, this.FontSmall, 0.8, y, stringa);
@@ -129,7 +127,7 @@ namespace Obterex.Prints.STD
                 string nome = this.TroncaStringa(gfx, this.FontSmall, atleta.GetNome(), 5.0);
                 gfx.DrawString(nome, this.FontSmall, XBrushes.Black, 1.1, y);
                 // Tempo
-                if (atleta.Situazione == TypeSituazione.CORRETTA)
+                if (atleta.Situazione == TypeSituazione.CLA)
                 {
                     // The time column at 19.0 is printed only for courses under 28 controls, the
                     // same limit used in IntestazioneStima, so header and rows stay aligned.

@@ -1,0 +1,28 @@
+using System;
+
+namespace Obterex.Update
+{
+	/// <summary>
+	/// Plain stand-in for COM registration of a DLL (LoadLibrary + DllRegisterServer), a Windows
+	/// host service that this platform lacks: both calls report that they can't be done.
+	/// </summary>
+	public class DllRegServer
+	{
+		private readonly string file;
+
+		public DllRegServer(string file)
+		{
+			this.file = file;
+		}
+
+		public void Register()
+		{
+			throw new PlatformNotSupportedException(string.Format("COM registration of '{0}' is not available here", file));
+		}
+
+		public void UnRegister()
+		{
+			throw new PlatformNotSupportedException(string.Format("COM unregistration of '{0}' is not available here", file));
+		}
+	}
+}

@@ -1,0 +1,88 @@
+using System.Collections.Generic;
+using System.Diagnostics;
+using System.IO;
+using System.Net;
+using System.Net.Sockets;
+using System.Reflection;
+using System.Text;
+using Obterex.UanStation;
+using Xunit;
+
+public class SportidentTests
+{
+	// Autosend punch record after a 0xFF wake-up byte: station, card 3-01-00 (300256),
+	// 0x8CA0 s = 10:00:00 and 0x80/256 s = .5.
+	static byte[] Frame(int station)
+	{
+		var b = new byte[256];
+		new byte[] { 0xff, 0x02, 0xd3, 0x0d, (byte)(station >> 8), (byte)station, 0x00, 0x03, 0x01, 0x00, 0x00, 0x8c, 0xa0, 0x80 }.CopyTo(b, 0);
+		return b;
+	}
+
+	[Theory]
+	[InlineData("", 31, false, "/radiotime.html?card=300256&time=10.00.00.5&point=31")]
+	[InlineData("", 2, false, "/finish.html?card=300256&time=10.00.00.5")]
+	[InlineData("", 21, false, "/start.html?card=300256&time=10.00.00.5")]
+	[InlineData("", 1, false, "/clear.html?card=300256&time=10.00.00.5")]
+	[InlineData("", 11, false, "/check.html?card=300256&time=10.00.00.5")]
+	[InlineData("", 31, true, "/finish.html?card=300256&time=10.00.00.5")]
+	[InlineData("/t?c=%card%&t=%time%&p=%point%", 31, false, "/t?c=300256&t=10.00.00.5&p=31")]
+	public void PunchFrameIsSentToServer(string template, int station, bool finish, string expected)
+	{
+		var listener = new TcpListener(IPAddress.Loopback, 0);
+		listener.Start();
+		try
+		{
+			var server = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port + template;
+			var si = new Sportident("COM1", server, finish, 38400);
+			typeof(Sportident).GetMethod("ParseAutoSend", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(si, new object[] { Frame(station) });
+			Assert.True(listener.Server.Poll(10000000, SelectMode.SelectRead), "no request reached the server");
+			using (var client = listener.AcceptTcpClient())
+			{
+				var stream = client.GetStream();
+				string request = new StreamReader(stream).ReadLine();
+				var ok = Encoding.ASCII.GetBytes("HTTP/1.1 200 OK\r\nContent-Length: 0\r\nConnection: close\r\n\r\n");
+				stream.Write(ok, 0, ok.Length);
+				Assert.Equal("GET " + expected + " HTTP/1.1", request);
+			}
+		}
+		finally
+		{
+			listener.Stop();
+		}
+	}
+
+	[Fact]
+	public void ConfigFileGivesServerAndPorts()
+	{
+		string file = Path.GetTempFileName();
+		try
+		{
+			File.WriteAllText(file, ";;comment\n;server\nhttp://127.0.0.1:8080\n;port\n/dev/ttyS1\nfast\n\n;port\n/dev/ttyS2\n9600\n");
+			var config = Config.CreateConfig(file);
+			Assert.Equal("http://127.0.0.1:8080", config.Server);
+			Assert.Equal(new Dictionary<string, int> { { "/dev/ttyS1", 38400 } }, config.Ports);
+		}
+		finally
+		{
+			File.Delete(file);
+		}
+	}
+
+	[Fact]
+	public void EndOfInputEndsTheProgram()
+	{
+		string exe = new System.Uri(typeof(Sportident).Assembly.CodeBase).LocalPath;
+		var psi = new ProcessStartInfo("mono", "\"" + exe + "\" -p /dev/null/none -s http://127.0.0.1")
+		{
+			UseShellExecute = false, RedirectStandardInput = true, RedirectStandardOutput = true
+		};
+		using (var p = Process.Start(psi))
+		{
+			p.StandardInput.Close();
+			bool ended = p.WaitForExit(20000);
+			if (!ended) p.Kill();
+			Assert.True(ended, "still running at end of input");
+		}
+	}
+}
