@@ -1,6 +1,5 @@
 using System.Drawing;
 using System.Windows.Forms;
-using Obterex.Evnovo;
 using Obterex.Engine;
 
 namespace Obterex.Reader

@@ -213,8 +213,8 @@ namespace SourceGrid
             UpdateScrollBars();
             if (!vScroll.Visible || row < FixedRows) return;
             if (row < vScroll.Value) vScroll.Value = row;
-            else if (CellRectangle(new Position(row, Math.Max(0, FixedColumns))).IsEmpty && row > vScroll.Value)
-                vScroll.Value = Math.Min(row, vScroll.Maximum - vScroll.LargeChange + 1);
+            int bottom = ClientSize.Height - (hScroll.Visible ? hScroll.Height : 0);
+            while (row > vScroll.Value && !VisibleRows().Any(r => r.Key == row && r.Value.Right <= bottom)) vScroll.Value++;
         }
 
         protected override void OnPaint(PaintEventArgs e)

@@ -529,10 +529,10 @@ namespace Obterex.Reader.Forms
                 }
                 else
                 {
-                    if (atl.Situazione == TypeSituazione.Normale || atl.Situazione == TypeSituazione.NoPartenza)
+                    if (atl.Situazione == TypeSituazione.PAR || atl.Situazione == TypeSituazione.NPA)
                     {
                         Log(LM.T("Atleta: '{1}' - NP - {0}", atl.CalleRo, atl.GetNome()));
-                        atl.Situazione = TypeSituazione.NoPartenza;
+                        atl.Situazione = TypeSituazione.NPA;
                         count++;
                     }
                 }
@@ -572,10 +572,10 @@ namespace Obterex.Reader.Forms
                 }
                 if (CalleroLette.Contains(atl.CalleRo))
                 {
-                    if (atl.Situazione == TypeSituazione.Normale || atl.Situazione == TypeSituazione.NoPartenza || atl.Situazione == TypeSituazione.InGara)
+                    if (atl.Situazione == TypeSituazione.PAR || atl.Situazione == TypeSituazione.NPA || atl.Situazione == TypeSituazione.GAR)
                     {
                         Log(LM.T("Atleta: '{1}' - GA - {0}", atl.CalleRo, atl.GetNome()));
-                        atl.Situazione = TypeSituazione.InGara;
+                        atl.Situazione = TypeSituazione.GAR;
                         count++;
                     }
                 }
@@ -612,10 +612,10 @@ namespace Obterex.Reader.Forms
                 }
                 if (CalleroLette.Contains(atl.CalleRo))
                 {
-                    if (atl.Situazione == TypeSituazione.Normale || atl.Situazione == TypeSituazione.NoPartenza || atl.Situazione == TypeSituazione.InGara)
+                    if (atl.Situazione == TypeSituazione.PAR || atl.Situazione == TypeSituazione.NPA || atl.Situazione == TypeSituazione.GAR)
                     {
                         Log(LM.T("Atleta: '{1}' - {0} - Lancio: {2}", atl.CalleRo, atl.GetNome(), Utils.Instance.TsToString(TempoPartenza, false)));
-                        atl.Situazione = TypeSituazione.InGara;
+                        atl.Situazione = TypeSituazione.GAR;
                         atl.TempoPartenza = TempoPartenza;
                         atl.StaffettaLancio = true;
                         count++;

@@ -5,7 +5,6 @@ using System.IO.Ports;
 using System.Threading;
 using System.Windows.Forms;
 using Evnovo;
-using Obterex.Reader.Classi;
 
 namespace Obterex.Reader.Forms {
 

@@ -3,7 +3,6 @@ using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
 using Evnovo;
-using Obterex.Reader.Classi;
 
 namespace Obterex.Reader.Forms {
 	public class FrmCercaCallero : Form {

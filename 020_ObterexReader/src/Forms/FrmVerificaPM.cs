@@ -727,7 +727,7 @@ namespace Obterex.Reader.Forms
             DatiGara gara = MyEngine.Instance.Gara;
             foreach (DatiAtleta atleta in gara.Atleti.Values)
             {
-                if (atleta.Situazione == TypeSituazione.PM || (this.VerificaRIT && atleta.Situazione == TypeSituazione.Ritirato))
+                if (atleta.Situazione == TypeSituazione.MAN || (this.VerificaRIT && atleta.Situazione == TypeSituazione.RIT))
                 {
                     List<int> mancanti = new List<int>();
                     ((Dictionary<string, object>)atleta.MyData)[FrmVerificaPM.KEYMAN] = mancanti;
