@@ -364,8 +364,8 @@ Partial Public Class ExpPDF
     Public Function StampaSchemaGriglia(StrPercorsoFilePdf As String, griglia As Grid, percorsi As Grid, categorie As Grid) As Boolean
 
         If MyEngine.Instance.Opzioni.StampaUnicode Then
-            ' With the Unicode option set, printing is handed to Instance.
-            Return Instance.StampaSchemaGriglia(StrPercorsoFilePdf, griglia, percorsi, categorie)
+            ' With the Unicode option set, printing is handed to the Unicode printer.
+            Return Prints.STD.StdPdf.Instance.StampaSchemaGriglia(StrPercorsoFilePdf, griglia, percorsi, categorie)
         End If
 
         Dim clsPDF As New clsPDFCreator

@@ -6,14 +6,6 @@ Imports Obterex.Engine.Dati
 Partial Public Class ExpXls
 
 #Region "  "
-    ''' <summary>
-    ''' COL_CODICESOCIETA is used as a column index. The *_GARA values are used only as column
-    ''' widths in the exports below.
-    ''' </summary>
-    Public Const COL_CODICESOCIETA = 10
-#End Region
-
-#Region "  "
     Public Function ExpXLSElencoSocietaMD(ByRef StrPercorsoFile As String) As Boolean
         Try
             Dim wb As Workbook = New Workbook()

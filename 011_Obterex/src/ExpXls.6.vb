@@ -9,8 +9,6 @@ Imports System.IO
 
 Partial Public Class ExpXls
 
-    Public Const COL_CODICESOCIETA As Integer = 10, COL_TEMPOPARTENZA As Integer = 16, COL_TEMPOTOTALE_CL_SIT As Integer = 20
-
     ''' <summary>
     ''' Writes one sheet with every athlete grouped by course. Returns True when the file is
     ''' written, or False after the error has been shown to the user.

@@ -13,13 +13,6 @@ Imports Obterex.Prints
 Partial Class ExpXls
 
     ''' <summary>
-    ''' Numbers 1 to 9 are literal returns in GetidColonna. The named constants continue from 10,
-    ''' and each new column needs its own unused number.
-    ''' </summary>
-    Public Const COL_CODICESOCIETA As Integer = 10
-
-
-    ''' <summary>
     ''' Maps a translated column label to its column number. The key must be the text LM.T produces,
     ''' and 0 means the label is not recognised. If two labels translate to the same text, the first
     ''' matching Case wins.

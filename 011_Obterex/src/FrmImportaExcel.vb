@@ -108,7 +108,7 @@ Public Class FrmImportaExcel
         FileExcel = f.FileName
     End Sub
 
-    Private Function GetAssocia() As Prints.AssociaExcel
+    Private Function GetAssocia() As AssociaExcel
         If optId.Checked Then Return AssociaExcel.Id
         If optPettorale.Checked Then Return AssociaExcel.Pettorale
         If optNomeCompleto.Checked Then Return AssociaExcel.NomeCompleto

@@ -84,7 +84,7 @@ Partial Friend Class frmMain
 #Region "Elenchi"
 
     Private Sub MnuElenchiSottoclassifiche_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuElenchiSottoclassifiche.Click
-        VerificaVersione(TypeVersione.Suite, ExtraFunction.Sottoclassifiche, True)
+        If Not VerificaVersione(TypeVersione.Suite, ExtraFunction.Sottoclassifiche, True) Then Return
         Dim frm As New FrmSottoClassifiche
         frm.ShowDialog()
     End Sub

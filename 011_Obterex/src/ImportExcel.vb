@@ -853,7 +853,7 @@ Public Class ImportExcel
     ''' Never overwrites the field used to find the athlete, in step with Importabile. Cases with no
     ''' body are deliberately not imported.
     ''' </summary>
-    Private Sub ImportaDato(ByVal at As DatiAtleta, ByVal cell As Cell, ByVal dato As Integer, ByVal associa As AssociaExcel)
+    Friend Sub ImportaDato(ByVal at As DatiAtleta, ByVal cell As Cell, ByVal dato As Integer, ByVal associa As AssociaExcel)
         Select Case dato
             Case Campo.Pettorale 'pettorale
                 If associa <> AssociaExcel.Pettorale Then

@@ -339,7 +339,7 @@ Err_Renamed:
         fbuner.ShowDialog()
     End Sub
     Public Sub MnuOpzioniCerca_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MnuOpzioniCerca.Click
-        Dim f As New FrmCerca
+        Dim f As FrmCercaFiltro = FrmCercaFiltro.CreateForm(Gara, True)
         f.ShowDialog()
     End Sub
 

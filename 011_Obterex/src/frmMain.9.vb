@@ -528,4 +528,75 @@ L0:
         If Lite Then AbilitazioniMenuLite()        '4/2/2021 10.53
     End Sub
 
+    ''' <summary>
+    ''' Enables the Stampe groups by race state (Enabled only, so the Lite mode's hidden items stay
+    ''' hidden). In a Trail-O race the results prints need the option "Abilita Stampe Classifiche".
+    ''' </summary>
+    Private Sub AbilitaMenuStampe(stato As TypeStatoGara, slave As Boolean)
+        Dim classifiche As Boolean = stato >= TypeStatoGara.Partenza
+        If Gara IsNot Nothing AndAlso Gara.TipoGara = TypeGara.Trail Then classifiche = classifiche AndAlso MyEngine.Instance.Opzioni.TrailAbilitaStampeClass
+        MnuStampe.Enabled = stato >= TypeStatoGara.FileNuovo
+        MnuStampeGriglia.Enabled = stato >= TypeStatoGara.Griglie
+        MnuStampeSocieta.Enabled = stato >= TypeStatoGara.AtletiInseriti
+        MnuStampeClassifiche.Enabled = classifiche
+        MnuStampeSplint.Enabled = classifiche
+        mnuStampeStaffette.Enabled = stato >= TypeStatoGara.Griglie
+        mnuStampeTrial.Enabled = stato >= TypeStatoGara.AtletiInseriti
+        mnuStampeOris.Enabled = stato >= TypeStatoGara.AtletiInseriti
+        mnuStampeMultidays.Enabled = classifiche
+        MnuStampeSegreteria.Enabled = stato >= TypeStatoGara.AtletiInseriti
+        MnuStampeAltre.Enabled = stato >= TypeStatoGara.PercorsiInseriti
+        ' The check marks show the options that the print code reads.
+        MnuStampeOpzioniUnaCategoriaPerFoglio.Checked = MyEngine.Instance.Opzioni.UnaCategoriaPerPagina
+        MnuStampeOpzioniStampaUnicode.Checked = MyEngine.Instance.Opzioni.StampaUnicode
+        mnuStampeOpzioniAbilitaStampeClassifiche.Checked = MyEngine.Instance.Opzioni.TrailAbilitaStampeClass
+    End Sub
+
+    ''' <summary>
+    ''' Enables the Esporta formats by race state: grids from Griglie on, results from Partenza on.
+    ''' </summary>
+    Private Sub AbilitaMenuEsporta(stato As TypeStatoGara, slave As Boolean)
+        Dim griglie As Boolean = stato >= TypeStatoGara.Griglie
+        Dim risultati As Boolean = stato >= TypeStatoGara.Partenza
+        MnuEsporta.Enabled = stato >= TypeStatoGara.FileNuovo
+        MnuEsportaFormatoTxt.Enabled = griglie
+        MnuEsportaFomatoHtml.Enabled = griglie
+        MnuEsportaFormatoExcel.Enabled = griglie
+        MnuEsportaPdf.Enabled = griglie
+        MnuEsportaFormatoOrigare.Enabled = risultati
+        MnuEsportaFormatoIof.Enabled = stato >= TypeStatoGara.PercorsiInseriti
+        MnuEsportaFormatoWinSplits.Enabled = risultati
+        mnuEsportaJson.Enabled = griglie
+        mnuEsportaHtmlMobile.Enabled = griglie
+        MnuEsportaFiso.Enabled = risultati
+        mnuEsportaSplitsBrowser.Enabled = risultati
+        mnuEsportaANT.Enabled = griglie
+        mnuEsportaLoggator.Enabled = stato >= TypeStatoGara.AtletiInseriti
+        mnuEsportaBranevan.Enabled = risultati
+        MnuEsportaObterex.Enabled = griglie
+        AbilitaMenuAccorpate()
+    End Sub
+
+    ''' <summary>
+    ''' The master lists need no race; the sub-results change the race file, so a slave station,
+    ''' whose file is the server's, cannot edit them.
+    ''' </summary>
+    Private Sub AbilitaMenuElenchi(stato As TypeStatoGara, slave As Boolean)
+        MnuElenchi.Enabled = True
+        MnuElenchiSottoclassifiche.Enabled = stato >= TypeStatoGara.CategorieInserite AndAlso Not slave
+    End Sub
+
+    ''' <summary>
+    ''' The prints and exports of merged categories are enabled only when the race has some.
+    ''' </summary>
+    Private Sub AbilitaMenuAccorpate()
+        Dim accorpate As Boolean = Gara IsNot Nothing AndAlso Gara.Accorpate.Count > 0
+        For Each mnu As ToolStripMenuItem In {MnuStampaCategorieAccorpate, MnuStampaAccorpateSenzaSpaziLiberi, MnuStampaCategoriaAccorpata,
+                MnuStampaClassificheTutteAccorpate, MnuStampaClassificheAccorpata, MnuPDFGriglieAccorpate, MnuPDFGriglieAccorpateSenza,
+                MnuPDFClassificaAccorpate, mnuEsportaExcelClassificaAccorpate, mnuEsportaFisoRsultatiXmlIof30Accorpate,
+                mnuStampeTrailClassificheAccorpate, mnuStampeTrailClassificaEstesaAccorpate, mnuStampeTrailClassificheStaffetteEstesaAccorpate}
+            mnu.Enabled = accorpate
+        Next
+    End Sub
+
 End Class

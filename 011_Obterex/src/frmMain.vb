@@ -22,6 +22,9 @@ Imports SourceGrid.Cells.Views
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
+    Private components As System.ComponentModel.IContainer
+    Private TEST_TEMPI As Boolean
+
     <System.Diagnostics.DebuggerNonUserCode()>
     Public Sub New()
         ' All state is assigned before InitializeComponent, so handlers or overrides that run

@@ -27,13 +27,6 @@ Partial Friend Class frmMain
 #Region "Variabili"
 
     Private Delegate Sub DChatMessage(msg As DatiChatMsg)
-    Private Delegate Sub DUpdateAtleti(msg As String)
-
-    Private Delegate Sub DServerFinish(card As Integer, time As String)
-    Private Delegate Sub DServerGenericCallback(type As WebCallbackType, data As GenericData)
-    Private Delegate Sub DServerRadioTime(point As Integer, card As Integer, time As String)
-    Private Delegate Sub DServerUpdate(xml As String)
-    Private Delegate Sub DLeggiCalleRo(xml As String)
 
 
 #End Region

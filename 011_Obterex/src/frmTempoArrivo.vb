@@ -26,7 +26,6 @@ Partial Friend Class frmTempoArrivo
     Friend WithEvents cmdOkTutti1 As Button
     Friend WithEvents cmdOkTutti2 As Button
 
-    Const RossoScuro As Integer = 192
     ''' <summary>
     ''' Exactly 100 LanternaCheckBox fields are declared, CL_1 through CL_100, which matches this
     ''' value. If either the constant or the set of fields changes, the other must change with it,

@@ -1,11 +1,9 @@
+// Plain stand-in for COM registration of a DLL (LoadLibrary + DllRegisterServer), a Windows host
+// service this platform lacks: both calls report that they can't be done.
 using System;
 
 namespace Obterex.Update
 {
-	/// <summary>
-	/// Plain stand-in for COM registration of a DLL (LoadLibrary + DllRegisterServer), a Windows
-	/// host service that this platform lacks: both calls report that they can't be done.
-	/// </summary>
 	public class DllRegServer
 	{
 		private readonly string file;

@@ -93,7 +93,13 @@ namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
             float x = ToPoints(CurrentX - ScaleLeft), y = ToPoints(CurrentY);
             var f = font;
             var color = ColorTranslator.FromOle(ForeColor);
-            page.Add((g, k) => { using (var b = new SolidBrush(color)) g.DrawString(text, f, b, x * k, y * k, Layout); });
+            // Sized in page units: Mono turns points into pixels at 96 dpi whatever the surface.
+            page.Add((g, k) =>
+            {
+                using (var b = new SolidBrush(color))
+                using (var pageFont = new Font(f.FontFamily, f.SizeInPoints * k, f.Style, GraphicsUnit.World))
+                    g.DrawString(text, pageFont, b, x * k, y * k, Layout);
+            });
             CurrentX += TextWidth(text);
         }
 
@@ -126,20 +132,24 @@ namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
             if (page.Count > 0)
             {
                 var ops = page.ToArray();
-                var folder = Environment.GetEnvironmentVariable("VB6PRINTER_PNG_DIR");
-                if (string.IsNullOrEmpty(folder) && new PrinterSettings { PrinterName = DeviceName }.IsValid) PrintDocument(ops);
-                else SavePng(ops, string.IsNullOrEmpty(folder) ? Path.Combine(Path.GetTempPath(), "vb6printer") : folder);
+                if (ToPrinter) PrintDocument(ops);
+                else SavePng(ops, string.IsNullOrEmpty(PngFolder) ? Path.Combine(Path.GetTempPath(), "vb6printer") : PngFolder);
             }
             page.Clear();
             CurrentX = ScaleLeft;
             CurrentY = 0;
         }
 
-        private static void Draw(Graphics g, Action<Graphics, float>[] ops)
+        private static string PngFolder => Environment.GetEnvironmentVariable("VB6PRINTER_PNG_DIR");
+
+        private bool ToPrinter => string.IsNullOrEmpty(PngFolder) && new PrinterSettings { PrinterName = DeviceName }.IsValid;
+
+        /// <summary>Mono places text right only in the surface's own unit (pixels on a bitmap, points
+        /// on a print job), so the page is drawn in that unit, k of them to a point.</summary>
+        private static void Draw(Graphics g, GraphicsUnit unit, float k, Action<Graphics, float>[] ops)
         {
-            // Drawn in device pixels: Mono misplaces text drawn with other page units.
-            g.PageUnit = GraphicsUnit.Pixel;
-            foreach (var op in ops) op(g, g.DpiX / 72f);
+            g.PageUnit = unit;
+            foreach (var op in ops) op(g, k);
         }
 
         private void PrintDocument(Action<Graphics, float>[] ops)
@@ -148,7 +158,7 @@ namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
             {
                 doc.PrinterSettings.PrinterName = DeviceName;
                 doc.DefaultPageSettings.PaperSize = Paper(doc.PrinterSettings);
-                doc.PrintPage += (s, e) => Draw(e.Graphics, ops);
+                doc.PrintPage += (s, e) => Draw(e.Graphics, GraphicsUnit.Point, 1, ops);
                 doc.Print();
             }
         }
@@ -156,15 +166,14 @@ namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
         private static void SavePng(Action<Graphics, float>[] ops, string folder)
         {
             const float dpi = 150;
-            var size = A4;
             Directory.CreateDirectory(folder);
-            using (var bmp = new Bitmap((int)(size.Width * dpi / 72), (int)(size.Height * dpi / 72)))
+            using (var bmp = new Bitmap((int)(A4.Width * dpi / 72), (int)(A4.Height * dpi / 72)))
             {
                 bmp.SetResolution(dpi, dpi);
                 using (var g = Graphics.FromImage(bmp))
                 {
                     g.Clear(Color.White);
-                    Draw(g, ops);
+                    Draw(g, GraphicsUnit.Pixel, dpi / 72, ops);
                 }
                 bmp.Save(Path.Combine(folder, $"page-{DateTime.Now:yyyyMMdd-HHmmss}-{++pages}.png"));
             }
@@ -180,9 +189,8 @@ namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
         /// <summary>The page in points: the printer's paper, A4 where the page goes to a PNG file.</summary>
         private SizeF PageSize()
         {
-            var settings = new PrinterSettings { PrinterName = DeviceName };
-            if (!settings.IsValid || !string.IsNullOrEmpty(Environment.GetEnvironmentVariable("VB6PRINTER_PNG_DIR"))) return A4;
-            var paper = Paper(settings);
+            if (!ToPrinter) return A4;
+            var paper = Paper(new PrinterSettings { PrinterName = DeviceName });
             return new SizeF(paper.Width * 0.72f, paper.Height * 0.72f);
         }
     }

@@ -17,7 +17,6 @@ namespace SourceGrid.Cells
     {
         object Value { get; set; }
         Views.Cell View { get; set; }
-        Editors.EditorBase Editor { get; set; }
         Image Image { get; set; }
     }
 
@@ -26,7 +25,6 @@ namespace SourceGrid.Cells
     {
         internal readonly List<Controllers.ControllerBase> Controllers = new List<Controllers.ControllerBase>();
 
-        public Cell() { }
         public Cell(object value) { Value = value; }
         /// <summary>A cell edited as the given type.</summary>
         public Cell(object value, Type type) : this(value) { Editor = Editors.EditorBase.Create(type); }
@@ -56,9 +54,7 @@ namespace SourceGrid.Cells
 
         internal int PreferredWidth(Graphics g, int row, Font font)
             => TextRenderer.MeasureText(g, DisplayText(row), View.Font ?? font).Width + 8
-               + (Image != null ? DefaultImageSize(font) + 2 : 0) + (IsCheckBox(row) ? 18 : 0);
-
-        static int DefaultImageSize(Font font) => font.Height + 2;
+               + (Image != null ? Image.Width + 2 : 0) + (IsCheckBox(row) ? 18 : 0);
 
         internal virtual void Paint(Graphics g, Rectangle rc, int row, bool selected, Font gridFont)
         {
@@ -116,7 +112,6 @@ namespace SourceGrid.Cells
     {
         public CheckBox(string caption, bool checkedValue) : base(checkedValue) { Caption = caption; }
         public string Caption { get; set; }
-        public bool Checked { get => Value is bool b && b; set => Value = value; }
         internal override bool IsCheckBox(int row) => true;
     }
 
@@ -125,7 +120,7 @@ namespace SourceGrid.Cells
     {
         readonly DataGrid grid;
         readonly string property;
-        internal DataCell(DataGrid grid, string property) { this.grid = grid; this.property = property; }
+        internal DataCell(DataGrid grid, string property) : base(null) { this.grid = grid; this.property = property; }
 
         PropertyDescriptor Descriptor(object item) => item == null ? null : TypeDescriptor.GetProperties(item)[property];
 
@@ -217,7 +212,7 @@ namespace SourceGrid.Cells.Editors
                 if (s.Trim().Length == 0 && (!ValueType.IsValueType || ValueType == typeof(string))) return ValueType == typeof(string) ? s : null;
                 return TypeDescriptor.GetConverter(ValueType).ConvertFrom(null, culture, s.Trim());
             }
-            return Convert.ChangeType(edited, ValueType, culture);
+            return ValueType == typeof(string) ? Convert.ToString(edited, culture) : Convert.ChangeType(edited, ValueType, culture);
         }
 
         internal virtual bool StartEdit(CellContext context, Rectangle bounds, char? key) { EditCellContext = context; return false; }
@@ -277,12 +272,13 @@ namespace SourceGrid.Cells.Editors
             base.StartEdit(context, bounds, key);
             var c = Control;
             if (c.Parent != context.Grid) context.Grid.Controls.Add(c);
-            c.Bounds = new Rectangle(bounds.X, bounds.Y, bounds.Width, Math.Max(bounds.Height, c.Height));
+            c.Bounds = bounds;
             OnStartingEdit(context, c);
             SetEditValue(((Cell)context.Cell).GetValue(context.Position.Row));
             c.Visible = true;
             c.BringToFront();
             c.Focus();
+            if (c is ContainerControl cc) cc.SelectNextControl(null, true, true, true, false);
             if (key.HasValue) OnSendCharToEditor(key.Value);
             return true;
         }
@@ -404,7 +400,7 @@ namespace SourceGrid.Cells.Editors
         public override void SetEditValue(object editValue)
         {
             foreach (Item i in Control.Items)
-                if (Equals(i.Value, editValue)) { Control.SelectedItem = i; return; }
+                if (Equals(i.Value, editValue) || i.Text == ValueToDisplayString(editValue)) { Control.SelectedItem = i; return; }
             Control.SelectedIndex = -1;
             if (Control.DropDownStyle != ComboBoxStyle.DropDownList) Control.Text = ValueToDisplayString(editValue);
         }

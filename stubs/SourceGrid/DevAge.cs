@@ -113,6 +113,7 @@ namespace DevAge.Windows.Forms
     public class ButtonMultiSelection : Button
     {
         const int ArrowWidth = 16;
+        readonly ContextMenuStrip menu = new ContextMenuStrip();
         int active;
 
         public List<SubButtonItem> ButtonsItems { get; } = new List<SubButtonItem>();
@@ -125,7 +126,7 @@ namespace DevAge.Windows.Forms
             var p = PointToClient(MousePosition);
             if (Mode != ButtonMultiSelectionMode.ExecutionWithActiveModeMenu || p.X >= Width - ArrowWidth)
             {
-                var menu = new ContextMenuStrip();
+                menu.Items.Clear();
                 for (int i = 0; i < ButtonsItems.Count; i++)
                 {
                     int index = i;

@@ -16,8 +16,8 @@ using SourceGrid.Cells.Controllers;
 namespace SourceGrid
 {
     public enum GridSelectionMode { Cell, Row, Column }
-    public enum CellOptimizeMode { Both, ForRows, ForColumns }
-    public enum ClipboardMode { None, Copy }
+    public enum CellOptimizeMode { None, ForRows, ForColumns }
+    public enum ClipboardMode { None }
 
     /// <summary>What starts editing a cell.</summary>
     [Flags]
@@ -71,7 +71,6 @@ namespace SourceGrid
     {
         internal readonly List<Cell> Cells = new List<Cell>();
         internal Grid Grid;
-        public int Height { get; set; }
         /// <summary>The row's place now; it moves as rows above are inserted or removed.</summary>
         public int Index => Grid.Rows.IndexOf(this);
     }
@@ -102,7 +101,7 @@ namespace SourceGrid
         public abstract int ColumnsCount { get; }
         internal abstract Cell GetCell(int row, int column);
         internal abstract ColumnInfo GetColumn(int column);
-        internal virtual int GetRowHeight(int row) => DefaultHeight;
+        int GetRowHeight(int row) => DefaultHeight;
         internal int DefaultHeight => Font.Height + 6;
 
         public int FixedRows { get; set; }
@@ -297,8 +296,8 @@ namespace SourceGrid
             {
                 case Keys.Up: row--; break;
                 case Keys.Down: row++; break;
-                case Keys.Left: col--; break;
-                case Keys.Right: col++; break;
+                case Keys.Left: col = NextColumn(col, -1); break;
+                case Keys.Right: col = NextColumn(col, 1); break;
                 case Keys.PageUp: row -= page; break;
                 case Keys.PageDown: row += page; break;
                 case Keys.Home: row = FixedRows; break;
@@ -314,6 +313,13 @@ namespace SourceGrid
             if (row < FixedRows || col < 0) return;
             Selection.Click(new Position(row, col), e.Shift ? Keys.Shift : Keys.None);
             e.Handled = true;
+        }
+
+        /// <summary>The next shown column that way, or the same one at the edge.</summary>
+        int NextColumn(int column, int step)
+        {
+            for (int c = column + step; c >= FixedColumns && c < ColumnsCount; c += step) if (ColumnWidth(c) > 0) return c;
+            return column;
         }
 
         protected override void OnKeyPress(KeyPressEventArgs e)
@@ -350,8 +356,9 @@ namespace SourceGrid
             var editor = Editing;
             if (editor == null) return;
             Editing = null;
+            bool focused = ContainsFocus;
             editor.FinishEdit(cancel);
-            if (ContainsFocus) Focus();
+            if (focused) Focus();
             Invalidate();
         }
 
@@ -369,6 +376,7 @@ namespace SourceGrid
             var sorted = order.OrderBy(o => o.v, Comparer<object>.Create(compare)).Select(o => o.r).ToList();
             if (!sortAscending) sorted.Reverse();
             Reorder(sorted);
+            Selection.Reset();
             Invalidate();
         }
 
@@ -397,7 +405,6 @@ namespace SourceGrid
 
         internal override Cell GetCell(int row, int column) => row >= 0 && row < RowsCount && column >= 0 && column < ColumnsCount ? Rows[row].Cells[column] : null;
         internal override ColumnInfo GetColumn(int column) => Columns[column];
-        internal override int GetRowHeight(int row) => Rows[row].Height > 0 ? Rows[row].Height : DefaultHeight;
 
         /// <summary>Sets the number of rows and columns, keeping the cells that stay.</summary>
         public void Redim(int rows, int columns)
@@ -416,7 +423,7 @@ namespace SourceGrid
         }
     }
 
-    public class GridRows : IEnumerable<RowInfo>
+    public class GridRows
     {
         readonly Grid grid;
         internal readonly List<RowInfo> List = new List<RowInfo>();
@@ -454,12 +461,9 @@ namespace SourceGrid
         }
 
         void Changed() { grid.Selection.Trim(); grid.Invalidate(); }
-
-        public IEnumerator<RowInfo> GetEnumerator() => List.GetEnumerator();
-        IEnumerator IEnumerable.GetEnumerator() => List.GetEnumerator();
     }
 
-    public class GridColumns : IEnumerable<ColumnInfo>
+    public class GridColumns
     {
         readonly Grid grid;
         readonly List<ColumnInfo> list = new List<ColumnInfo>();
@@ -471,19 +475,16 @@ namespace SourceGrid
         public void Insert(int index)
         {
             list.Insert(index, new ColumnInfo());
-            foreach (var r in grid.Rows) r.Cells.Insert(index, null);
+            foreach (var r in grid.Rows.List) r.Cells.Insert(index, null);
             grid.Invalidate();
         }
 
         public void RemoveAt(int index)
         {
             list.RemoveAt(index);
-            foreach (var r in grid.Rows) r.Cells.RemoveAt(index);
+            foreach (var r in grid.Rows.List) r.Cells.RemoveAt(index);
             grid.Invalidate();
         }
-
-        public IEnumerator<ColumnInfo> GetEnumerator() => list.GetEnumerator();
-        IEnumerator IEnumerable.GetEnumerator() => list.GetEnumerator();
     }
 
     /// <summary>A grid that shows the items of a list (DataSource), one row each, below a header
@@ -538,7 +539,7 @@ namespace SourceGrid
         internal DataCell DataCell;
     }
 
-    public class DataGridColumns : IEnumerable<DataGridColumn>
+    public class DataGridColumns
     {
         readonly DataGrid grid;
         readonly List<DataGridColumn> list = new List<DataGridColumn>();
@@ -564,9 +565,6 @@ namespace SourceGrid
             list.Clear();
             grid.Invalidate();
         }
-
-        public IEnumerator<DataGridColumn> GetEnumerator() => list.GetEnumerator();
-        IEnumerator IEnumerable.GetEnumerator() => list.GetEnumerator();
     }
 }
 
@@ -613,6 +611,12 @@ namespace SourceGrid.Selection
             ActivePosition = p;
             grid.ShowRow(p.Row);
             grid.Invalidate();
+        }
+
+        internal void Reset()
+        {
+            rows.Clear();
+            ActivePosition = Position.Empty;
         }
 
         /// <summary>Drops rows that no longer exist.</summary>

@@ -5,6 +5,7 @@ using System.IO;
 using System.Net;
 using System.Net.Sockets;
 using System.Text;
+using System.Text.RegularExpressions;
 using System.Threading;
 using Ionic.Zip;
 using Xunit;
@@ -72,20 +73,30 @@ public sealed class UpdateRun : IDisposable
 		File.Copy(Path.Combine(bin, "Obterex.Update.exe"), Path.Combine(Install, "Obterex.Update.exe"));
 		File.Copy(Path.Combine(bin, "Obterex.Update.exe.config"), Path.Combine(Install, "Obterex.Update.exe.config"));
 		File.WriteAllText(Path.Combine(Install, "Setup.xml"), "<setup><versione>4.0.0.0</versione><tipo>obterex4</tipo><sito>" + Url + "</sito></setup>");
+		// The updater installs into its own folder, so it runs from a copy; its libraries come from here.
 		var psi = new ProcessStartInfo("mono", "\"" + Path.Combine(Install, "Obterex.Update.exe") + "\" " + args) { UseShellExecute = false };
 		psi.EnvironmentVariables["MONO_PATH"] = bin;
 		psi.EnvironmentVariables["TMPDIR"] = Path.Combine(Root, "tmp");
 		Process = Process.Start(psi);
 	}
 
-	public static bool Xdotool(string args)
+	/// <summary>Runs xdotool; its output, or null when it fails (e.g. no window found).</summary>
+	public static string Xdotool(string args)
 	{
 		using (var p = Process.Start(new ProcessStartInfo("xdotool", args) { UseShellExecute = false, RedirectStandardOutput = true }))
 		{
 			string output = p.StandardOutput.ReadToEnd();
 			p.WaitForExit();
-			return p.ExitCode == 0 && output.Trim().Length >= 0;
+			return p.ExitCode == 0 ? output : null;
 		}
+	}
+
+	/// <summary>Answers Yes to "New version '...', start download?" in the English dialog "Upgrade".</summary>
+	public void AnswerYes()
+	{
+		Assert.True(Within(() => Xdotool("search --name ^Upgrade$") != null), "no question");
+		Thread.Sleep(1000);
+		Xdotool("search --name ^Upgrade$ key --window %1 Return");
 	}
 
 	/// <summary>Waits up to 30 s for a condition, checking twice a second.</summary>
@@ -116,9 +127,7 @@ public class UpdateTests
 			run.Site["/update/Update.xml"] = Encoding.UTF8.GetBytes(string.Format(List, run.Url, "4.0.0.1"));
 			run.Site["/update/p4.zip"] = UpdateRun.Zip("Nuovo.txt", "4.0.0.1");
 			run.Start("-noclose -gb");
-			// "New version '4.0.0.1', start download (1 Mb)?" in the English dialog "Upgrade": Yes.
-			Assert.True(UpdateRun.Within(() => UpdateRun.Xdotool("search --name ^Upgrade$")), "no question");
-			UpdateRun.Xdotool("key Return");
+			run.AnswerYes();
 			string file = Path.Combine(run.Install, "Nuovo.txt");
 			Assert.True(UpdateRun.Within(() => File.Exists(file)), "package not installed");
 			Assert.Equal("4.0.0.1", File.ReadAllText(file));
@@ -146,12 +155,14 @@ public class UpdateTests
 			run.Site["/update/Update.xml"] = Encoding.UTF8.GetBytes(string.Format(List, run.Url, "4.0.0.1"));
 			run.Site["/update/p4.zip"] = Encoding.ASCII.GetBytes("not a zip");
 			run.Start("-noclose -gb");
-			Assert.True(UpdateRun.Within(() => UpdateRun.Xdotool("search --name ^Upgrade$")), "no question");
-			UpdateRun.Xdotool("key Return");
+			run.AnswerYes();
 			Assert.True(UpdateRun.Within(() => { lock (run.Requests) return run.Requests.Contains("/update/p4.zip"); }), "package not asked for");
 			Thread.Sleep(3000);
-			// Clicks "Exit" (client 339,220, 95x32) on the updater's window.
-			Assert.True(UpdateRun.Within(() => UpdateRun.Xdotool("search --name \"^Obterex Update$\" mousemove --window %1 386 236 click 1") && run.Process.WaitForExit(1000)), "Exit did nothing");
+			// Clicks "Exit", the button at the bottom right of the updater's window.
+			string geometry = UpdateRun.Xdotool("search --name \"^Obterex Update$\" getwindowgeometry --shell");
+			Func<string, string> value = key => Regex.Match(geometry, key + @"=(\d+)").Groups[1].Value;
+			UpdateRun.Xdotool(string.Format("mousemove --window {0} {1} {2} click 1", value("WINDOW"), int.Parse(value("WIDTH")) - 60, int.Parse(value("HEIGHT")) - 25));
+			Assert.True(run.Process.WaitForExit(10000), "Exit did nothing");
 		}
 	}
 }

@@ -1,0 +1,51 @@
+Imports Obterex.Engine.Dati
+
+''' <summary>
+''' Settings of the open race that the card readout, the relays and Trail-O follow.
+''' </summary>
+Public Class FrmImpostazioniGara
+
+    Private ReadOnly Property Gara As DatiGara
+        Get
+            Return MyEngine.Instance.Gara
+        End Get
+    End Property
+
+    Private Sub FrmImpostazioniGara_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        LM.Translate(Me)
+        chkValidaLanterneMancanti.Checked = Gara.ValidaLanterneMancanti
+        chkControlloTempoFinish.Checked = Gara.ControlloTempoFinish
+        chkRichiediNomeScarico.Checked = Gara.RichiediNomeScarico
+        chkRichiediNomeSoloNoleggio.Checked = Gara.RichiediNomeSoloNoleggio
+        chkScaricoSRR.Checked = Gara.ScaricoSRR
+        chkImportaDecimi.Checked = Gara.ImportaDecimi
+        chkPursuit.Checked = Gara.Pursuit
+        chkAbilitaFrazioni.Checked = Gara.AbilitaFrazioni
+        chkPettStaffettaXXXS.Checked = Gara.PettStaffettaXXXS
+        chkSpostaCardStaffetta.Checked = Gara.SpostaCardStaffetta
+        udSpostaCardFrazionisti.Value = Math.Max(udSpostaCardFrazionisti.Minimum, Math.Min(udSpostaCardFrazionisti.Maximum, Gara.SpostaCardStaffettaFrazionisti))
+        chkTrailSoloTempo.Checked = Gara.TrailSoloTempo
+        chkTrailGSS.Checked = Gara.TrailGSS
+        chkTrailTempoLimiteStaffettaAtleta.Checked = Gara.TrailTempoLimiteStaffettaAtleta
+    End Sub
+
+    Private Sub cmdOk_Click(sender As Object, e As EventArgs) Handles cmdOk.Click
+        Gara.ValidaLanterneMancanti = chkValidaLanterneMancanti.Checked
+        Gara.ControlloTempoFinish = chkControlloTempoFinish.Checked
+        Gara.RichiediNomeScarico = chkRichiediNomeScarico.Checked
+        Gara.RichiediNomeSoloNoleggio = chkRichiediNomeSoloNoleggio.Checked
+        Gara.ScaricoSRR = chkScaricoSRR.Checked
+        Gara.ImportaDecimi = chkImportaDecimi.Checked
+        Gara.Pursuit = chkPursuit.Checked
+        Gara.AbilitaFrazioni = chkAbilitaFrazioni.Checked
+        Gara.PettStaffettaXXXS = chkPettStaffettaXXXS.Checked
+        Gara.SpostaCardStaffetta = chkSpostaCardStaffetta.Checked
+        Gara.SpostaCardStaffettaFrazionisti = CInt(udSpostaCardFrazionisti.Value)
+        Gara.TrailSoloTempo = chkTrailSoloTempo.Checked
+        Gara.TrailGSS = chkTrailGSS.Checked
+        Gara.TrailTempoLimiteStaffettaAtleta = chkTrailTempoLimiteStaffettaAtleta.Checked
+        frmMain.Instance.ModificaFile()
+        DialogResult = DialogResult.OK
+    End Sub
+
+End Class
