@@ -332,7 +332,7 @@ L0:
 
         Dim f As New FrmTempo(File.TempoPartenza)
 
-        If f.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If f.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             If f.Tempo = File.TempoPartenza Then Return
             Me.ModificaTempi(f.Tempo)
         End If
@@ -347,7 +347,7 @@ L0:
             Return
         End If
 
-        If MessageBox.Show(LM.T("Alcuni tempi sono già stati inseriti.") & vbCrLf & LM.T("La modificare ricalcolerà i tempi già inseriti, Continuare?"), LM.T("Modifica Tempo Partenza"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Return
+        If MessageBox.Show(LM.T("Alcuni tempi sono già stati inseriti.") & vbCrLf & LM.T("La modificare ricalcolerà i tempi già inseriti, Continuare?"), LM.T("Modifica Tempo Partenza"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then Return
 
         ' Controllo abbastanza inutile che ci siano tempi negativi
         ps = False
@@ -358,7 +358,7 @@ L0:
             If (fd.Tempo + diff).TotalSeconds < 0 Then ps = True
         Next
         If ps Then
-            If MessageBox.Show(LM.T("Alcuni tempi vanno in negativo, Continuare?") & vbCrLf & LM.T("I tempi negativi verranno salvati come 0:00:00."), LM.T("Modifica Tempo Partenza"), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then Return
+            If MessageBox.Show(LM.T("Alcuni tempi vanno in negativo, Continuare?") & vbCrLf & LM.T("I tempi negativi verranno salvati come 0:00:00."), LM.T("Modifica Tempo Partenza"), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = System.Windows.Forms.DialogResult.No Then Return
         End If
 
         ' Modifico i tempi
@@ -600,7 +600,7 @@ L0:
 
     Private Sub mnuOpzioniCaratteri_Click(sender As Object, e As EventArgs) Handles mnuOpzioniCaratteri.Click
         Dim frmO As New FrmOptions(Impostazioni.CharSplit)
-        If frmO.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If frmO.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             Impostazioni.CharSplit = frmO.CharSplit
         End If
     End Sub

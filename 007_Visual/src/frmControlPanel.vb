@@ -70,7 +70,7 @@ Public Class frmControlPanel
 
     Private Sub cmdCategoria1_Click(sender As Object, e As EventArgs) Handles cmdCategoria1.Click
         Dim frm As New Engine.UI.frmSelectCategoria(MyEngine.Instance.Gara, False)
-        If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             lblCategoria1.Text = frm.Categoria.Nome
             Schermata.Categoria1 = frm.Categoria.Nome
             Schermata.Modificato = True
@@ -80,7 +80,7 @@ Public Class frmControlPanel
 
     Private Sub cmdCategoria2_Click(sender As Object, e As EventArgs) Handles cmdCategoria2.Click
         Dim frm As New Engine.UI.frmSelectCategoria(MyEngine.Instance.Gara, False)
-        If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If frm.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             lblCategoria2.Text = frm.Categoria.Nome
             Schermata.Categoria2 = frm.Categoria.Nome
             Schermata.Modificato = True
@@ -159,7 +159,7 @@ Public Class frmControlPanel
     Private Sub frmControlPanel_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If Not ChiusuraAutomatica Then
             Dim r = MessageBox.Show(LM.T("Chiudere il pannello di controllo e la finestra di visualizzazione?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-            If r = Windows.Forms.DialogResult.No Then
+            If r = System.Windows.Forms.DialogResult.No Then
                 e.Cancel = True
             End If
         End If
@@ -230,7 +230,7 @@ Public Class frmControlPanel
             dlg.FileName = String.Format("{0}_{1}.png", Schermata.Schermata.ToString, Schermata.Categoria1)
         End If
 
-        If (dlg.ShowDialog = Windows.Forms.DialogResult.OK) Then
+        If (dlg.ShowDialog = System.Windows.Forms.DialogResult.OK) Then
             Try
                 Export(dlg.FileName)
             Catch ex As Exception
@@ -250,8 +250,8 @@ Public Class frmControlPanel
                 ExtractResourceToDisk("Visual.Obterex.png", file)
             Else
                 ' If the sponsor file is missing, nothing is written and no error is shown.
-                If IO.File.Exists(Schermata.Sponsor.File) Then
-                    IO.File.Copy(Schermata.Sponsor.File, file, True)
+                If System.IO.File.Exists(Schermata.Sponsor.File) Then
+                    System.IO.File.Copy(Schermata.Sponsor.File, file, True)
                 End If
             End If
         Else

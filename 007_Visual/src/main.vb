@@ -51,7 +51,7 @@ Module Module1
                 If String.IsNullOrEmpty(d.File) Then
                     MyEngine.Instance.LM.LoadDictionary("")
                 Else
-                    Dim t = IO.Path.Combine(LangConfig.Instance.ConfigurationFolder, d.File)
+                    Dim t = System.IO.Path.Combine(LangConfig.Instance.ConfigurationFolder, d.File)
                     MyEngine.Instance.LM.LoadDictionary(t)
                 End If
             End If

@@ -34,7 +34,7 @@ Public Class ExpHtml
 
         ' Any other race type writes only the category heading, with no table.
         Select Case Gara.TipoGara
-            Case TypeGara.TempoSingolo, TypeGara.Eliminazione, TypeGara.TempoAssoluto
+            Case TypeGara.Normale, TypeGara.SequenzaLibera, TypeGara.Staffetta
                 ' The (category, handle) arguments select the private table writer, not the public
                 ' overload that takes a path.
                 ExpHtmlClassifiche(categoria, fileNum)
@@ -68,7 +68,7 @@ Public Class ExpHtml
             ' As in the single-category export, any other race type leaves only the heading for
             ' that category.
             Select Case Gara.TipoGara
-                Case TypeGara.TempoSingolo, TypeGara.Eliminazione, TypeGara.TempoAssoluto
+                Case TypeGara.Normale, TypeGara.SequenzaLibera, TypeGara.Staffetta
                     ExpHtmlClassifiche(categoria, fileNum)
                 Case TypeGara.Score
                     ExpHTMLClassificheScore(categoria, fileNum)
@@ -296,7 +296,7 @@ Public Class ExpHtml
             PrintLine(intFile, "<td>")
             ' Only athletes in the Partito state get a position. Everyone else shows "-" and their
             ' state in the time column.
-            PrintLine(intFile, String.Format("<center>{0}</center>", IIf(atleta.Situazione = TypeSituazione.Partito, atleta.Posizione, "-")))
+            PrintLine(intFile, String.Format("<center>{0}</center>", IIf(atleta.Situazione = TypeSituazione.CLA, atleta.Posizione, "-")))
             PrintLine(intFile, "</td>")
 
             'Nome
@@ -315,7 +315,7 @@ Public Class ExpHtml
             PrintLine(intFile, "<td>")
             ' The time is shown only for athletes who started. For the others the cell shows the
             ' text description of their state.
-            If atleta.Situazione = TypeSituazione.Partito Then
+            If atleta.Situazione = TypeSituazione.CLA Then
                 PrintLine(intFile, "<center>" & Engine.Utils.Instance.TsToString(atleta.TempoTotale) & "</center>")
             Else
                 PrintLine(intFile, "<center>" & Helpers.Instance.GetDescrizioneStato(atleta.Situazione) & "</center>")
@@ -387,7 +387,7 @@ Public Class ExpHtml
 
             'Tempo
             PrintLine(intFile, "<td>")
-            If atleta.Situazione = TypeSituazione.Partito Then
+            If atleta.Situazione = TypeSituazione.CLA Then
                 PrintLine(intFile, "<center>" & Engine.Utils.Instance.TsToString(atleta.TempoTotale) & "</center>")
             Else
                 PrintLine(intFile, "<center>" & Helpers.Instance.GetDescrizioneStato(atleta.Situazione) & "</center>")

@@ -22,7 +22,7 @@ Partial Public Class ExpPDF
 
         Dim intI As Integer, dblIncTot As Double, chrData As String
         Dim sngYTemp As Single, sngY0 As Single
-        Dim tempoPartenza As Boolean = (MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.TipoAerobica)
+        Dim tempoPartenza As Boolean = (MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluto)
         Dim intestazione As String = GetPartenzaIntestazione()
         With clPDF
 
@@ -61,7 +61,7 @@ Partial Public Class ExpPDF
             ' Any other option value keeps the order returned by GetAtletiSocieta.
             Select Case MyEngine.Instance.Opzioni.OrdineStampaGrigliaSocieta
 
-                Case TypeOrdineStampaGriglia.TempoEventi
+                Case TypeOrdineStampaGriglia.Tempo
                     Gara.OrdinaTempiGriglia(atletiSoc)
                 Case TypeOrdineStampaGriglia.Pettorale
                     atletiSoc.Sort(New Engine.Compare.OrdinaPettorale())
@@ -271,7 +271,7 @@ Partial Public Class ExpPDF
         Dim tempoPartenza As Boolean = False
         ' Start times are formatted with tempoPartenza only for a real start grid, never for the
         ' entry list.
-        If Not listaiscritti AndAlso MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.TipoAerobica Then
+        If Not listaiscritti AndAlso MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluto Then
             tempoPartenza = True
         End If
 
@@ -324,7 +324,7 @@ Partial Public Class ExpPDF
                 .DrawText(3.8, sngY, String.Format("{0}", at.CalleRo), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)
                 .DrawText(4.1, sngY, PDF.TroncaStringa(clPDF, at.GetNome(), 6.4), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 ' "(Ind)" is printed only under CampionatiItaliani scoring.
-                If at.GSSIndividuale AndAlso Gara.TipoPunteggio = PunteggiType.CampionatiItaliani Then
+                If at.GSSIndividuale AndAlso Gara.TipoPunteggio = PunteggiType.GSS Then
                     .DrawText(8.7, sngY, "(Ind)", "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 End If
                 PDF.StampaData(clPDF, at, 9.7, sngY, False, "Fnt1", 10)
@@ -450,7 +450,7 @@ Partial Public Class ExpPDF
 
                 ' A rank is printed only for finished athletes with a nonzero position; the rest
                 ' get "-". The "*" for SubJudice is appended in both cases.
-                If atl.Situazione = TypeSituazione.Concluso AndAlso atl.Posizione <> 0 Then
+                If atl.Situazione = TypeSituazione.CLA AndAlso atl.Posizione <> 0 Then
                     .DrawText(2, sngY, String.Format("{0}{1}", atl.Posizione, IIf(atl.SubJudice, "*", "")), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)
                 Else
                     .DrawText(2, sngY, String.Format("-{0}", IIf(atl.SubJudice, "*", "")), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)
@@ -471,7 +471,7 @@ Partial Public Class ExpPDF
                 ' Time column: finished athletes get their total time. Unranked athletes get their
                 ' time if it is positive, otherwise "--:--:--". Everyone else gets the description
                 ' of their status.
-                If atl.Situazione = TypeSituazione.Concluso Then
+                If atl.Situazione = TypeSituazione.CLA Then
                     .DrawText(15.6, sngY, Engine.Utils.Instance.TsToString(atl.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 ElseIf atl.Posizione = 0 Then
                     If atl.TempoTotale.TotalSeconds > 0 Then
@@ -485,7 +485,7 @@ Partial Public Class ExpPDF
                 If mostraPunti Then
                     ' Athletes marked GSSIndividuale under CampionatiItaliani scoring show
                     ' "Indiv." instead of points.
-                    If Gara.TipoPunteggio = PunteggiType.CampionatiItaliani And atl.GSSIndividuale Then
+                    If Gara.TipoPunteggio = PunteggiType.GSS And atl.GSSIndividuale Then
                         .DrawText(19.5, sngY, LMP.T("Indiv."), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)
                     Else
                         .DrawText(19.5, sngY, Helpers.Instance.FormatPunteggio(atl.Punti), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)

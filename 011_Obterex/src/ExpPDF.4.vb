@@ -71,7 +71,7 @@ Partial Public Class ExpPDF
                     blnCambioPagina = False
                 End If
 
-                If atl.Situazione = TypeSituazione.TypeClass Then
+                If atl.Situazione = TypeSituazione.CLA Then
                     .DrawText(2.5, sngY, String.Format("{0}", atl.Posizione), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight)
                 Else
                     .DrawText(2.5, sngY, "-", "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight)
@@ -81,7 +81,7 @@ Partial Public Class ExpPDF
                 If blnCat1 Then
                     .DrawText(15.5, sngY, Helpers.Instance.FormatPunteggio(atl.PuntiTotali), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight)
                 End If
-                If atl.Situazione = TypeSituazione.TypeClass Then
+                If atl.Situazione = TypeSituazione.CLA Then
                     .DrawText(16.1, sngY, Obterex.Engine.Utils.Instance.TsToString(atl.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi), "Fnt1", 10)
                 Else
                     .DrawText(16.1, sngY, Helpers.Instance.GetDescrizioneStato(atl.Situazione), "Fnt1", 10)

@@ -395,7 +395,7 @@ Partial Public Class ExpPDF
             For Each cat As DatiCategoria In Gara.Categorie.Values
                 ' Score races use their own layout. Other races are ranked through GetPosizioni,
                 ' with or without points according to MostraPunti.
-                If Gara.TipoGara = Enums.TypeGara.MTB_Score Then
+                If Gara.TipoGara = Enums.TypeGara.Score Then
                     CreaPDFClassificaCategoriaScore(DocPDF, cat, Y, NuovaPag, gen, True)
                 Else
                     Dim classifica As List(Of DatiAtleta) = Gara.GetPosizioni(cat, Helpers.Instance.MostraPunti)

@@ -78,7 +78,7 @@ Partial Public Class ExpPDF
 
             Dim maxX As Integer = CInt(IIf(MyEngine.Instance.Opzioni.StampaBandiera, 4.9, 5.3))
             ' Rows follow the order returned by GetPosizioni for each table type.
-            For Each dati In manager.GetPosizioni(TypeClassificaArgeAlp.ArgeAlpTeamS)
+            For Each dati In manager.GetPosizioni(TypeClassificaArgeAlp.Staffetta)
                 .DrawText(1, y, TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 If MyEngine.Instance.Opzioni.StampaBandiera Then
                     StampaNazione(clsPDF, dati.Team.Nazione, 0 + 6.4, y)
@@ -128,7 +128,7 @@ Partial Public Class ExpPDF
             .DrawText(7 + 0.8 + manager.CategorieIndividuale.Count * largh + manager.CategorieElite.Count * largh2, y, LMP.T("Tot"), "Fnt6", 7, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
             y -= 0.5
 
-            For Each dati In manager.GetPosizioni(TypeClassificaArgeAlp.ArgeAlpTeamI)
+            For Each dati In manager.GetPosizioni(TypeClassificaArgeAlp.Individuale)
                 .DrawText(1, y, TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 If MyEngine.Instance.Opzioni.StampaBandiera Then
                     StampaNazione(clsPDF, dati.Team.Nazione, 0 + 6.4, y)
@@ -179,7 +179,7 @@ Partial Public Class ExpPDF
             .DrawText(10, y, LMP.T("Individuale"), "Fnt6", 8, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
             .DrawText(13, y, LMP.T("Totale"), "Fnt6", 8, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
             y -= 0.5
-            For Each dati In manager.GetPosizioni(TypeClassificaArgeAlp.ArgeAlpTeamTot)
+            For Each dati In manager.GetPosizioni(TypeClassificaArgeAlp.Finale)
                 .DrawText(1, y, TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 If MyEngine.Instance.Opzioni.StampaBandiera Then
                     StampaNazione(clsPDF, dati.Team.Nazione, 0 + 6.4, y)
@@ -263,7 +263,7 @@ Partial Public Class ExpPDF
             .DrawText(7 + 0.8 + manager.CategorieIndividuale.Count * largh, y, LMP.T("Tot"), "Fnt6", 7, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
             y -= 0.5
 
-            For Each dati In manager.GetPosizioni(TypeClassificaTrofeoRegioni.TrofeoRegioniTeamI)
+            For Each dati In manager.GetPosizioni(TypeClassificaTrofeoRegioni.Individuale)
                 .DrawText(1, y, TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 If MyEngine.Instance.Opzioni.StampaBandiera Then
                     StampaNazione(clsPDF, dati.Team.Nazione, 0 + 6.4, y)
@@ -300,7 +300,7 @@ Partial Public Class ExpPDF
             .DrawText(7 + 0.6 + manager.CategorieStaffetta.Count * 0.6, y, LMP.T("Tot"), "Fnt6", 9, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
             y -= 0.5
 
-            For Each dati In manager.GetPosizioni(TypeClassificaTrofeoRegioni.TrofeoRegioniTeamS)
+            For Each dati In manager.GetPosizioni(TypeClassificaTrofeoRegioni.Staffetta)
                 .DrawText(1, y, TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 If MyEngine.Instance.Opzioni.StampaBandiera Then
                     StampaNazione(clsPDF, dati.Team.Nazione, 0 + 6.4, y)
@@ -330,7 +330,7 @@ Partial Public Class ExpPDF
             .DrawText(10, y, LMP.T("Staffetta"), "Fnt6", 8, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
             .DrawText(13, y, LMP.T("Totale"), "Fnt6", 8, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
             y -= 0.5
-            For Each dati In manager.GetPosizioni(TypeClassificaTrofeoRegioni.TrofeoRegioniTeamTot)
+            For Each dati In manager.GetPosizioni(TypeClassificaTrofeoRegioni.Finale)
                 .DrawText(1, y, TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 If MyEngine.Instance.Opzioni.StampaBandiera Then
                     StampaNazione(clsPDF, dati.Team.Nazione, 0 + 6.4, y)

@@ -242,7 +242,7 @@ Partial Public Class ExpPDF
 
             ' The first-leg filter only acts on GaraAIncastro races; for other races every leg
             ' prints, though the title still names first legs.
-            If stampaSoloPrimiFrazionsti AndAlso Gara.TipoGara = Engine.Enums.TypeGara.GaraAIncastro AndAlso myAtl.Frazione >= 2 Then
+            If stampaSoloPrimiFrazionsti AndAlso Gara.TipoGara = Engine.Enums.TypeGara.Staffetta AndAlso myAtl.Frazione >= 2 Then
                 Continue For
             End If
 
@@ -354,7 +354,7 @@ Partial Public Class ExpPDF
                     Continue For
                 End If
 
-                If stampaSoloPrimiFrazionsti AndAlso Gara.TipoGara = Engine.Enums.TypeGara.GaraAIncastro AndAlso atleta.Frazione >= 2 Then
+                If stampaSoloPrimiFrazionsti AndAlso Gara.TipoGara = Engine.Enums.TypeGara.Staffetta AndAlso atleta.Frazione >= 2 Then
                     Continue For
                 End If
                 If primoInMinuto Then

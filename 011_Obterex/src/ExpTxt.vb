@@ -149,7 +149,7 @@ Public Class ExpTxt
                     For Each atleta In Gara.GetPosizioni(dc, Helpers.Instance.MostraPunti)
                         ' Only athletes with a regular result get a position. Everyone else
                         ' shows "-".
-                        sw.Write(WhiteSpace(IIf(atleta.Situazione = Enums.TypeSituazione.Regolare, atleta.Posizione.ToString, "-"), 5))
+                        sw.Write(WhiteSpace(IIf(atleta.Situazione = Enums.TypeSituazione.CLA, atleta.Posizione.ToString, "-"), 5))
                         sw.Write(WhiteSpace(atleta.GetNome(), 30))
                         sw.Write(WhiteSpace(atleta.Societa, 20))
                         If (Me.Gara.TipoGara = Enums.TypeGara.Score) Then
@@ -171,7 +171,7 @@ Public Class ExpTxt
                         End If
                         ' A non-regular result replaces the time with the description of its
                         ' status.
-                        If atleta.Situazione = Enums.TypeSituazione.Regolare Then
+                        If atleta.Situazione = Enums.TypeSituazione.CLA Then
                             sw.Write(Utils.Instance.TsToString(atleta.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi))
                         Else
                             sw.Write(Helpers.Instance.GetDescrizioneStato(atleta.Situazione))
@@ -302,11 +302,11 @@ Public Class ExpTxt
             Using sw As New System.IO.StreamWriter(percorsofile)
                 sw.WriteLine("Categoria;stato;Posizione;Tessera;Nome;Societa;Tempo")
                 For Each dc In Gara.Categorie.Values
-                    Dim atleti As List(Of Engine.Dati.DatiAtleta) = Gara.GetAtletiCategoria(dc, Engine.Enums.TypeSituazione.Squalificato, Engine.Enums.TypeSituazione.Ritirato, Engine.Enums.TypeSituazione.Nessuna)
+                    Dim atleti As List(Of Engine.Dati.DatiAtleta) = Gara.GetAtletiCategoria(dc, Engine.Enums.TypeSituazione.SQU, Engine.Enums.TypeSituazione.RIT, Engine.Enums.TypeSituazione.PAR)
                     For Each atleta In Gara.GetPosizioni(atleti, dc, False)
                         ' Disqualified, retired and Nessuna athletes are never written,
                         ' whatever the list returned above contains.
-                        If (atleta.Situazione <> Engine.Enums.TypeSituazione.Squalificato) AndAlso (atleta.Situazione <> Engine.Enums.TypeSituazione.Nessuna) AndAlso (atleta.Situazione <> Engine.Enums.TypeSituazione.Ritirato) Then
+                        If (atleta.Situazione <> Engine.Enums.TypeSituazione.SQU) AndAlso (atleta.Situazione <> Engine.Enums.TypeSituazione.PAR) AndAlso (atleta.Situazione <> Engine.Enums.TypeSituazione.RIT) Then
                             ' TimeSpan.ToString gives the invariant hh:mm:ss form, with days
                             ' and fractional seconds added when present. This differs from the
                             ' TsToString formatting used in the other exports.

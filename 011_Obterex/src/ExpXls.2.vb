@@ -205,13 +205,13 @@ Partial Public Class ExpXls
                 i += 1
                 ' Only arrived teams show a position. Others get "-" here and their state in place
                 ' of a time.
-                wrksheet.Cells(i, 0) = New Cell(IIf(tf.Situazione = Enums.TypeSituazione.Arrivato, tf.Posizione.ToString, "-"))
+                wrksheet.Cells(i, 0) = New Cell(IIf(tf.Situazione = Enums.TypeSituazione.CLA, tf.Posizione.ToString, "-"))
                 wrksheet.Cells(i, 1) = New Cell(tf.Pettorale)
                 wrksheet.Cells(i, 2) = New Cell(tf.Nome)
                 wrksheet.Cells(i, 3) = New Cell(tf.GetNomeSocieta)
                 ' IIf evaluates both arguments, so TsToString and GetDescrizioneStato both run for
                 ' every team whatever its state. The cell receives an Object.
-                wrksheet.Cells(i, 5) = New Cell(IIf(tf.Situazione = Enums.TypeSituazione.Arrivato, Utils.Instance.TsToString(tf.TempoTotale), Helpers.Instance.GetDescrizioneStato(tf.Situazione)))
+                wrksheet.Cells(i, 5) = New Cell(IIf(tf.Situazione = Enums.TypeSituazione.CLA, Utils.Instance.TsToString(tf.TempoTotale), Helpers.Instance.GetDescrizioneStato(tf.Situazione)))
                 Dim a = 0
                 Dim ta As New TimeSpan(0, 0, 0)
 
@@ -227,12 +227,12 @@ Partial Public Class ExpXls
                     ta += atl.TempoTotale
                     ' The progressive column follows the team's state, while the leg-time column
                     ' below follows each athlete's own state.
-                    If tf.Situazione = Enums.TypeSituazione.Arrivato Then
+                    If tf.Situazione = Enums.TypeSituazione.CLA Then
                         wrksheet.Cells(i, 4) = New Cell(Utils.Instance.TsToString(ta))
                     Else
                         wrksheet.Cells(i, 4) = New Cell(" - - ")
                     End If
-                    If atl.Situazione = Enums.TypeSituazione.Arrivato Then
+                    If atl.Situazione = Enums.TypeSituazione.CLA Then
                         wrksheet.Cells(i, 5) = New Cell(Utils.Instance.TsToString(atl.TempoTotale))
                     Else
                         wrksheet.Cells(i, 5) = New Cell(Helpers.Instance.GetDescrizioneStato(atl.Situazione))
@@ -282,12 +282,12 @@ Partial Public Class ExpXls
             wrksheet.Cells.ColumnWidth(5) = 6000
             wrksheet.Cells.ColumnWidth(6) = COL_TEMPOPARTENZA_GARA
             For Each c As DatiCategoria In Gara.Categorie.Values
-                Dim al As List(Of DatiAtleta) = Gara.GetAtletiCategoria(c, New Enums.TypeSituazione() {Enums.TypeSituazione.Cancellato, Enums.TypeSituazione.NonDefinito, Enums.TypeSituazione.NonPartito})
+                Dim al As List(Of DatiAtleta) = Gara.GetAtletiCategoria(c, New Enums.TypeSituazione() {Enums.TypeSituazione.DIS, Enums.TypeSituazione.PAR, Enums.TypeSituazione.NPA})
                 ' Cancelled, not-started and undefined athletes are skipped here. Those states
                 ' never appear in the file, whatever the list built above contains.
                 For Each a As DatiAtleta In Gara.GetPosizioni(al, c, False)
-                    If a.Situazione = Enums.TypeSituazione.Cancellato OrElse a.Situazione = Enums.TypeSituazione.NonPartito Then Continue For
-                    If a.Situazione = Enums.TypeSituazione.NonDefinito Then Continue For
+                    If a.Situazione = Enums.TypeSituazione.DIS OrElse a.Situazione = Enums.TypeSituazione.NPA Then Continue For
+                    If a.Situazione = Enums.TypeSituazione.PAR Then Continue For
 
                     i += 1
                     wrksheet.Cells(i, 0) = New Cell(c.NomeBreve)

@@ -64,7 +64,7 @@ Partial Public Class ExpXls
                     ' A regular athlete gets the position in both the plain and the situation
                     ' column. Any other athlete gets an empty plain column and the situation text
                     ' instead.
-                    If atleta.Situazione = TypeSituazione.Regolare Then
+                    If atleta.Situazione = TypeSituazione.CLA Then
                         atleta.MyData(KEY_POS_CL_ACCORPATA) = atleta.Posizione
                         atleta.MyData(KEY_POS_SIT_ACCORPATA) = atleta.Posizione
                     Else
@@ -77,7 +77,7 @@ Partial Public Class ExpXls
                 ' This pass runs after the ranking pass, so non-starters always end up with "NP"
                 ' and empty position and points, whatever the ranking pass stored for them.
                 For Each atleta In Gara.GetAtletiCategoria(catAccorpata)
-                    If atleta.Situazione = TypeSituazione.NonPartito Then
+                    If atleta.Situazione = TypeSituazione.NPA Then
                         atleta.MyData(KEY_CAT_ACCORPATA) = catAccorpata.Nome
                         atleta.MyData(KEY_POS_ACCORPATA) = ""
                         atleta.MyData(KEY_PT_ACCORPATA) = ""
@@ -131,7 +131,7 @@ Partial Public Class ExpXls
                         For Each garaHeader As DatiGaraHeader In gareMain
                             Dim posa As DatiPosizione = Nothing
                             If atleta.Posizioni.TryGetValue(garaHeader.IdGara, posa) Then
-                                If posa.Situazione = TypeSituazione.Regolare Then garerun += 1
+                                If posa.Situazione = TypeSituazione.CLA Then garerun += 1
                             End If
                         Next
                     End If
@@ -195,7 +195,7 @@ Partial Public Class ExpXls
                             If Gara.IsMain Then
                                 ' In a main race this shows regular or "NC" from the day-count
                                 ' threshold, not from the athlete's own Situazione.
-                                foglio.Cells(idx, jdx) = New Cell(IIf(hasPassato, Helpers.Instance.GetSituazioneOrigare(TypeSituazione.Regolare), "NC"))
+                                foglio.Cells(idx, jdx) = New Cell(IIf(hasPassato, Helpers.Instance.GetSituazioneOrigare(TypeSituazione.CLA), "NC"))
                             Else
                                 foglio.Cells(idx, jdx) = New Cell(Helpers.Instance.GetSituazioneOrigare(atleta.Situazione))
                             End If
@@ -217,7 +217,7 @@ Partial Public Class ExpXls
                                     foglio.Cells(idx, jdx) = New Cell("")
                                 End If
                             Else
-                                If atleta.Situazione = TypeSituazione.Regolare Then
+                                If atleta.Situazione = TypeSituazione.CLA Then
                                     foglio.Cells(idx, jdx) = New Cell(Utils.Instance.TsToString(atleta.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi))
                                 Else
                                     foglio.Cells(idx, jdx) = New Cell("")
@@ -232,7 +232,7 @@ Partial Public Class ExpXls
                                     foglio.Cells(idx, jdx) = New Cell("NC")
                                 End If
                             Else
-                                If atleta.Situazione = TypeSituazione.Regolare Then
+                                If atleta.Situazione = TypeSituazione.CLA Then
                                     foglio.Cells(idx, jdx) = New Cell(Utils.Instance.TsToString(atleta.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi))
                                 Else
                                     foglio.Cells(idx, jdx) = New Cell(Helpers.Instance.GetSituazioneOrigare(atleta.Situazione))
@@ -249,7 +249,7 @@ Partial Public Class ExpXls
                                     foglio.Cells(idx, jdx) = New Cell("")
                                 End If
                             Else
-                                If atleta.Situazione = TypeSituazione.Regolare Then
+                                If atleta.Situazione = TypeSituazione.CLA Then
                                     foglio.Cells(idx, jdx) = New Cell(atleta.Posizione)
                                 Else
                                     foglio.Cells(idx, jdx) = New Cell("")
@@ -264,7 +264,7 @@ Partial Public Class ExpXls
                                     foglio.Cells(idx, jdx) = New Cell("NC")
                                 End If
                             Else
-                                If atleta.Situazione = TypeSituazione.Regolare Then
+                                If atleta.Situazione = TypeSituazione.CLA Then
                                     foglio.Cells(idx, jdx) = New Cell(atleta.Posizione)
                                 Else
                                     foglio.Cells(idx, jdx) = New Cell(Helpers.Instance.GetSituazioneOrigare(atleta.Situazione))
@@ -280,9 +280,9 @@ Partial Public Class ExpXls
                         Case COL_WRE_ID
                             foglio.Cells(idx, jdx) = New Cell(atleta.WRE)
                         Case COL_M_F
-                            If atleta.Sesso = TypeSesso.Maschio Then
+                            If atleta.Sesso = TypeSesso.M Then
                                 foglio.Cells(idx, jdx) = New Cell(LM.T("M"))
-                            ElseIf atleta.Sesso = TypeSesso.Femmina Then
+                            ElseIf atleta.Sesso = TypeSesso.F Then
                                 foglio.Cells(idx, jdx) = New Cell(LM.T("F"))
                             Else
                                 foglio.Cells(idx, jdx) = New Cell("")
@@ -294,9 +294,9 @@ Partial Public Class ExpXls
                         Case COL_TEMPO_CLEAR
                             foglio.Cells(idx, jdx) = New Cell(Utils.Instance.TsToString(atleta.TempoClear))
                         Case COL_P_T
-                            If atleta.ModGriglia = TypeGriglia.PuntiPositivi Then
+                            If atleta.ModGriglia = TypeGriglia.Presto Then
                                 foglio.Cells(idx, jdx) = New Cell("P")
-                            ElseIf atleta.ModGriglia = TypeGriglia.TuttiPositivi Then
+                            ElseIf atleta.ModGriglia = TypeGriglia.Tardi Then
                                 foglio.Cells(idx, jdx) = New Cell("T")
                             Else
                                 foglio.Cells(idx, jdx) = New Cell("")
@@ -420,7 +420,7 @@ Partial Public Class ExpXls
                                     ' In single-race print mode the stored start is added to that
                                     ' day's start time to give a clock time. Otherwise the stored
                                     ' value is written as it is.
-                                    If MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.GaraSingola Then
+                                    If MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluto Then
                                         foglio.Cells(idx, jdx) = New Cell(Utils.Instance.TsToString(po + garaScarto.Partenza, MyEngine.Instance.Opzioni.StampaDecimi))
                                     Else
                                         foglio.Cells(idx, jdx) = New Cell(Utils.Instance.TsToString(po, MyEngine.Instance.Opzioni.StampaDecimi))

@@ -63,15 +63,15 @@ Partial Public Class ExpXls
 
                 ' Only active athletes show a position. Retired or disqualified ones get "-" and,
                 ' in the time ranking, their status in place of a time.
-                worksheet.Cells(row, 0) = New Cell(IIf((a.Situazione = Engine.Enums.TypeSituazione.Attivo), a.Posizione.ToString(), "-"))
+                worksheet.Cells(row, 0) = New Cell(IIf((a.Situazione = Engine.Enums.TypeSituazione.CLA), a.Posizione.ToString(), "-"))
                 worksheet.Cells(row, 1) = New Cell(a.GetNome())
                 worksheet.Cells(row, 2) = New Cell(a.Societa)
                 worksheet.Cells(row, 3) = New Cell(a.Categoria)
                 If classificaPunti Then
-                    If (a.Situazione = Engine.Enums.TypeSituazione.Attivo) Then
+                    If (a.Situazione = Engine.Enums.TypeSituazione.CLA) Then
                         ' In the club-race scoring type, athletes flagged as individual show
                         ' "Indiv." instead of a score.
-                        If Me.Gara.TipoPunteggio = Enums.PunteggiType.GareSociali And a.GSSIndividuale Then
+                        If Me.Gara.TipoPunteggio = Enums.PunteggiType.GSS And a.GSSIndividuale Then
                             worksheet.Cells(row, 4) = New Cell(LM.T("Indiv."))
                         Else
                             worksheet.Cells(row, 4) = New Cell(Helpers.Instance.FormatPunteggio(a.Punti))
@@ -80,7 +80,7 @@ Partial Public Class ExpXls
                         worksheet.Cells(row, 4) = New Cell("-")
                     End If
                 Else
-                    If a.Situazione = Engine.Enums.TypeSituazione.Attivo Then
+                    If a.Situazione = Engine.Enums.TypeSituazione.CLA Then
                         worksheet.Cells(row, 4) = New Cell(Engine.Utils.Instance.TsToString(a.TempoTotale, Obterex.MyEngine.Instance.Opzioni.StampaDecimi))
                     Else
                         worksheet.Cells(row, 4) = New Cell(Helpers.Instance.GetDescrizioneStato(a.Situazione))
@@ -131,7 +131,7 @@ Partial Public Class ExpXls
                 ' Only races that are at least closed and flagged for the multi-day ranking get a
                 ' column. Their order in Progetto.Gare fixes the column order, and "Giorno m"
                 ' numbers columns by that order.
-                If g.StatoGara >= Enums.StatoGara.GaraChiusa Then
+                If g.StatoGara >= Enums.TypeStatoGara.GaraChiusa Then
                     If g.ClassificaMD Then
                         garehead.Add(g)
                         gare_classificate += 1
@@ -210,7 +210,7 @@ Partial Public Class ExpXls
                         Dim pos As DatiPosizione = Nothing
                         If a.Posizioni.TryGetValue(g.IdGara, pos) Then
                             'recupero tempo e posizione in gara
-                            If pos.Situazione = Engine.Enums.TypeSituazione.Attivo Then
+                            If pos.Situazione = Engine.Enums.TypeSituazione.CLA Then
                                 If classificaPunti Then
                                     worksheet.Cells(row, cella) = New Cell(String.Format("{0} ({1})", Helpers.Instance.FormatPunteggio(pos.Punti), pos.Posizione))
                                 Else
@@ -321,7 +321,7 @@ Partial Public Class ExpXls
                     For Each c As DatiCategoria In Gara.Categorie.Values
                         ' With the Uguale filter only the category named in sc.Categoria is
                         ' exported. Without it every category of the race gets a block.
-                        If (sc.Filtri And Enums.FiltriCategoriaSC.Uguale) = Enums.FiltriCategoriaSC.Uguale Then
+                        If (sc.Filtri And Enums.TypeFiltroSC.Categoria) = Enums.TypeFiltroSC.Categoria Then
                             If c.Nome <> sc.Categoria Then
                                 Continue For
                             End If
@@ -405,7 +405,7 @@ Partial Public Class ExpXls
             Dim gare_classificate As Integer = 0
             Dim garehead As New List(Of DatiGaraHeader)
             For Each g In MyEngine.Instance.Progetto.Gare
-                If g.StatoGara >= Enums.StatoGara.GaraChiusa Then
+                If g.StatoGara >= Enums.TypeStatoGara.GaraChiusa Then
                     If g.ClassificaMD Then
                         garehead.Add(g)
                         gare_classificate += 1

@@ -132,9 +132,9 @@ Partial Public Class ExpXls
         Dim oldp = Gara.TipoPunteggio
         Dim newp As Enums.PunteggiType
         If MessageBox.Show(LM.T("Esportare con il punteggio BSPRINT ?"), LM.T("Trofeo Lombardia"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-            newp = Enums.PunteggiType.Lombardo_BSPRINT
+            newp = Enums.PunteggiType.TLBSPRINT
         Else
-            newp = Enums.PunteggiType.Lombardo
+            newp = Enums.PunteggiType.TL
         End If
         ' The scoring type is switched before any ranking is read. Finally puts it back, so the
         ' race keeps its previous type even when the export fails.
@@ -172,13 +172,13 @@ Partial Public Class ExpXls
                     r += 1
                     ' A position is shown only for finishers. Any other status shows its status
                     ' code here and its description in the time column.
-                    ws.Cells(r, 0) = New Cell(IIf(atl.Situazione = Obterex.Engine.Enums.TypeSituazione.Arrivato, atl.Posizione.ToString, Helpers.Instance.GetSituazioneOrigare(atl.Situazione)))
+                    ws.Cells(r, 0) = New Cell(IIf(atl.Situazione = Obterex.Engine.Enums.TypeSituazione.CLA, atl.Posizione.ToString, Helpers.Instance.GetSituazioneOrigare(atl.Situazione)))
                     ws.Cells(r, 1) = New Cell(atl.GetNome())
                     ws.Cells(r, 2) = New Cell(atl.Societa)
                     ' The club code is padded to four digits, so 42 becomes "0042".
                     ws.Cells(r, 3) = New Cell(String.Format("{0:D4}", atl.CodiceSocieta))
 
-                    If (atl.Situazione = Obterex.Engine.Enums.TypeSituazione.Arrivato) Then
+                    If (atl.Situazione = Obterex.Engine.Enums.TypeSituazione.CLA) Then
                         ws.Cells(r, 4) = New Cell(Obterex.Engine.Utils.Instance.TsToString(atl.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi))
                     Else
                         ws.Cells(r, 4) = New Cell(Helpers.Instance.GetDescrizioneStato(atl.Situazione))
@@ -207,7 +207,7 @@ Partial Public Class ExpXls
 
             ' Only the Lombardo_BDB scoring type is accepted. Any other type returns False before
             ' the user is asked for the race number.
-            If Gara.TipoPunteggio <> Enums.PunteggiType.Lombardo_BDB Then
+            If Gara.TipoPunteggio <> Enums.PunteggiType.TL Then
                 MessageBox.Show(LM.T("Impostare il tipo di punteggio come 'Trofeo Lombardia'"), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return False
             End If
@@ -240,7 +240,7 @@ Partial Public Class ExpXls
                     ws.Cells(r, 0) = New Cell("")
                     ws.Cells(r, 1) = New Cell(nGara)
                     ws.Cells(r, 2) = New Cell(cat.Nome)
-                    ws.Cells(r, 3) = New Cell(IIf(atl.Situazione = Obterex.Engine.Enums.TypeSituazione.Arrivato, atl.Posizione.ToString, Helpers.Instance.GetSituazioneOrigare(atl.Situazione)))
+                    ws.Cells(r, 3) = New Cell(IIf(atl.Situazione = Obterex.Engine.Enums.TypeSituazione.CLA, atl.Posizione.ToString, Helpers.Instance.GetSituazioneOrigare(atl.Situazione)))
                     ws.Cells(r, 4) = New Cell("")
                     ws.Cells(r, 5) = New Cell(atl.GetNome())
                     ws.Cells(r, 6) = New Cell(atl.Societa)
@@ -307,9 +307,9 @@ Partial Public Class ExpXls
             ' The range runs from 1 January of anno to 1 January of the year before the current
             ' one. For example, anno = N exported in year Y gives N-01-01 to (Y-1)-01-01.
             Sc.DataA = New Date(Date.Now.Date.Year - 1, 1, 1)
-            Sc.Filtri = Enums.TypeFiltroSC.Punteggio_percorso
+            Sc.Filtri = Enums.TypeFiltroSC.Data
             Sc.RicalcolaPunti = True
-            Sc.Punteggio = Enums.PunteggiType.Lombardo_TPG
+            Sc.Punteggio = Enums.PunteggiType.TPG
             ' The same Sc is reused for every category; only PercorsoPunteggio changes between
             ' passes.
             For Each cat In categorie
@@ -331,13 +331,13 @@ Partial Public Class ExpXls
                     ' An athlete without a course gets an empty course cell.
                     ws.Cells(r, 1) = New Cell(If(perc Is Nothing, "", perc.Nome))
                     ' Non-finishers get "-" instead of a position.
-                    ws.Cells(r, 2) = New Cell(IIf(atl.Situazione = Obterex.Engine.Enums.TypeSituazione.Arrivato, atl.Posizione.ToString(), "-"))
+                    ws.Cells(r, 2) = New Cell(IIf(atl.Situazione = Obterex.Engine.Enums.TypeSituazione.CLA, atl.Posizione.ToString(), "-"))
                     ws.Cells(r, 3) = New Cell(atl.Tessera)
                     ws.Cells(r, 4) = New Cell(atl.GetNome())
                     ws.Cells(r, 5) = New Cell(atl.Data.Year)
                     ws.Cells(r, 6) = New Cell(atl.CodiceSocieta)
                     ws.Cells(r, 7) = New Cell(atl.Societa)
-                    If atl.Situazione = Enums.TypeSituazione.Arrivato Then
+                    If atl.Situazione = Enums.TypeSituazione.CLA Then
                         ws.Cells(r, 8) = New Cell(Obterex.Engine.Utils.Instance.TsToString(atl.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi))
                     Else
                         ws.Cells(r, 8) = New Cell(Helpers.Instance.GetSituazione(atl.Situazione))

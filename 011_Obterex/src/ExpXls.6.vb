@@ -45,7 +45,7 @@ Partial Public Class ExpXls
             Dim sottoclassifica As New Dati.DatiSottoclassifica
             sottoclassifica.Filtri = 0
             sottoclassifica.RicalcolaPunti = False
-            sottoclassifica.Punteggio = Enums.PunteggiType.NoPunti
+            sottoclassifica.Punteggio = Enums.PunteggiType.Nessuno
 
             Dim ordineranking As New Dictionary(Of Dati.DatiPercorso, List(Of Dati.DatiAtleta))
             For Each categoria As Dati.DatiCategoria In Gara.Categorie.Values
@@ -80,12 +80,12 @@ Partial Public Class ExpXls
                     Worksheet.Cells(riga, 6) = New Cell(atleta.Data.Year)
                     ' Athletes who are not Ok get their situation text in the time column, and
                     ' their position cell stays empty.
-                    If atleta.Situazione = Enums.TypeSituazione.Ok Then
+                    If atleta.Situazione = Enums.TypeSituazione.CLA Then
                         Worksheet.Cells(riga, 7) = New Cell(Utils.Instance.TsToString(atleta.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi))
                     Else
                         Worksheet.Cells(riga, 7) = New Cell(Utils.Instance.GetSituazioneString(atleta.Situazione))
                     End If
-                    Worksheet.Cells(riga, 8) = New Cell(IIf(atleta.Situazione = Enums.TypeSituazione.Ok, atleta.Posizione.ToString, ""))
+                    Worksheet.Cells(riga, 8) = New Cell(IIf(atleta.Situazione = Enums.TypeSituazione.CLA, atleta.Posizione.ToString, ""))
                 Next
             Next
 
@@ -140,7 +140,7 @@ Partial Public Class ExpXls
                     riga += 1
                     ' The position column shows the situation text instead of a number when the
                     ' athlete is not Ok.
-                    Worksheet.Cells(riga, 0) = New Cell(IIf(atleta.Situazione = Enums.TypeSituazione.Ok, atleta.Posizione.ToString, Helpers.Instance.GetSituazione(atleta.Situazione)))
+                    Worksheet.Cells(riga, 0) = New Cell(IIf(atleta.Situazione = Enums.TypeSituazione.CLA, atleta.Posizione.ToString, Helpers.Instance.GetSituazione(atleta.Situazione)))
                     Worksheet.Cells(riga, 1) = New Cell(atleta.GetNome)
                     Worksheet.Cells(riga, 2) = New Cell(atleta.Societa)
                     ' Qualification time is shown only when its hour component is below
@@ -151,7 +151,7 @@ Partial Public Class ExpXls
                     Else
                         Worksheet.Cells(riga, 3) = New Cell("")
                     End If
-                    If atleta.Situazione = Enums.TypeSituazione.Ok Then
+                    If atleta.Situazione = Enums.TypeSituazione.CLA Then
                         Worksheet.Cells(riga, 4) = New Cell(Utils.Instance.TsToString(atleta.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi))
                     Else
                         Worksheet.Cells(riga, 4) = New Cell("")
@@ -159,7 +159,7 @@ Partial Public Class ExpXls
                     ' The pursuit total needs both an Ok situation and a qualification time that
                     ' passes the same hour test, so column 5 is never filled when column 3 or 4 is
                     ' blank.
-                    If atleta.Situazione = Enums.TypeSituazione.Ok AndAlso atleta.TempoQualificazione.Hours < COL_CODICESOCIETA Then
+                    If atleta.Situazione = Enums.TypeSituazione.CLA AndAlso atleta.TempoQualificazione.Hours < COL_CODICESOCIETA Then
                         Worksheet.Cells(riga, 5) = New Cell(Utils.Instance.TsToString(atleta.TempoPursuit, MyEngine.Instance.Opzioni.StampaDecimi))
                     Else
                         Worksheet.Cells(riga, 5) = New Cell("")
@@ -227,7 +227,7 @@ Partial Public Class ExpXls
                         nomi(atleta.NazioneSocieta) = atleta.Societa
                     End If
                     ' A nation with no Ok athletes still gets a row, but it has no placements.
-                    If atleta.Situazione = Enums.TypeSituazione.Ok Then
+                    If atleta.Situazione = Enums.TypeSituazione.CLA Then
                         classifica(atleta.NazioneSocieta).Add(atleta.Posizione)
                     End If
                 Next
@@ -300,7 +300,7 @@ Partial Public Class ExpXls
                         classifica(staffetta.NazioneSocieta) = New List(Of Integer)
                         nomi(staffetta.NazioneSocieta) = staffetta.GetNomeSocieta
                     End If
-                    If staffetta.Situazione = Enums.TypeSituazione.Ok Then
+                    If staffetta.Situazione = Enums.TypeSituazione.CLA Then
                         classifica(staffetta.NazioneSocieta).Add(staffetta.Posizione)
                     End If
                 Next

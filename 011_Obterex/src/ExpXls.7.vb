@@ -138,7 +138,7 @@ Partial Public Class ExpXls
 
             byRow += 1
 
-            For Each dta As Obterex.Engine.Dati.DatiPuntiArgeAlp In manager.GetPosizioni(TypeClassificaArgeAlp.Totale)
+            For Each dta As Obterex.Engine.Dati.DatiPuntiArgeAlp In manager.GetPosizioni(TypeClassificaArgeAlp.Finale)
                 ws.Cells(byRow, 0) = New Cell(dta.Team.Nome)
                 ws.Cells(byRow, 1) = New Cell(dta.PuntiS)
                 ws.Cells(byRow, 2) = New Cell(dta.PuntiI)
@@ -263,7 +263,7 @@ Partial Public Class ExpXls
 
             byRow += 1
 
-            For Each dta As Obterex.Engine.Dati.DatiPuntiTrofeoRegioni In manager.GetPosizioni(TypeClassificaTrofeoRegioni.Totale)
+            For Each dta As Obterex.Engine.Dati.DatiPuntiTrofeoRegioni In manager.GetPosizioni(TypeClassificaTrofeoRegioni.Finale)
                 ws.Cells(byRow, 0) = New Cell(dta.Team.Nome)
                 ws.Cells(byRow, 1) = New Cell(dta.PuntiS)
                 ws.Cells(byRow, 2) = New Cell(dta.PuntiI)
@@ -330,10 +330,10 @@ Partial Public Class ExpXls
                     byRow += 1
                     ' Only classified athletes show a position. The others get "-" here and
                     ' their status in place of the time.
-                    ws.Cells(byRow, 0) = New Cell(IIf(w.Situazione = TypeSituazione.classificato, w.Posizione.ToString, "-"))
+                    ws.Cells(byRow, 0) = New Cell(IIf(w.Situazione = TypeSituazione.CLA, w.Posizione.ToString, "-"))
                     ws.Cells(byRow, 1) = New Cell(w.GetNome)
                     ws.Cells(byRow, 2) = New Cell(w.Societa)
-                    If w.Situazione = TypeSituazione.classificato Then
+                    If w.Situazione = TypeSituazione.CLA Then
                         ' Whether tenths are printed follows the StampaDecimi option.
                         ws.Cells(byRow, 3) = New Cell(Utils.Instance.TsToString(w.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi))
                     Else
@@ -343,7 +343,7 @@ Partial Public Class ExpXls
                     If Helpers.Instance.MostraPunti Then
                         ' With relay scoring, an athlete flagged GSSIndividuale shows "Indiv."
                         ' instead of points. `And` evaluates both sides.
-                        If Gara.TipoPunteggio = PunteggiType.Staffetta And w.GSSIndividuale Then
+                        If Gara.TipoPunteggio = PunteggiType.GSS And w.GSSIndividuale Then
                             ws.Cells(byRow, 4) = New Cell(LM.T("Indiv."))
                         Else
                             ws.Cells(byRow, 4) = New Cell(Helpers.Instance.FormatPunteggio(w.Punti))
@@ -416,10 +416,10 @@ Partial Public Class ExpXls
                 For Each w As DatiAtleta In Gara.GetPosizioni(acc, Helpers.Instance.MostraPunti)
 
                     byRow += 1
-                    ws.Cells(byRow, 0) = New Cell(IIf(w.Situazione = TypeSituazione.classificato, w.Posizione.ToString, "-"))
+                    ws.Cells(byRow, 0) = New Cell(IIf(w.Situazione = TypeSituazione.CLA, w.Posizione.ToString, "-"))
                     ws.Cells(byRow, 1) = New Cell(w.GetNome)
                     ws.Cells(byRow, 2) = New Cell(w.Societa)
-                    If w.Situazione = TypeSituazione.classificato Then
+                    If w.Situazione = TypeSituazione.CLA Then
                         ' The score is the athlete's PuntiTotali. The time here is formatted
                         ' without the StampaDecimi option.
                         ws.Cells(byRow, 3) = New Cell(w.PuntiTotali)
@@ -432,7 +432,7 @@ Partial Public Class ExpXls
                     End If
 
                     If Helpers.Instance.MostraPunti Then
-                        If Gara.TipoPunteggio = PunteggiType.Staffetta And w.GSSIndividuale Then
+                        If Gara.TipoPunteggio = PunteggiType.GSS And w.GSSIndividuale Then
                             ws.Cells(byRow, 5) = New Cell(LM.T("Indiv."))
                         Else
                             ws.Cells(byRow, 5) = New Cell(Helpers.Instance.FormatPunteggio(w.Punti))

@@ -261,12 +261,12 @@ Partial Public Class ExpXls
                     ' IIf is a function, so both branches are always evaluated: Posizione.ToString
                     ' runs even for athletes who did not start, and the result reaches Cell as
                     ' Object.
-                    oWs.Cells(lig, 0) = New Cell(IIf(atleta.Situazione = Obterex.Engine.Enums.TypeSituazione.Partito, atleta.Posizione.ToString, "-"))
+                    oWs.Cells(lig, 0) = New Cell(IIf(atleta.Situazione = Obterex.Engine.Enums.TypeSituazione.CLA, atleta.Posizione.ToString, "-"))
                     oWs.Cells(lig, 1) = New Cell(atleta.GetNome)
                     oWs.Cells(lig, 2) = New Cell(atleta.Societa)
                     ' Only started athletes show a time; any other situation puts its description
                     ' in the time column instead.
-                    If atleta.Situazione = TypeSituazione.Partito Then
+                    If atleta.Situazione = TypeSituazione.CLA Then
                         oWs.Cells(lig, 3) = New Cell(Utils.Instance.TsToString(atleta.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi))
                     Else
                         oWs.Cells(lig, 3) = New Cell(Helpers.Instance.GetDescrizioneStato(atleta.Situazione))
@@ -336,12 +336,12 @@ Partial Public Class ExpXls
 
                 For Each atleta As DatiAtleta In Gara.GetPosizioni(categoria, Helpers.Instance.MostraPunti)
                     lig += 1
-                    oWs.Cells(lig, 0) = New Cell(IIf(atleta.Situazione = Obterex.Engine.Enums.TypeSituazione.Partito, atleta.Posizione.ToString, "-"))
+                    oWs.Cells(lig, 0) = New Cell(IIf(atleta.Situazione = Obterex.Engine.Enums.TypeSituazione.CLA, atleta.Posizione.ToString, "-"))
                     oWs.Cells(lig, 1) = New Cell(atleta.GetNome)
                     oWs.Cells(lig, 2) = New Cell(atleta.Societa)
                     ' Athletes who did not start get an empty score and their status text in the
                     ' time column, so the column count stays the same on every row.
-                    If atleta.Situazione = TypeSituazione.Partito Then
+                    If atleta.Situazione = TypeSituazione.CLA Then
                         oWs.Cells(lig, 3) = New Cell(atleta.PuntiTotali)
                         oWs.Cells(lig, 4) = New Cell(Utils.Instance.TsToString(atleta.TempoTotale))
                     Else

@@ -96,7 +96,7 @@ Partial Class ExpXls
         ' they return 0.
         If Gara.IsMain Then
 
-            Dim count = Engine.MyEngine.Instance.Progetto.Gare.Count
+            Dim count = MyEngine.Instance.Progetto.Gare.Count
             ' Race positions start at 1, matching the offsets above. With no races the loop does
             ' not run and the result is 0.
             For i = 1 To count
@@ -123,7 +123,7 @@ Partial Class ExpXls
     ''' </summary>
     Private Function EsportaTempiPartenzaMD(colonne As List(Of String)) As Boolean
         If Not Gara.IsMain Then Return False
-        Dim count = Engine.MyEngine.Instance.Progetto.Gare.Count
+        Dim count = MyEngine.Instance.Progetto.Gare.Count
         For i = 1 To count
             Dim k_tempoPartenza = LM.T("TempoPartenza Gara {0}", i)
             If colonne.Contains(k_tempoPartenza) Then
@@ -139,7 +139,7 @@ Partial Class ExpXls
     ''' </summary>
     Private Function EsportaTempiArrivoMD(colonne As List(Of String)) As Boolean
         If Not Gara.IsMain Then Return False
-        Dim count = Engine.MyEngine.Instance.Progetto.Gare.Count
+        Dim count = MyEngine.Instance.Progetto.Gare.Count
         For i = 1 To count
             Dim k_situazione = LM.T("Situazione Gara {0}", i)
             Dim k_tempoTotale = LM.T("TempoTotale Gara {0}", i)

@@ -77,7 +77,7 @@ Public Class FrmAttraversamenti
         frmMain.Instance.ModificaFile()
         ' The warning appears only if results exist (state ClassificaRegionale or later) and this
         ' dialog changed something.
-        If Gara.StatoGara >= Dati.Stato.ClassificaRegionale AndAlso Modifica Then
+        If Gara.StatoGara >= Enums.TypeStatoGara.Partenza AndAlso Modifica Then
             MessageBox.Show(LM.T("NB: Per rendere effettive le modifiche occorre ricaricare gli scarichi."), LM.T("Attraversamenti"), MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub

@@ -79,8 +79,8 @@ Public Class FrmBattery
         rowI = 1
         Dim rnd As New Random()
         For Each a As Obterex.Engine.Dati.DatiAtleta In atleti
-            Dim siacOK As Boolean = (Utils.Instance.GetTypeCalleRo(a.CalleRo) = Enums.TypeCalleRo.Siac)
-            Dim siacOK2 As Boolean = (Utils.Instance.GetTypeCalleRo(a.CalleRo2) = Enums.TypeCalleRo.Siac)
+            Dim siacOK As Boolean = (Utils.Instance.GetTypeCalleRo(a.CalleRo) = Enums.TypeCalleRo.Siac1)
+            Dim siacOK2 As Boolean = (Utils.Instance.GetTypeCalleRo(a.CalleRo2) = Enums.TypeCalleRo.Siac1)
 
             ' A competitor with no SIAC card on either chip gets no row.
             If siacOK = False AndAlso siacOK2 = False Then

@@ -76,8 +76,8 @@ Public Class FrmCercaFiltro
         txtNome.Focus()
         chkPercorso.Enabled = Gara.MultiPercorso
         cmbPercorso.Enabled = Gara.MultiPercorso
-        chkFrazione.Enabled = Gara.TipoGara = TypeGara.IndivFrazioni
-        udFrazione.Enabled = Gara.TipoGara = TypeGara.IndivFrazioni
+        chkFrazione.Enabled = Gara.TipoGara = TypeGara.Staffetta
+        udFrazione.Enabled = Gara.TipoGara = TypeGara.Staffetta
 
         ' Resetting also runs Cerca, so UpdateChanged is raised while the form loads, before the
         ' user has filtered anything.
@@ -228,16 +228,16 @@ Public Class FrmCercaFiltro
 
     Private Function CheckSituazione(ByVal at As DatiAtleta) As Boolean
 
-        If chkCLA.Checked And at.Situazione = TypeSituazione.Classificato Then Return True
-        If chkNPA.Checked And at.Situazione = TypeSituazione.NonPartito Then Return True
-        If chkPAR.Checked And at.Situazione = TypeSituazione.InGara Then Return True
-        If chkRIT.Checked And at.Situazione = TypeSituazione.Ritirato Then Return True
-        If chkSQU.Checked And at.Situazione = TypeSituazione.Squalificato Then Return True
-        If chkMAN.Checked And at.Situazione = TypeSituazione.PartenzaManuale Then Return True
-        If chkFTM.Checked And at.Situazione = TypeSituazione.FuoriTempoMassimo Then Return True
-        If chkERR.Checked And at.Situazione = TypeSituazione.PercorsoErrato Then Return True
-        If chkDIS.Checked And at.Situazione = TypeSituazione.Disertore Then Return True
-        If chkGAR.Checked And at.Situazione = TypeSituazione.Gara_Annullata Then Return True
+        If chkCLA.Checked And at.Situazione = TypeSituazione.CLA Then Return True
+        If chkNPA.Checked And at.Situazione = TypeSituazione.NPA Then Return True
+        If chkPAR.Checked And at.Situazione = TypeSituazione.GAR Then Return True
+        If chkRIT.Checked And at.Situazione = TypeSituazione.RIT Then Return True
+        If chkSQU.Checked And at.Situazione = TypeSituazione.SQU Then Return True
+        If chkMAN.Checked And at.Situazione = TypeSituazione.MAN Then Return True
+        If chkFTM.Checked And at.Situazione = TypeSituazione.FTM Then Return True
+        If chkERR.Checked And at.Situazione = TypeSituazione.ERR Then Return True
+        If chkDIS.Checked And at.Situazione = TypeSituazione.DIS Then Return True
+        If chkGAR.Checked And at.Situazione = TypeSituazione.GAR Then Return True
         If chkSJ.Checked And at.SubJudice Then Return True
         Return False
     End Function
@@ -343,15 +343,15 @@ Public Class FrmCercaFiltro
             nomeImage = "FacciaGialla"
         Else
             Select Case atleta.Situazione
-                Case TypeSituazione.Classificato
+                Case TypeSituazione.CLA
                     nomeImage = "FacciaVerde"
-                Case TypeSituazione.Disertore, TypeSituazione.FuoriTempoMassimo, TypeSituazione.NonPartito
+                Case TypeSituazione.DIS, TypeSituazione.FTM, TypeSituazione.NPA
                     nomeImage = "FacciaGrigia"
-                Case TypeSituazione.InGara, TypeSituazione.Gara_Annullata
+                Case TypeSituazione.GAR, TypeSituazione.GAR
                     nomeImage = "FacciaBianca"
-                Case TypeSituazione.PartenzaManuale, TypeSituazione.PercorsoErrato, TypeSituazione.Ritirato
+                Case TypeSituazione.MAN, TypeSituazione.ERR, TypeSituazione.RIT
                     nomeImage = "FacciaRossa"
-                Case TypeSituazione.Squalificato
+                Case TypeSituazione.SQU
                     nomeImage = "FacciaViola"
             End Select
         End If

@@ -269,43 +269,43 @@ Public Class FrmCercaFiltroWeb
     ''' passes.
     ''' </summary>
     Private Function CheckSituazione(at As DatiAtletaWeb) As Boolean
-        If chkCLA.Checked And at.Situazione = TypeSituazione.Classificato Then
+        If chkCLA.Checked And at.Situazione = TypeSituazione.CLA Then
             Return True
         End If
 
-        If chkNPA.Checked And at.Situazione = TypeSituazione.NonPartito Then
+        If chkNPA.Checked And at.Situazione = TypeSituazione.NPA Then
             Return True
         End If
 
-        If chkPAR.Checked And at.Situazione = TypeSituazione.InPartenza Then
+        If chkPAR.Checked And at.Situazione = TypeSituazione.PAR Then
             Return True
         End If
 
-        If chkRIT.Checked And at.Situazione = TypeSituazione.Ritirato Then
+        If chkRIT.Checked And at.Situazione = TypeSituazione.RIT Then
             Return True
         End If
 
-        If chkSQU.Checked And at.Situazione = TypeSituazione.Squalificato Then
+        If chkSQU.Checked And at.Situazione = TypeSituazione.SQU Then
             Return True
         End If
 
-        If chkMAN.Checked And at.Situazione = TypeSituazione.Manuale Then
+        If chkMAN.Checked And at.Situazione = TypeSituazione.MAN Then
             Return True
         End If
 
-        If chkFTM.Checked And at.Situazione = TypeSituazione.FuoriTempoMassimo Then
+        If chkFTM.Checked And at.Situazione = TypeSituazione.FTM Then
             Return True
         End If
 
-        If chkERR.Checked And at.Situazione = TypeSituazione.Errore Then
+        If chkERR.Checked And at.Situazione = TypeSituazione.ERR Then
             Return True
         End If
 
-        If chkDIS.Checked And at.Situazione = TypeSituazione.Disponibile Then
+        If chkDIS.Checked And at.Situazione = TypeSituazione.DIS Then
             Return True
         End If
 
-        If chkGAR.Checked And at.Situazione = TypeSituazione.GaraNonDisputata Then
+        If chkGAR.Checked And at.Situazione = TypeSituazione.GAR Then
             Return True
         End If
 

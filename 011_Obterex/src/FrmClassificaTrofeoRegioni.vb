@@ -20,7 +20,7 @@ Public Class FrmClassificaTrofeoRegioni
 
       ' The open competition is assumed to be the relay one only for AperturaStaffetta; every
       ' other type marks it as the individual one.
-      If Gara.TipoGara = Engine.Enums.TypeGara.AperturaStaffetta Then
+      If Gara.TipoGara = Engine.Enums.TypeGara.Staffetta Then
          chkApertaStaffetta.Checked = True
       Else
          chkApertaIndividuale.Checked = True

@@ -48,7 +48,7 @@ Friend Class FrmClassifiche
 
 		' Six columns for powerboat races, five otherwise. VisualizzaCategoria writes column 5
 		' only under the same check, so the two tests must stay in step.
-		Griglia.Redim(1, CInt(IIf(Gara.TipoGara = Engine.Enums.TypeGara.Motonautica, 6, 5)))
+		Griglia.Redim(1, CInt(IIf(Gara.TipoGara = Engine.Enums.TypeGara.Score, 6, 5)))
 		Griglia.FixedRows = 1
 
 		h = New SourceGrid.Cells.ColumnHeader(LM.T("POS."))
@@ -77,7 +77,7 @@ Friend Class FrmClassifiche
 		Griglia(0, 4) = h
 		Griglia.Columns(4).Width = 40
 
-		If Gara.TipoGara = Engine.Enums.TypeGara.Motonautica Then
+		If Gara.TipoGara = Engine.Enums.TypeGara.Score Then
 			h = New SourceGrid.Cells.ColumnHeader(LM.T("P.Score"))
 			h.AutomaticSortEnabled = False
 			Griglia(0, 5) = h
@@ -101,10 +101,10 @@ Friend Class FrmClassifiche
             Griglia.Rows.Insert(indrow)
 
             ' A position is shown only for athletes in the OK state; all others get "-".
-            Griglia(indrow, 0) = New SourceGrid.Cells.Cell(String.Format("{0}", IIf(atleta.Situazione = Engine.Enums.TypeSituazione.OK, atleta.Posizione, "-")))
+            Griglia(indrow, 0) = New SourceGrid.Cells.Cell(String.Format("{0}", IIf(atleta.Situazione = Engine.Enums.TypeSituazione.CLA, atleta.Posizione, "-")))
             Griglia(indrow, 1) = New SourceGrid.Cells.Cell(atleta.GetNome)
             Griglia(indrow, 2) = New SourceGrid.Cells.Cell(atleta.Societa)
-            If atleta.Situazione = Engine.Enums.TypeSituazione.OK Then
+            If atleta.Situazione = Engine.Enums.TypeSituazione.CLA Then
                 Griglia(indrow, 3) = New SourceGrid.Cells.Cell(Engine.Utils.Instance.TsToString(atleta.TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi OrElse Gara.ImportaDecimi))
             Else
                 ' Athletes not in the OK state show their status description in place of a time.
@@ -114,7 +114,7 @@ Friend Class FrmClassifiche
 
             If Helpers.Instance.MostraPunti Then
                 ' With one-to-all scoring, individual athletes show "Indiv." in place of points.
-                If (Gara.TipoPunteggio = Engine.Enums.PunteggiType.OneToAll) And atleta.GSSIndividuale Then
+                If (Gara.TipoPunteggio = Engine.Enums.PunteggiType.GSS) And atleta.GSSIndividuale Then
                     Griglia(indrow, 4) = New SourceGrid.Cells.Cell(LM.T("Indiv."))
                 Else
                     Griglia(indrow, 4) = New SourceGrid.Cells.Cell(Helpers.Instance.FormatPunteggio(atleta.Punti))
@@ -123,7 +123,7 @@ Friend Class FrmClassifiche
                 Griglia(indrow, 4) = New SourceGrid.Cells.Cell("-")
             End If
 
-            If Gara.TipoGara = Engine.Enums.TypeGara.Motonautica Then
+            If Gara.TipoGara = Engine.Enums.TypeGara.Score Then
                 Griglia(indrow, 5) = New SourceGrid.Cells.Cell(String.Format("{0}", atleta.PuntiTotali))
 
             End If

@@ -100,15 +100,15 @@ Partial Friend Class FrmControlloSI
         ' is; statuses not listed below give an empty key.
         If atleta.SportIdentCaricato And atleta.SportIdentControllo Then Return "FacciaGialla"
         Select Case atleta.Situazione
-            Case TypeSituazione.Arrivato
+            Case TypeSituazione.CLA
                 IconaAtleta = "FacciaVerde"
-            Case TypeSituazione.Fuori_tempo, TypeSituazione.Iscritto, TypeSituazione.Disperso
+            Case TypeSituazione.FTM, TypeSituazione.PAR, TypeSituazione.DIS
                 IconaAtleta = "FacciaGrigia"
-            Case TypeSituazione.DidNotNull, TypeSituazione.NonPartito
+            Case TypeSituazione.GAR, TypeSituazione.NPA
                 IconaAtleta = "FacciaBianca"
-            Case TypeSituazione.Punzonatura_Errata, TypeSituazione.Punzonatura_Mancante, TypeSituazione.Ritirato
+            Case TypeSituazione.ERR, TypeSituazione.MAN, TypeSituazione.RIT
                 IconaAtleta = "FacciaRossa"
-            Case TypeSituazione.Squalificato
+            Case TypeSituazione.SQU
                 IconaAtleta = "FacciaViola"
         End Select
     End Function
@@ -121,18 +121,18 @@ Partial Friend Class FrmControlloSI
         Select Case filtro
 
             Case FiltroSI.Arrivati
-                If atleta.Situazione <> TypeSituazione.DidNotNull And _
-                    atleta.Situazione <> TypeSituazione.Iscritto And _
-                    atleta.Situazione <> TypeSituazione.NonPartito And _
-                    atleta.Situazione <> TypeSituazione.Disperso Then
+                If atleta.Situazione <> TypeSituazione.GAR And _
+                    atleta.Situazione <> TypeSituazione.PAR And _
+                    atleta.Situazione <> TypeSituazione.NPA And _
+                    atleta.Situazione <> TypeSituazione.DIS Then
                     ControlloSIAtleta = True
                 End If
 
             Case FiltroSI.DaControllare
-                If atleta.SportIdentControllo And atleta.Situazione <> TypeSituazione.DidNotNull And _
-                    atleta.Situazione <> TypeSituazione.Iscritto And _
-                    atleta.Situazione <> TypeSituazione.NonPartito And _
-                    atleta.Situazione <> TypeSituazione.Disperso Then
+                If atleta.SportIdentControllo And atleta.Situazione <> TypeSituazione.GAR And _
+                    atleta.Situazione <> TypeSituazione.PAR And _
+                    atleta.Situazione <> TypeSituazione.NPA And _
+                    atleta.Situazione <> TypeSituazione.DIS Then
                     ControlloSIAtleta = True
                 End If
 
@@ -140,27 +140,27 @@ Partial Friend Class FrmControlloSI
             ' leaves out Iscritto and Disperso, so those two statuses appear under neither filter,
             ' only under Tutti or StatoDI.
             Case FiltroSI.NonArrivati
-                If atleta.Situazione = TypeSituazione.DidNotNull Or atleta.Situazione = TypeSituazione.NonPartito Then
+                If atleta.Situazione = TypeSituazione.GAR Or atleta.Situazione = TypeSituazione.NPA Then
                     ControlloSIAtleta = True
                 End If
 
             Case FiltroSI.StatoPE
-                If atleta.Situazione = TypeSituazione.Punzonatura_Errata Then
+                If atleta.Situazione = TypeSituazione.ERR Then
                     ControlloSIAtleta = True
                 End If
 
             Case FiltroSI.StatoPM
-                If atleta.Situazione = TypeSituazione.Punzonatura_Mancante Then
+                If atleta.Situazione = TypeSituazione.MAN Then
                     ControlloSIAtleta = True
                 End If
 
             Case FiltroSI.StatoSQ
-                If atleta.Situazione = TypeSituazione.Squalificato Then
+                If atleta.Situazione = TypeSituazione.SQU Then
                     ControlloSIAtleta = True
                 End If
 
             Case FiltroSI.StatoRI
-                If atleta.Situazione = TypeSituazione.Ritirato Then
+                If atleta.Situazione = TypeSituazione.RIT Then
                     ControlloSIAtleta = True
                 End If
 
@@ -168,12 +168,12 @@ Partial Friend Class FrmControlloSI
                 ControlloSIAtleta = True
 
             Case FiltroSI.StatoFT
-                If atleta.Situazione = TypeSituazione.Fuori_tempo Then
+                If atleta.Situazione = TypeSituazione.FTM Then
                     ControlloSIAtleta = True
                 End If
 
             Case FiltroSI.StatoDI
-                If atleta.Situazione = TypeSituazione.Disperso Then
+                If atleta.Situazione = TypeSituazione.DIS Then
                     ControlloSIAtleta = True
                 End If
 
@@ -227,7 +227,7 @@ Partial Friend Class FrmControlloSI
         cmbGruppo.SelectedIndex = 0
 
         ' The score frame is shown only for the two Score race types.
-        If Gara.TipoGara = TypeGara.Score OrElse Gara.TipoGara = TypeGara.Score_a_tempo Then
+        If Gara.TipoGara = TypeGara.Score OrElse Gara.TipoGara = TypeGara.Score Then
             frameScore.Visible = True
 
         Else
@@ -340,7 +340,7 @@ Partial Friend Class FrmControlloSI
     Private Function PuntoMancante(list As List(Of DatiSIPunto), index As Integer) As Boolean
         If list Is Nothing Then Return False
         If index >= list.Count Then Return False
-        If list(index).Stato = TypeSequenza.PuntoMancante Then Return True
+        If list(index).Stato = TypeSequenza.Missing Then Return True
         Return False
 
     End Function
@@ -624,7 +624,7 @@ Partial Friend Class FrmControlloSI
 
         ' PUNTI NORMALI
         Select Case Gara.TipoGara
-            Case TypeGara.Rogaining, TypeGara.Staffetta
+            Case TypeGara.Normale, TypeGara.Staffetta
                 Lunghezza = CaricaListPuntiNormale(atleta, percorso)
             Case TypeGara.Score
                 Lunghezza = 0 ' Non lo controlla qua...
@@ -654,11 +654,11 @@ Partial Friend Class FrmControlloSI
 
             lanterna = LanterneIndex.Lanterna
             Select Case stato
-                Case TypeSequenza.PuntoDoppio
+                Case TypeSequenza.Duplicate
                     lanterna = LanterneIndex.Doppia
-                Case TypeSequenza.PuntoPlus
+                Case TypeSequenza.Extra
                     lanterna = LanterneIndex.Plus
-                Case TypeSequenza.PuntoErrato
+                Case TypeSequenza.Invalid
                     lanterna = LanterneIndex.Errore
                     ' Only wrong punches are counted; double and extra punches change the icon but
                     ' not the returned count.

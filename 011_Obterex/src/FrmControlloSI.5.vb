@@ -106,11 +106,11 @@ Partial Friend Class FrmControlloSI
             ' are shown but not counted.
             Lanterna = LanterneIndex.Lanterna
             Select Case intStato
-                Case Enums.TypeSequenza.Doppia
+                Case Enums.TypeSequenza.Duplicate
                     Lanterna = LanterneIndex.Doppia
-                Case Enums.TypeSequenza.Plus
+                Case Enums.TypeSequenza.Extra
                     Lanterna = LanterneIndex.Plus
-                Case Enums.TypeSequenza.Errore
+                Case Enums.TypeSequenza.Invalid
                     Lanterna = LanterneIndex.Errore
                     intCountErr = CShort(intCountErr + 1)
             End Select
@@ -309,22 +309,22 @@ Partial Friend Class FrmControlloSI
         Dim situazione As Enums.TypeSituazione = GetStato(CmbSituazione.SelectedIndex)
         If Not blnForzaVerifica Then
             Select Case situazione
-                Case Enums.TypeSituazione.Squalificato, Enums.TypeSituazione.NonPartito, Enums.TypeSituazione.NonIscritto, Enums.TypeSituazione.Iniziale, Enums.TypeSituazione.Desumere
+                Case Enums.TypeSituazione.SQU, Enums.TypeSituazione.NPA, Enums.TypeSituazione.DIS, Enums.TypeSituazione.PAR, Enums.TypeSituazione.FTM
                     Exit Sub
             End Select
         End If
 
         If Percorso Is Nothing OrElse Atleta Is Nothing Then Exit Sub
         ' With immediate finish timing, nothing is judged until an arrival time exists.
-        If Gara.TipoTempoFine = Enums.TypeTempoFine.Immediato And Trim(TxtArrivo.Text) = "" Then Exit Sub
+        If Gara.TipoTempoFine = Enums.TypeTempoFine.ManualeCrono And Trim(TxtArrivo.Text) = "" Then Exit Sub
         'Calcolo punti mancanti tra percorso ed effettivo imporato
         intDiffPunti = CShort(Percorso.NumeroPunti - Atleta.NumeroPunti)
         Select Case intDiffPunti
             Case 1, 2
-                CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.MissPunch)
+                CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.MAN)
                 Exit Sub
             Case Is > 2
-                CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.NonArrivato)
+                CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.RIT)
                 Exit Sub
             Case Is < 0
                 If intErrori = 0 Then intErrori = 1
@@ -334,12 +334,12 @@ Partial Friend Class FrmControlloSI
         'stato arrivo effettuato errore
         Select Case intErrori
             Case 0
-                CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.Classificato)
+                CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.CLA)
                 txtNoteAuto.Text = ""
             Case 1, 2
-                CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.Incerto)
+                CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.ERR)
             Case Is > 3
-                CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.NonArrivato)
+                CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.RIT)
         End Select
     End Sub
     Private Sub ListPercorso_Click(eventSender As Object, eventArgs As EventArgs) Handles ListPercorso.Click
@@ -490,20 +490,20 @@ errore:
 
         Dim situazione As Enums.TypeSituazione = GetStato(CmbSituazione.SelectedIndex)
         ' A classified runner must have an arrival time.
-        If TxtArrivo.Text = "" And situazione = Enums.TypeSituazione.Classificato Then
+        If TxtArrivo.Text = "" And situazione = Enums.TypeSituazione.CLA Then
             MsgBox(LM.T("Manca Tempo di Arrivo."), MsgBoxStyle.Exclamation, LM.T("Errore"))
             Exit Sub
         End If
         If TxtTotale.Text <> "" And TxtArrivo.Text <> "" Then
             ' Only an untouched Iniziale status is set automatically. A total above TempoMassimo
             ' gives Desumere, anything else gives Classificato.
-            If situazione = Enums.TypeSituazione.Iniziale And Not BlnModificaSituazione Then
+            If situazione = Enums.TypeSituazione.PAR And Not BlnModificaSituazione Then
                 'Metto la situazione a Incerto utomaticamente se il tempo eccede il limite di Gara
                 'altrimenti metto a classificato
-                If (Utils.Instance.StringToTs(TxtTotale.Text) > Gara.TempoMassimo) And (situazione <> Enums.TypeSituazione.Squalificato) And (situazione <> Enums.TypeSituazione.NonArrivato) And (situazione <> Enums.TypeSituazione.NonPartito) Then
-                    CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.Desumere)
+                If (Utils.Instance.StringToTs(TxtTotale.Text) > Gara.TempoMassimo) And (situazione <> Enums.TypeSituazione.SQU) And (situazione <> Enums.TypeSituazione.RIT) And (situazione <> Enums.TypeSituazione.NPA) Then
+                    CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.FTM)
                 Else
-                    CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.Classificato)
+                    CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.CLA)
                 End If
             End If
         End If
@@ -537,7 +537,7 @@ errore:
         cmdSalva.Enabled = False
         BlnModifica = False
 
-        UpdateDispatcher.Instance.SendUpdate(Net.UpdateDispacherType.Dati, Atleta)
+        UpdateDispatcher.Instance.SendUpdate(Net.UpdateDispacherType.Status, Atleta)
 
 
         Exit Sub

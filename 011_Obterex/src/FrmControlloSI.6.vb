@@ -33,7 +33,7 @@ Partial Friend Class FrmControlloSI
         ' it zeroed and every leg goes back to Normale, so the import below sets start times and
         ' status again, as the confirmation message warns.
         For Each Persona As Dati.DatiAtleta In Staffetta.GetAtleti()
-            Persona.Situazione = Enums.TypeSituazione.Normale
+            Persona.Situazione = Enums.TypeSituazione.PAR
             If Index > 0 AndAlso Not Persona.StaffettaLancio Then Persona.TempoPartenza = New TimeSpan(0, 0, 0)
             Index += 1
         Next
@@ -464,16 +464,16 @@ Partial Friend Class FrmControlloSI
     ''' </summary>
     Private Function GetStatoIndex(situazione As Enums.TypeSituazione) As Integer
         Select Case situazione
-            Case Enums.TypeSituazione.Abbandonato : Return 0
-            Case Enums.TypeSituazione.Doppia : Return 1
-            Case Enums.TypeSituazione.DSQ : Return 2
-            Case Enums.TypeSituazione.DNS : Return 3
-            Case Enums.TypeSituazione.Normale : Return 4
-            Case Enums.TypeSituazione.OutOfCompetition : Return 5
-            Case Enums.TypeSituazione.Ritirato : Return 6
-            Case Enums.TypeSituazione.Riserva : Return 7
-            Case Enums.TypeSituazione.Squalificato : Return 8
-            Case Enums.TypeSituazione.SubJudice : Return 9
+            Case Enums.TypeSituazione.CLA : Return 0
+            Case Enums.TypeSituazione.DIS : Return 1
+            Case Enums.TypeSituazione.FTM : Return 2
+            Case Enums.TypeSituazione.NPA : Return 3
+            Case Enums.TypeSituazione.PAR : Return 4
+            Case Enums.TypeSituazione.ERR : Return 5
+            Case Enums.TypeSituazione.MAN : Return 6
+            Case Enums.TypeSituazione.RIT : Return 7
+            Case Enums.TypeSituazione.SQU : Return 8
+            Case Enums.TypeSituazione.GAR : Return 9
             Case Else : Return -1
         End Select
     End Function
@@ -483,17 +483,17 @@ Partial Friend Class FrmControlloSI
     ''' </summary>
     Private Function GetStato(index As Integer) As Enums.TypeSituazione
         Select Case index
-            Case 0 : Return Enums.TypeSituazione.Abbandonato
-            Case 1 : Return Enums.TypeSituazione.Doppia
-            Case 2 : Return Enums.TypeSituazione.DSQ
-            Case 3 : Return Enums.TypeSituazione.DNS
-            Case 4 : Return Enums.TypeSituazione.Normale
-            Case 5 : Return Enums.TypeSituazione.OutOfCompetition
-            Case 6 : Return Enums.TypeSituazione.Ritirato
-            Case 7 : Return Enums.TypeSituazione.Riserva
-            Case 8 : Return Enums.TypeSituazione.Squalificato
-            Case 9 : Return Enums.TypeSituazione.SubJudice
-            Case Else : Return Enums.TypeSituazione.Doppia
+            Case 0 : Return Enums.TypeSituazione.CLA
+            Case 1 : Return Enums.TypeSituazione.DIS
+            Case 2 : Return Enums.TypeSituazione.FTM
+            Case 3 : Return Enums.TypeSituazione.NPA
+            Case 4 : Return Enums.TypeSituazione.PAR
+            Case 5 : Return Enums.TypeSituazione.ERR
+            Case 6 : Return Enums.TypeSituazione.MAN
+            Case 7 : Return Enums.TypeSituazione.RIT
+            Case 8 : Return Enums.TypeSituazione.SQU
+            Case 9 : Return Enums.TypeSituazione.GAR
+            Case Else : Return Enums.TypeSituazione.DIS
         End Select
     End Function
 

@@ -25,10 +25,10 @@ Public Class FrmCopiaFile
         deletes.Add(cmdCancella3)
         deletes.Add(cmdCancella4)
         deletes.Add(cmdCancella5)
-        chkMostraErrore.Checked = Engine.MyEngine.Instance.Progetto.MostraErroreCopia
+        chkMostraErrore.Checked = MyEngine.Instance.Progetto.MostraErroreCopia
         Dim i As Integer = 0
         ' FilesBackup must hold at most six paths; a seventh would index past the six boxes.
-        For Each sk As String In Engine.MyEngine.Instance.Progetto.FilesBackup
+        For Each sk As String In MyEngine.Instance.Progetto.FilesBackup
             texts(i).Text = sk
             i = i + 1
         Next
@@ -54,13 +54,13 @@ Public Class FrmCopiaFile
     Private Sub CmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmdOK.Click
         ' The list is rebuilt and blank boxes are skipped, so paths in boxes 1 and 3 reload into
         ' boxes 0 and 1.
-        Engine.MyEngine.Instance.Progetto.FilesBackup.Clear()
+        MyEngine.Instance.Progetto.FilesBackup.Clear()
         For Each sk As TextBox In texts
             If Not String.IsNullOrEmpty(sk.Text) Then
-                Engine.MyEngine.Instance.Progetto.FilesBackup.Add(sk.Text)
+                MyEngine.Instance.Progetto.FilesBackup.Add(sk.Text)
             End If
         Next
-        Engine.MyEngine.Instance.Progetto.MostraErroreCopia = chkMostraErrore.Checked
+        MyEngine.Instance.Progetto.MostraErroreCopia = chkMostraErrore.Checked
         frmMain.Instance.ModificaFile()
 
     End Sub

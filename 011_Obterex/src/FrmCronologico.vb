@@ -106,12 +106,12 @@ Friend Class FrmCronologico
     Private Sub LoadGrid()
         Dim listaTypeSituazione As New List(Of TypeSituazione)
 
-        If ChkCLA.Checked = True Then listaTypeSituazione.Add(TypeSituazione.CLASSIFICATO)
-        If ChkFTM.Checked = True Then listaTypeSituazione.Add(TypeSituazione.FUORI_TEMPO_MASSIMO)
-        If ChkERR.Checked = True Then listaTypeSituazione.Add(TypeSituazione.PUNZONATURA_ERRATA)
-        If chkMAN.Checked = True Then listaTypeSituazione.Add(TypeSituazione.PUNZONATURA_MANCANTE)
-        If ChkRIT.Checked = True Then listaTypeSituazione.Add(TypeSituazione.RITIRATO)
-        If ChkSQU.Checked = True Then listaTypeSituazione.Add(TypeSituazione.SQUALIFICATO)
+        If ChkCLA.Checked = True Then listaTypeSituazione.Add(TypeSituazione.CLA)
+        If ChkFTM.Checked = True Then listaTypeSituazione.Add(TypeSituazione.FTM)
+        If ChkERR.Checked = True Then listaTypeSituazione.Add(TypeSituazione.ERR)
+        If chkMAN.Checked = True Then listaTypeSituazione.Add(TypeSituazione.MAN)
+        If ChkRIT.Checked = True Then listaTypeSituazione.Add(TypeSituazione.RIT)
+        If ChkSQU.Checked = True Then listaTypeSituazione.Add(TypeSituazione.SQU)
         Dim lista As List(Of DatiAtleta) = Gara.GetCronologico(listaTypeSituazione.ToArray)
         ' One extra row holds the header, so 10 athletes give 11 rows.
         Grid.Redim(lista.Count + 1, 6)

@@ -540,7 +540,7 @@ err_:
 
             Me.Griglia(index, 3) = New SourceGrid.Cells.Cell(a.Date, Me.DateEditor)
             ' Column 4 receives the SI card number of the competitor.
-            Me.Griglia(index, 4) = New SourceGrid.Cells.Cell(a.GetControlCardId(Impex.IofControlCard.CalleRo), GetType(Integer))
+            Me.Griglia(index, 4) = New SourceGrid.Cells.Cell(a.GetControlCardId(Impex.IofControlCard.Sportident), GetType(Integer))
 
             ' The organisation id is converted to an integer, with 0 passed as the default.
             Dim id As Integer = Evnovo.Utils.Instance.ConvertTo(a.Organisation.Id, 0)
@@ -612,7 +612,7 @@ err_:
             Exit Sub
         End If
 
-        Me.LoadFileIOF(openFile.FileName, cancella, Impex.IofExtension.IOF30)
+        Me.LoadFileIOF(openFile.FileName, cancella, Impex.IofExtension.Standard)
 
         cmdImportaIOF30.Enabled = True
 

@@ -513,7 +513,7 @@ ErrHandler:
     ''' Expects text starting with yyyy-MM-dd, read at offsets 0, 5 and 8. For example, "1985-07-23"
     ''' gives 23 July 1985. Shorter or non-numeric text gives today.
     ''' </summary>
-    Private Function ParseDate(node As Xml.XmlNode) As DateTime
+    Private Function ParseDate(node As System.Xml.XmlNode) As DateTime
         Dim data As String = node.InnerText
         Dim result As DateTime
         Try
@@ -558,7 +558,7 @@ ErrHandler:
             atl.Cognome = IofClub.Family
             atl.Nome = IofClub.Given
             atl.Data = IofClub.Date
-            atl.CalleRo = IofClub.GetControlCardId(Impex.IofControlCard.CalleRo)
+            atl.CalleRo = IofClub.GetControlCardId(Impex.IofControlCard.Sportident)
             atl.CodiceSocieta = Evnovo.Utils.Instance.ConvertTo(IofClub.Organisation.Id, 0)
             atl.Nazione = IofClub.Nationality
             atl.Agonista = GetAgo(IofClub, type)

@@ -491,7 +491,7 @@ errore:
         End If
 
         Try
-            LoadFileIOF(TempFile, CancellaDati, Impex.IofExtension.XMLNOZIP)
+            LoadFileIOF(TempFile, CancellaDati, Impex.IofExtension.Fiso)
         Catch ex As Exception
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore importazione elenco società."), ex, MessageBoxButtons.OK, ExtendedMessageBoxIcon.Error)
         End Try
@@ -597,7 +597,7 @@ errore:
         End Select
 
         Try
-            LoadFileIOF([of].FileName, del, Impex.IofExtension.XML)
+            LoadFileIOF([of].FileName, del, Impex.IofExtension.Standard)
         Catch ex As Exception
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore importazione elenco società."), ex, MessageBoxButtons.OK, ExtendedMessageBoxIcon.Error)
         End Try

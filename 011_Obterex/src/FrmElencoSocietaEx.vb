@@ -637,7 +637,7 @@ ErrParser:
         End If
 
         Try
-            LoadFileIOF(TempFile, CancellaDati, Impex.IofExtension.xml)
+            LoadFileIOF(TempFile, CancellaDati, Impex.IofExtension.Standard)
         Catch ex As Exception
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore importazione elenco società."), ex, MessageBoxButtons.OK, ExtendedMessageBoxIcon.Error)
         End Try
@@ -733,7 +733,7 @@ ErrParser:
             ' by a fixed row with code 0226, and the first with Id 476 or more by one with code
             ' 0490. Each is added once, tracked by addPBS and addCBS. If the first qualifying Id
             ' is already 476 or more, both rows follow that club, 0226 first.
-            If type = Impex.IofExtension.xml Then
+            If type = Impex.IofExtension.Standard Then
                 Dim num As Integer = Evnovo.Utils.Instance.ConvertTo(s.Id, 0)
 
                 If num >= 221 AndAlso addPBS Then
@@ -800,7 +800,7 @@ ErrParser:
         End Select
 
         Try
-            LoadFileIOF(dlgfile.FileName , cancella , Impex.IofExtension.none)
+            LoadFileIOF(dlgfile.FileName , cancella , Impex.IofExtension.Standard)
         Catch ex As Exception
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore importazione elenco società."), ex, MessageBoxButtons.OK, ExtendedMessageBoxIcon.Error)
         End Try

@@ -49,7 +49,7 @@ Public Class FrmEsportaANTConfig
         Apri()
 
         ' The web server buttons are only enabled on the Pro version.
-        If VerificaVersione(TypeVersione.Pro, Module1.ExtraFunction.None, True) Then
+        If VerificaVersione(TypeVersione.Professional, Module1.ExtraFunction.None, True) Then
             cmdWebServerIni.Enabled = True
             cmdWebServerStartlist.Enabled = True
             cmdWebServerResult.Enabled = True

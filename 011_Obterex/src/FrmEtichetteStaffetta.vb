@@ -42,7 +42,7 @@ Inherits System.Windows.Forms.Form
     Private Sub CmdSocieta_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdSocieta.Click
 
         Dim fSoc As New FrmSocietaEx
-        If (fSoc.ShowDialog() = Windows.Forms.DialogResult.OK) Then
+        If (fSoc.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
             ' The text box is only for display. Filtering uses Me.Societa.
             TxtSocieta.Text = fSoc.Societa.ToString
             Me.Societa = fSoc.Societa

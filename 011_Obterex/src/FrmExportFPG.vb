@@ -76,49 +76,49 @@ Public Class FrmExportFPG
             ' The points level is stored on the shared category object, not only in the list. If
             ' one category is chosen in two slots, it is added twice and the level from the later
             ' slot remains, so Bianco overrides Giallo, Rosso and Nero.
-            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Tre
+            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Nero
         End If
 
         myCat = TryCast(cmbNero2.SelectedItem, DatiCategoria)
         If myCat IsNot Nothing Then
             l.Add(myCat)
-            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Tre
+            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Nero
         End If
 
 
         myCat = TryCast(cmbRosso1.SelectedItem, DatiCategoria)
         If myCat IsNot Nothing Then
             l.Add(myCat)
-            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Due
+            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Rosso
         End If
         myCat = TryCast(cmbRosso2.SelectedItem, DatiCategoria)
         If myCat IsNot Nothing Then
             l.Add(myCat)
-            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Due
+            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Rosso
         End If
 
 
         myCat = TryCast(cmbGiallo1.SelectedItem, DatiCategoria)
         If myCat IsNot Nothing Then
             l.Add(myCat)
-            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Uno
+            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Giallo
         End If
         myCat = TryCast(cmbGiallo2.SelectedItem, DatiCategoria)
         If myCat IsNot Nothing Then
             l.Add(myCat)
-            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Uno
+            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Giallo
         End If
 
 
         myCat = TryCast(cmbBianco1.SelectedItem, DatiCategoria)
         If myCat IsNot Nothing Then
             l.Add(myCat)
-            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Zero
+            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Bianco
         End If
         myCat = TryCast(cmbBianco2.SelectedItem, DatiCategoria)
         If myCat IsNot Nothing Then
             l.Add(myCat)
-            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Zero
+            myCat.MyData("TPG.punti") = PunteggioPercorsoType.Bianco
         End If
 
         ' The year is capped at 1990 to 2050 by udAnno. The message and the file opening happen

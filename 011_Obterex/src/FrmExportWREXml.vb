@@ -68,14 +68,14 @@ Public Class FrmExportWREXml
             If String.IsNullOrEmpty(a.WRE) Then a.WRE = a.GetIofId()
             a.WRE = a.WRE.Trim()
             If String.IsNullOrEmpty(a.WRE) Then
-                errori.Add(New DatiErrore(Enums.TypeErrore.NonDefinito, $"{a.Categoria} - {a.NomeCompleto}"))
+                errori.Add(New DatiErrore(Enums.TypeErrore.Warning, $"{a.Categoria} - {a.NomeCompleto}"))
             End If
         Next
         If errori.Count > 0 Then
             ' Inserted after the loop so the heading comes before the names.
-            errori.Insert(0, New DatiErrore(Enums.TypeErrore.NonDefinito, LM.T("Elenco atleti senza codice WRE:")))
-            errori.Add(New DatiErrore(Enums.TypeErrore.NonDefinito, LM.T("")))
-            errori.Add(New DatiErrore(Enums.TypeErrore.NonDefinito, LM.T("Gli atleti senza codice WRE non possono essere esportati")))
+            errori.Insert(0, New DatiErrore(Enums.TypeErrore.Warning, LM.T("Elenco atleti senza codice WRE:")))
+            errori.Add(New DatiErrore(Enums.TypeErrore.Warning, LM.T("")))
+            errori.Add(New DatiErrore(Enums.TypeErrore.Warning, LM.T("Gli atleti senza codice WRE non possono essere esportati")))
             Dim FL As New FrmLog(errori)
             FL.ShowDialog()
             ' Answering No stops before any file is written.

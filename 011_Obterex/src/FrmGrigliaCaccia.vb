@@ -108,7 +108,7 @@ Public Class FrmGrigliaCaccia
 
         ' udGara is 1-based, while Gare is indexed from 0.
         Dim dgh As DatiGaraHeader = MyEngine.Instance.Progetto.Gare(num - 1)
-        If dgh.StatoGara < TypeStatoGara.Classificata Then
+        If dgh.StatoGara < TypeStatoGara.GaraChiusa Then
             MessageBox.Show(LM.T("Classifiche non presenti nella gara selezionata."), "Errore", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -174,7 +174,7 @@ Public Class FrmGrigliaCaccia
             garaOrigine As DatiGara
     ) As Boolean
         ' The source race must be at least Classificata.
-        If garaOrigine.StatoGara < TypeStatoGara.Classificata Then
+        If garaOrigine.StatoGara < TypeStatoGara.GaraChiusa Then
             MessageBox.Show(LM.T("Classifiche non presenti nella gara selezionata."), "Errore", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End If
@@ -188,11 +188,11 @@ Public Class FrmGrigliaCaccia
         End If
 
         ' The status is only raised to Partenze, never lowered.
-        If Gara.StatoGara < TypeStatoGara.Partenze Then
-            Gara.StatoGara = TypeStatoGara.Partenze
+        If Gara.StatoGara < TypeStatoGara.Griglie Then
+            Gara.StatoGara = TypeStatoGara.Griglie
         End If
         Call frmMain.Instance.ModificaFile()
-        Call frmMain.Instance.SalvaBackupStato(TypeStatoGara.Partenze)
+        Call frmMain.Instance.SalvaBackupStato(TypeStatoGara.Griglie)
         MessageBox.Show(LM.T("Griglie create."), LM.T("Errore"), MessageBoxButtons.OK, MessageBoxIcon.Information)
         Return True
     End Function
@@ -209,11 +209,11 @@ Public Class FrmGrigliaCaccia
             Next
         End If
 
-        If Gara.StatoGara < TypeStatoGara.Partenze Then
-            Gara.StatoGara = TypeStatoGara.Partenze
+        If Gara.StatoGara < TypeStatoGara.Griglie Then
+            Gara.StatoGara = TypeStatoGara.Griglie
         End If
         Call frmMain.Instance.ModificaFile()
-        Call frmMain.Instance.SalvaBackupStato(TypeStatoGara.Partenze)
+        Call frmMain.Instance.SalvaBackupStato(TypeStatoGara.Griglie)
         MessageBox.Show(LM.T("Griglie create."), LM.T("Errore"), MessageBoxButtons.OK, MessageBoxIcon.Information)
         Return True
     End Function
@@ -251,7 +251,7 @@ Public Class FrmGrigliaCaccia
 
                 b.TempoQualificazione = a.TempoTotale
 
-                If a.Situazione <> TypeSituazione.Normale Then
+                If a.Situazione <> TypeSituazione.CLA Then
                     mancanti.Add(b)
                     ' This overwrites the time set two lines above with a fixed 10 hours.
                     b.TempoQualificazione = New TimeSpan(10, 0, 0)
@@ -280,7 +280,7 @@ Public Class FrmGrigliaCaccia
         Dim dghs As New List(Of DatiGaraHeader)
 
         For Each gh As DatiGaraHeader In MyEngine.Instance.Progetto.Gare
-            If gh.StatoGara >= TypeStatoGara.Classificata Then
+            If gh.StatoGara >= TypeStatoGara.GaraChiusa Then
                 If gh.ClassificaMD Then
                     dghs.Add(gh)
                     garemd += 1
@@ -368,7 +368,7 @@ Public Class FrmGrigliaCaccia
             ' Start equals the base time plus the gap to the leader. For example, a base of
             ' 0:05:00 and a gap of 1:23 give 0:06:23.
             a.TempoPartenza = p + a.TempoDiffPrimo
-            a.Situazione = TypeSituazione.Nessuna
+            a.Situazione = TypeSituazione.PAR
 
             ' t ends as the start of the last athlete given a chase start, and the remaining
             ' athletes are placed after it.
@@ -398,7 +398,7 @@ Public Class FrmGrigliaCaccia
                 t = t.Add(New TimeSpan(udDistacco.Value * TimeSpan.TicksPerSecond))
                 a.TempoPartenza = t
             End If
-            a.Situazione = TypeSituazione.Nessuna
+            a.Situazione = TypeSituazione.PAR
         Next
     End Sub
 

@@ -348,7 +348,7 @@ Friend Class FrmGriglie
         ' salva il file automaticamente
         frmMain.Instance.ModificaFile()
 
-        frmMain.Instance.SalvaBackupStato(TypeStatoGara.ALL_ORDERS)
+        frmMain.Instance.SalvaBackupStato(TypeStatoGara.Griglie)
 
         Close()
 

@@ -39,12 +39,12 @@ Friend Class FrmGriglieScore
                 Next
 
                 ' The status is only raised here, never lowered.
-                If Gara.StatoGara < TypeStatoGara.ConSerieScore Then
-                    Gara.StatoGara = TypeStatoGara.ConSerieScore
+                If Gara.StatoGara < TypeStatoGara.Griglie Then
+                    Gara.StatoGara = TypeStatoGara.Griglie
                 End If
                 frmMain.Instance.ModificaFile()
 
-                frmMain.Instance.SalvaBackupStato(TypeStatoGara.ConSerieScore)
+                frmMain.Instance.SalvaBackupStato(TypeStatoGara.Griglie)
 
                 Me.Close()
             Else

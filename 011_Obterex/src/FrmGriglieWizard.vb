@@ -118,7 +118,7 @@ Public Class FrmGriglieWizard
         End If
 
         frmMain.Instance.ModificaFile()
-        frmMain.Instance.SalvaBackupStato(TypeStatoGara.TypeStatoGara_Griglie)
+        frmMain.Instance.SalvaBackupStato(TypeStatoGara.Griglie)
 
         Me.Close()
     End Sub

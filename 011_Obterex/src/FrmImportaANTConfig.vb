@@ -41,13 +41,13 @@ Public Class FrmImportaANTConfig
     chkDoppiaRisposta.Checked = Gara.ANT.ControlloPunzDoppia
     chkControllaTempo.Checked = Gara.ANT.ControlloPunzTempo
     If String.IsNullOrEmpty(txtUrlTemp.Text) Then txtUrlTemp.Text = "http://"
-    If String.IsNullOrEmpty(txtUrlPre.Text) AndAlso Gara.ANT.ImportAutoVersion = ANTVersion.v49_n Then txtUrlPre.Text = "http://"
+    If String.IsNullOrEmpty(txtUrlPre.Text) AndAlso Gara.ANT.ImportAutoVersion = ANTVersion.v49 Then txtUrlPre.Text = "http://"
   End Sub
 
   Private Sub cmbVersion_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cmbVersion.SelectedIndexChanged
-    Dim bNewVersion = cmbVersion.SelectedIndex >= ANTVersion.v49_n
+    Dim bNewVersion = cmbVersion.SelectedIndex >= ANTVersion.v49
     Dim bOld As Boolean = (cmbVersion.SelectedIndex = ANTVersion.v48)
-    Dim b49 As Boolean = (cmbVersion.SelectedIndex = ANTVersion.v49_n)
+    Dim b49 As Boolean = (cmbVersion.SelectedIndex = ANTVersion.v49)
     Dim bNew As Boolean = (cmbVersion.SelectedIndex = ANTVersion.v410)
     lblPre.Enabled = b49
     txtUrlPre.Enabled = b49

@@ -66,11 +66,11 @@ Public Class FrmImportaANTManuale
 					End If
 					Select Case TypeFile
 						Case Obterex.Engine.Enums.ANTImportMode.Auto
-							ListaErrori.Add(New Dati.DatiErrore(Engine.Enums.TypeErrore.Critico, LM.T("Tipo file '{0}' non riconosciuto", IO.Path.GetFileName(nomeFile))))
+							ListaErrori.Add(New Dati.DatiErrore(Engine.Enums.TypeErrore.Errore, LM.T("Tipo file '{0}' non riconosciuto", IO.Path.GetFileName(nomeFile))))
 						' Time-only file types are reported as unsupported instead of being
 						' loaded.
-						Case Obterex.Engine.Enums.ANTImportMode.TimePermanenza, Obterex.Engine.Enums.ANTImportMode.TimeTC, Obterex.Engine.Enums.ANTImportMode.TimeCP
-							ListaErrori.Add(New Dati.DatiErrore(Engine.Enums.TypeErrore.Critico, LM.T("Importazione {0} file '{1}' non supportata", TypeFile.ToString(), IO.Path.GetFileName(nomeFile))))
+						Case Obterex.Engine.Enums.ANTImportMode.PS, Obterex.Engine.Enums.ANTImportMode.SS, Obterex.Engine.Enums.ANTImportMode.FS
+							ListaErrori.Add(New Dati.DatiErrore(Engine.Enums.TypeErrore.Errore, LM.T("Importazione {0} file '{1}' non supportata", TypeFile.ToString(), IO.Path.GetFileName(nomeFile))))
 						Case Else
 							ImportANT.Instance.LoadFile(nomeFile, ListaErrori, nErrori, TypeFile, Gara.ANT.ImportVersion, Gara.ANT.ImportTimeCP, -1)
 					End Select
@@ -160,7 +160,7 @@ Public Class FrmImportaANTManuale
 		End If
 		For Each atleta In Gara.Atleti.Values
 			atleta.PuntiTrail.Clear()
-			atleta.Situazione = Engine.Enums.TypeSituazione.OK
+			atleta.Situazione = Engine.Enums.TypeSituazione.CLA
 			atleta.TempoArrivo = TimeSpan.Zero
 			atleta.TempoTotale = TimeSpan.Zero
 		Next

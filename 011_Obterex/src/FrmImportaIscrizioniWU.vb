@@ -77,10 +77,10 @@ Public Class FrmImportaIscrizioniWU
 
             ' Any Sex other than "M" is filed under the women's category.
             If ath.Sex = "M" Then
-                at.Sesso = TypeSesso.Maschile
+                at.Sesso = TypeSesso.M
                 at.Categoria = catM.Nome
             Else
-                at.Sesso = TypeSesso.Femminile
+                at.Sesso = TypeSesso.F
                 at.Categoria = catF.Nome
             End If
 
@@ -93,7 +93,7 @@ Public Class FrmImportaIscrizioniWU
         ' With errors, the count is appended to the log as an information entry instead of a
         ' separate message.
         If errori.Count > 0 Then
-            errori.Add(New DatiErrore(Enums.TypeErrore.Information, LM.T("importate {0} iscrizioni", n)))
+            errori.Add(New DatiErrore(Enums.TypeErrore.Info, LM.T("importate {0} iscrizioni", n)))
             Dim frm As New FrmLog(errori)
             frm.ShowDialog()
         Else

@@ -39,7 +39,7 @@ Public Class FrmImportaStartListIOF
 
    Private Sub SetIcon(ByVal type As IofExtension)
       ' Only entry lists change the icon and title. If that fails, the designer defaults stay.
-      If type = IofExtension.EntryListIOF30 Then
+      If type = CType(-1, IofExtension) Then
          Try
             Icon = Evnovo.Image.ImgLib.GetResIcon(Me.GetType().Assembly, "Obterex.fiso.ico")
             Text = LM.T("Importa Iscrizioni")
@@ -65,8 +65,8 @@ Public Class FrmImportaStartListIOF
          End If
          ' The event state is only ever raised to Iscrizioni, never lowered, and only when there
          ' are athletes.
-         If Gara.StatoGara < TypeStatoGara.Iscrizioni AndAlso Gara.Atleti.Count > 0 Then
-            Gara.StatoGara = TypeStatoGara.Iscrizioni
+         If Gara.StatoGara < TypeStatoGara.AtletiInseriti AndAlso Gara.Atleti.Count > 0 Then
+            Gara.StatoGara = TypeStatoGara.AtletiInseriti
          End If
          frmMain.Instance.ModificaFile()
       Catch ex As Exception
@@ -79,11 +79,11 @@ Public Class FrmImportaStartListIOF
    Private Sub Importa(ByVal file As String, ByVal nomeBreve As Boolean, ByVal type As IofExtension)
       Dim d = ImportIof30.Instance.ImportStartList(file, type)
 
-      Dim tipo = TypeImportaIscrizioni.Nome
+      Dim tipo = CType(-1, TypeImportaIscrizioni)
       If optPettorale.Checked Then
-         tipo = TypeImportaIscrizioni.Pettorale
+         tipo = CType(-1, TypeImportaIscrizioni)
       ElseIf optNomi.Checked Then
-         tipo = TypeImportaIscrizioni.NomeCognome
+         tipo = CType(-1, TypeImportaIscrizioni)
       End If
       Dim err As New List(Of DatiErrore)
       Dim cats As New List(Of String)
@@ -191,7 +191,7 @@ Public Class FrmImportaStartListIOF
       If person.Nationality = "" Then a.Nazione = person.Organisation.Country
 
       a.Societa = person.Organisation.Name
-      If extension = IofExtension.EntryListIOF30 Then
+      If extension = CType(-1, IofExtension) Then
          a.Societa = Helpers.Instance.NormalizzaNomeSocieta(a.Societa)
       End If
       a.CodiceSocieta = Evnovo.Utils.Instance.ConvertTo(person.Organisation.Id, 0)
@@ -199,7 +199,7 @@ Public Class FrmImportaStartListIOF
       a.WRE = person.IofId
       a.CalleRo = Evnovo.Utils.Instance.ConvertTo(person.ControlCard, 0)
       ' On systems from Giga upward, a card number of 0 sets Noleggio0.
-      If a.CalleRo = 0 AndAlso Gara.Sistema >= TypeSistema.Giga Then
+      If a.CalleRo = 0 AndAlso Gara.Sistema >= TypeSistema.SportIdent Then
          a.Noleggio0 = True
       End If
       ' The athlete joins the event here, before the caller checks whether its category exists.
@@ -249,7 +249,7 @@ Public Class FrmImportaStartListIOF
    Private Sub FrmIscrizioniIOF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
       LM.Translate(Me)
       ' The short-name option is shown only for entry lists.
-      chkImportaDaNomeBreve.Visible = (IofType = IofExtension.EntryListIOF30)
+      chkImportaDaNomeBreve.Visible = (IofType = CType(-1, IofExtension))
    End Sub
 
    Private Sub Frm_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested

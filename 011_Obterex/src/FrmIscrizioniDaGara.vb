@@ -188,7 +188,7 @@ Public Class FrmIscrizioniDaGara
         Next
 
         For Each cat As String In categorieErrate
-            errori.Add(New DatiErrore(Engine.Enums.TypeErrore.Iscrizioni, LM.T("Categoria '{0}' mancante nella gara di destinazione.", cat)))
+            errori.Add(New DatiErrore(Engine.Enums.TypeErrore.Warning, LM.T("Categoria '{0}' mancante nella gara di destinazione.", cat)))
         Next
 
         Return errori
@@ -207,7 +207,7 @@ Public Class FrmIscrizioniDaGara
                     Return Gara.GetCategoria(reg.CategoriaDestinazione)
                 End If
             Next
-            errori.Add(New DatiErrore(Engine.Enums.TypeErrore.Iscrizioni, LM.T("Categoria: {0} Nome: {1} Pos: {2} - Non Importato", atleta.Categoria, atleta.GetNome, atleta.Posizione)))
+            errori.Add(New DatiErrore(Engine.Enums.TypeErrore.Warning, LM.T("Categoria: {0} Nome: {1} Pos: {2} - Non Importato", atleta.Categoria, atleta.GetNome, atleta.Posizione)))
             Return Nothing
         End If
     End Function

@@ -84,13 +84,13 @@ Partial Friend Class frmMain
 #Region "Elenchi"
 
     Private Sub MnuElenchiSottoclassifiche_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuElenchiSottoclassifiche.Click
-        If Not VerificaVersione(TypeVersione.Suite, ExtraFunction.Sottoclassifiche, True) Then Return
+        If Not VerificaVersione(TypeVersione.Ultimate, ExtraFunction.Sottoclassifiche, True) Then Return
         Dim frm As New FrmSottoClassifiche
         frm.ShowDialog()
     End Sub
 
     Private Sub MnuSottoClassifiche_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuStampeSottoClassifiche.Click
-        If Not VerificaVersione(TypeVersione.Suite, ExtraFunction.Sottoclassifiche, True) Then Return
+        If Not VerificaVersione(TypeVersione.Ultimate, ExtraFunction.Sottoclassifiche, True) Then Return
         Dim Frm As New FrmSelSottoClass
         If Frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Selezionate is read through the type, not through Frm, so the selection is shared
@@ -100,7 +100,7 @@ Partial Friend Class frmMain
     End Sub
 
     Private Sub mnuEsportaExcelSottoClassifiche_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEsportaExcelSottoClassifiche.Click
-        If Not VerificaVersione(TypeVersione.Suite, ExtraFunction.Sottoclassifiche, True) Then Return
+        If Not VerificaVersione(TypeVersione.Ultimate, ExtraFunction.Sottoclassifiche, True) Then Return
         Dim Frm As New FrmSelSottoClass
         If Frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Export runs only when the selection dialog returns OK.
@@ -113,7 +113,7 @@ Partial Friend Class frmMain
 #Region "Iscrizioni"
 
     Private Sub MnuMDImportaIofIscrizioni_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuMDImportaIofIscrizioni.Click
-        Dim frm As New FrmIscrizioniIOF(Obterex.Impex.IofExtension.None)
+        Dim frm As New FrmIscrizioniIOF(Obterex.Impex.IofExtension.Standard)
         frm.ShowDialog()
     End Sub
 
@@ -250,7 +250,7 @@ Partial Friend Class frmMain
         ' Data that arrives while there is no race, or the race is not in the Partita state, is
         ' dropped, not queued. The error label is forced to show 1 whatever Errori holds. The next
         ' UpdateErrori recomputes the label from Errori and can hide it again.
-        If Gara Is Nothing OrElse Gara.StatoGara <> TypeStatoGara.Partita Then
+        If Gara Is Nothing OrElse Gara.StatoGara <> TypeStatoGara.Partenza Then
             sbErrori.Visible = True
             sbErrori.Text = 1
             Return
@@ -276,7 +276,7 @@ Partial Friend Class frmMain
     End Sub
     Private Sub ServerUpdateEx(ByVal xml As String)
         ORHttpServer.UpdateDate()
-        If Gara Is Nothing OrElse Gara.StatoGara <> TypeStatoGara.Partita Then
+        If Gara Is Nothing OrElse Gara.StatoGara <> TypeStatoGara.Partenza Then
             sbErrori.Visible = True
             sbErrori.Text = 1
             Return
@@ -304,7 +304,7 @@ Partial Friend Class frmMain
     End Sub
     Private Sub ServerFinishEx(ByVal card As Integer, ByVal time As String)
         ORHttpServer.UpdateDate()
-        If Gara Is Nothing OrElse Gara.StatoGara <> TypeStatoGara.Partita Then
+        If Gara Is Nothing OrElse Gara.StatoGara <> TypeStatoGara.Partenza Then
             sbErrori.Visible = True
             sbErrori.Text = 1
             Return
@@ -333,7 +333,7 @@ Partial Friend Class frmMain
         End If
 
         ORHttpServer.UpdateDate()
-        If Gara Is Nothing OrElse Gara.StatoGara <> TypeStatoGara.Partita Then
+        If Gara Is Nothing OrElse Gara.StatoGara <> TypeStatoGara.Partenza Then
             sbErrori.Visible = True
             sbErrori.Text = 1
         Else
@@ -362,7 +362,7 @@ Partial Friend Class frmMain
     End Sub
     Private Sub ServerGenericCallbackEx(type As WebCallbackType, data As GenericData)
         ORHttpServer.UpdateDate()
-        If Gara Is Nothing OrElse Gara.StatoGara <> TypeStatoGara.Partita Then
+        If Gara Is Nothing OrElse Gara.StatoGara <> TypeStatoGara.Partenza Then
             sbErrori.Visible = True
             sbErrori.Text = 1
             Return
@@ -372,28 +372,28 @@ Partial Friend Class frmMain
         ' the counters are refreshed and the call counts toward the periodic save.
         Dim Err As ErroreImport = Nothing
         Select Case type
-            Case WebCallbackType.CronoScarico
+            Case WebCallbackType.CronoFinish
                 Err = ImportCrono.Instance.ImportaTempiCrono(data, True)
-            Case WebCallbackType.CronoPunto
+            Case WebCallbackType.CronoStart
                 Err = ImportCrono.Instance.ImportaTempiCrono(data, False)
-            Case WebCallbackType.CronoRadioPunto
+            Case WebCallbackType.CronoRadio
                 Err = ImportCrono.Instance.ImportaTempiRadioCrono(data)
-            Case WebCallbackType.CalleRoTime
+            Case WebCallbackType.CardStart
                 Err = ImportCallero.Instance.ImportaTempoStart(data)
-            Case WebCallbackType.CalleRoPunch
-                Err = ImportCallero.Instance.ImportaTempoGenerico(data, WebCallbackType.CalleRoPunch)
-            Case WebCallbackType.CalleRoCheck
-                Err = ImportCallero.Instance.ImportaTempoGenerico(data, WebCallbackType.CalleRoCheck)
-            Case WebCallbackType.AntCallBack
+            Case WebCallbackType.CardClear
+                Err = ImportCallero.Instance.ImportaTempoGenerico(data, WebCallbackType.CardClear)
+            Case WebCallbackType.CardCheck
+                Err = ImportCallero.Instance.ImportaTempoGenerico(data, WebCallbackType.CardCheck)
+            Case WebCallbackType.ANT
                 ' The ANT loader is chosen by the automatic import version stored on
                 ' MyEngine.Instance.Gara. Only ANT_4_10 uses LoadServer410, and every other
                 ' version uses the normal mode.
-                If MyEngine.Instance.Gara.ANT.ImportAutoVersion = ANTVersion.ANT_4_10 Then
+                If MyEngine.Instance.Gara.ANT.ImportAutoVersion = ANTVersion.v410 Then
                     Err = ImportANT.Instance.LoadServer410(data)
                 Else
-                    Err = ImportANT.Instance.LoadServer(data, ANTImportMode.Normal)
+                    Err = ImportANT.Instance.LoadServer(data, ANTImportMode.Auto)
                 End If
-            Case WebCallbackType.AlgeTimeTrackFinal
+            Case WebCallbackType.AlgeTime
                 Err = FileImport.Instance.ImportaAlgeFinalTime(data)
             Case WebCallbackType.ChangeCard
                 Err = FileImport.Instance.ImportaChangeCard(data)
@@ -493,14 +493,14 @@ Partial Friend Class frmMain
         ' Before the start, only the error label is hidden, which clears the 1 set by rejected
         ' server data. Errori is left unchanged, and the warning and info labels stay as they
         ' were.
-        If Gara Is Nothing OrElse Gara.StatoGara <> TypeStatoGara.Partita Then
+        If Gara Is Nothing OrElse Gara.StatoGara <> TypeStatoGara.Partenza Then
             MessageBox.Show(LM.T("I dati server possono essere caricati solo a gara iniziata."), "", MessageBoxButtons.OK, MessageBoxIcon.Hand)
             sbErrori.Visible = False
             Return
         End If
 
         ' The Crono system gets its own dialog. Every other system uses FrmControlloSI.
-        If Gara.Sistema = TypeSistema.Crono Then
+        If Gara.Sistema = TypeSistema.Nessuno Then
             Dim Frm As New FrmCrono(Errori)
             Frm.ShowDialog()
         Else
@@ -541,11 +541,11 @@ Partial Friend Class frmMain
         ' This step runs whether or not a file was picked. The state moves forward only, never
         ' back, and the check relies on the TypeStatoGara values being ordered. The file is marked
         ' modified before the state backup is saved.
-        If Gara.StatoGara < TypeStatoGara.Primo_giro Then
-            Gara.StatoGara = TypeStatoGara.Primo_giro
+        If Gara.StatoGara < TypeStatoGara.Griglie Then
+            Gara.StatoGara = TypeStatoGara.Griglie
             ' Marks the file modified so the new state is saved.
             ModificaFile()
-            SalvaBackupStato(TypeStatoGara.Primo_giro)
+            SalvaBackupStato(TypeStatoGara.Griglie)
         End If
     End Sub
 

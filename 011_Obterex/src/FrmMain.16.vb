@@ -291,7 +291,7 @@ Partial Class frmMain
         Dim dlg As New Engine.UI.frmSelectCategorie(Gara, "Stampa")
 
         If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
-        If Gara.TipoGara = TypeGara.Stage Then
+        If Gara.TipoGara = TypeGara.Staffetta Then
             Dim d As New frmFrazione()
             ' Cancelling the leg prompt aborts the whole print, not just the leg choice.
             If d.ShowDialog() <> DialogResult.OK Then Exit Sub
@@ -305,7 +305,7 @@ Partial Class frmMain
         Dim dlg As New Engine.UI.frmSelectCategorie(Gara, "Stampa")
 
         If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
-        If Gara.TipoGara = TypeGara.Stage Then
+        If Gara.TipoGara = TypeGara.Staffetta Then
             Dim d As New frmFrazione()
             If d.ShowDialog() <> DialogResult.OK Then Exit Sub
             frazione = d.Frazione

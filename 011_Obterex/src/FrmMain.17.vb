@@ -244,7 +244,7 @@ Partial Class frmMain
     End Sub
 
     Private Sub ImportPercorsiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportPercorsiToolStripMenuItem.Click
-        ImportExcel.Instance.ImportaPercorsi("C:\temp\percorsi.xls", TypeImportaPercorsi.SoloPerPercorsi, TypeCreazionePercorsi.Categorie)
+        ImportExcel.Instance.ImportaPercorsi("C:\temp\percorsi.xls", TypeImportaPercorsi.SoloPercorsi, CType(-1, TypeCreazionePercorsi))
     End Sub
 
     Private Sub mnuUtilitaGiuriaDiGara_Click(sender As Object, e As EventArgs) Handles mnuUtilitaGiuriaDiGara.Click
@@ -360,24 +360,24 @@ Partial Class frmMain
         Dim dlg As New FolderBrowserDialog
 
         If dlg.ShowDialog = DialogResult.OK Then
-            For Each dati In NationsManager.Instance.GetAll
+            For Each dati As DatiNazione In NationsManager.Instance.GetAll
                 Dim filename = Path.Combine(dlg.SelectedPath, String.Format("{0}.png", dati.IsoA3))
                 DatiNazione.SalvaFileBandiera(dati, filename)
             Next
 
-            For Each dati In NationsManager.Instance.GetRegioni
+            For Each dati As DatiNazione In NationsManager.Instance.GetRegioni
                 Dim filename = Path.Combine(dlg.SelectedPath, String.Format("{0}.png", dati.IsoA3))
                 DatiNazione.SalvaFileBandiera(dati, filename)
             Next
 
 
-            For Each dati In NationsManager.Instance.GetRegioni
+            For Each dati As DatiNazione In NationsManager.Instance.GetRegioni
                 Dim filename = Path.Combine(dlg.SelectedPath, String.Format("{0}.png", dati.IOC))
                 DatiNazione.SalvaFileBandiera(dati, filename)
             Next
 
 
-            For Each dati In NationsManager.Instance.GetAll
+            For Each dati As DatiNazione In NationsManager.Instance.GetAll
                 Dim filename = Path.Combine(dlg.SelectedPath, String.Format("{0}.png", dati.IOC))
                 DatiNazione.SalvaFileBandiera(dati, filename)
             Next
@@ -443,7 +443,7 @@ Partial Class frmMain
         End If
         ' Import is allowed only once the race state is past CaricaIscritti. This relies on the
         ' enum values being ordered by race progress.
-        If Gara.StatoGara <= Enums.TypeStatoGara.CaricaIscritti Then
+        If Gara.StatoGara <= Enums.TypeStatoGara.FileNonAperto Then
             MessageBox.Show("Gara non aperta")
             Exit Sub
         End If
@@ -572,7 +572,7 @@ Partial Class frmMain
     Private Sub mnuExportIofEventorStartList_Click(sender As Object, e As EventArgs) Handles mnuEsportaIofEventorStartList.Click
         ' With an undefined grid type the start list carries no start times, so the user must
         ' confirm before exporting.
-        If Gara.TipoGriglia = GrigliaType.Indefinita Then
+        If Gara.TipoGriglia = GrigliaType.Nessuna Then
             If MessageBox.Show(LM.T("Non è stato impostato il tipo griglia, il file verrà esportato senza tempi partenza. Continuare?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
             End If
@@ -633,8 +633,8 @@ Partial Class frmMain
     Private Sub mnuPreGaraSaltaPreparazioneGriglie_Click(sender As Object, e As EventArgs) Handles mnuPreGaraSaltaPreparazioneGriglie.Click
         ' Skipping grid preparation only moves the race from ConfermaSportivi to
         ' PreparazioneGriglie. Any other state is left unchanged.
-        If Gara.StatoGara = TypeStatoGara.ConfermaSportivi Then
-            Gara.StatoGara = TypeStatoGara.PreparazioneGriglie
+        If Gara.StatoGara = TypeStatoGara.AtletiInseriti Then
+            Gara.StatoGara = TypeStatoGara.Griglie
         End If
     End Sub
 
@@ -697,7 +697,7 @@ Partial Class frmMain
 
 
     Private Sub mnuImportaIofGrigliaDiPartenza_Click(sender As Object, e As EventArgs) Handles mnuImportaIofGrigliaDiPartenza.Click
-        Dim dlg As New FrmImportaStartListIOF(Impex.IofExtension.None)
+        Dim dlg As New FrmImportaStartListIOF(Impex.IofExtension.Standard)
 
         dlg.ShowDialog()
     End Sub

@@ -35,7 +35,7 @@ Public Class FrmModificaEvento
         Gara.Societa = txtSocieta.Text
         Gara.DataGara = txtDataGara.Value
         Gara.DataGaraFine = txtDataGaraFine.Value
-        Gara.StatoGara = Enums.TypeStatoGara.Evento
+        Gara.StatoGara = Enums.TypeStatoGara.FileNuovo
 
         ' Setting DialogResult closes the modal dialog. The early exits above keep it open.
         DialogResult = DialogResult.OK

@@ -38,12 +38,12 @@ Friend Class FrmOpzioni
             ' asks for confirmation.
             ris = MsgBox(LM.T("Griglia già creata. Se si vogliono modificare i percorsi,") & vbCr & LM.T("le categorie e gli atleti occorrerà rielaborare la griglia.") & vbCr & LM.T("Continuare?"), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Obterex")
             If ris = MsgBoxResult.Yes Then
-                Gara.StatoGara = TypeStatoGara.InserimentoGAra
+                Gara.StatoGara = TypeStatoGara.AtletiInseriti
             End If
         End If
 
         If OptPregara.Checked = True Then
-            Gara.StatoGara = TypeStatoGara.PreGara
+            Gara.StatoGara = TypeStatoGara.Griglie
         End If
 
         If OptPreGaraChiuso.Checked = True Then
@@ -74,13 +74,13 @@ Friend Class FrmOpzioni
         If ris = MsgBoxResult.Yes Then
 
             If OptFTM.Checked = True Then
-                frmMain.ForzaChiusura(TypeSituazione.FT)
+                frmMain.ForzaChiusura(TypeSituazione.FTM)
                 giaFatto = True
             ElseIf OptDIS.Checked = True Then
-                frmMain.ForzaChiusura(TypeSituazione.DI)
+                frmMain.ForzaChiusura(TypeSituazione.DIS)
                 giaFatto = True
             ElseIf optNP.Checked = True Then
-                frmMain.ForzaChiusura(TypeSituazione.NP)
+                frmMain.ForzaChiusura(TypeSituazione.NPA)
                 giaFatto = True
             Else
                 MsgBox(LM.T("Nessuna Modalità Selezionata."), MsgBoxStyle.Information, LM.T("Forza Chiusura"))
@@ -100,7 +100,7 @@ Friend Class FrmOpzioni
         CartellaChiusura.Enabled = False
 
         ' In pre-race, only entry and pre-race remain selectable.
-        If Gara.StatoGara = TypeStatoGara.PreGara Then
+        If Gara.StatoGara = TypeStatoGara.Griglie Then
             OptPregara.Checked = True
             OptPreGaraChiuso.Enabled = False
             OptPartenza.Enabled = False

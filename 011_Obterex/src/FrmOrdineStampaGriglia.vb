@@ -15,7 +15,7 @@ Public Class FrmOrdineStampaGriglia
     ''' Shared so the last choices are restored each time the dialog opens, for as long as the
     ''' process runs; the defaults match the designer's initial state.
     ''' </summary>
-    Private Shared SaveOrdine As StartListOrder = StartListOrder.StartingTime
+    Private Shared SaveOrdine As StartListOrder = StartListOrder.TempoPartenza
     Private Shared SaveInverso As Boolean = False
     Private Shared SaveF1 As Boolean = False
     Private Shared SaveAtletiPerRiga As Integer = 3
@@ -31,13 +31,13 @@ Public Class FrmOrdineStampaGriglia
     Private Sub cmdStampa_Click(sender As Object, e As EventArgs) Handles cmdStampa.Click
         ' If no order option is checked, Ordine keeps its previous value.
         If optPettorale.Checked Then
-            Ordine = StartListOrder.Bib
+            Ordine = StartListOrder.Pettorale
         ElseIf optTempoPartenza.Checked Then
-            Ordine = StartListOrder.StartingTime
+            Ordine = StartListOrder.TempoPartenza
         ElseIf optTempoQualificazione.Checked Then
-            Ordine = StartListOrder.QualificationTime
+            Ordine = StartListOrder.TempoQualificazione
         ElseIf optOrdineInGriglia.Checked Then
-            Ordine = StartListOrder.Griglia
+            Ordine = StartListOrder.Ordine
         End If
 
         Inverso = chkOrdineInverso.Checked
@@ -63,10 +63,10 @@ Public Class FrmOrdineStampaGriglia
 
     Private Sub FrmOrdineStampa_Load(sender As Object, e As EventArgs) Handles Me.Load
         LM.Translate(Me)
-        optPettorale.Checked = (SaveOrdine = StartListOrder.Bib)
-        optTempoPartenza.Checked = (SaveOrdine = StartListOrder.StartingTime)
-        optTempoQualificazione.Checked = (SaveOrdine = StartListOrder.QualificationTime)
-        optOrdineInGriglia.Checked = (SaveOrdine = StartListOrder.Griglia)
+        optPettorale.Checked = (SaveOrdine = StartListOrder.Pettorale)
+        optTempoPartenza.Checked = (SaveOrdine = StartListOrder.TempoPartenza)
+        optTempoQualificazione.Checked = (SaveOrdine = StartListOrder.TempoQualificazione)
+        optOrdineInGriglia.Checked = (SaveOrdine = StartListOrder.Ordine)
         ' NumericUpDown throws if the value is outside 1 to 10; this value is only ever saved from
         ' this same control.
         udAtletiPerRiga.Value = SaveAtletiPerRiga

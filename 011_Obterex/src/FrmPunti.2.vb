@@ -39,7 +39,7 @@ Partial Friend Class FrmPunti
 			For I = 0 To CmbNumeroPunti.SelectedIndex
 				TxtPunto(I).Enabled = True
 				LblPunto(I).Enabled = True
-                If Gara.TipoGara = Enums.TypeGara.PBG Then
+                If Gara.TipoGara = Enums.TypeGara.Normale Then
 					TxtPunteggio(I).Enabled = False
 					ChkObbligatorio(I).Enabled = False
 				Else

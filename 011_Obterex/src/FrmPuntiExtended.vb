@@ -77,7 +77,7 @@ Friend Class FrmPuntiExtended
         For i = 0 To PuntiList.Count - 1
             Dim r = PuntiList(i)
             percorso.SequenzaPunti(i) = r.Codice
-            If Gara.TipoGara = TypeGara.TipoGara_Score Then
+            If Gara.TipoGara = TypeGara.Score Then
                 percorso.PuntiScore(i) = r.Punteggio
                 percorso.LanterneObbligatorie(i) = r.Obbligatorio
                 If r.MeetingPoint Then percorso.MeetingPoints.Add(r.Codice)
@@ -104,7 +104,7 @@ Friend Class FrmPuntiExtended
         ' SelectedIndexChanged, which loads rows into PuntiList.
         LoadGrid()
 
-        If Gara.TipoGara <> TypeGara.TipoGara_Score Then
+        If Gara.TipoGara <> TypeGara.Score Then
             ChkTempoLimite.Visible = False
             CartellaLimite.Visible = False
         End If
@@ -131,7 +131,7 @@ Friend Class FrmPuntiExtended
             Dim p As New Punto
             p.Progressivo = i + 1
             p.Codice = percorso.SequenzaPunti(i)
-            If Gara.TipoGara = TypeGara.TipoGara_Score Then
+            If Gara.TipoGara = TypeGara.Score Then
                 p.Punteggio = percorso.PuntiScore(i)
                 p.Obbligatorio = percorso.LanterneObbligatorie(i)
 
@@ -140,7 +140,7 @@ Friend Class FrmPuntiExtended
             End If
             PuntiList.Add(p)
         Next
-        If Gara.TipoGara = TypeGara.TipoGara_Score Then
+        If Gara.TipoGara = TypeGara.Score Then
             Me.ChkTempoLimite.Checked = percorso.UtilizzoTempoLimite
             Me.CartellaLimite.Visible = percorso.UtilizzoTempoLimite
         End If
@@ -243,7 +243,7 @@ ERRORE:
         c.MaximumValue = MAX_CODE
         grid.Columns.Add("Codice", LM.T("Codice"), c).Width = 80
         ' Score columns exist only for score events, and MeetingPoint only for team score events.
-        If Gara.TipoGara = TypeGara.TipoGara_Score Then
+        If Gara.TipoGara = TypeGara.Score Then
             grid.Columns.Add("Obbligatorio", LM.T("Obbligatorio"), GetType(Boolean)).Width = 80
             grid.Columns.Add("Punteggio", LM.T("Punteggio"), GetType(Integer)).Width = 80
             If Gara.ScoreTeam Then grid.Columns.Add("MeetingPoint", LM.T("MeetingPoint"), GetType(Boolean)).Width = 80

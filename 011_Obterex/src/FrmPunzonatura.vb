@@ -17,7 +17,7 @@ Public Class FrmPunzonatura
         ' This converts a TypeSistema to TypeSistemaEx by underlying value, so shared members must
         ' keep the same numbers in both enums.
         SistemaPre = sistema
-        If soloTempoGara = True Then SistemaPre = Engine.Enums.TypeSistemaEx.Manuale
+        If soloTempoGara = True Then SistemaPre = Engine.Enums.TypeSistemaEx.Nessuno
         ' ToeTouch takes precedence over soloTempoGara because it is assigned last.
         If toetouch = True Then SistemaPre = Engine.Enums.TypeSistemaEx.ToeTouch
 
@@ -37,7 +37,7 @@ Public Class FrmPunzonatura
         ' A value matching no case leaves the designer default, Manuale, checked and raises no
         ' event.
         Select Case SistemaPre
-            Case Engine.Enums.TypeSistemaEx.Manuale
+            Case Engine.Enums.TypeSistemaEx.Nessuno
                 Me.optPREManuale.Checked = True
             Case Engine.Enums.TypeSistemaEx.ToeTouch
                 Me.optPREToeTouch.Checked = True
@@ -63,7 +63,7 @@ Public Class FrmPunzonatura
     Private Sub SetTypeTempi()
 
         Select Case SistemaTempi
-            Case Engine.Enums.TypeSistema.Manuale
+            Case Engine.Enums.TypeSistema.Nessuno
                 Me.optTimeManuale.Checked = True
 
             Case Engine.Enums.TypeSistema.sportIdent
@@ -94,7 +94,7 @@ Public Class FrmPunzonatura
 
         Me.GroupTempi.Enabled = True
 
-        Me.SistemaPre = Engine.Enums.TypeSistemaEx.Manuale
+        Me.SistemaPre = Engine.Enums.TypeSistemaEx.Nessuno
 
     End Sub
 
@@ -155,7 +155,7 @@ Public Class FrmPunzonatura
 
     Private Sub optTimeManuale_CheckedChanged(sender As Object, e As EventArgs) Handles optTimeManuale.CheckedChanged
 
-        Me.SistemaTempi = Engine.Enums.TypeSistema.Manuale
+        Me.SistemaTempi = Engine.Enums.TypeSistema.Nessuno
 
     End Sub
 

@@ -103,12 +103,12 @@ Private Sub CmdStampa_Click(ByVal eventSender As System.Object, ByVal eventArgs 
     ' array is still passed and printing still runs.
     Dim ListTypes As New List(Of TypeSituazione)
 
-    If ChkCLA.Checked Then ListTypes.Add(TypeSituazione.CL)
-    If ChkFTM.Checked Then ListTypes.Add(TypeSituazione.FT)
-    If ChkERR.Checked Then ListTypes.Add(TypeSituazione.PE)
-    If chkMAN.Checked Then ListTypes.Add(TypeSituazione.PM)
-    If ChkRIT.Checked Then ListTypes.Add(TypeSituazione.RI)
-    If ChkSQU.Checked Then ListTypes.Add(TypeSituazione.SQ)
+    If ChkCLA.Checked Then ListTypes.Add(TypeSituazione.CLA)
+    If ChkFTM.Checked Then ListTypes.Add(TypeSituazione.FTM)
+    If ChkERR.Checked Then ListTypes.Add(TypeSituazione.ERR)
+    If chkMAN.Checked Then ListTypes.Add(TypeSituazione.MAN)
+    If ChkRIT.Checked Then ListTypes.Add(TypeSituazione.RIT)
+    If ChkSQU.Checked Then ListTypes.Add(TypeSituazione.SQU)
     frmMain.StampaCronologico(ChkPettorale.Checked, ChkNome.Checked, ChkSocieta.Checked, ChkStato.Checked, ListTypes.ToArray)
 
     ' The form closes only after the print call returns.

@@ -109,7 +109,7 @@ Public Class FrmStampaSymbols
                 End If
             Next
             If v Is Nothing Then
-                log.Add(New DatiErrore(Enums.TypeErrore.Terrain, LM.T("Categoria '{0}' mancante.", cl.Nome)))
+                log.Add(New DatiErrore(Enums.TypeErrore.Warning, LM.T("Categoria '{0}' mancante.", cl.Nome)))
             Else
                 ' The course-code check is skipped for multi-course events; only the
                 ' missing-category check applies then.
@@ -118,11 +118,11 @@ Public Class FrmStampaSymbols
                     Dim p1 = Gara.GetPercorso(cl.Percorso)
                     Dim p2 = fl.GetPercorso(v.Course)
                     If p1 Is Nothing Then
-                        log.Add(New DatiErrore(Enums.TypeErrore.MapPath, LM.T("Percorso Obterex '{0}' mancante, categoria '{1}'", cl.Percorso, cl.Nome)))
+                        log.Add(New DatiErrore(Enums.TypeErrore.Warning, LM.T("Percorso Obterex '{0}' mancante, categoria '{1}'", cl.Percorso, cl.Nome)))
                     ElseIf p2 Is Nothing Then
-                        log.Add(New DatiErrore(Enums.TypeErrore.MapPath, LM.T("Percorso Symbols '{0}' mancante, categoria '{1}'", v.Course, v.Name)))
+                        log.Add(New DatiErrore(Enums.TypeErrore.Warning, LM.T("Percorso Symbols '{0}' mancante, categoria '{1}'", v.Course, v.Name)))
                     ElseIf Not ControlloPercorso(p1, p2, fl) Then
-                        log.Add(New DatiErrore(Enums.TypeErrore.MapPath, LM.T("I codici del percorso Symbols '{0}' non corrispondono al percorso '{1}' associato alla categoria '{2}'", v.Course, cl.Percorso, cl.Nome)))
+                        log.Add(New DatiErrore(Enums.TypeErrore.Warning, LM.T("I codici del percorso Symbols '{0}' non corrispondono al percorso '{1}' associato alla categoria '{2}'", v.Course, cl.Percorso, cl.Nome)))
                     End If
                 End If
             End If

@@ -120,7 +120,7 @@ Public Class FrmStampaSymbolsMD
         Next
 
         If cat Is Nothing Then
-          errors.Add(New DatiErrore(TypeErrore.AvvisoGenerico, LM.T("Categoria '{0}' mancante nel file Symbols gara '{1}'.", category.Nome, gar + 1)))
+          errors.Add(New DatiErrore(TypeErrore.Warning, LM.T("Categoria '{0}' mancante nel file Symbols gara '{1}'.", category.Nome, gar + 1)))
         End If
       Next
     Next
@@ -144,7 +144,7 @@ Public Class FrmStampaSymbolsMD
     ' The up-down is limited to 5–10 mm, so boxSize runs from 0.5 to 1.0. The default 6 gives 0.6.
     boxSize = Me.udBoxSize.Value / 10
 
-    Dim fileName As String = Symbols.LDStampa.Instance.StampaListe(files, TypeLista.ListaDescrittiva, "", boxSize)
+    Dim fileName As String = Symbols.LDStampa.Instance.StampaListe(files, TypeLista.Normal, "", boxSize)
     If IO.File.Exists(fileName) Then
       OpenLink(fileName)
     End If

@@ -57,7 +57,7 @@ Public Class FrmStartFinish
 
     ' Disabling does not clear Checked, so a saved alternate station stays selected and Ok writes
     ' it back on other systems.
-    optStart2.Enabled = Gara.Sistema = TypeSistema.ObterexTempoStandard
+    optStart2.Enabled = Gara.Sistema = TypeSistema.ObterexTS
     optStart3.Enabled = optStart2.Enabled
     optFinish2.Enabled = optStart2.Enabled
     optFinish3.Enabled = optStart2.Enabled

@@ -112,16 +112,16 @@ Partial Friend Class FrmStatistiche
 				Griglia(i, 2) = New SourceGrid.Cells.Cell(Iscritti)
 				' Indexing the dictionary throws if a status key is missing, so the result must
 				' hold an entry for every status shown.
-				Griglia(i, 3) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.IP))
-				Griglia(i, 4) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.CL))
-				Griglia(i, 5) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.FT))
-				Griglia(i, 6) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.PE))
-				Griglia(i, 7) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.PM))
-				Griglia(i, 8) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.RI))
-				Griglia(i, 9) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.SQ))
-				Griglia(i, 10) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.DI))
-				Griglia(i, 11) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.GA))
-				Griglia(i, 12) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.NP))
+				Griglia(i, 3) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.PAR))
+				Griglia(i, 4) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.CLA))
+				Griglia(i, 5) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.FTM))
+				Griglia(i, 6) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.ERR))
+				Griglia(i, 7) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.MAN))
+				Griglia(i, 8) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.RIT))
+				Griglia(i, 9) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.SQU))
+				Griglia(i, 10) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.DIS))
+				Griglia(i, 11) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.GAR))
+				Griglia(i, 12) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.NPA))
 				i = i + 1
 			Next
 		End With
@@ -136,16 +136,16 @@ Partial Friend Class FrmStatistiche
         Griglia(i, 0) = New SourceGrid.Cells.Cell(LM.T("TOTALE"))
 		Griglia(i, 1) = New SourceGrid.Cells.Cell(Nc)
 		Griglia(i, 2) = New SourceGrid.Cells.Cell(Iscritti)
-		Griglia(i, 3) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.IP))
-		Griglia(i, 4) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.CL))
-		Griglia(i, 5) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.FT))
-		Griglia(i, 6) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.PE))
-		Griglia(i, 7) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.PM))
-		Griglia(i, 8) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.RI))
-		Griglia(i, 9) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.SQ))
-		Griglia(i, 10) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.DI))
-		Griglia(i, 11) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.GA))
-		Griglia(i, 12) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.NP))
+		Griglia(i, 3) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.PAR))
+		Griglia(i, 4) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.CLA))
+		Griglia(i, 5) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.FTM))
+		Griglia(i, 6) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.ERR))
+		Griglia(i, 7) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.MAN))
+		Griglia(i, 8) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.RIT))
+		Griglia(i, 9) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.SQU))
+		Griglia(i, 10) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.DIS))
+		Griglia(i, 11) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.GAR))
+		Griglia(i, 12) = New SourceGrid.Cells.Cell(Stat(Engine.Enums.TypeSituazione.NPA))
 	End Sub
 #End Region
 

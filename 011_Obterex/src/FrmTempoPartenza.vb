@@ -30,7 +30,7 @@ Friend Class FrmTempoPartenza
         ' 7 equals MsgBoxResult.No, so the arrival times are recalculated only when a race in
         ' progress gets a Yes answer.
         Dim rispTempiIn As Short = 7
-        If (Gara.StatoGara = Enums.TypeStatoGara.InGara) Then
+        If (Gara.StatoGara = Enums.TypeStatoGara.Partenza) Then
             rispTempiIn = MsgBox(LM.T("Ricalcolare i tempi di arrivo?"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, LM.T("Tempo Partenza"))
         End If
         If rispTempiIn = MsgBoxResult.Yes Then

@@ -83,7 +83,7 @@ Public Class FrmTratte
 
         ' Relies on Stati being ordered so every state from PartenzaEffettuata on counts as
         ' started; the warning only appears if this dialog changed something.
-        If Gara.StatoGara >= Engine.Dati.Stati.PartenzaEffettuata AndAlso Modifica Then
+        If Gara.StatoGara >= Engine.Enums.TypeStatoGara.Partenza AndAlso Modifica Then
             MessageBox.Show(LM.T("NB: Per rendere effettive le modifiche occorre ricaricare gli scarichi."), LM.T("Tempo Mimino Tratte"), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End If
     End Sub

@@ -121,7 +121,7 @@ Public Class GridEditors
             ' Every TrailRange member needs a case here. Otherwise the names list falls out of
             ' step with the codes list.
             Select Case range
-                Case Engine.Enums.TrailRange.Nessuno
+                Case Engine.Enums.TrailRange.A
                     listaNomi.Add("A")
                 Case Engine.Enums.TrailRange.Ab
                     listaNomi.Add("AB")

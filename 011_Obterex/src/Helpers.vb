@@ -47,12 +47,12 @@ Public Class Helpers
     End Function
 
     Public Function MostraPunti() As Boolean
-        If Gara.TipoPunteggio = Enums.PunteggiType.Passaggi Then
+        If Gara.TipoPunteggio = Enums.PunteggiType.Nessuno Then
             Return False
         End If
         ' With the option off, points always show; with it on, only once the race is closed.
         ' Passaggi scoring never shows points.
-        Return Gara.StatoGara = Enums.TypeStatoGara.Closed Or Not MyEngine.Instance.Opzioni.StampaPunteggiGaraChiusa
+        Return Gara.StatoGara = Enums.TypeStatoGara.GaraChiusa Or Not MyEngine.Instance.Opzioni.StampaPunteggiGaraChiusa
     End Function
 
     Public Function GetDescrizioneStato(ByVal stato As Enums.TypeSituazione) As String
@@ -61,65 +61,65 @@ Public Class Helpers
 
     Public Function GetDescrizioneStatoEx(ByVal stato As Enums.TypeSituazione) As String
         Select Case stato
-            Case Enums.TypeSituazione.Classificato : Return LM.T("CL - Classificato")
-            Case Enums.TypeSituazione.Disperso : Return LM.T("DI - Disperso")
-            Case Enums.TypeSituazione.FuoriTempo : Return LM.T("FT - Fuori Tempo Massimo")
-            Case Enums.TypeSituazione.NonPartito : Return LM.T("NP - Non Partito")
-            Case Enums.TypeSituazione.Partenza : Return LM.T("IP - Partenza")
-            Case Enums.TypeSituazione.PunzonaturaErrata : Return LM.T("PE - Punzonatura Errata")
-            Case Enums.TypeSituazione.PunzonaturaMancante : Return LM.T("PM - Punzonatura Mancante")
-            Case Enums.TypeSituazione.Ritirato : Return LM.T("RI - Ritirato")
-            Case Enums.TypeSituazione.Squalificato : Return LM.T("SQ - Squalificato")
-            Case Enums.TypeSituazione.InGara : Return LM.T("GA - In Gara")
+            Case Enums.TypeSituazione.CLA : Return LM.T("CL - Classificato")
+            Case Enums.TypeSituazione.DIS : Return LM.T("DI - Disperso")
+            Case Enums.TypeSituazione.FTM : Return LM.T("FT - Fuori Tempo Massimo")
+            Case Enums.TypeSituazione.NPA : Return LM.T("NP - Non Partito")
+            Case Enums.TypeSituazione.PAR : Return LM.T("IP - Partenza")
+            Case Enums.TypeSituazione.ERR : Return LM.T("PE - Punzonatura Errata")
+            Case Enums.TypeSituazione.MAN : Return LM.T("PM - Punzonatura Mancante")
+            Case Enums.TypeSituazione.RIT : Return LM.T("RI - Ritirato")
+            Case Enums.TypeSituazione.SQU : Return LM.T("SQ - Squalificato")
+            Case Enums.TypeSituazione.GAR : Return LM.T("GA - In Gara")
         End Select
         Return ""
     End Function
 
     Public Function GetSituazione(ByVal stato As Enums.TypeSituazione) As String
         Select Case stato
-            Case Enums.TypeSituazione.Classificato : Return LM.T("CL")
-            Case Enums.TypeSituazione.Disperso : Return LM.T("DI")
-            Case Enums.TypeSituazione.PunzonaturaErrata : Return LM.T("PE")
-            Case Enums.TypeSituazione.FuoriTempo : Return LM.T("FT")
-            Case Enums.TypeSituazione.PunzonaturaMancante : Return LM.T("PM")
-            Case Enums.TypeSituazione.NonPartito : Return LM.T("NP")
-            Case Enums.TypeSituazione.Partenza : Return LM.T("IP")
-            Case Enums.TypeSituazione.Ritirato : Return LM.T("RI")
-            Case Enums.TypeSituazione.Squalificato : Return LM.T("SQ")
-            Case Enums.TypeSituazione.InGara : Return LM.T("GA")
+            Case Enums.TypeSituazione.CLA : Return LM.T("CL")
+            Case Enums.TypeSituazione.DIS : Return LM.T("DI")
+            Case Enums.TypeSituazione.ERR : Return LM.T("PE")
+            Case Enums.TypeSituazione.FTM : Return LM.T("FT")
+            Case Enums.TypeSituazione.MAN : Return LM.T("PM")
+            Case Enums.TypeSituazione.NPA : Return LM.T("NP")
+            Case Enums.TypeSituazione.PAR : Return LM.T("IP")
+            Case Enums.TypeSituazione.RIT : Return LM.T("RI")
+            Case Enums.TypeSituazione.SQU : Return LM.T("SQ")
+            Case Enums.TypeSituazione.GAR : Return LM.T("GA")
         End Select
         Return ""
     End Function
 
     Public Function ImportSituazione(stato As String) As Enums.TypeSituazione
         Select Case stato
-            Case "CL" : Return Enums.TypeSituazione.Classificato
-            Case "DI" : Return Enums.TypeSituazione.Disperso
-            Case "PE" : Return Enums.TypeSituazione.PunzonaturaErrata
-            Case "FT" : Return Enums.TypeSituazione.FuoriTempo
-            Case "PM" : Return Enums.TypeSituazione.PunzonaturaMancante
-            Case "NP" : Return Enums.TypeSituazione.NonPartito
-            Case "IP" : Return Enums.TypeSituazione.Partenza
-            Case "RI" : Return Enums.TypeSituazione.Ritirato
-            Case "SQ" : Return Enums.TypeSituazione.Squalificato
-            Case "GA" : Return Enums.TypeSituazione.InGara
+            Case "CL" : Return Enums.TypeSituazione.CLA
+            Case "DI" : Return Enums.TypeSituazione.DIS
+            Case "PE" : Return Enums.TypeSituazione.ERR
+            Case "FT" : Return Enums.TypeSituazione.FTM
+            Case "PM" : Return Enums.TypeSituazione.MAN
+            Case "NP" : Return Enums.TypeSituazione.NPA
+            Case "IP" : Return Enums.TypeSituazione.PAR
+            Case "RI" : Return Enums.TypeSituazione.RIT
+            Case "SQ" : Return Enums.TypeSituazione.SQU
+            Case "GA" : Return Enums.TypeSituazione.GAR
         End Select
         ' Any code not listed, including lower case or padded text, is read as Partenza.
-        Return Enums.TypeSituazione.Partenza
+        Return Enums.TypeSituazione.PAR
     End Function
 
     Public Function GetSituazioneOrigare(ByVal stato As Enums.TypeSituazione) As String
         Select Case stato
-            Case Enums.TypeSituazione.Classificato : Return "CL"
-            Case Enums.TypeSituazione.PunzonaturaErrata : Return "PE"
-            Case Enums.TypeSituazione.FuoriTempo : Return "FT"
-            Case Enums.TypeSituazione.PunzonaturaMancante : Return "PM"
-            Case Enums.TypeSituazione.NonPartito : Return "NP"
+            Case Enums.TypeSituazione.CLA : Return "CL"
+            Case Enums.TypeSituazione.ERR : Return "PE"
+            Case Enums.TypeSituazione.FTM : Return "FT"
+            Case Enums.TypeSituazione.MAN : Return "PM"
+            Case Enums.TypeSituazione.NPA : Return "NP"
             ' InGara becomes IP and Disperso becomes SQ, so reading the code back with
             ' ImportSituazione gives Partenza or Squalificato instead.
-            Case Enums.TypeSituazione.Partenza, Enums.TypeSituazione.InGara : Return "IP"
-            Case Enums.TypeSituazione.Ritirato : Return "RI"
-            Case Enums.TypeSituazione.Disperso, Enums.TypeSituazione.Squalificato : Return "SQ"
+            Case Enums.TypeSituazione.PAR, Enums.TypeSituazione.GAR : Return "IP"
+            Case Enums.TypeSituazione.RIT : Return "RI"
+            Case Enums.TypeSituazione.DIS, Enums.TypeSituazione.SQU : Return "SQ"
             Case Else : Return ""
         End Select
     End Function
@@ -127,7 +127,7 @@ Public Class Helpers
     Public Function GetPosizioneOrSituazione(ByVal at As DatiAtleta) As String
         If at Is Nothing Then Return ""
 
-        If at.Situazione = Enums.TypeSituazione.Classificato Then
+        If at.Situazione = Enums.TypeSituazione.CLA Then
             Return String.Format("{0}", at.Posizione)
         End If
 
@@ -227,16 +227,16 @@ Public Class Helpers
         Dim r As New Dictionary(Of Enums.TypeSituazione, Integer)
         liberi = 0
         atleti = 0
-        r(Enums.TypeSituazione.Classificato) = 0
-        r(Enums.TypeSituazione.Disperso) = 0
-        r(Enums.TypeSituazione.PunzonaturaErrata) = 0
-        r(Enums.TypeSituazione.FuoriTempo) = 0
-        r(Enums.TypeSituazione.InGara) = 0
-        r(Enums.TypeSituazione.PunzonaturaMancante) = 0
-        r(Enums.TypeSituazione.NonPartito) = 0
-        r(Enums.TypeSituazione.Partenza) = 0
-        r(Enums.TypeSituazione.Ritirato) = 0
-        r(Enums.TypeSituazione.Squalificato) = 0
+        r(Enums.TypeSituazione.CLA) = 0
+        r(Enums.TypeSituazione.DIS) = 0
+        r(Enums.TypeSituazione.ERR) = 0
+        r(Enums.TypeSituazione.FTM) = 0
+        r(Enums.TypeSituazione.GAR) = 0
+        r(Enums.TypeSituazione.MAN) = 0
+        r(Enums.TypeSituazione.NPA) = 0
+        r(Enums.TypeSituazione.PAR) = 0
+        r(Enums.TypeSituazione.RIT) = 0
+        r(Enums.TypeSituazione.SQU) = 0
 
         If cat Is Nothing Then
             ' With no category every runner is counted; vacant slots go to liberi but still count
@@ -575,14 +575,14 @@ Public Class Helpers
     Public Function ControlloIscrizioniAtleta(atleta As DatiAtleta, gara As DatiGara, type As Enums.TypeImportaIscrizioni, buttons As MessageBoxButtons) As DialogResult
         ' Add mode accepts every runner without a duplicate check, and Skip mode turns down any
         ' runner that looks already registered.
-        If type = Enums.TypeImportaIscrizioni.Add Then Return DialogResult.Yes
+        If type = Enums.TypeImportaIscrizioni.ImportaTutto Then Return DialogResult.Yes
 
         ' The chip number is passed as invariant culture text so the comparison does not depend on
         ' regional settings.
         Dim ali As DatiAtleta = gara.ControlloGiaIscritto(atleta.GetNome(), atleta.Tessera, atleta.CalleRo.ToString(System.Globalization.CultureInfo.InvariantCulture), atleta.MyId)
         If ali Is Nothing Then Return DialogResult.Yes
 
-        If type = Enums.TypeImportaIscrizioni.Skip Then Return DialogResult.No
+        If type = Enums.TypeImportaIscrizioni.NonImportare Then Return DialogResult.No
 
         ' Domanda.
         Dim s = LM.T("Un atleta con dati simili risulta già iscritto:") & vbCrLf

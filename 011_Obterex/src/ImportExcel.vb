@@ -458,7 +458,7 @@ Public Class ImportExcel
                 ' A single space rather than an empty string.
                 atleta.Nome = " "
                 ' Every imported athlete is marked Arrivato whatever the sheet holds.
-                atleta.Situazione = Enums.TypeSituazione.Arrivato
+                atleta.Situazione = Enums.TypeSituazione.CLA
 
                 Dim societa As String = sheet.Cells(iRow, iColSocieta).StringValue
                 Dim codiceSocieta As Integer = 0
@@ -536,8 +536,8 @@ Public Class ImportExcel
 
             End While
             ' The race state is only ever raised to ConfermatoSpazioTrail, never lowered.
-            If Gara.StatoGara < Enums.TypeStatoGara.ConfermatoSpazioTrail Then
-                Gara.StatoGara = Enums.TypeStatoGara.ConfermatoSpazioTrail
+            If Gara.StatoGara < Enums.TypeStatoGara.AtletiInseriti Then
+                Gara.StatoGara = Enums.TypeStatoGara.AtletiInseriti
             End If
 
             cdf.Close()
@@ -553,14 +553,14 @@ Public Class ImportExcel
     ''' with no courses.
     ''' </summary>
     Public Sub ImportaPercorsi(ByVal StrPercorsoFile As String, ByVal importazione As Enums.TypeImportaPercorsi, ByVal creazione As Enums.TypeCreazionePercorsi)
-        If creazione = Enums.TypeCreazionePercorsi.InserimentoMultiplo Then
+        If creazione = Enums.TypeCreazionePercorsi.Sovrascrivi Then
             If Me.ImportaPercorso(importazione) Then
                 Gara.Percorsi.Clear()
             End If
         End If
         ' With Puntisolo nothing is read here, and because ImportaPercorso is False for it,
         ' nothing was cleared either.
-        If importazione = Enums.TypeImportaPercorsi.Puntisolo Then
+        If importazione = CType(-1, Enums.TypeImportaPercorsi) Then
             Return
         End If
         Try
@@ -710,15 +710,15 @@ Public Class ImportExcel
                 ' An unrecognised status leaves Situazione unchanged.
                 Select Case stato
                     Case "OK"
-                        atleta.Situazione = Enums.TypeSituazione.Arrivato
+                        atleta.Situazione = Enums.TypeSituazione.CLA
                     Case "MissingPunch"
-                        atleta.Situazione = Enums.TypeSituazione.ToccaPunto
+                        atleta.Situazione = Enums.TypeSituazione.MAN
                     Case "DidNotFinish"
-                        atleta.Situazione = Enums.TypeSituazione.Ritirato
+                        atleta.Situazione = Enums.TypeSituazione.RIT
                 End Select
                 If Not String.IsNullOrEmpty(idPunto) Then
                     'ecco l'accrocchio
-                    If atleta.Situazione = Enums.TypeSituazione.Arrivato Then
+                    If atleta.Situazione = Enums.TypeSituazione.CLA Then
                         ' The control sequence is built only while percorso is set. That is from
                         ' the row that created a new category until the next new athlete whose
                         ' category already exists, and only from rows whose status left the
@@ -745,7 +745,7 @@ Public Class ImportExcel
             cdf = Nothing
             ' Unlike the trail import, the state is set unconditionally, even if it was further
             ' along.
-            Gara.StatoGara = Enums.TypeStatoGara.GaraImportata
+            Gara.StatoGara = Enums.TypeStatoGara.Partenza
             MessageBox.Show(LM.T("Gara importata"), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore importazione file."), ex, MessageBoxButtons.OK, ExtendedMessageBoxIcon.Error)
@@ -948,11 +948,11 @@ Public Class ImportExcel
                 ' Vuoto and replaces the existing value.
                 Select Case cell.StringValue
                     Case "M"
-                        at.Sesso = Enums.TypeSesso.Maschile
+                        at.Sesso = Enums.TypeSesso.M
                     Case "F"
-                        at.Sesso = Enums.TypeSesso.Femminile
+                        at.Sesso = Enums.TypeSesso.F
                     Case Else
-                        at.Sesso = Enums.TypeSesso.Vuoto
+                        at.Sesso = Enums.TypeSesso.U
                 End Select
             Case Campo.Passo
                 ' True only for the exact text "Ago".
@@ -964,11 +964,11 @@ Public Class ImportExcel
             Case Campo.ModGriglia
                 Select Case cell.StringValue
                     Case "P"
-                        at.ModGriglia = Enums.TypeGriglia.Pettorale
+                        at.ModGriglia = Enums.TypeGriglia.Presto
                     Case "T"
-                        at.ModGriglia = Enums.TypeGriglia.Tempo
+                        at.ModGriglia = Enums.TypeGriglia.Tardi
                     Case Else
-                        at.ModGriglia = Enums.TypeGriglia.Libera
+                        at.ModGriglia = Enums.TypeGriglia.No
                 End Select
             Case Campo.Quota
                 Try
@@ -1184,7 +1184,7 @@ Public Class ImportExcel
 
     Private Function ImportaPercorso(ByVal importazione As Enums.TypeImportaPercorsi) As Boolean
         ' True for PuntiEPercorsi and Percorsisolo.
-        Return importazione = Enums.TypeImportaPercorsi.PuntiEPercorsi Or importazione = Enums.TypeImportaPercorsi.Percorsisolo
+        Return importazione = Enums.TypeImportaPercorsi.Tutto Or importazione = Enums.TypeImportaPercorsi.SoloPercorsi
     End Function
 
     ''' <summary>
@@ -1192,7 +1192,7 @@ Public Class ImportExcel
     ''' new course is returned even if the name already exists.
     ''' </summary>
     Private Function CreaPercorso(ByVal nome As String, ByVal creazione As Enums.TypeCreazionePercorsi, ByVal importazione As Enums.TypeImportaPercorsi) As DatiPercorso
-        If creazione = Enums.TypeCreazionePercorsi.Aggiornamento Then
+        If creazione = Enums.TypeCreazionePercorsi.CreaNuovo Then
             If Me.ImportaPercorso(importazione) Then
                 Dim ret As DatiPercorso = Gara.GetPercorso(nome)
                 If ret IsNot Nothing Then

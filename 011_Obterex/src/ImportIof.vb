@@ -72,7 +72,7 @@ Public Class ImportIof
             ' file is checked before parsing and the import stops with a message.
             If CheckFile(TempFile) = False Then Return False
 
-            LoadFileIOF(TempFile, CancellaDati, IofExtension.Classes)
+            LoadFileIOF(TempFile, CancellaDati, IofExtension.Fiso)
 
             frmMain.Instance.ResetWaitForm()
             Return True
@@ -89,7 +89,7 @@ Public Class ImportIof
 
     Public Function ImportaGara([file] As String) As Boolean
 
-        Dim aProget As New DatiProgetto(Enums.TypeProgetto.Competition)
+        Dim aProget As New DatiProgetto(Enums.TypeProgetto.SingleDay)
         ' Importing a race starts a new project, replacing the one currently open.
         MyEngine.Instance.NuovoProgetto(aProget)
         Dim aDati As DialogResult = DialogResult.Cancel
@@ -105,13 +105,13 @@ Public Class ImportIof
             Return False
         End Try
         With aGara
-            .StatoGara = Enums.TypeStatoGara.Preparazione
+            .StatoGara = Enums.TypeStatoGara.FileNuovo
             .DataGara = aRes.Date
             ' A year before 2000 is taken as a missing date and replaced with the current date.
             If (.DataGara.Year < 2000) Then .DataGara = Now
             .TempoPartenzaSportIdent = aRes.StartTime
             .DescrizioneGara = aRes.Name
-            .Sistema = Enums.TypeSistema.Classifica
+            .Sistema = Enums.TypeSistema.Nessuno
 
             Dim aFrm As New FrmModificaGara(aProget)
             aFrm.ShowDialog()
@@ -151,7 +151,7 @@ Public Class ImportIof
             Next
 
             ' The state moves to finish only after all athletes and their times are in.
-            .StatoGara = Enums.TypeStatoGara.Arrivo
+            .StatoGara = Enums.TypeStatoGara.GaraChiusa
 
             Return True
         End With
@@ -168,7 +168,7 @@ Public Class ImportIof
         Else
             ' The file was successfully downloaded
             Try
-                LoadFileIOF(TempFile, CancellaDati, IofExtension.Classes)
+                LoadFileIOF(TempFile, CancellaDati, IofExtension.Fiso)
 
                 frmMain.Instance.ResetWaitForm()
             Catch ex As Exception
@@ -275,27 +275,27 @@ Public Class ImportIof
     Private Function GetResultStatus(type As IofResultStatus) As Enums.TypeSituazione
         Select Case type
             Case IofResultStatus.Cancelled
-                Return Enums.TypeSituazione.RitiratoVolontario
+                Return Enums.TypeSituazione.RIT
             Case IofResultStatus.Disqualified
-                Return Enums.TypeSituazione.Squalificato
-            Case IofResultStatus.DNF
-                Return Enums.TypeSituazione.Ritirato
+                Return Enums.TypeSituazione.SQU
+            Case IofResultStatus.DidNotFinish
+                Return Enums.TypeSituazione.RIT
             Case IofResultStatus.OverTime
-                Return Enums.TypeSituazione.OVT
-            Case IofResultStatus.MisPunch
-                Return Enums.TypeSituazione.MisPun
-            Case IofResultStatus.NoTime
-                Return Enums.TypeSituazione.SenzaTempo
+                Return Enums.TypeSituazione.FTM
+            Case IofResultStatus.MissingPunch
+                Return Enums.TypeSituazione.MAN
+            Case CType(-1, IofResultStatus)
+                Return CType(-1, Enums.TypeSituazione)
             Case IofResultStatus.Active
-                Return Enums.TypeSituazione.Partito
+                Return Enums.TypeSituazione.GAR
             ' Athletes who did not start and unknown statuses both end up with an undefined
             ' situation.
             Case IofResultStatus.DidNotStart
-                Return Enums.TypeSituazione.ValoreNonDefinito
+                Return Enums.TypeSituazione.PAR
             Case IofResultStatus.OK
-                Return Enums.TypeSituazione.Arrivato
+                Return Enums.TypeSituazione.CLA
             Case Else
-                Return Enums.TypeSituazione.ValoreNonDefinito
+                Return Enums.TypeSituazione.PAR
         End Select
     End Function
 

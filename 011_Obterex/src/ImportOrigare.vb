@@ -214,7 +214,7 @@ Public Class ImportOrigare
             End If
 
 
-            atleta.Situazione = TypeSituazione.Niente
+            atleta.Situazione = TypeSituazione.PAR
 
             prezzo = 0
 
@@ -246,8 +246,8 @@ Public Class ImportOrigare
             Gara.StatoGara = TypeStatoGara.AtletiInseriti
         End If
 
-        If blnGriglia And Gara.StatoGara < TypeStatoGara.GrigliaPartenza And ok Then
-            Gara.StatoGara = TypeStatoGara.GrigliaPartenza
+        If blnGriglia And Gara.StatoGara < TypeStatoGara.Griglie And ok Then
+            Gara.StatoGara = TypeStatoGara.Griglie
         End If
     End Function
 

@@ -120,7 +120,7 @@ Module Module1
         End Set
     End Property
 
-    Private _TipoVersione As Engine.Enums.TypeVersione = Engine.Enums.TypeVersione.None
+    Private _TipoVersione As Engine.Enums.TypeVersione = Engine.Enums.TypeVersione.Free
     Friend Property TipoVersione As Engine.Enums.TypeVersione
         Get
             Return _TipoVersione
@@ -290,7 +290,7 @@ Module Module1
 
         ' With no tier, only a notice is shown and MaxAtleti keeps whatever value it already
         ' holds.
-        If TipoVersione = Engine.Enums.TypeVersione.None Then
+        If TipoVersione = Engine.Enums.TypeVersione.Free Then
             MsgBox(StrMsgInfo, vbOKOnly, LM.T("AVVISO"))
         ElseIf TipoVersione = Engine.Enums.TypeVersione.Professional Then
             ' Professional always gets a limit of 400, whatever DD returned.

@@ -173,7 +173,7 @@ Public Class Stampa
         ' In absolute mode the race start plus the athlete's offset is printed, so 10:00 plus
         ' 25 min prints 10:25. Otherwise the offset is printed, with the first start below it
         ' for reference.
-        If MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluta Then
+        If MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluto Then
             e.Graphics.DrawString(String.Format("{0}: {1}", LMP.T("Partenza"), Utils.Instance.TsToString(Gara.TempoPartenza + Atleta.TempoPartenza)), fontTitleNorm, Brushes.Black, 10, Y)
         Else
             e.Graphics.DrawString(String.Format("{0}: {1}", LMP.T("Partenza"), Utils.Instance.TsToString(Atleta.TempoPartenza)), fontTitleNorm, Brushes.Black, 10, Y)
@@ -277,7 +277,7 @@ Public Class Stampa
 
         ' Absolute mode adds the race start to the athlete's offset; otherwise only the offset
         ' is shown. The time shares the category line, 25 mm in.
-        If MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluta Then
+        If MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluto Then
             e.Graphics.DrawString(Utils.Instance.TsToString(Atleta.TempoPartenza + Gara.TempoPartenza), fontPart, Brushes.Black, X + 25, Y)
         Else
             e.Graphics.DrawString(Utils.Instance.TsToString(Atleta.TempoPartenza), fontPart, Brushes.Black, X + 25, Y)
@@ -334,7 +334,7 @@ Public Class Stampa
         Y += 3
 
         e.Graphics.DrawString(Atleta.Categoria, fontCat, Brushes.Black, X, Y)
-        If MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluta Then
+        If MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluto Then
             e.Graphics.DrawString(Utils.Instance.TsToString(Atleta.TempoPartenza + Gara.TempoPartenza), fontPartD, Brushes.Black, X + 25, Y)
         Else
             e.Graphics.DrawString(Utils.Instance.TsToString(Atleta.TempoPartenza), fontPartD, Brushes.Black, X + 25, Y)
@@ -412,7 +412,7 @@ Public Class Stampa
         End If
 
 
-        If MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluta Then
+        If MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluto Then
             ' The wider label puts the start time 45 mm in instead of 25 mm.
             e.Graphics.DrawString(Utils.Instance.TsToString(Atleta.TempoPartenza + Gara.TempoPartenza), fontPartD, Brushes.Black, X + 45, Y)
         Else

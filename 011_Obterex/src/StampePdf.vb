@@ -217,7 +217,7 @@ Public Class StampePdf
             ' Standard, OCR and Multiple races share the plain results exporter. Score races
             ' use their own exporter with the same arguments.
             Select Case Gara.TipoGara
-                Case TypeGara.Standard, TypeGara.OCR, TypeGara.Multiple
+                Case TypeGara.Normale, TypeGara.SequenzaLibera, TypeGara.Staffetta
                     ExpPDF.Instance.ExpPDFClassifica(fileName, tutte, categoria, unaCategoriaPerPagina, soloModificate)
                 Case TypeGara.Score
                     ExpPDF.Instance.ExpPDFClassificaScore(fileName, tutte, categoria, unaCategoriaPerPagina, soloModificate)
@@ -568,11 +568,11 @@ Public Class StampePdf
     ''' Same convention as the team standings: without a category the ISF standings cover all
     ''' categories.
     ''' </summary>
-    Public Sub StampaClassificaISF(isf As Helpers.TeamISF, tipo As Enums.ClassificaISF, completa As Boolean)
+    Public Sub StampaClassificaISF(isf As Engine.Helpers.TeamISF, tipo As Enums.ClassificaISF, completa As Boolean)
         StampaClassificaISF(isf, tipo, completa, Nothing)
     End Sub
 
-    Public Sub StampaClassificaISF(isf As Helpers.TeamISF, tipo As Enums.ClassificaISF, completa As Boolean, categoria As DatiCategoria)
+    Public Sub StampaClassificaISF(isf As Engine.Helpers.TeamISF, tipo As Enums.ClassificaISF, completa As Boolean, categoria As DatiCategoria)
         Try
             Dim fileName As String
             fileName = GetFreeFile("Stampa", "pdf")
@@ -983,13 +983,13 @@ Public Class StampePdf
                 ' The relay layout is used only when the race is in Staffette trail mode and
                 ' the caller also asks for relays. Either condition alone falls back to the
                 ' individual layout.
-                If Gara.TrailMode = Obterex.Engine.Enums.TrailMode.Staffette AndAlso staffetta Then
+                If Gara.TrailMode = Obterex.Engine.Enums.TrailMode.Relay AndAlso staffetta Then
                     res = ExpPDF2.Instance.ExpPDFClassificaTrailEstesaRelay(fileName, listaCategorie)
                 Else
                     res = ExpPDF2.Instance.ExpPDFClassificaTrailEstesa(fileName, listaCategorie)
                 End If
             Else
-                If Gara.TrailMode = Obterex.Engine.Enums.TrailMode.Staffette AndAlso staffetta Then
+                If Gara.TrailMode = Obterex.Engine.Enums.TrailMode.Relay AndAlso staffetta Then
                     With MyEngine.Instance.Opzioni
                         Dim uuu = .UnaCategoriaPerPagina
 
@@ -1097,7 +1097,7 @@ Public Class StampePdf
             ' For Multiple races, the entry list uses the relay photo layout and the extended
             ' layout receives frazione. For every other race type the extended layout always
             ' gets 0, so frazione has no effect there.
-            If Gara.TipoGara = TypeGara.Multiple Then
+            If Gara.TipoGara = TypeGara.Staffetta Then
                 If entryList Then
                     Prints.IOC.Instance.StampaGrigliaRelayFoto(fileName, Gara, GetListCategorie(categorie))
                 Else

@@ -29,14 +29,14 @@ Partial Public Class frmAtleti
             End If
 
             Select Case Managers.FisoWeb.Instance.VerificaCertificato(atleta.Tessera, Gara, atleta.Categoria, atleta.NazioneSocieta, message)
-                Case Enums.CertificatoStatus.AutocertificazioneAgonista, _
-                     Enums.CertificatoStatus.Agonistica
+                Case CType(-1, Enums.CertificatoStatus), _
+                     CType(-1, Enums.CertificatoStatus)
                     agonAgon.Add(i)
                 Case Enums.CertificatoStatus.NonDisponibile
                     novelli.Add(i)
-                Case Enums.CertificatoStatus.DBScaduto
+                Case Enums.CertificatoStatus.DataBaseNonDisponibile
                     novel = True
-                Case Enums.CertificatoStatus.CategoriaAgonistaNonAgonista
+                Case Enums.CertificatoStatus.CertificatoNonAgonistico
                     agonNoAgon.Add(i)
             End Select
 
@@ -84,7 +84,7 @@ Partial Public Class frmAtleti
         End If
 
         If String.IsNullOrEmpty(message) Then
-            Return New Dati.DatiErrore(Enums.TypeErrore.Conferma, LM.T("Controllo certificati Categoria OK"))
+            Return New Dati.DatiErrore(Enums.TypeErrore.Info, LM.T("Controllo certificati Categoria OK"))
         Else
             Return New Dati.DatiErrore(Enums.TypeErrore.Errore, LM.T("Controllo certificati: {0}", message))
         End If
@@ -119,11 +119,11 @@ Partial Public Class frmAtleti
 
         ' A grid type not listed here leaves TempoPartenza at its default value.
         Select Case Gara.TipoGriglia
-            Case Enums.GrigliaType.Sbarco
+            Case Enums.GrigliaType.Nessuna
                 atleta.TempoPartenza = New TimeSpan(0, 0, 0)
-            Case Enums.GrigliaType.LancioBatterie
+            Case Enums.GrigliaType.Lancio
                 atleta.TempoPartenza = sel.Categoria.TempoLancio
-            Case Enums.GrigliaType.LancioRecupero
+            Case Enums.GrigliaType.Griglia
                 atleta.TempoPartenza = Me.GetTempoVacante(sel.Categoria)
         End Select
 
@@ -347,7 +347,7 @@ Partial Public Class frmAtleti
                     ElseIf elAt.Sesso = "F" Then
                         atleta.Sesso = Obterex.Engine.Enums.TypeSesso.F
                     Else
-                        atleta.Sesso = Obterex.Engine.Enums.TypeSesso.Empty
+                        atleta.Sesso = Obterex.Engine.Enums.TypeSesso.U
                     End If
                     atleta.Agonista = elAt.Agonista
 

@@ -40,13 +40,13 @@ Friend Class FrmBunner
             Select Case type
                 Case Engine.Enums.ImageResType.Bunner
                     bResult = LoadImageBunner()
-                Case Engine.Enums.ImageResType.PdfHeader
+                Case Engine.Enums.ImageResType.Pdf
                     bResult = LoadImagePdf()
-                Case Engine.Enums.ImageResType.HeaderRicevuta
+                Case Engine.Enums.ImageResType.Ricevuta
                     bResult = LoadImageRicevuta()
                 Case Engine.Enums.ImageResType.Cartellino
                     bResult = LoadImageCartellino()
-                Case Engine.Enums.ImageResType.HeaderRicevutaFirma
+                Case Engine.Enums.ImageResType.RicevutaFirma
                     bResult = LoadImageRicevutaFirma()
             End Select
             If bResult = False Then MsgBox(LM.T("Formato non riconosciuto o file dannegiato."), MsgBoxStyle.Critical, LM.T("Errore"))
@@ -151,11 +151,11 @@ Friend Class FrmBunner
     End Sub
 
     Private Sub cmdImportaPdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdImportaPdf.Click
-        LoadFile(Engine.Enums.ImageResType.PdfHeader)
+        LoadFile(Engine.Enums.ImageResType.Pdf)
     End Sub
 
     Private Sub cmdImportaRicevuta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdImportaRicevuta.Click
-        LoadFile(Engine.Enums.ImageResType.HeaderRicevuta)
+        LoadFile(Engine.Enums.ImageResType.Ricevuta)
     End Sub
 
     Private Sub cmdImpostaCartellino_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdImpostaCartellino.Click
@@ -170,14 +170,14 @@ Friend Class FrmBunner
     End Sub
 
     Private Sub cmdDefaultPdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDefaultPdf.Click
-        MyEngine.Instance.Progetto.SetImageDefault(Engine.Enums.ImageResType.PdfHeader)
+        MyEngine.Instance.Progetto.SetImageDefault(Engine.Enums.ImageResType.Pdf)
 
         LoadImagePdf()
 
     End Sub
 
     Private Sub cmdDefaultRicevuta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDefaultRicevuta.Click
-        MyEngine.Instance.Progetto.SetImageDefault(Engine.Enums.ImageResType.HeaderRicevuta)
+        MyEngine.Instance.Progetto.SetImageDefault(Engine.Enums.ImageResType.Ricevuta)
 
         LoadImageRicevuta()
     End Sub
@@ -197,7 +197,7 @@ Friend Class FrmBunner
             ' path.
             Dim strTempFile As String = Engine.Utils.Instance.GetTempPath("Branevan.bmp")
             Evnovo.Utils.Instance.SaveResourceFile(GetType(Engine.Dati.DatiGara).Assembly, "Obterex.Engine.Immagini.Branevan.bmp", strTempFile)
-            MyEngine.Instance.Progetto.SetImage(strTempFile, Engine.Enums.ImageResType.PdfHeader)
+            MyEngine.Instance.Progetto.SetImage(strTempFile, Engine.Enums.ImageResType.Pdf)
         Catch
 
         End Try
@@ -211,11 +211,11 @@ Friend Class FrmBunner
     End Sub
 
     Private Sub cmdImportaRicevutaFirma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdImportaRicevutaFirma.Click
-        LoadFile(Engine.Enums.ImageResType.HeaderRicevutaFirma)
+        LoadFile(Engine.Enums.ImageResType.RicevutaFirma)
     End Sub
 
     Private Sub cmdDefaultRicevutaFirma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDefaultRicevutaFirma.Click
-        MyEngine.Instance.Progetto.SetImageDefault(Engine.Enums.ImageResType.HeaderRicevutaFirma)
+        MyEngine.Instance.Progetto.SetImageDefault(Engine.Enums.ImageResType.RicevutaFirma)
         LoadImageRicevutaFirma()
 
     End Sub

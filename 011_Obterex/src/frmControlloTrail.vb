@@ -65,13 +65,13 @@ Friend Class frmControlloTrail
         Dim situ As TypeSituazione = GetStato(CmbSituazione.SelectedIndex)
 
         ' Only Classificato needs a valid arrival time; other statuses save without one.
-        If Not Utils.Instance.IsValidStringTs(TxtArrivo.Text) And situ = TypeSituazione.Classificato Then
+        If Not Utils.Instance.IsValidStringTs(TxtArrivo.Text) And situ = TypeSituazione.CLA Then
             MsgBox(Module1.LM.T("Manca Tempo di Arrivo."), MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, Module1.LM.T("Errore"))
             Return False
         End If
 
-        If Atleta.Situazione = TypeSituazione.InPartenza Or Atleta.Situazione = TypeSituazione.InGara Then
-            CmbSituazione.SelectedIndex = GetStatoIndex(TypeSituazione.Classificato)
+        If Atleta.Situazione = TypeSituazione.PAR Or Atleta.Situazione = TypeSituazione.GAR Then
+            CmbSituazione.SelectedIndex = GetStatoIndex(TypeSituazione.CLA)
         End If
         Atleta.Situazione = situ
         Atleta.TempoArrivo = Utils.Instance.StringToTs(TxtArrivo.Text)
@@ -80,7 +80,7 @@ Friend Class frmControlloTrail
         Atleta.PenalitaExtraTrail = Evnovo.Utils.Instance.ConvertTo(txtPenalitaExtra.Text, 0)
 
         ' Relay races also need the relay times set for this athlete.
-        If Gara.TipoGara = TypeGara.GaraStaffetta Then
+        If Gara.TipoGara = TypeGara.Staffetta Then
             ImportCallero.Instance.ImpostaTempiStaffetta(Atleta, Nothing, False)
         End If
         Dim datiCat As DatiCategoria = Gara.GetCategoria(Atleta.Categoria)
@@ -132,13 +132,13 @@ Friend Class frmControlloTrail
         strSeparatore = SeparatoreTempo()
 
         ' Only Rosginella uses the variant labels.
-        If Gara.TrailMode = TrailMode.Rosginella Then
+        If Gara.TrailMode = TrailMode.Relay Then
             lblVariante.Text = ""
         Else
             lblVariante.Visible = False
             lblVarianteHeader.Visible = False
         End If
-        If Gara.TrailMode = TrailMode.Scosta Then
+        If Gara.TrailMode = CType(-1, TrailMode) Then
             cmdPunzonature.Visible = False
         Else
             ' In Scosta mode the punch button is always hidden; otherwise it needs Sistema of at
@@ -305,8 +305,8 @@ Friend Class frmControlloTrail
         TxtTotale.Text = Utils.Instance.TsToString(TempoTotale, MyEngine.Instance.Opzioni.StampaDecimi Or Gara.ImportaDecimi)
 
         Dim situ As TypeSituazione = GetStato(CmbSituazione.SelectedIndex)
-        If situ = TypeSituazione.InPartenza Or situ = TypeSituazione.InGara Then
-            CmbSituazione.SelectedIndex = GetStatoIndex(TypeSituazione.Classificato)
+        If situ = TypeSituazione.PAR Or situ = TypeSituazione.GAR Then
+            CmbSituazione.SelectedIndex = GetStatoIndex(TypeSituazione.CLA)
         End If
 
         RicalcolaPunteggio(Atleta)
@@ -363,16 +363,16 @@ ErrorHandler:
     ''' </summary>
     Private Function GetStatoIndex(situazione As TypeSituazione) As Integer
         Select Case situazione
-            Case TypeSituazione.Classificato : Return 0
-            Case TypeSituazione.Disperso : Return 1
-            Case TypeSituazione.FuoriTempo : Return 2
-            Case TypeSituazione.NonPartito : Return 3
-            Case TypeSituazione.InPartenza : Return 4
-            Case TypeSituazione.PunzonaturaErrata : Return 5
-            Case TypeSituazione.PunzonaturaMancante : Return 6
-            Case TypeSituazione.Ritirato : Return 7
-            Case TypeSituazione.Squalificato : Return 8
-            Case TypeSituazione.InGara : Return 9
+            Case TypeSituazione.CLA : Return 0
+            Case TypeSituazione.DIS : Return 1
+            Case TypeSituazione.FTM : Return 2
+            Case TypeSituazione.NPA : Return 3
+            Case TypeSituazione.PAR : Return 4
+            Case TypeSituazione.ERR : Return 5
+            Case TypeSituazione.MAN : Return 6
+            Case TypeSituazione.RIT : Return 7
+            Case TypeSituazione.SQU : Return 8
+            Case TypeSituazione.GAR : Return 9
             Case Else : Return -1
         End Select
     End Function
@@ -382,17 +382,17 @@ ErrorHandler:
     ''' </summary>
     Private Function GetStato(index As Integer) As TypeSituazione
         Select Case index
-            Case 0 : Return TypeSituazione.Classificato
-            Case 1 : Return TypeSituazione.Disperso
-            Case 2 : Return TypeSituazione.FuoriTempo
-            Case 3 : Return TypeSituazione.NonPartito
-            Case 4 : Return TypeSituazione.InPartenza
-            Case 5 : Return TypeSituazione.PunzonaturaErrata
-            Case 6 : Return TypeSituazione.PunzonaturaMancante
-            Case 7 : Return TypeSituazione.Ritirato
-            Case 8 : Return TypeSituazione.Squalificato
-            Case 9 : Return TypeSituazione.InGara
-            Case Else : Return TypeSituazione.Disperso
+            Case 0 : Return TypeSituazione.CLA
+            Case 1 : Return TypeSituazione.DIS
+            Case 2 : Return TypeSituazione.FTM
+            Case 3 : Return TypeSituazione.NPA
+            Case 4 : Return TypeSituazione.PAR
+            Case 5 : Return TypeSituazione.ERR
+            Case 6 : Return TypeSituazione.MAN
+            Case 7 : Return TypeSituazione.RIT
+            Case 8 : Return TypeSituazione.SQU
+            Case 9 : Return TypeSituazione.GAR
+            Case Else : Return TypeSituazione.DIS
         End Select
     End Function
 
@@ -485,7 +485,7 @@ ErrorHandler:
     Private Sub lblLimite_Click(sender As Object, e As EventArgs) Handles lblLimite.Click
         If Atleta Is Nothing Then Exit Sub
         ' Not offered in Rosginella mode.
-        If Gara.TrailMode = TrailMode.Rosginella Then Exit Sub
+        If Gara.TrailMode = TrailMode.Relay Then Exit Sub
         If MessageBox.Show(LM.T("Utilizzate tempo limite come tempo di arrivo?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             Dim Limit As TimeSpan = GetLimitTime()
             TxtArrivo.Text = Utils.Instance.TsToString(Limit, False)

@@ -36,7 +36,7 @@ Public Class frmImportaANT
         End If
 
         ' For ANT3x a valid punches URL alone is enough to start, even without a results URL.
-        If Gara.ANT.ImportAutoVersion = Engine.Enums.ANTVersion.ANT3x AndAlso Gara.ANT.IsValidDownloadPunchesUrl() Then
+        If Gara.ANT.ImportAutoVersion = Engine.Enums.ANTVersion.v49 AndAlso Gara.ANT.IsValidDownloadPunchesUrl() Then
             Return True
         End If
 
@@ -99,11 +99,11 @@ Public Class frmImportaANT
     ''' </summary>
     Private FileTC As String
     Private Sub XmlDownloadFileCompletedTC(sender As Object, e As ComponentModel.AsyncCompletedEventArgs)
-        XmlDownloadFileCompleted(sender, e, Engine.Enums.ANTImportMode.ImportaTC, FileTC, lblStatus)
+        XmlDownloadFileCompleted(sender, e, Engine.Enums.ANTImportMode.TC, FileTC, lblStatus)
     End Sub
     Private FileCP As String
     Private Sub XmlDownloadFileCompletedCP(sender As Object, e As ComponentModel.AsyncCompletedEventArgs)
-        XmlDownloadFileCompleted(sender, e, Engine.Enums.ANTImportMode.ImportaCP, FileCP, lblStatusCP)
+        XmlDownloadFileCompleted(sender, e, Engine.Enums.ANTImportMode.CP, FileCP, lblStatusCP)
     End Sub
     Private Sub XmlDownloadFileCompleted(sender As Object, e As ComponentModel.AsyncCompletedEventArgs, mode As Engine.Enums.ANTImportMode, file As String, label As Label)
         If e.Error IsNot Nothing Then
@@ -122,21 +122,21 @@ Public Class frmImportaANT
             ' Each mode keeps its own last imported row, so times and punches advance
             ' independently.
             Dim lastrow = Gara.ANT.LastRowLoaded
-            If mode = Engine.Enums.ANTImportMode.ImportaCP Then
+            If mode = Engine.Enums.ANTImportMode.CP Then
                 lastrow = Gara.ANT.LastRowLoadedCP
             End If
             Dim newLastRow As Integer
             ' The ANT4x loader takes no import mode.
-            If Gara.ANT.ImportAutoVersion = Engine.Enums.ANTVersion.ANT4x Then
+            If Gara.ANT.ImportAutoVersion = Engine.Enums.ANTVersion.v410 Then
                 newLastRow = Impex.ImportANT.Instance.LoadFile410(file, Errori, imp, Gara.ANT.ImportTimeAutoCP, Gara.ANT.ControlloPunzDoppia, Gara.ANT.ControlloPunzTempo, lastrow)
             Else
                 newLastRow = Impex.ImportANT.Instance.LoadFile(file, Errori, imp, mode, Gara.ANT.ImportAutoVersion, Gara.ANT.ImportTimeAutoCP, lastrow)
             End If
-            If mode = Engine.Enums.ANTImportMode.ImportaTC Then
+            If mode = Engine.Enums.ANTImportMode.TC Then
                 ' Storing the loader's returned row means the next tick imports only rows after
                 ' it.
                 Gara.ANT.LastRowLoaded = newLastRow
-            ElseIf mode = Engine.Enums.ANTImportMode.ImportaCP Then
+            ElseIf mode = Engine.Enums.ANTImportMode.CP Then
                 Gara.ANT.LastRowLoadedCP = newLastRow
             End If
             label.ForeColor = Color.DarkGreen

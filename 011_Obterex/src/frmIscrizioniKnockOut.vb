@@ -65,7 +65,7 @@ Public Class FrmIscrizioniKnockOut
             End If
             Dim h As DatiGaraHeader = MyEngine.Instance.Progetto.Gare.Item(i)
             ' A stage that is not yet closed has no results to qualify from, so it is refused.
-            If h.StatoGara < Enums.GareState.Chiusa Then
+            If h.StatoGara < Enums.TypeStatoGara.GaraChiusa Then
                 MessageBox.Show(LM.T("Classifiche non presenti nella gara selezionata."), "Errore", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return Nothing
             End If

@@ -25,7 +25,7 @@ Public Class FrmLog
         Select Case errore.Tipo
             Case Engine.Enums.TypeErrore.Errore
                 color = Drawing.Color.DarkRed
-            Case Engine.Enums.TypeErrore.Avvertimento
+            Case Engine.Enums.TypeErrore.Warning
                 color = Drawing.Color.DarkOrange
             Case Else
                 color = Drawing.Color.Black

@@ -41,7 +41,7 @@ Partial Friend Class frmMain
 
         ' With no race loaded, the state falls back to nd, so the tests below never touch a
         ' Nothing race.
-        Dim stato = If(Gara IsNot Nothing, Gara.StatoGara, TypeStatoGara.nd)
+        Dim stato = If(Gara IsNot Nothing, Gara.StatoGara, TypeStatoGara.FileNonAperto)
 
         ' The follower station hides every command that creates, saves or closes a race file. It
         ' keeps only opening a race from the web.
@@ -57,7 +57,7 @@ Partial Friend Class frmMain
         Me.mnuDatiSlave.Visible = True
         ' Every state test here relies on the members of TypeStatoGara being declared in race
         ' order, so that >= means "this stage or later".
-        mnuDatiSlave.Enabled = (stato >= TypeStatoGara.inCorso)
+        mnuDatiSlave.Enabled = (stato >= TypeStatoGara.AtletiInseriti)
         Me.AbilitaMenuStampe(stato, True)
 
         Me.MnuImporta.Visible = False
@@ -68,7 +68,7 @@ Partial Friend Class frmMain
 
         Me.MnuOpzioni.Enabled = True
         ' Search becomes available only once the race state reaches terminata.
-        Me.MnuOpzioniCerca.Enabled = stato >= TypeStatoGara.terminata
+        Me.MnuOpzioniCerca.Enabled = stato >= TypeStatoGara.Griglie
         Me.MnuOpzioniStatoGara.Visible = False
         Me.MnuOpzioniTempoPartenza.Visible = False
         mnuUtilitaModificaTempoPunto.Visible = False
@@ -90,17 +90,17 @@ Partial Friend Class frmMain
         Me.mnuImpostazioniGara.Visible = False
         Me.MnuAzzeraPettorali.Visible = False
         Me.MnuUtilitaRiassegnaPettorali.Visible = False
-        Me.MnuVisualizzaGrigliaCompleta.Enabled = stato >= TypeStatoGara.terminata
-        Me.MnuVisualizzaSocieta.Enabled = stato >= TypeStatoGara.terminata
+        Me.MnuVisualizzaGrigliaCompleta.Enabled = stato >= TypeStatoGara.Griglie
+        Me.MnuVisualizzaSocieta.Enabled = stato >= TypeStatoGara.Griglie
         ' Payments can be viewed only from inCorso through terminata inclusive. Later states
         ' disable the item again.
-        Me.MnuVisualizzaPagamenti.Enabled = stato >= TypeStatoGara.inCorso And stato <= TypeStatoGara.terminata
-        Me.MnuVisualizzaStatistiche.Enabled = stato >= TypeStatoGara.inCorso
+        Me.MnuVisualizzaPagamenti.Enabled = stato >= TypeStatoGara.AtletiInseriti And stato <= TypeStatoGara.Griglie
+        Me.MnuVisualizzaStatistiche.Enabled = stato >= TypeStatoGara.AtletiInseriti
         ' Results, club results and the chronological list become available once timing has ended
         ' (cronometraggioTerminato or later).
-        Me.MnuVisualizzaClassifiche.Enabled = stato >= TypeStatoGara.cronometraggioTerminato
-        Me.MnuVisualizzaClassSocieta.Enabled = stato >= TypeStatoGara.cronometraggioTerminato
-        Me.MnuVisualizzaCronologico.Enabled = stato >= TypeStatoGara.cronometraggioTerminato
+        Me.MnuVisualizzaClassifiche.Enabled = stato >= TypeStatoGara.Partenza
+        Me.MnuVisualizzaClassSocieta.Enabled = stato >= TypeStatoGara.Partenza
+        Me.MnuVisualizzaCronologico.Enabled = stato >= TypeStatoGara.Partenza
         ' The punched-controls view is shown only when the option code read into opzioneWeb is
         ' present in Extra.
         mnuVisualizzaPuntiPunzonati.Visible = opzioneWeb
@@ -117,9 +117,9 @@ Partial Friend Class frmMain
         Me.tbToolBar.Items(13).Enabled = False
         Me.tbToolBar.Items(14).Enabled = False
         Me.tbToolBar.Items(15).Enabled = False
-        Me.tbToolBar.Items(17).Enabled = stato >= TypeStatoGara.cronometraggioTerminato
-        Me.tbToolBar.Items(19).Enabled = stato >= TypeStatoGara.inCorso
-        Me.tbToolBar.Items(22).Enabled = stato >= TypeStatoGara.terminata
+        Me.tbToolBar.Items(17).Enabled = stato >= TypeStatoGara.Partenza
+        Me.tbToolBar.Items(19).Enabled = stato >= TypeStatoGara.AtletiInseriti
+        Me.tbToolBar.Items(22).Enabled = stato >= TypeStatoGara.Griglie
         ' The manual refresh button and its separator appear only when the follower station is set
         ' to refresh manually.
         tsSeparatorRefresh.Visible = MyEngine.Instance.Opzioni.ModalitaSlaveManuale
@@ -135,7 +135,7 @@ Partial Friend Class frmMain
     Public Sub AbilitazioniMenuLite()
 
         Me.tbToolBar.Items(10).Enabled = False
-        Dim stato = If(Gara IsNot Nothing, Gara.StatoGara, TypeStatoGara.nd)
+        Dim stato = If(Gara IsNot Nothing, Gara.StatoGara, TypeStatoGara.FileNonAperto)
 
         mnuFileApriDaWeb.Visible = False
         MnuQuoteNoleggio.Visible = False
@@ -322,7 +322,7 @@ Partial Friend Class frmMain
         categoria.TempoLancio = Tempo
         ' For gara3 only the competitor with Frazione = 1 starts at the launch time. Every other
         ' leg is reset to 00:00:00.
-        If Gara.TipoGara = TypeGara.gara3 Then
+        If Gara.TipoGara = TypeGara.Staffetta Then
             For Each a As DatiAtleta In Gara.GetAtletiCategoria(categoria)
                 If a.Frazione = 1 Then
                     a.TempoPartenza = Tempo
@@ -331,7 +331,7 @@ Partial Friend Class frmMain
                 End If
                 ' Each competitor touched gets Situazione = definita, whatever its previous
                 ' situation.
-                a.Situazione = TypeSituazione.definita
+                a.Situazione = TypeSituazione.PAR
             Next a
         Else
             For Each a As DatiAtleta In Gara.Atleti.Values
@@ -339,7 +339,7 @@ Partial Friend Class frmMain
                 ' category name that differs only in case does not match.
                 If String.Compare(categoria.Nome, a.Categoria) = 0 Then
                     a.TempoPartenza = Tempo
-                    a.Situazione = TypeSituazione.definita
+                    a.Situazione = TypeSituazione.PAR
                 End If
             Next a
         End If
@@ -407,7 +407,7 @@ Partial Friend Class frmMain
                 ' Only gara1, gara2, gara3 and score have a results export here. For any other
                 ' race type no exporter runs, but OpenLink is still called with the file name.
                 Select Case Gara.TipoGara
-                    Case TypeGara.gara1, TypeGara.gara2, TypeGara.gara3
+                    Case TypeGara.Normale, TypeGara.SequenzaLibera, TypeGara.Staffetta
                         If categoria Is Nothing Then
                             doc = PdfExport.ExpPDF.Instance.ExpPDFClassifica(nomeFileFinale, True, Nothing, MyEngine.Instance.Opzioni.UnaCategoriaPerPagina)
                         Else
@@ -481,7 +481,7 @@ errGen:
         ' The overwrite question is asked once, at the first individual receipt, and the loop then
         ' stops. With no individual receipts, sovrascrivi stays False and no question is asked.
         For Each ricevuta In Gara.Ricevute
-            If ricevuta.Tipo = RicevutaType.individuale Then
+            If ricevuta.Tipo = RicevutaType.Atleta Then
                 ' A follower station never asks and always overwrites.
                 If Slave Then rispostaSovr = DialogResult.Yes _
                 Else rispostaSovr = MessageBox.Show(LM.T("Sovrascrivere e stampare le ricevute già create?"), LM.T("Stampa ricevute"), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)

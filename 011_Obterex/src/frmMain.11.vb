@@ -273,10 +273,10 @@ L0:
 
     Public Function MostraPunti() As Boolean
         Dim r As Boolean
-        If Gara.TipoPunteggio = PunteggiType.AUTO_VELOCITA Then Return False
+        If Gara.TipoPunteggio = PunteggiType.Nessuno Then Return False
         ' Speed-based scoring never shows points. Otherwise points are shown always when the
         ' option is off, and only once the race is closed with times when it is on.
-        If Gara.StatoGara = TypeStatoGara.CHIUSA_CON_TEMPI Or Not MyEngine.Instance.Opzioni.StampaPunteggiGaraChiusa Then
+        If Gara.StatoGara = TypeStatoGara.GaraChiusa Or Not MyEngine.Instance.Opzioni.StampaPunteggiGaraChiusa Then
             r = True
         End If
         Return r
@@ -383,7 +383,7 @@ L0:
         If Not CheckSave() Then Exit Sub
 
         'Controlla se il file esiste ancora
-        If Not IO.File.Exists(MyEngine.Instance.Opzioni.FileRecenti(Index)) Then
+        If Not System.IO.File.Exists(MyEngine.Instance.Opzioni.FileRecenti(Index)) Then
             MsgBox(LM.T("il file '{0}' non esiste.", MyEngine.Instance.Opzioni.FileRecenti(Index)), MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -529,7 +529,7 @@ L0:
         R = True
 
         'Controllo il numero massimo di concorrenti gestibili
-        If Gara.Atleti.Count > MaxAtleti Then
+        If Gara.Atleti.Count >= MaxAtleti Then
             R = False
             MsgBox(LM.T("Impossibile inserire ulteriori concorrenti."), MsgBoxStyle.Exclamation, LM.T("Iscrizioni"))
         Else
@@ -667,7 +667,7 @@ L0:
     Private Sub tbPartenza_Click(sender As Object, e As EventArgs) Handles tbPartenza.Click
         ' Relies on the declared order of TypeStatoGara. Before APERTA the button closes the
         ' pre-race phase instead of opening the start.
-        If Gara.StatoGara < TypeStatoGara.APERTA Then
+        If Gara.StatoGara < TypeStatoGara.PreGaraChiuso Then
             '"Gara chiusa"
             MnuChiudiPreGara_Click(MnuChiudiPreGara, New EventArgs())
         Else
@@ -743,7 +743,7 @@ L0:
         ' exported.
         Dim espSpazi As Boolean = True
 
-        If (Gara.StatoGara < TypeStatoGara.CHIUSA) Then
+        If (Gara.StatoGara < TypeStatoGara.GaraChiusa) Then
             If (MessageBox.Show(LM.T("Esportare gli Spazi Liberi?"), LM.T("Esporta Origare"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes) Then
                 espSpazi = True
             Else
@@ -792,7 +792,7 @@ L0:
                 ApriDaWebServer(MyEngine.Instance.UrlWebServer, Nothing)
             End If
         Else
-            If IO.File.Exists(MyEngine.Instance.PercorsoFile) Then
+            If System.IO.File.Exists(MyEngine.Instance.PercorsoFile) Then
                 If MyEngine.Instance.Progetto IsNot Nothing AndAlso MyEngine.Instance.Progetto.GaraMain IsNot Nothing Then
                     Apri(MyEngine.Instance.PercorsoFile, GaraSlave)
                 Else

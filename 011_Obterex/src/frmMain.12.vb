@@ -104,11 +104,11 @@ L0:     MsgBox(LM.T("Errore caricamento 'visual.exe'."), MsgBoxStyle.Exclamation
         ' The extension is compared in lower case. Anything that is not .ld3, including a .LDO
         ' file, goes to the Symbols 2 importer.
         If GetExtension(objDialog.FileName).ToLower = ".ld3" Then
-            FileImport.Instance.ImportaSymbols3(objDialog.FileName, TypeImportaPercorsi.Crea,
-                CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Normale, TypeCreazionePercorsi.Vacanti), TypeCreazionePercorsi))
+            FileImport.Instance.ImportaSymbols3(objDialog.FileName, TypeImportaPercorsi.Tutto,
+                CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Sovrascrivi, TypeCreazionePercorsi.CreaNuovo), TypeCreazionePercorsi))
         Else
-            FileImport.Instance.ImportaSymbols2(objDialog.FileName, TypeImportaPercorsi.Crea,
-                CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Normale, TypeCreazionePercorsi.Vacanti), TypeCreazionePercorsi))
+            FileImport.Instance.ImportaSymbols2(objDialog.FileName, TypeImportaPercorsi.Tutto,
+                CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Sovrascrivi, TypeCreazionePercorsi.CreaNuovo), TypeCreazionePercorsi))
         End If
     End Sub
 
@@ -121,8 +121,8 @@ L0:     MsgBox(LM.T("Errore caricamento 'visual.exe'."), MsgBoxStyle.Exclamation
         If objDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim res = MessageBox.Show(LM.T("Cancellare percorsi e categorie già presenti?"), LM.T("Importa"),
             MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        FileImport.Instance.ImportaIOFPercorsi(objDialog.FileName, TypeImportaPercorsi.Crea,
-            CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Normale, TypeCreazionePercorsi.Vacanti), TypeCreazionePercorsi))
+        FileImport.Instance.ImportaIOFPercorsi(objDialog.FileName, TypeImportaPercorsi.Tutto,
+            CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Sovrascrivi, TypeCreazionePercorsi.CreaNuovo), TypeCreazionePercorsi))
     End Sub
     Private Sub Percorsixml30ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MnuImportaPurplePenPercorsi30.Click
         Dim objDialog As New OpenFileDialog() With {
@@ -131,8 +131,8 @@ L0:     MsgBox(LM.T("Errore caricamento 'visual.exe'."), MsgBoxStyle.Exclamation
         If objDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim res = MessageBox.Show(LM.T("Cancellare percorsi e categorie già presenti?"), LM.T("Importa"),
             MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        FileImport.Instance.ImportaIOFPercorsi30(objDialog.FileName, TypeImportaPercorsi.Crea,
-            CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Normale, TypeCreazionePercorsi.Vacanti), TypeCreazionePercorsi))
+        FileImport.Instance.ImportaIOFPercorsi30(objDialog.FileName, TypeImportaPercorsi.Tutto,
+            CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Sovrascrivi, TypeCreazionePercorsi.CreaNuovo), TypeCreazionePercorsi))
     End Sub
 
     Private Sub MnuImportaOcadTxt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuImportaOcadTxt.Click
@@ -141,7 +141,7 @@ L0:     MsgBox(LM.T("Errore caricamento 'visual.exe'."), MsgBoxStyle.Exclamation
         }
         If objDialog.ShowDialog <> DialogResult.OK Then Exit Sub
         Dim res = MessageBox.Show(LM.T("Cancellare percorsi e categorie già presenti?"), LM.T("Importa"), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        FileImport.Instance.ImportaOcad(objDialog.FileName, TypeImportaPercorsi.Crea, CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Normale, TypeCreazionePercorsi.Vacanti), TypeCreazionePercorsi))
+        FileImport.Instance.ImportaOcad(objDialog.FileName, TypeImportaPercorsi.Tutto, CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Sovrascrivi, TypeCreazionePercorsi.CreaNuovo), TypeCreazionePercorsi))
     End Sub
 
     Private Sub MnuImportaOcad8Staffette_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuImportaOcad8Staffette.Click
@@ -152,7 +152,7 @@ L0:     MsgBox(LM.T("Errore caricamento 'visual.exe'."), MsgBoxStyle.Exclamation
         Dim res = MessageBox.Show(LM.T("Cancellare percorsi e categorie già presenti?"), LM.T("Importa"), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         ' Unlike the other Ocad imports, the relay import also receives the Yes answer as a
         ' separate Boolean.
-        FileImport.Instance.ImportaOcadStaffette(objDialog.FileName, TypeImportaPercorsi.Crea, CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Normale, TypeCreazionePercorsi.Vacanti), TypeCreazionePercorsi), res = DialogResult.Yes)
+        FileImport.Instance.ImportaOcadStaffette(objDialog.FileName, TypeImportaPercorsi.Tutto, CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Sovrascrivi, TypeCreazionePercorsi.CreaNuovo), TypeCreazionePercorsi), res = DialogResult.Yes)
     End Sub
 
     Private Sub MnuImportaOcad10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuImportaOcad10.Click
@@ -230,7 +230,7 @@ L0:     MsgBox(LM.T("Errore caricamento 'visual.exe'."), MsgBoxStyle.Exclamation
     Private Sub MnuEsportaFisoRisultatiIOF_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles MnuEsportaFisoRisultatiIOF.Click
         ' carica i codici dalle schede per forzare la validazione delle schede per l'esposrtazione nel formato
         For Each objAtl As DatiAtleta In Gara.Atleti.Values
-            If objAtl.Situazione <> TypeSituazione.Nessuna AndAlso objAtl.Situazione <> TypeSituazione.Assente Then
+            If objAtl.Situazione <> TypeSituazione.PAR AndAlso objAtl.Situazione <> TypeSituazione.NPA Then
                 CardService.Instance.CheckCard(objAtl, objAtl.CalleRo, Module1.strNomeChiave, "FIN")
             End If
         Next
@@ -337,9 +337,9 @@ L0:     MsgBox(LM.T("Errore caricamento 'visual.exe'."), MsgBoxStyle.Exclamation
                 Case TipoEsportaIof30.ResultAccorpate
                     ExportIof30.Instance.ExportResultsAccorpate(objDialog.FileName, Gara)
                 Case TipoEsportaIof30.ResultEventor
-                    ExportIof30.Instance.ExportResults(objDialog.FileName, Gara, IofExtension.EventorUltime)
+                    ExportIof30.Instance.ExportResults(objDialog.FileName, Gara, IofExtension.Standard)
                 Case TipoEsportaIof30.StartListEventor
-                    ExportIof30.Instance.ExportStartList(objDialog.FileName, Gara, IofExtension.EventorUltime, 0)
+                    ExportIof30.Instance.ExportStartList(objDialog.FileName, Gara, IofExtension.Standard, 0)
                 ' The Knockout export needs its own options dialog. Cancelling it after the save
                 ' dialog was accepted leaves without calling any exporter.
                 Case TipoEsportaIof30.Knockout
@@ -352,7 +352,7 @@ L0:     MsgBox(LM.T("Errore caricamento 'visual.exe'."), MsgBoxStyle.Exclamation
                         Exit Sub
                     End If
                 Case TipoEsportaIof30.ResultTeamNC
-                    ExportIof30.Instance.ExportResultsTeam(objDialog.FileName, Gara, IofExtension.NuovoCatasto)
+                    ExportIof30.Instance.ExportResultsTeam(objDialog.FileName, Gara, IofExtension.EventorTeamNC)
                 Case TipoEsportaIof30.StartListPartenza
                     ' AskPartenza returning zero or less is treated as cancel.
                     Dim part As Integer = AskPartenza()

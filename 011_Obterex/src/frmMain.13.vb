@@ -25,8 +25,7 @@ Partial Friend Class frmMain
         Dim FrmSel As New FrmSelCategorie()
         If FrmSel.ShowDialog() = DialogResult.OK Then
             If Not FrmSel.Categoria Is Nothing Then
-                Dim Stampepdf = StampePdf.Instance
-                Stampepdf.StampaClassificheStaffette(False, FrmSel.Categoria, False, 0)
+                StampePdf.Instance.StampaClassificheStaffette(False, FrmSel.Categoria, False, 0)
             End If
         End If
     End Sub
@@ -135,7 +134,7 @@ Partial Friend Class frmMain
     Private Sub StampaAtletiMancanti(ordinaPerPartenza As Boolean)
         Dim ArrAtleti As New List(Of DatiAtleta)
         For Each Atleta In Gara.Atleti.Values
-            If Atleta.Situazione = TypeSituazione.Assente Or Atleta.Situazione = TypeSituazione.DaArrivare Then
+            If Atleta.Situazione = TypeSituazione.PAR Or Atleta.Situazione = TypeSituazione.GAR Then
                 ArrAtleti.Add(Atleta)
             End If
         Next
@@ -233,7 +232,7 @@ Partial Friend Class frmMain
             For Each Atleta In ArrAtleti
                 ' The limit is checked before each add. Atleti added before the limit is reached
                 ' stay in the race.
-                If Gara.Atleti.Count > MaxAtleti Then
+                If Gara.Atleti.Count >= MaxAtleti Then
                     MsgBox(LM.T("Impossibile inserire ulteriori concorrenti."), MsgBoxStyle.Exclamation, LM.T("Iscrizioni"))
                     Exit Sub
                 End If
@@ -242,8 +241,8 @@ Partial Friend Class frmMain
             MessageBox.Show(LM.T("Importati {0} atleta/i.", ArrAtleti.Count), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ' The state is only raised to Importate, never lowered. A race already past Importate
             ' keeps its state.
-            If CInt(Gara.StatoGara) < TypeStatoGara.Importate AndAlso Gara.Atleti.Count > 0 Then
-                Gara.StatoGara = TypeStatoGara.Importate
+            If CInt(Gara.StatoGara) < TypeStatoGara.AtletiInseriti AndAlso Gara.Atleti.Count > 0 Then
+                Gara.StatoGara = TypeStatoGara.AtletiInseriti
             End If
             ModificaFile()
         End If
@@ -291,8 +290,8 @@ Partial Friend Class frmMain
         FrmIsc.ShowDialog()
         ' Same rule as the import from file: the state moves up to Importate only when the race
         ' now has atleti.
-        If CInt(Gara.StatoGara) < TypeStatoGara.Importate And Gara.Atleti.Count > 0 Then
-            Gara.StatoGara = TypeStatoGara.Importate
+        If CInt(Gara.StatoGara) < TypeStatoGara.AtletiInseriti And Gara.Atleti.Count > 0 Then
+            Gara.StatoGara = TypeStatoGara.AtletiInseriti
         End If
         ModificaFile()
     End Sub
@@ -396,7 +395,7 @@ Partial Friend Class frmMain
     End Sub
 
     Private Sub MnuImportaIOF30Iscrizioni_Click(sender As Object, e As EventArgs) Handles MnuImportaIOF30Iscrizioni.Click
-        Dim Frm As New FrmIscrizioniIOF(Impex.IofExtension.IOF30)
+        Dim Frm As New FrmIscrizioniIOF(Impex.IofExtension.Standard)
         Frm.ShowDialog()
     End Sub
 
@@ -416,7 +415,7 @@ Partial Friend Class frmMain
     End Sub
 
     Private Sub MnuImportaIOF30Staffette_Click(sender As Object, e As EventArgs) Handles MnuImportaIOF30Staffette.Click
-        Dim Frm As New FrmIscrizioniIOF(Nothing, True, IofExtension.IOF30)
+        Dim Frm As New FrmIscrizioniIOF(Nothing, True, IofExtension.Standard)
         Frm.ShowDialog()
     End Sub
 
@@ -425,11 +424,11 @@ Partial Friend Class frmMain
         ' download page. AggiornamentoAutomatico starts the updater, adding " -beta" when beta
         ' versions are enabled.
         Select Case TipoAggiornamento
-            Case TypeUpdate.NonVerifiacare, TypeUpdate.NessunAggiornamento
+            Case TypeUpdate.Error, TypeUpdate.None
                 MnuNuovaVersione.Visible = False
-            Case TypeUpdate.AggiornamentoDisponibile
+            Case TypeUpdate.Major
                 OpenLink("http://www.updates.example")
-            Case TypeUpdate.AggiornamentoAutomatico
+            Case TypeUpdate.Minor
                 StartAggiornamento(IIf(MyEngine.Instance.Opzioni.ScaricaVersioniBeta, " -beta", ""))
         End Select
     End Sub
@@ -538,12 +537,12 @@ Partial Friend Class frmMain
                 Progetto.CopiaDatiGara(Gr, Progetto.GaraMain)
                 ' The state is raised in steps and the last true condition wins. For example,
                 ' categories but no atleti gives Categorizzate, and any atleti give Importate.
-                Gr.StatoGara = TypeStatoGara.NuovaGara
+                Gr.StatoGara = TypeStatoGara.FileNuovo
                 If Gr.Categorie.Count > 0 Then
-                    Gr.StatoGara = TypeStatoGara.Categorizzate
+                    Gr.StatoGara = TypeStatoGara.CategorieInserite
                 End If
                 If Gr.Atleti.Count > 0 Then
-                    Gr.StatoGara = TypeStatoGara.Importate
+                    Gr.StatoGara = TypeStatoGara.AtletiInseriti
                 End If
             End If
         Catch ex As Exception

@@ -406,7 +406,7 @@ Partial Friend Class frmMain
     Private Sub mnuExcelClassificaAccorpate_Click(sender As Object, e As EventArgs) Handles mnuEsportaExcelClassificaAccorpate.Click
         ' Orienteering races export the plain combined ranking. Every other race type exports the
         ' score variant.
-        If Gara.TipoGara = TypeGara.Orienteering Then
+        If Gara.TipoGara = TypeGara.Normale Then
             SalvaXls.Instance.Esporta(TipoEsportaXls.ClassificaAccorpata, "ClassificaAccorpate")
         Else
             SalvaXls.Instance.Esporta(TipoEsportaXls.ClassificaAccorpataScore, "ClassificaAccorpate")
@@ -526,7 +526,7 @@ Partial Friend Class frmMain
                 atleta.Vacante = True
             End If
             If atleta.Vacante Then
-                atleta.ModGriglia = TypeGriglia.NoTime
+                atleta.ModGriglia = TypeGriglia.No
             End If
         Next
     End Sub
@@ -687,7 +687,7 @@ Partial Friend Class frmMain
     End Sub
 
     Private Sub mnuMDFisoIscrizioniXml_Click(sender As Object, e As EventArgs) Handles mnuMDFisoIscrizioniXml.Click
-        Dim frm As New FrmIscrizioniIOF(IofExtension.Xml)
+        Dim frm As New FrmIscrizioniIOF(IofExtension.Standard)
         frm.ShowDialog()
     End Sub
 

@@ -84,7 +84,7 @@ Partial Friend Class frmMain
             ' Chr(34) is the double quote. Quotes wrapped around a path containing spaces are
             ' stripped. FileInfo then resolves a relative path against the current directory.
             strFile = strFile.Replace(Chr(34), "")
-            Dim f1 As New IO.FileInfo(strFile)
+            Dim f1 As New System.IO.FileInfo(strFile)
 
             Dim fName As String = f1.FullName
 
@@ -240,7 +240,7 @@ Partial Friend Class frmMain
     Private Sub CheckUpdate(type As Enums.TypeUpdate, versione As String)
 
         ' ErrNoError and Unknow mean there is nothing to offer, so the menu stays hidden.
-        If type = Enums.TypeUpdate.ErrNoError OrElse type = Enums.TypeUpdate.Unknow Then Return
+        If type = Enums.TypeUpdate.None OrElse type = Enums.TypeUpdate.Error Then Return
 
         TipoAggiornamento = type
 
@@ -317,7 +317,7 @@ Partial Friend Class frmMain
     Private Sub frmMain_FormClosing(eventSender As Object, eventArgs As FormClosingEventArgs) Handles Me.FormClosing
         If Not Gara Is Nothing Then
             ' Leaving the race open needs an explicit No; any other answer goes on to close.
-            If Gara.StatoGara = Engine.Enums.TypeStatoGara.InGara AndAlso _
+            If Gara.StatoGara = Engine.Enums.TypeStatoGara.Partenza AndAlso _
                 MessageBox.Show(LM.T("Gara in corso, chiudere lo stesso?"), LM.T("Chiudi"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 eventArgs.Cancel = True
                 Exit Sub
@@ -327,7 +327,7 @@ Partial Friend Class frmMain
         Dim msg As MsgBoxResult = MsgBoxResult.No
         ' No prompt when nothing changed, no race is loaded, the race is still in Configurazione,
         ' or in slave mode.
-        If MyEngine.Instance.ProgettoModificato AndAlso Not Gara Is Nothing AndAlso Gara.StatoGara <> Engine.Enums.TypeStatoGara.Configurazione AndAlso Not Slave Then
+        If MyEngine.Instance.ProgettoModificato AndAlso Not Gara Is Nothing AndAlso Gara.StatoGara <> Engine.Enums.TypeStatoGara.FileNonAperto AndAlso Not Slave Then
             ' OkCancel (1) Or AbortRetryIgnore (2) gives style 3, which is YesNoCancel. Yes saves,
             ' No closes without saving, and Cancel keeps the form open.
             msg = MsgBox(LM.T("Il File {0} è stato modificato. Salvare le modifiche?", MyEngine.Instance.NomeFile), MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question, LM.T("Salvare?"))
@@ -376,7 +376,7 @@ Partial Friend Class frmMain
             For Each ath As DatiAtleta In Gara.Atleti.Values
                 ' Both InGara and InArrivo count as still racing. For example, two athletes at the
                 ' finish line block the close with a count of 2.
-                If ath.Situazione = Engine.Enums.TypeSituazione.InGara Or ath.Situazione = Engine.Enums.TypeSituazione.InArrivo Then
+                If ath.Situazione = Engine.Enums.TypeSituazione.GAR Or ath.Situazione = Engine.Enums.TypeSituazione.PAR Then
                     counterOutRace += 1
                 End If
                 If ath.SubJudice Then
@@ -391,9 +391,9 @@ Partial Friend Class frmMain
             ElseIf counterOutRace = 0 Then
 
                 ' The state changes first so that ModificaFile and the backup record PostGara.
-                Gara.StatoGara = Engine.Enums.TypeStatoGara.PostGara
+                Gara.StatoGara = Engine.Enums.TypeStatoGara.GaraChiusa
                 ModificaFile()
-                SalvaBackupStato(Engine.Enums.TypeStatoGara.PostGara)
+                SalvaBackupStato(Engine.Enums.TypeStatoGara.GaraChiusa)
                 MyEngine.Instance.Progetto.CheckCards()
             Else
                 MsgBox(LM.T("Impossibile chiudere gara N°{0} atleti risultano ancora in gara.", counterOutRace), MsgBoxStyle.Exclamation, LM.T("Chiudi Gara"))
@@ -413,9 +413,9 @@ Partial Friend Class frmMain
 
         If answer = MsgBoxResult.Yes Then
 
-            Gara.StatoGara = Engine.Enums.TypeStatoGara.PartenzaDate
+            Gara.StatoGara = Engine.Enums.TypeStatoGara.PreGaraChiuso
             ModificaFile()
-            Instance.SalvaBackupStato(Engine.Enums.TypeStatoGara.PartenzaDate)
+            Instance.SalvaBackupStato(Engine.Enums.TypeStatoGara.PreGaraChiuso)
             MyEngine.Instance.Progetto.CheckCards()
 
         End If
@@ -429,21 +429,21 @@ Partial Friend Class frmMain
 
         Dim statoGara As Enums.TypeStatoGara = Gara.StatoGara
 
-        If statoGara = Enums.TypeStatoGara.Configurazione Then
+        If statoGara = Enums.TypeStatoGara.FileNonAperto Then
             MsgBox(LM.T("Nessun file aperto. Selezionare 'Nuovo' o 'Apri' dal menù File."), MsgBoxStyle.Exclamation, "Obterex")
-        ElseIf statoGara = Enums.TypeStatoGara.IscrizioniOK Then
+        ElseIf statoGara = Enums.TypeStatoGara.FileNuovo Then
             MsgBox(LM.T("Impossibile visualizzare le classifiche pre-gara non ancora chiuso."), MsgBoxStyle.Exclamation, "Obterex")
-        ElseIf statoGara = Enums.TypeStatoGara.Chiamate Then
+        ElseIf statoGara = Enums.TypeStatoGara.PercorsiInseriti Then
             MsgBox(LM.T("Impossibile visualizzare le classifiche pre-gara non ancora chiuso."), MsgBoxStyle.Exclamation, "Obterex")
-        ElseIf statoGara = Enums.TypeStatoGara.BiathloneLibera Then
+        ElseIf statoGara = Enums.TypeStatoGara.CategorieInserite Then
             MsgBox(LM.T("Impossibile visualizzare le classifiche pre-gara non ancora chiuso."), MsgBoxStyle.Exclamation, "Obterex")
-        ElseIf statoGara = Enums.TypeStatoGara.CrossCountryIntervals Then
+        ElseIf statoGara = Enums.TypeStatoGara.AtletiInseriti Then
             MsgBox(LM.T("Impossibile visualizzare le classifiche pre-gara non ancora chiuso."), MsgBoxStyle.Exclamation, "Obterex")
-        ElseIf statoGara = Enums.TypeStatoGara.CrossCountryCopyLeader Then
+        ElseIf statoGara = Enums.TypeStatoGara.Griglie Then
             MsgBox(LM.T("Impossibile visualizzare le classifiche pre-gara non ancora chiuso."), MsgBoxStyle.Exclamation, "Obterex")
-        ElseIf statoGara = Enums.TypeStatoGara.PartenzaDate Then
+        ElseIf statoGara = Enums.TypeStatoGara.PreGaraChiuso Then
             MsgBox(LM.T("Impossibile visualizzare le classifiche non ancora stata data la partenza."), MsgBoxStyle.Exclamation, "Obterex")
-        ElseIf statoGara >= Enums.TypeStatoGara.InGara Then
+        ElseIf statoGara >= Enums.TypeStatoGara.Partenza Then
             If Not SincronizzaFile() Then Return
             Dim fClass As New FrmClassifiche()
             fClass.ShowDialog()

@@ -36,7 +36,7 @@ Partial Class frmMain
     ' blocked.
     System.Windows.Forms.Application.DoEvents()
     ' Score races have their own ranking export. Every other race type uses the standard one.
-    If (Gara.TipoGara = Enums.TypeGara.ClassificaScore) Then
+    If (Gara.TipoGara = Enums.TypeGara.Score) Then
       Ret = ExpPDF.Instance.ExpPDFClassificaScore(lFileName, True, Nothing, False, False)
     Else
       Ret = ExpPDF.Instance.ExpPDFClassifica(lFileName, True, Nothing, False, False)

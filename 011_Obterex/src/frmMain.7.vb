@@ -18,7 +18,7 @@ Partial Friend Class frmMain
         ' The state checks here and elsewhere compare TypeStatoGara values with < and >, so they
         ' rely on the enum values rising from A_ProgettoNonOk to F_GaraIniziata. An export of
         ' rankings is refused until the race has been started.
-        If Gara.StatoGara < TypeStatoGara.F_GaraIniziata Then
+        If Gara.StatoGara < TypeStatoGara.Partenza Then
             MsgBox(LM.T("Impossibile esportare file, non è ancora stata data la partenza."), MsgBoxStyle.Exclamation, "Obterex")
             Exit Sub
         End If
@@ -58,7 +58,7 @@ Err_Renamed:
     Public Sub MnuExpTxtClassSocieta_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MnuExpTxtClassSocieta.Click
         Dim SaveFileDialog1 As New SaveFileDialog 'save file dialog
         Dim esito As Boolean
-        If Gara.StatoGara < TypeStatoGara.F_GaraIniziata Then
+        If Gara.StatoGara < TypeStatoGara.Partenza Then
             MsgBox(LM.T("Impossibile esportare file, non è ancora stata data la partenza."), MsgBoxStyle.Exclamation, "Obterex")
             Exit Sub
         End If
@@ -69,7 +69,7 @@ Err_Renamed:
         If Not SincronizzaFile() Then Exit Sub
         FrmWait.Show()
         ' Races scored with py_Società_GSS use their own club ranking exporter.
-        If Gara.TipoPunteggio = PunteggiType.py_Società_GSS Then
+        If Gara.TipoPunteggio = PunteggiType.GSS Then
             esito = ExpTxt.Instance.ExpTXTClassificaSocietaGSS(SaveFileDialog1.FileName)
         Else
             esito = ExpTxt.Instance.ExpTXTClassificaSocieta(SaveFileDialog1.FileName)
@@ -86,7 +86,7 @@ Err_Renamed:
     Public Sub MnuExpTxtFileFiso_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MnuExpTxtFileFiso.Click, MnuEsportaFisoRisultatiTxt.Click
         Dim SaveFileDialog1 As New SaveFileDialog 'save file dialog
         Dim i As Short
-        If Gara.StatoGara < TypeStatoGara.F_GaraIniziata Then
+        If Gara.StatoGara < TypeStatoGara.Partenza Then
             MsgBox(LM.T("Impossibile esportare file, non è ancora stata data la partenza."), MsgBoxStyle.Exclamation, "Obterex")
             Exit Sub
         End If
@@ -114,7 +114,7 @@ Err_Renamed:
         Dim SaveFileDialog1 As New SaveFileDialog 'save file dialog
         ' The start grid can be exported as soon as grids are created, which is earlier than the
         ' results exports that need the race started.
-        If Gara.StatoGara < TypeStatoGara.E_GrigliaCreata Then
+        If Gara.StatoGara < TypeStatoGara.Griglie Then
             MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), MsgBoxStyle.Exclamation, "Obterex")
             Exit Sub
         End If
@@ -159,7 +159,7 @@ Err_Renamed:
     End Sub
     Public Sub mnuFileSave_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles mnuFileSave.Click, MnuMDFileSalva.Click
         ' Saving is refused only in A_ProgettoNonOk, when no project is open.
-        If Gara.StatoGara = TypeStatoGara.A_ProgettoNonOk Then
+        If Gara.StatoGara = TypeStatoGara.FileNonAperto Then
             MsgBox(LM.T("Nessun file aperto. Selezionare 'Nuovo' o 'Apri' dal menù File."), MsgBoxStyle.Exclamation, "Obterex")
             Exit Sub
         End If
@@ -191,24 +191,24 @@ Err_Renamed:
         ' Only E_GrigliaProgettata builds grids straight away. E_GrigliaCreata asks first, and
         ' every earlier state gets its own reason for refusing.
         Select Case Gara.StatoGara
-            Case TypeStatoGara.A_ProgettoNonOk
+            Case TypeStatoGara.FileNonAperto
                 MsgBox(LM.T("Nessun file aperto. Selezionare 'Nuovo' o 'Apri' dal menù File."), MsgBoxStyle.Exclamation, "Obterex")
-            Case TypeStatoGara.B_ProgettoSenzaPercorsiCategoria
+            Case TypeStatoGara.FileNuovo
                 MsgBox(LM.T("Impossibile preparare griglie mancano i percorsi."), MsgBoxStyle.Exclamation, "Obterex")
-            Case TypeStatoGara.C_ProgettoSenzaIscrizioni
+            Case TypeStatoGara.PercorsiInseriti
                 MsgBox(LM.T("Impossibile preparare griglie mancano le categorie."), MsgBoxStyle.Exclamation, "Obterex")
-            Case TypeStatoGara.D_ProgettoInseribile
+            Case TypeStatoGara.CategorieInserite
                 MsgBox(LM.T("Impossibile preparare griglie manca l'inserimento concorrenti."), MsgBoxStyle.Exclamation, "Obterex")
-            Case TypeStatoGara.E_GrigliaProgettata
+            Case TypeStatoGara.AtletiInseriti
                 CreaGriglieSwitch()
-            Case TypeStatoGara.E_GrigliaCreata
+            Case TypeStatoGara.Griglie
                 i = MsgBox(LM.T("Griglie già create, continuare?"), MsgBoxStyle.Question + MsgBoxStyle.YesNo, LM.T("Crea Griglie"))
                 ' 6 is MsgBoxResult.Yes.
                 If i = 6 Then CreaGriglieSwitch()
             Case Else
                 ' Case Else also catches any state not listed above, but the message is shown only
                 ' for states past E_GrigliaCreata.
-                If Gara.StatoGara > TypeStatoGara.E_GrigliaCreata Then MsgBox(LM.T("Impossibile preparare griglie pre-gara già chiuso."), MsgBoxStyle.Exclamation, "Obterex")
+                If Gara.StatoGara > TypeStatoGara.Griglie Then MsgBox(LM.T("Impossibile preparare griglie pre-gara già chiuso."), MsgBoxStyle.Exclamation, "Obterex")
         End Select
     End Sub
 
@@ -244,10 +244,10 @@ Err_Renamed:
         ' A fixed grid gives everyone a start time of 0:00:00, a score race has its own window,
         ' and every other grid type goes through the wizard.
         Select Case Gara.TipoGriglia
-            Case GrigliaType.gr_Fissa
+            Case GrigliaType.Nessuna
                 i = MsgBox(LM.T("E' stata scelta la modalità 'manuale' il tempo di partenza per tutti sarà '0:00:00', Continuare?"), MsgBoxStyle.Question + MsgBoxStyle.YesNo, LM.T("Crea Griglie"))
                 If i = 6 Then Gara.CreaGriglieVuote()
-            Case GrigliaType.gr_Score
+            Case GrigliaType.Lancio
                 Dim FrmGriScore As New FrmGriglieScore
                 FrmGriScore.ShowDialog()
             Case Else
@@ -308,7 +308,7 @@ Err_Renamed:
         f.ShowDialog()
     End Sub
     Public Sub MnuModificaGara_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MnuModificaGara.Click
-        If Gara.StatoGara < TypeStatoGara.B_ProgettoSenzaPercorsiCategoria Then
+        If Gara.StatoGara < TypeStatoGara.FileNuovo Then
             MsgBox(LM.T("Nessun file aperto. Selezionare 'Nuovo' o 'Apri' dal menù File"), MsgBoxStyle.Exclamation, "Obterex")
             Exit Sub
         End If
@@ -331,7 +331,7 @@ Err_Renamed:
         End Try
     End Sub
     Public Sub MnuOpzioniBunner_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MnuOpzioniBunner.Click, mnuMDOpzioniImmagini.Click
-        If Gara.StatoGara < TypeStatoGara.B_ProgettoSenzaPercorsiCategoria Then
+        If Gara.StatoGara < TypeStatoGara.FileNuovo Then
             MsgBox(LM.T("Nessun file aperto. Selezionare 'Nuovo' o 'Apri' dal menù File"), MsgBoxStyle.Exclamation, "Obterex")
             Exit Sub
         End If
@@ -364,7 +364,7 @@ Err_Renamed:
 
     Public Sub MnuOpzioniStatoGara_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MnuOpzioniStatoGara.Click
         ' The race state can be changed only once grids have been created.
-        If Gara.StatoGara >= TypeStatoGara.E_GrigliaCreata Then
+        If Gara.StatoGara >= TypeStatoGara.Griglie Then
             Dim f As New FrmOpzioni
             f.ShowDialog()
         Else
@@ -410,8 +410,8 @@ Err_Renamed:
         ' SportIdent start times will overwrite the grid times. GrigliaSalvata makes the copy
         ' happen only once, so a second start cannot overwrite the saved grid with SportIdent
         ' times.
-        If (Gara.TipoTempoPartenza = TypePartenza.Partenza_Sportident OrElse Gara.TipoTempoPartenza = TypePartenza.Partenza_SportidentMassa) AndAlso _
-            Gara.TipoGriglia = GrigliaType.gr_SportIdent AndAlso Not Gara.GrigliaSalvata Then
+        If (Gara.TipoTempoPartenza = TypePartenza.Sportident OrElse Gara.TipoTempoPartenza = TypePartenza.SportidentGriglia) AndAlso _
+            Gara.TipoGriglia = GrigliaType.Griglia AndAlso Not Gara.GrigliaSalvata Then
             If MsgBox(LM.T("Il tempo di griglia verrà sovrascritto dal tempo di partenza sportident.") &
                         vbNewLine & vbNewLine &
                         LM.T("E' possibile salvare il tempo di partenza per poter ristampare la griglia originale. Salvare ora?"), MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Partenza") = MsgBoxResult.Yes Then
@@ -436,11 +436,11 @@ Err_Renamed:
 
         ' Declining the grid copy or the reminder does not stop the start. Only the vacant slot
         ' prompt can cancel it.
-        Gara.StatoGara = TypeStatoGara.F_GaraIniziata
+        Gara.StatoGara = TypeStatoGara.Partenza
 
         ModificaFile()
         ' The backup is taken after the state has become F_GaraIniziata.
-        SalvaBackupStato(TypeStatoGara.F_GaraIniziata)
+        SalvaBackupStato(TypeStatoGara.Partenza)
     End Sub
     Public Sub MnuPreGaraImporta_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MnuPreGaraImporta.Click, mnuImportaIscrizioniDaExcel.Click
         Dim i As New FrmImportaIscrizioni
@@ -477,7 +477,7 @@ Err_Renamed:
     Public Sub MnuStampaStatistiche_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MnuStampaStatistiche.Click
         ' Statistics only need designed grids (E_GrigliaProgettata), while other prints need grids
         ' created.
-        If Gara.StatoGara < TypeStatoGara.E_GrigliaProgettata Then
+        If Gara.StatoGara < TypeStatoGara.AtletiInseriti Then
             MsgBox(LM.T("Impossibile stampare, griglie non ancora create."), MsgBoxStyle.Exclamation, "Obterex")
             Exit Sub
         End If
@@ -493,7 +493,7 @@ Err_Renamed:
         Dim f As FrmCartellino
         ' SincronizzaFile runs before the state check here, the reverse of the export handlers.
         If Not SincronizzaFile() Then Exit Sub
-        If Gara.StatoGara < TypeStatoGara.E_GrigliaCreata Then
+        If Gara.StatoGara < TypeStatoGara.Griglie Then
             MsgBox(LM.T("Impossibile stampare, griglie non ancora create."), MsgBoxStyle.Exclamation, "Obterex")
             Exit Sub
         End If

@@ -205,11 +205,11 @@ Partial Friend Class frmMain
 	''' </summary>
 	Public Sub MnuVisualizzaClassifiche_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuVisualizzaClassifiche.Click
 		Select Case Gara.StatoGara
-			Case TypeStatoGara.Creazione
+			Case TypeStatoGara.FileNonAperto
 				MsgBox(LM.T("Nessun file aperto. Selezionare 'Nuovo' o 'Apri' dal menù File."), MsgBoxStyle.Exclamation, "Obterex")
-			Case TypeStatoGara.Definizione, TypeStatoGara.Categorie, TypeStatoGara.Percorsi, TypeStatoGara.Iscrizione, TypeStatoGara.LavoriGriglia
+			Case TypeStatoGara.FileNuovo, TypeStatoGara.CategorieInserite, TypeStatoGara.PercorsiInseriti, TypeStatoGara.AtletiInseriti, TypeStatoGara.Griglie
 				MsgBox(LM.T("Impossibile visualizzare le classifiche pre-gara non ancora chiuso."), MsgBoxStyle.Exclamation, "Obterex")
-			Case TypeStatoGara.PreGara
+			Case TypeStatoGara.PreGaraChiuso
 				MsgBox(LM.T("Impossibile visualizzare le classifiche non ancora stata data la partenza."), MsgBoxStyle.Exclamation, "Obterex")
 			' Relies on the order of TypeStatoGara: every state from Partenza onward allows the
 			' results.
@@ -235,11 +235,11 @@ Partial Friend Class frmMain
 	''' </summary>
 	Public Sub MnuVisualizzaCronologico_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuVisualizzaCronologico.Click
 		Select Case Gara.StatoGara
-			Case TypeStatoGara.Creazione
+			Case TypeStatoGara.FileNonAperto
 				MsgBox(LM.T("Nessun file aperto. Selezionare 'Nuovo' o 'Apri' dal menù File."), MsgBoxStyle.Exclamation, "Obterex")
-			Case TypeStatoGara.Definizione, TypeStatoGara.Categorie, TypeStatoGara.Percorsi, TypeStatoGara.Iscrizione, TypeStatoGara.LavoriGriglia
+			Case TypeStatoGara.FileNuovo, TypeStatoGara.CategorieInserite, TypeStatoGara.PercorsiInseriti, TypeStatoGara.AtletiInseriti, TypeStatoGara.Griglie
 				MsgBox(LM.T("Impossibile visualizzare il cronologico pre-gara non ancora chiuso."), MsgBoxStyle.Exclamation, "Obterex")
-			Case TypeStatoGara.PreGara
+			Case TypeStatoGara.PreGaraChiuso
 				MsgBox(LM.T("Impossibile visualizzare il cronologico non ancora stata data la partenza."), MsgBoxStyle.Exclamation, "Obterex")
 			' Same state order as for the results: the chronological list needs the start to have
 			' been given.
@@ -268,7 +268,7 @@ Partial Friend Class frmMain
 	''' </summary>
 	Public Sub mnuVisualizzaGriglie_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuVisualizzaGriglie.Click
 		' With a unified grid, a single time is edited instead of one grid per category.
-		If Gara.TipoGriglia = GrigliaType.Unificata Then
+		If Gara.TipoGriglia = GrigliaType.Lancio Then
 			Dim frm As New FrmModificaTempo
 			frm.ShowDialog()
 		Else
@@ -317,7 +317,7 @@ Partial Friend Class frmMain
 
 		' Category pairings are checked again only once entries have started, since routes may
 		' have changed in the dialog.
-		If Gara.StatoGara >= TypeStatoGara.Iscrizione Then
+		If Gara.StatoGara >= TypeStatoGara.AtletiInseriti Then
 			Helpers.Instance.ControlloAbbinamentoCategorie()
 		End If
 	End Sub
@@ -380,7 +380,7 @@ Partial Friend Class frmMain
 		End If
 
 		If result = MsgBoxResult.No Then
-			Dim oldType = Engine.Enums.TypeProgetto.Gara
+			Dim oldType = Engine.Enums.TypeProgetto.SingleDay
 			'Se mi trovo nella versione ultimate devo richiedere cosa vuole realizzare l'utente
 			'Se mi trovo sulla versione Lite la gara di default è una gara normale
 			If TipoVersione = TypeVersione.Ultimate AndAlso Not Lite Then
@@ -402,7 +402,7 @@ Partial Friend Class frmMain
 			eng.NuovoProgetto(newProgetto)
 			confirm = DialogResult.Cancel
 
-			If oldType = Engine.Enums.TypeProgetto.Gara Then
+			If oldType = Engine.Enums.TypeProgetto.SingleDay Then
 				newProgetto.Gara = newProgetto.CreaNuovaGara
 				Dim frm As New FrmModificaGara(newProgetto)
 				confirm = frm.ShowDialog
@@ -422,7 +422,7 @@ Partial Friend Class frmMain
 						Dim tmpfile As String = Engine.Utils.Instance.GetTempPath("PdfNatale.bmp")
 						'estrae il file delle immagini per la stampa in pdf (manifestazione)
 						Evnovo.Utils.Instance.SaveResourceFile(GetType(DatiGara).Assembly, "Obterex.Engine.Immagini.PdfNatale.bmp", tmpfile)
-						MyEngine.Instance.Progetto.SetImage(tmpfile, ImageResType.Natale)
+						MyEngine.Instance.Progetto.SetImage(tmpfile, ImageResType.Pdf)
 					Catch
 					End Try
 				End If
@@ -441,7 +441,7 @@ Partial Friend Class frmMain
 	''' Salvataggio della gara in un nuovo file
 	''' </summary>
 	Public Sub SalvaConNome()
-		If Gara Is Nothing OrElse Gara.StatoGara = TypeStatoGara.Creazione Then
+		If Gara Is Nothing OrElse Gara.StatoGara = TypeStatoGara.FileNonAperto Then
 			MsgBox(LM.T("Nessun file aperto. Selezionare 'Nuovo' o 'Apri' dal menù File."), MsgBoxStyle.Exclamation, "Obterex")
 			Exit Sub
 		End If
@@ -556,13 +556,13 @@ Partial Friend Class frmMain
 		' again.
 		Dim nomeExtra As String = ""
 		Select Case situazione
-			Case TypeStatoGara.LavoriGriglia
+			Case TypeStatoGara.Griglie
 				nomeExtra = "_Griglie"
-			Case TypeStatoGara.PreGara
+			Case TypeStatoGara.PreGaraChiuso
 				nomeExtra = "_PreGara"
 			Case TypeStatoGara.Partenza
 				nomeExtra = "_Partenza"
-			Case TypeStatoGara.Terminata
+			Case TypeStatoGara.GaraChiusa
 				nomeExtra = "_Chiusa"
 			Case Else
 				Exit Sub
@@ -586,7 +586,7 @@ Partial Friend Class frmMain
 		' 7 is MsgBoxResult.No, so with nothing to save the caller goes on. The prompt is skipped
 		' in slave mode, with no race open, or while the race is in Creazione.
 		Dim result As Short = 7
-		If MyEngine.Instance.ProgettoModificato AndAlso (Gara IsNot Nothing AndAlso Gara.StatoGara <> TypeStatoGara.Creazione) AndAlso Not Slave Then result = MsgBox(LM.T("Il File {0} è stato modificato. Salvare le modifiche?", MyEngine.Instance.NomeFile), MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question, LM.T("Salvare?"))
+		If MyEngine.Instance.ProgettoModificato AndAlso (Gara IsNot Nothing AndAlso Gara.StatoGara <> TypeStatoGara.FileNonAperto) AndAlso Not Slave Then result = MsgBox(LM.T("Il File {0} è stato modificato. Salvare le modifiche?", MyEngine.Instance.NomeFile), MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question, LM.T("Salvare?"))
 
 		If result = MsgBoxResult.Yes Then SalvaFile()
 		' Only Cancel stops the caller. On Yes this returns True even when SalvaFile shows a save

@@ -156,7 +156,7 @@ L0:
         For Each atl As DatiAtleta In Me.Gara.Atleti.Values
             ' Only athletes still in state 0 or NP are overwritten. Anyone already holding another
             ' state keeps it, so calling this twice changes nothing more.
-            If atl.Situazione = 0 Or atl.Situazione = TypeSituazione.NP Then atl.Situazione = situazione
+            If atl.Situazione = 0 Or atl.Situazione = TypeSituazione.NPA Then atl.Situazione = situazione
         Next
     End Sub
 
@@ -168,7 +168,7 @@ L0:
             ' Skips athletes still running, those marked NP, and any whose arrival time is exactly
             ' zero, which here means no arrival was recorded. Example: arrival 10:45:30, start
             ' 10:00:00 and offset 00:01:00 give a total of 00:46:30.
-            If (atl.Situazione <> TypeSituazione.Corridore) And atl.Situazione <> TypeSituazione.NP And atl.TempoArrivo <> New TimeSpan Then atl.TempoTotale = atl.TempoArrivo - atl.TempoPartenza + tsSfasamento
+            If (atl.Situazione <> TypeSituazione.GAR) And atl.Situazione <> TypeSituazione.NPA And atl.TempoArrivo <> New TimeSpan Then atl.TempoTotale = atl.TempoArrivo - atl.TempoPartenza + tsSfasamento
         Next
     End Sub
 
@@ -237,7 +237,7 @@ L0:
         mnuPreGaraGruppiGrigliaSocieta.Enabled = stato >= 4 And stato < 6
         If MyEngine.Instance.Progetto IsNot Nothing Then mnuPreGaraGruppiGrigliaSocieta.Visible = MyEngine.Instance.Progetto.GaraMain Is Nothing
 
-        If Gara IsNot Nothing Then MnuPreGaraAssegnaPercorsi.Visible = Gara.MultiPercorso OrElse ((Gara.TipoGara = TypeGara.Orientagames AndAlso Gara.TrailMode = TrailMode.GaraATempo))
+        If Gara IsNot Nothing Then MnuPreGaraAssegnaPercorsi.Visible = Gara.MultiPercorso OrElse ((Gara.TipoGara = TypeGara.Trail AndAlso Gara.TrailMode = TrailMode.Relay))
         MnuPreGaraAssegnaPercorsi.Enabled = stato >= 4 And stato < 6
 
         MnuGriglie.Enabled = stato >= 4 And stato < 6
@@ -248,13 +248,13 @@ L0:
 
         If Gara IsNot Nothing Then
             'modifica 22/02/2018
-            If Gara.TipoGara = TypeGara.Trail Or Gara.TipoGara = TypeGara.Staffetta Or Gara.TipoGara = TypeGara.Orientagames Then mnuPregaraGrigliaACaccia.Visible = False Else mnuPregaraGrigliaACaccia.Visible = True '05122014
+            If Gara.TipoGara = TypeGara.Trail Or Gara.TipoGara = TypeGara.Staffetta Or Gara.TipoGara = TypeGara.Trail Then mnuPregaraGrigliaACaccia.Visible = False Else mnuPregaraGrigliaACaccia.Visible = True '05122014
         End If
         MnuPreGaraGrigliaGSS.Enabled = stato >= 4 And stato < 6
-        If Gara IsNot Nothing AndAlso Gara.TipoPunteggio = PunteggiType.GaraACronoMax Then MnuPreGaraGrigliaGSS.Visible = True Else MnuPreGaraGrigliaGSS.Visible = False
+        If Gara IsNot Nothing AndAlso Gara.TipoPunteggio = PunteggiType.GSS Then MnuPreGaraGrigliaGSS.Visible = True Else MnuPreGaraGrigliaGSS.Visible = False
 
         mnuVisualizzaGriglie.Enabled = stato >= 5 And stato < 8
-        If Gara IsNot Nothing AndAlso Gara.TipoGriglia = GrigliaType.Soft Then
+        If Gara IsNot Nothing AndAlso Gara.TipoGriglia = GrigliaType.Griglia Then
             ' Soft grids can be reordered and edited visually only while stato is exactly 5. Any
             ' other grid type always disables both items.
             MnuPreGaraOrdine.Enabled = stato = 5
@@ -350,7 +350,7 @@ L0:
         MnuImportaFisoIscrizioniStaffette.Enabled = False
         If Gara IsNot Nothing Then
             If Gara.TipoGara = TypeGara.Staffetta Then MnuImportaFisoIscrizioniStaffette.Enabled = stato >= 1 And stato < 7
-            If Gara.TipoGara = TypeGara.Orientagames AndAlso Gara.TrailMode = TrailMode.GaraATempo Then MnuImportaFisoIscrizioniStaffette.Enabled = stato >= 1 And stato < 7
+            If Gara.TipoGara = TypeGara.Trail AndAlso Gara.TrailMode = TrailMode.Relay Then MnuImportaFisoIscrizioniStaffette.Enabled = stato >= 1 And stato < 7
         End If
 
         MnuImportaIof.Enabled = stato >= 1 And stato < 7
@@ -363,7 +363,7 @@ L0:
         mnuImportaIofGrigliaDiPartenza.Enabled = stato >= 1 AndAlso stato <= 7 '21/5/2021
         If Gara IsNot Nothing Then
             If Gara.TipoGara = TypeGara.Staffetta Then MnuImportaIOF30Staffette.Enabled = stato >= 1 And stato < 7
-            If Gara.TipoGara = TypeGara.Orientagames AndAlso Gara.TrailMode = TrailMode.GaraATempo Then MnuImportaIOF30Staffette.Enabled = stato >= 1 And stato < 7
+            If Gara.TipoGara = TypeGara.Trail AndAlso Gara.TrailMode = TrailMode.Relay Then MnuImportaIOF30Staffette.Enabled = stato >= 1 And stato < 7
         Else
         End If
         MnuImportaPursePen.Enabled = stato >= 1 And stato < 6
@@ -382,7 +382,7 @@ L0:
         mnuImportaPuntiRadio.Enabled = (stato = 7)
         mnuImportaOriStartXml.Enabled = (stato = 7)
         ' ANT commands are enabled only for Orientagames races and only during state 7.
-        If Gara IsNot Nothing AndAlso Gara.TipoGara = TypeGara.Orientagames Then
+        If Gara IsNot Nothing AndAlso Gara.TipoGara = TypeGara.Trail Then
             mnuImportaANTTrailO.Enabled = (stato = 7)
             mnuImportaANTAutomatica.Enabled = (stato = 7)
             mnuImportaANTFile.Enabled = (stato = 7)
@@ -467,7 +467,7 @@ L0:
         MnuVisualizzaStatistiche.Enabled = stato >= 4
         MnuVisualizzaClassifiche.Enabled = stato >= 7
         ' Orientagames races never enable the results view, whatever the state.
-        If Gara IsNot Nothing AndAlso Gara.TipoGara = TypeGara.Orientagames Then MnuVisualizzaClassifiche.Enabled = False
+        If Gara IsNot Nothing AndAlso Gara.TipoGara = TypeGara.Trail Then MnuVisualizzaClassifiche.Enabled = False
 
         mnuVisualizzaClassificaPuntiRadio.Enabled = stato >= 7
 
@@ -480,11 +480,11 @@ L0:
         mnuBatterieSIAC.Enabled = stato >= 7            '10/4/2019 
 
         'STRUTTURA MENU MULTIDAY
-        mnuAttivazioneModuli.Visible = (TipoVersione = TypeVersione.TrailCheck OrElse TipoVersione = TypeVersione.Timing)       '7/8/2018 
+        mnuAttivazioneModuli.Visible = (TipoVersione = TypeVersione.Professional OrElse TipoVersione = TypeVersione.Ultimate)       '7/8/2018 
         mnuMDModificheRapide.Visible = True
         mnuMDEventoCategorieAccorpate.Visible = True
         mnuMDStampeCategorieAccorpate.Visible = True '8/1/2021
-        mnuMDAttivazioneModuli.Visible = (TipoVersione = TypeVersione.TrailCheck OrElse TipoVersione = TypeVersione.Timing)       '7/8/2018 
+        mnuMDAttivazioneModuli.Visible = (TipoVersione = TypeVersione.Professional OrElse TipoVersione = TypeVersione.Ultimate)       '7/8/2018 
 
         mnuMDImportaIscrizioniInternet.Visible = IsV4
         mnuMDImportaExcelTuttiIDati.Visible = IsThemisEnabled OrElse IsOriEnabled

@@ -53,7 +53,7 @@ Partial Friend Class frmMain
         ' so the menu works again once the window is closed.
         If DlgLiveCenter IsNot Nothing Then Exit Sub
         DlgLiveCenter = New LiveCenter.FrmMainLiveCenter(Gara.LiveCenter, False)
-        DlgLiveCenter.FormBorderStyle = Windows.Forms.FormBorderStyle.SizableToolWindow
+        DlgLiveCenter.FormBorderStyle = System.Windows.Forms.FormBorderStyle.SizableToolWindow
         AddHandler DlgLiveCenter.FormClosed, AddressOf FrmLiveCenterClosed
         AddHandler DlgLiveCenter.OnPunch, AddressOf LiveCenterPunch
         DlgLiveCenter.MdiParent = Me
@@ -80,26 +80,26 @@ Partial Friend Class frmMain
         ' callback type. Radio and finish times are converted to text with TsToString. Any other
         ' control type is ignored.
         Select Case p.ControlType
-            Case PunchControlType.StartWat
+            Case PunchControlType.Start
                 Dim s As New StartData
                 s.Card = p.Card
                 s.Tempo = p.Time
-                ServerGenericCallback(WebCallbackType.StartWatStart, s)
-            Case PunchControlType.StartIOF
+                ServerGenericCallback(WebCallbackType.CardStart, s)
+            Case PunchControlType.Start
                 Dim s As New StartData
                 s.Card = p.Card
                 s.Tempo = p.Time
-                ServerGenericCallback(WebCallbackType.StartIOFStart, s)
-            Case PunchControlType.StartAlpha
+                ServerGenericCallback(WebCallbackType.CardStart, s)
+            Case PunchControlType.Start
                 Dim s As New StartData
                 s.Card = p.Card
                 s.Tempo = p.Time
-                ServerGenericCallback(WebCallbackType.AlphaStart, s)
+                ServerGenericCallback(WebCallbackType.CardStart, s)
 
-            Case PunchControlType.RadioTime
-                ServerRadioTime(p.Control, p.Card, Utils.Instance.TsToString(p.Time, True))
+            Case PunchControlType.Control
+                ServerRadioTime(p.Control, p.Card, Engine.Utils.Instance.TsToString(p.Time, True))
             Case PunchControlType.Finish
-                ServerFinish(p.Card, Utils.Instance.TsToString(p.Time, True))
+                ServerFinish(p.Card, Engine.Utils.Instance.TsToString(p.Time, True))
         End Select
 
     End Sub
@@ -141,7 +141,7 @@ Partial Friend Class frmMain
 
 
         fileOutput = Path.GetTempFileName & ".pdf"
-        StdPdf.Instance.EsportaGrigliaPartenzaLibera(fileOutput, TipoOrdine.PerPartenza, True)
+        StdPdf.Instance.EsportaGrigliaPartenzaLibera(fileOutput, TipoOrdine.Tempo, True)
         Process.Start(fileOutput)
 
     End Sub
@@ -149,8 +149,8 @@ Partial Friend Class frmMain
     Private Sub MnuEsportaIOF30GrigliaPerPartenza_Click(sender As Object, e As EventArgs) Handles MnuEsportaIOF30GrigliaPerPartenza.Click
         ' With no grid type set, the user can still choose to export, but the start list will have
         ' no start times.
-        If Gara.TipoGriglia = GrigliaType.NotSet Then
-            If MessageBox.Show(LM.T("Non è stato impostato il tipo griglia, il file verrà esportato senza tempi partenza. Continuare?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+        If Gara.TipoGriglia = GrigliaType.Nessuna Then
+            If MessageBox.Show(LM.T("Non è stato impostato il tipo griglia, il file verrà esportato senza tempi partenza. Continuare?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
         End If

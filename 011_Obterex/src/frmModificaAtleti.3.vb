@@ -56,10 +56,10 @@ Partial Public Class frmModificaAtleti
         DataNascita.Value = at.Data
         ' One enum drives two boxes. Nessuno leaves both unchecked, and the same mapping is
         ' reversed when saving.
-        chkP.Checked = at.ModGriglia = TypeGriglia.Precedenza
-        chkT.Checked = at.ModGriglia = TypeGriglia.Tempo
-        ChkM.Checked = at.Sesso = TypeSesso.Maschio
-        chkF.Checked = at.Sesso = TypeSesso.Femmina
+        chkP.Checked = at.ModGriglia = TypeGriglia.Presto
+        chkT.Checked = at.ModGriglia = TypeGriglia.Tardi
+        ChkM.Checked = at.Sesso = TypeSesso.M
+        chkF.Checked = at.Sesso = TypeSesso.F
         ChkAgo.Checked = at.Agonista
         txtWRE.Text = at.WRE
         chkLancioStaffetta.Checked = at.StaffettaLancio
@@ -226,11 +226,11 @@ Partial Public Class frmModificaAtleti
             .NazioneSocieta = GetNazione(cmbNazioneSocieta)
 
             If chkF.Checked Then
-                .Sesso = TypeSesso.Femmina
+                .Sesso = TypeSesso.F
             ElseIf ChkM.Checked Then
-                .Sesso = TypeSesso.Maschio
+                .Sesso = TypeSesso.M
             Else
-                .Sesso = TypeSesso.Nessuno
+                .Sesso = TypeSesso.U
             End If
 
             .Agonista = ChkAgo.Checked
@@ -261,7 +261,7 @@ Partial Public Class frmModificaAtleti
             .Data = DataNascita.Value
             ' Saving any entrant raises the event state to at least PartenzeImpostate and never
             ' lowers it.
-            If Gara.StatoGara < TypeStatoGara.PartenzeImpostate Then Gara.StatoGara = TypeStatoGara.PartenzeImpostate
+            If Gara.StatoGara < TypeStatoGara.AtletiInseriti Then Gara.StatoGara = TypeStatoGara.AtletiInseriti
             ' Derived from the surname, so this must come after Cognome is assigned.
             .Vacante = Utils.Instance.IsVacant(.Cognome)
             .TempoPartenza = TempoPartenzaDecimi.Value
@@ -270,11 +270,11 @@ Partial Public Class frmModificaAtleti
             ' calculation above, because it reads the result.
             If Atleta.Quota = 0 Then .Pagato = True
             If chkP.Checked Then
-                .ModGriglia = TypeGriglia.Precedenza
+                .ModGriglia = TypeGriglia.Presto
             ElseIf chkT.Checked Then
-                .ModGriglia = TypeGriglia.Tempo
+                .ModGriglia = TypeGriglia.Tardi
             Else
-                .ModGriglia = TypeGriglia.Nessuno
+                .ModGriglia = TypeGriglia.No
             End If
             .WRE = txtWRE.Text
             .StaffettaLancio = chkLancioStaffetta.Checked

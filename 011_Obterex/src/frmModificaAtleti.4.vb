@@ -51,7 +51,7 @@ Partial Public Class frmModificaAtleti
 			lblPercorso.Visible = False
 		End If
 		
-		If Gara.TipoGara = TypeGara.GaraTrail AndAlso Gara.TrailMode = TrailMode.Singolo Then
+		If Gara.TipoGara = TypeGara.Trail AndAlso Gara.TrailMode = TrailMode.Relay Then
 			lblVariante.Top = lblPercorso.Top
 			cmbVariante.Top = cmbPercorso.Top
 			lblVariante.Visible = True
@@ -60,9 +60,9 @@ Partial Public Class frmModificaAtleti
 		
 		' This relies on the order of the StatoGara_Type values: start times show from the
 		' OrariDefiniti state onward.
-		lblPartenza.Visible = (Gara.StatoGara >= StatoGara_Type.OrariDefiniti)
+		lblPartenza.Visible = (Gara.StatoGara >= TypeStatoGara.Griglie)
 		TempoPartenzaDecimi.Visible = lblPartenza.Visible
-		If Gara.TipoGara = TypeGara.GaraStaffetteTrasferimenti Then chkLancioStaffetta.Visible = (Gara.StatoGara >= StatoGara_Type.CronometristaDefinito)
+		If Gara.TipoGara = TypeGara.Staffetta Then chkLancioStaffetta.Visible = (Gara.StatoGara >= TypeStatoGara.Griglie)
 		
 		If Gara.Pursuit Then
 			lblQualification.Visible = True
@@ -70,17 +70,17 @@ Partial Public Class frmModificaAtleti
 		End If
 		
 		Select Case Gara.TipoPunteggio
-			Case PunteggiType.GSSIndividuale
+			Case PunteggiType.GSS
 				chkGSSIndividuale.Visible = True
-			Case PunteggiType.GSSIndividualeNoScore
+			Case CType(-1, PunteggiType)
 				chkGSSIndividuale.Visible = True
 				chkGSSIndividuale.Text = LM.T("Non calcolare punteggi")
 			Case Else
 				chkGSSIndividuale.Visible = False
 		End Select
 		
-		If Gara.TipoGara = TypeGara.GaraTrail AndAlso Gara.TrailGSS Then chkGSSIndividuale.Visible = True
-		If Gara.TipoGara = TypeGara.GaraTrail AndAlso Gara.TrailMode = TrailMode.Compensazione Then
+		If Gara.TipoGara = TypeGara.Trail AndAlso Gara.TrailGSS Then chkGSSIndividuale.Visible = True
+		If Gara.TipoGara = TypeGara.Trail AndAlso Gara.TrailMode = TrailMode.Sprint Then
 			lblCompensazione.Visible = True
 			udCompensazioneTrail.Visible = True
 		End If
@@ -192,13 +192,13 @@ Partial Public Class frmModificaAtleti
 		TxtCard.Text = at.CalleRo.ToString
 		ChkAgo.Checked = at.Agonista
 		Select Case at.GetSesso
-			Case TypeSesso.Femminile
+			Case TypeSesso.F
 				chkF.Checked = True
 				ChkM.Checked = False
-			Case TypeSesso.Maschile
+			Case TypeSesso.M
 				ChkM.Checked = True
 				chkF.Checked = False
-			Case TypeSesso.Misto
+			Case TypeSesso.U
 				chkF.Checked = False
 				ChkM.Checked = False
 		End Select
@@ -308,7 +308,7 @@ Partial Public Class frmModificaAtleti
 			If cmbPercorso.Items.Count = 1 Then cmbPercorso.SelectedIndex = 0
 		End If
 		
-		If Gara.TipoGara = TypeGara.GaraTrail AndAlso Gara.TrailMode = TrailMode.Singolo Then CaricaVariantiTrail()
+		If Gara.TipoGara = TypeGara.Trail AndAlso Gara.TrailMode = TrailMode.Relay Then CaricaVariantiTrail()
 		
 		' The certificate status depends on the category, so it is checked again on every change.
 		CaricaCertificato()
@@ -380,8 +380,8 @@ Partial Public Class frmModificaAtleti
 		Dim mvp As TypeMVP
 		' Card text that is not a number is converted as 0.
 		Obterex.Engine.Utils.Instance.IsMVP(Evnovo.Utils.Instance.ConvertTo(TxtCard.Text, 0), mvp)
-		picMVP.Visible = (mvp = TypeMVP.Master2)
-		picMVPArgento.Visible = (mvp = TypeMVP.Master)
+		picMVP.Visible = (mvp = TypeMVP.Gold)
+		picMVPArgento.Visible = (mvp = TypeMVP.Silver)
 		
 	End Sub
 	
@@ -451,14 +451,14 @@ Partial Public Class frmModificaAtleti
         Select Case status
             ' The message box appears only for Annullato, Scaduto, Errore and InvalidFormat, and
             ' only when the caller asked for it.
-            Case CertificatoStatus.DisciplinaNonPriva, CertificatoStatus.NonInserito, CertificatoStatus.NonRichiesto
+            Case CType(-1, CertificatoStatus), CertificatoStatus.NonDisponibile, CertificatoStatus.LudicoNoCertificato
                 pic = picCertificatoDisable
                 mostraMessaggio = False
-            Case CertificatoStatus.Annullato
+            Case CType(-1, CertificatoStatus)
                 pic = picCertificatoDisable
-            Case CertificatoStatus.Scaduto, CertificatoStatus.Errore, CertificatoStatus.InvalidFormat
+            Case CertificatoStatus.Scaduto, CType(-1, CertificatoStatus), CType(-1, CertificatoStatus)
                 pic = PicCertificatoScaduto
-            Case CertificatoStatus.Valido, CertificatoStatus.InCorso
+            Case CertificatoStatus.Valido, CType(-1, CertificatoStatus)
                 pic = picCertificato
                 mostraMessaggio = False
         End Select

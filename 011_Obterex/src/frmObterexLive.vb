@@ -102,22 +102,22 @@ Public Class frmObterexLive
                 ' Type codes are 1 grids, 2 results, 4 IOF start list and 8 alert data. Any other
                 ' value, including 3, sends radio splits.
                 If type = 2 Then
-                    If Gara.TipoGara = TypeGara.Staffette Then
+                    If Gara.TipoGara = TypeGara.Staffetta Then
                         Size = ExportJson.Instance.ClassificheStaffette(ms, True, Gara)
-                    ElseIf Gara.TipoGara = TypeGara.TrailRunning Then
+                    ElseIf Gara.TipoGara = TypeGara.Trail Then
                         Size = ExportJson.Instance.TrailDataLive(ms, Gara, "", False, True)
                     Else
                         Size = ExportJson.Instance.Classifiche(ms, True, Gara)
                     End If
                 ElseIf type = 1 Then
-                    If Gara.TipoGara = TypeGara.Staffette Then
+                    If Gara.TipoGara = TypeGara.Staffetta Then
                         Size = ExportJson.Instance.GriglieStaffette(ms, True, Gara, chkTempoAssoluto.Checked)
                     Else
 
                         Size = ExportJson.Instance.Griglie(ms, True, Gara, chkTempoAssoluto.Checked)
                     End If
                 ElseIf type = 4 Then
-                    Obterex.Impex.ExportIof30.Instance.ExportMS(ms, Impex.IofExport.Full, Impex.IofExtension.Xml, Gara)
+                    Obterex.Impex.ExportIof30.Instance.ExportMS(ms, Impex.IofExport.StartList, Impex.IofExtension.Standard, Gara)
                     ' This export reports no length, so the stream position after writing is used
                     ' as the byte count.
                     Size = ms.Position
@@ -280,7 +280,7 @@ Public Class frmObterexLive
         Try
             ListaErroriStart.AddRange(Impex.ImportObterexStart.Instance.Import(TempFileDownload, Gara, False, 0))
         Catch ex As Exception
-            AddLog(TypeErrore.Bloccante, ex.Message)
+            AddLog(TypeErrore.Errore, ex.Message)
         End Try
     End Sub
 

@@ -15,7 +15,7 @@ Public Class frmOperazioniAuto
     Private ReadOnly Main As frmMain
     Private ReadOnly Elenco As New FileOperazioni
 
-    Public Sub New(ByVal main As frmMain)
+    Friend Sub New(ByVal main As frmMain)
         InitializeComponent()
         Me.Main = main
     End Sub

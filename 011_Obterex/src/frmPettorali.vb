@@ -188,7 +188,7 @@ Friend Class frmPettorali
 		
 		' Start-time mode needs a race processed at least to Elaborata; both start-time and relay
 		' mode are disabled for a main race.
-		If Gara.StatoGara < Obterex.Engine.Enums.StatoGara.Elaborata Then optTempo.Enabled = False
+		If Gara.StatoGara < Obterex.Engine.Enums.TypeStatoGara.Griglie Then optTempo.Enabled = False
 		If Gara.TipoGara <> Engine.Enums.TypeGara.Staffetta Then optStaffetta.Enabled = False
 		If Gara.IsMain Then
 			optTempo.Enabled = False

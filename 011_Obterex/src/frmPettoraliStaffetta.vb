@@ -26,7 +26,7 @@ Public Class frmPettoraliStaffetta
     Private Sub LoadGrid()
         ' Only four-leg relays show one bib/course pair per leg; any other race type shows a
         ' single pair. With 4 legs this gives 4*2+1 = 9 columns.
-        Dim nFraz As Integer = IIf(Gara.TipoGara = TypeGara.Staffetta4x, Categoria.Frazionisti, 1)
+        Dim nFraz As Integer = IIf(Gara.TipoGara = TypeGara.Staffetta, Categoria.Frazionisti, 1)
         Grid.Redim(1, nFraz * 2 + 1)
         Grid.FixedRows = 1
         Grid(0, 0) = New SourceGrid.Cells.ColumnHeader(LM.T("Staffetta"))

@@ -41,7 +41,7 @@ Public Class frmSimulatoreTV
 
         Dim A = Atleti(Index)
 
-        UpdateDispatcher.Instance.SendUpdate(UpdateDispacherType.VideoResults, A)
+        UpdateDispatcher.Instance.SendUpdate(UpdateDispacherType.FinishLine, A)
 
         Index += 1
     End Sub
@@ -79,7 +79,7 @@ Public Class frmSimulatoreTV
 
         Dim A = Atleti(Index)
 
-        UpdateDispatcher.Instance.SendUpdate(UpdateDispacherType.Iscrizione, A, 59)
+        UpdateDispatcher.Instance.SendUpdate(UpdateDispacherType.RadioPoint, A, 59)
 
         Index += 1
     End Sub

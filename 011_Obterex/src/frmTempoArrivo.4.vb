@@ -318,29 +318,29 @@ Partial Friend Class frmTempoArrivo
 
         ' Only Regolare requires a valid arrival time; every other status can be saved without
         ' one.
-        If Not Utils.Instance.IsValidStringTs(TxtArrivo.Text) And intStato = Enums.TypeSituazione.Regolare Then
+        If Not Utils.Instance.IsValidStringTs(TxtArrivo.Text) And intStato = Enums.TypeSituazione.CLA Then
             MsgBox(LM.T("Manca Tempo di Arrivo."), MsgBoxStyle.Exclamation, LM.T("Errore"))
             Return False
         End If
 
         ' The automatic status rules run only when the competitor is still NonCaricato or
         ' PartitoNonArrivato, so a status already entered by hand is not changed by them.
-        If Atleta.Situazione = Enums.TypeSituazione.NonCaricato Or Atleta.Situazione = Enums.TypeSituazione.PartitoNonArrivato Then
+        If Atleta.Situazione = Enums.TypeSituazione.PAR Or Atleta.Situazione = Enums.TypeSituazione.GAR Then
             If ChkCLA.Checked And Utils.Instance.IsValidStringTs(TxtArrivo.Text) Then
                 ' The rules run in this order and each one sets the combo selection, so a later
                 ' rule overrides an earlier one. An exceeded time limit takes precedence over
                 ' Regolare, and inadequate repetitions over Regolare.
                 Select Case intStato
-                    Case Enums.TypeSituazione.NonCaricato, Enums.TypeSituazione.Regolare, Enums.TypeSituazione.PartitoNonArrivato
+                    Case Enums.TypeSituazione.PAR, Enums.TypeSituazione.CLA, Enums.TypeSituazione.GAR
                         'Scelta automatica 3 cicli a Regola
-                        CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.Regolare)
+                        CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.CLA)
                 End Select
             End If
 
-            If ChkMAN.Checked And Gara.TipoGara = Enums.TypeGara.TrailOrienteering Then
+            If ChkMAN.Checked And Gara.TipoGara = Enums.TypeGara.Trail Then
                 If Not ControllaPunti() Then
                     'Scelta automatica ripetizioni adeguate
-                    CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.RipetizioniInadeguate)
+                    CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.MAN)
                 End If
             End If
 
@@ -348,7 +348,7 @@ Partial Friend Class frmTempoArrivo
                 ' The limit is checked against the total time, not the arrival time, so penalties
                 ' already in TxtTotale count towards it.
                 If Utils.Instance.StringToTs(TxtTotale.Text) > Gara.TempoMassimo Then
-                    CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.TempoMassimoSuperato)
+                    CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.FTM)
                 End If
             End If
         End If
@@ -364,7 +364,7 @@ Partial Friend Class frmTempoArrivo
         Atleta.TempoAbbuono = Utils.Instance.StringToTs(lblAbbuono.Text)
         Atleta.TempoAttraversamenti = Utils.Instance.StringToTs(lblAttraversamenti.Text)
 
-        If Gara.TipoGara = Enums.TypeGara.TrailOrienteering Then
+        If Gara.TipoGara = Enums.TypeGara.Trail Then
             ' Points are recomputed from the current boxes before LblPunti is read, so the stored
             ' total matches the punched controls being saved.
             CalcolaPunti()

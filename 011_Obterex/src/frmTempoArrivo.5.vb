@@ -30,7 +30,7 @@ Partial Friend Class frmTempoArrivo
         CmbSituazione.Items.Add(LM.T("RI - Ritirato"))
         CmbSituazione.Items.Add(LM.T("SQ - Squalificato"))
         CmbSituazione.Items.Add(LM.T("GA - In Gara"))
-        If Gara.TipoGara = TypeGara.Orienteering Then
+        If Gara.TipoGara = TypeGara.Normale Then
             ChkMAN.Visible = True
         Else
             ' Score races have no MAN option, so the form is shortened.
@@ -89,7 +89,7 @@ Partial Friend Class frmTempoArrivo
             ShowHidePenalita(True)
         End If
 
-        If Gara.TipoGara = TypeGara.Orienteering Then
+        If Gara.TipoGara = TypeGara.Normale Then
             LblTempoLimite.Visible = False
             LblTempoLimite2.Visible = False
             LblMinutiTempoLimite.Visible = False
@@ -198,7 +198,7 @@ Partial Friend Class frmTempoArrivo
         Dim TempoLimite As TimeSpan
         Dim TempoFinale As TimeSpan
         ' Points apply only to orienteering races with a loaded course.
-        If Me.Gara.TipoGara <> TypeGara.Orienteering Then Exit Sub
+        If Me.Gara.TipoGara <> TypeGara.Normale Then Exit Sub
         If Percorso Is Nothing Then Exit Sub
         If Percorso.UtilizzoTempoLimite Then
             ' With no arrival, the time-limit fields keep whatever they held before.
@@ -306,8 +306,8 @@ Partial Friend Class frmTempoArrivo
 
         ' Recording a time for a competitor marked lost or not started makes them classified. With
         ' nothing selected, GetStato(-1) returns Disperso, so this also applies then.
-        If S = TypeSituazione.Disperso Or S = TypeSituazione.NonPartito Then
-            CmbSituazione.SelectedIndex = GetStatoIndex(TypeSituazione.Classificato)
+        If S = TypeSituazione.DIS Or S = TypeSituazione.NPA Then
+            CmbSituazione.SelectedIndex = GetStatoIndex(TypeSituazione.CLA)
         End If
         Exit Sub
 L0:
@@ -368,7 +368,7 @@ L0:
         ' time recomputed.
         Dim FrmPenalita As New FrmPenalita(lblPenalita.Text, lblAbbuono.Text, lblAttraversamenti.Text)
         Dim ris As DialogResult = FrmPenalita.ShowDialog
-        If ris <> Windows.Forms.DialogResult.OK Then Exit Sub
+        If ris <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         lblPenalita.Text = FrmPenalita.Penalita
         lblAbbuono.Text = FrmPenalita.Abbuono
         lblAttraversamenti.Text = FrmPenalita.Attraversamenti
@@ -388,25 +388,25 @@ L0:
     ''' </summary>
     Private Function GetStatoIndex(situazione As TypeSituazione) As Int32
         Select Case situazione
-            Case TypeSituazione.Classificato
+            Case TypeSituazione.CLA
                 Return 0
-            Case TypeSituazione.IniziataGara
+            Case TypeSituazione.GAR
                 Return 9
-            Case TypeSituazione.Disperso
+            Case TypeSituazione.DIS
                 Return 1
-            Case TypeSituazione.FuoriTempoMassimo
+            Case TypeSituazione.FTM
                 Return 2
-            Case TypeSituazione.NonPartito
+            Case TypeSituazione.NPA
                 Return 3
-            Case TypeSituazione.InPartenza
+            Case TypeSituazione.PAR
                 Return 4
-            Case TypeSituazione.PunzonaturaErrata
+            Case TypeSituazione.ERR
                 Return 5
-            Case TypeSituazione.PunzonaturaMancante
+            Case TypeSituazione.MAN
                 Return 6
-            Case TypeSituazione.Ritirato
+            Case TypeSituazione.RIT
                 Return 7
-            Case TypeSituazione.Squalificato
+            Case TypeSituazione.SQU
                 Return 8
             Case Else
                 Return -1
@@ -419,27 +419,27 @@ L0:
     Private Function GetStato(index As Int32) As TypeSituazione
         Select Case index
             Case 0
-                Return TypeSituazione.Classificato
+                Return TypeSituazione.CLA
             Case 9
-                Return TypeSituazione.IniziataGara
+                Return TypeSituazione.GAR
             Case 1
-                Return TypeSituazione.Disperso
+                Return TypeSituazione.DIS
             Case 2
-                Return TypeSituazione.FuoriTempoMassimo
+                Return TypeSituazione.FTM
             Case 3
-                Return TypeSituazione.NonPartito
+                Return TypeSituazione.NPA
             Case 4
-                Return TypeSituazione.InPartenza
+                Return TypeSituazione.PAR
             Case 5
-                Return TypeSituazione.PunzonaturaErrata
+                Return TypeSituazione.ERR
             Case 6
-                Return TypeSituazione.PunzonaturaMancante
+                Return TypeSituazione.MAN
             Case 7
-                Return TypeSituazione.Ritirato
+                Return TypeSituazione.RIT
             Case 8
-                Return TypeSituazione.Squalificato
+                Return TypeSituazione.SQU
             Case Else
-                Return TypeSituazione.Disperso
+                Return TypeSituazione.DIS
         End Select
     End Function
 

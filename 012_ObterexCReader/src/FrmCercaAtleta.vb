@@ -26,8 +26,8 @@ Public Class FrmCercaAtleta
         Progressivo = prog
         Card = callero
 
-        TxtNome.AutoCompleteMode = Windows.Forms.AutoCompleteMode.SuggestAppend
-        TxtNome.AutoCompleteSource = Windows.Forms.AutoCompleteSource.CustomSource
+        TxtNome.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
+        TxtNome.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.CustomSource
         TxtNome.AutoCompleteCustomSource = Gara.AutoCompleteAtleti
     End Sub
 

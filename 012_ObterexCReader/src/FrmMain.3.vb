@@ -52,9 +52,9 @@ Partial Friend Class FrmMain
     Public ReadOnly Property CartellaDati As String
         Get
             Dim sCartella As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
-            sCartella = IO.Path.Combine(sCartella, "Evnovo\Reader4")
-            If Not IO.Directory.Exists(sCartella) Then
-                IO.Directory.CreateDirectory(sCartella)
+            sCartella = System.IO.Path.Combine(sCartella, "Evnovo\Reader4")
+            If Not System.IO.Directory.Exists(sCartella) Then
+                System.IO.Directory.CreateDirectory(sCartella)
             End If
             Return sCartella
         End Get
@@ -67,13 +67,13 @@ Partial Friend Class FrmMain
     Public ReadOnly Property CartellaBackup As String
         Get
             Dim sCartella As String = CartellaDati
-            sCartella = IO.Path.Combine(sCartella, "Bak4")
-            If Not IO.Directory.Exists(sCartella) Then
-                IO.Directory.CreateDirectory(sCartella)
+            sCartella = System.IO.Path.Combine(sCartella, "Bak4")
+            If Not System.IO.Directory.Exists(sCartella) Then
+                System.IO.Directory.CreateDirectory(sCartella)
             End If
-            Dim sAll As String = IO.Path.Combine(sCartella, "All")
-            If Not IO.Directory.Exists(sAll) Then
-                IO.Directory.CreateDirectory(sAll)
+            Dim sAll As String = System.IO.Path.Combine(sCartella, "All")
+            If Not System.IO.Directory.Exists(sAll) Then
+                System.IO.Directory.CreateDirectory(sAll)
             End If
             Return sCartella
         End Get
@@ -304,7 +304,7 @@ ErrHandler:
             Impostazioni.UltimoFile = ComDlg.FileName
 
             'CHECK FORMATO CALLERO
-            Select Case IO.Path.GetExtension(ComDlg.FileName).ToLowerInvariant
+            Select Case System.IO.Path.GetExtension(ComDlg.FileName).ToLowerInvariant
                 ' A CalleRo file is converted into a new .ord file chosen by the user. UltimoFile
                 ' then points to the converted file, which is the one opened below. Cancelling
                 ' either question or the save dialog stops here.

@@ -103,7 +103,7 @@ Partial Friend Class FrmMain
             objDialog.AllowSelection = False
             objDialog.AllowPrintToFile = False
 
-            If objDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If objDialog.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 FileGara.Stampante = objDialog.PrinterSettings.PrinterName
                 ' The chosen name is checked again so that PrinterSettings is set from it.
                 Return CercaStampante(FileGara.Stampante)
@@ -445,7 +445,7 @@ Partial Friend Class FrmMain
     End Sub
 
     Private Sub ResetLogToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetLogToolStripMenuItem.Click
-        If MessageBox.Show(LM.T("Cancellare il messaggi di log?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+        If MessageBox.Show(LM.T("Cancellare il messaggi di log?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
             Log.Text = ""
         End If
     End Sub

@@ -104,10 +104,10 @@ Friend Class FrmImpostazioni
     Private Sub CmdFile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdFile.Click
         Dim Dialog As System.Windows.Forms.OpenFileDialog
 
-        Dialog = New Windows.Forms.OpenFileDialog
+        Dialog = New System.Windows.Forms.OpenFileDialog
         Dialog.Filter = LM.T("Gara Obterex (*.og4)|*.og4")
         Dialog.ShowReadOnly = False
-        If Dialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If Dialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' Choosing a race file also switches the start time to the Obterex file.
             OptOraObterex.Checked = True
             OptFile.Checked = True
@@ -292,10 +292,10 @@ Friend Class FrmImpostazioni
     Private Sub cmdSymbols_Click(sender As Object, e As EventArgs) Handles cmdSymbols.Click
         Dim Dialog As System.Windows.Forms.OpenFileDialog
 
-        Dialog = New Windows.Forms.OpenFileDialog
+        Dialog = New System.Windows.Forms.OpenFileDialog
         Dialog.Filter = LM.T("Obterex Symbols (*.ld3)|*.ld3")
         Dialog.ShowReadOnly = False
-        If Dialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If Dialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             txtFileSymbols.Text = Dialog.FileName
         End If
 

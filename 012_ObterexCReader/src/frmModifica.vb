@@ -249,7 +249,7 @@ Public Class FrmModifica
                 For Each a In Gara.Atleti.Values
                     If a.CalleRo = 0 Then Continue For
                     If a.CalleRo = nuovacard Then
-                        If MessageBox.Show(LM.T("Card '{0}' già usata per '{1}' continuare con la modifica?", nuovacard, a), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
+                        If MessageBox.Show(LM.T("Card '{0}' già usata per '{1}' continuare con la modifica?", nuovacard, a), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then Exit Sub
                     End If
                 Next
 

@@ -149,7 +149,7 @@ Public Class FrmCercaAtleta
         Modifica.NewValue = Card
 
         ' Setting DialogResult closes the dialog when it is shown modally.
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
 
     End Sub
 

@@ -110,7 +110,7 @@ Partial Class FrmMain
             Exit Sub
         End If
         Try
-            If IO.File.Exists(fileBeep) Then
+            If System.IO.File.Exists(fileBeep) Then
                 Dim player As New System.Media.SoundPlayer(fileBeep)
                 player.Play()
             Else
@@ -292,12 +292,12 @@ Partial Class FrmMain
             Exit Sub
         End If
         Dim lockFileName As String = GetLockFile(strPercorso)
-        If Not IO.File.Exists(lockFileName) Then
+        If Not System.IO.File.Exists(lockFileName) Then
             Exit Sub
         End If
         ' A failed delete is ignored and leaves a stale lock for the next opening.
         Try
-            IO.File.Delete(lockFileName)
+            System.IO.File.Delete(lockFileName)
         Catch ex As Exception
 
         End Try
@@ -309,7 +309,7 @@ Partial Class FrmMain
     ''' </summary>
     Private Function IsLockFile(strPercorso As String) As Boolean
         Dim lockFileName As String = GetLockFile(strPercorso)
-        Return IO.File.Exists(lockFileName)
+        Return System.IO.File.Exists(lockFileName)
     End Function
 
     ''' <summary>

@@ -57,6 +57,12 @@ namespace Obterex.PDF
             return true;
         }
 
+        /// <summary>Pages begun so far; the number of the current page.</summary>
+        public int Pages
+        {
+            get { return document.PageCount; }
+        }
+
         public void BeginPage()
         {
             if (gfx != null) EndPage();
@@ -107,15 +113,17 @@ namespace Obterex.PDF
             return new XFont(f.Key, size, f.Value);
         }
 
+        /// <summary>Loads a BMP, PNG or JPEG file under a name; a file that is not there loads nothing.</summary>
         public void LoadImgFromBMPFile(string name, string fileName, pdfColorSpace colorSpace = pdfColorSpace.pdfRGB)
         {
-            images[name] = XImage.FromFile(fileName);
+            if (File.Exists(fileName)) images[name] = XImage.FromFile(fileName);
         }
 
-        /// <summary>Draws a loaded image with its top-left corner at (x, y), w wide and h high.</summary>
+        /// <summary>Draws a loaded image with its top-left corner at (x, y), w wide and h high; a name not loaded draws nothing.</summary>
         public void DrawImg(string name, double x, double y, double w, double h)
         {
-            XImage img = images[name];
+            XImage img;
+            if (!images.TryGetValue(name, out img)) return;
             Draw(g => g.DrawImage(img, x * Pt, Top(y), w * Pt, h * Pt));
         }
 

@@ -9,11 +9,12 @@ namespace Evnovo.Windows
     /// </summary>
     public class TimePicker : UserControl
     {
-        private readonly MaskedTextBox box = new MaskedTextBox { Mask = "00:00:00.0", Dock = DockStyle.Fill, Culture = CultureInfo.InvariantCulture };
+        private readonly TextBox box = new TextBox { Dock = DockStyle.Fill };
 
         public TimePicker()
         {
             this.Controls.Add(this.box);
+            this.box.Leave += (sender, e) => this.Value = this.Value;
             this.Value = TimeSpan.Zero;
         }
 
@@ -37,8 +38,8 @@ namespace Evnovo.Windows
 
         private int[] Parts()
         {
-            // Unfilled places read as 0, so "1_:3" is 10 hours 30 minutes.
-            string[] p = this.box.Text.Replace(' ', '0').Replace('_', '0').Split(':', '.');
+            // Missing or unreadable places read as 0, so "10:3" is 10 hours 30 minutes.
+            string[] p = this.box.Text.Trim().Split(':', '.');
             int[] r = new int[4];
             for (int i = 0; i < 4 && i < p.Length; i++)
             {
@@ -59,7 +60,7 @@ namespace Evnovo.Windows
 
         private void Show(int h, int m, int s, int t)
         {
-            this.box.Text = string.Format(CultureInfo.InvariantCulture, "{0:D2}{1:D2}{2:D2}{3:D1}", h, m, s, t);
+            this.box.Text = string.Format(CultureInfo.InvariantCulture, "{0:D2}:{1:D2}:{2:D2}.{3:D1}", h, m, s, t);
         }
     }
 }
