@@ -378,7 +378,7 @@ Partial Public Class ExpPDF
                 End If
 
                 .DrawText(1.5, YPos, String.Format("{0}", soc.Posizione), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)
-                .DrawText(2, YPos, TroncaStringa(pdf, soc.ToString, "Fnt1", 8, 7.2), "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                .DrawText(2, YPos, Obterex.PDF.TroncaStringa(pdf, soc.ToString, "Fnt1", 8, 7.2), "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
 
                 Dim XPuntiGara As Single = 10.8
                 Dim Cont2 As Integer = 0

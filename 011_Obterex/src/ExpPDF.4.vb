@@ -41,7 +41,7 @@ Partial Public Class ExpPDF
 
         blnSplitPiePag = False
         With clPDF
-            blnCat1 = (Gara.TipoGara = Tipo1)
+            blnCat1 = (Gara.TipoGara = TypeGara.Score)
             ' Below 4.8 there is no room for the club title, the column header and at least
             ' one row, so the club starts on a new page.
             If sngY < 4.8 Then
@@ -279,13 +279,13 @@ Partial Public Class ExpPDF
                 .LineTo(20, 22.8, clsPDFCreator.pdfPathOptions.Stroked)
             End If
             .DrawText(1, 22.2 + sngDeltaRicevuta, String.Format("N°: {0}", numero), "Fnt1", 14)
-            .DrawText(3, 21.5 + sngDeltaRicevuta, LMP.T("Società:") & " " & Format(intSocieta, "0000") & " - " & Nome, "Fnt6", 12)
+            .DrawText(3, 21.5 + sngDeltaRicevuta, LMP.T("Società:") & " " & Strings.Format(intSocieta, "0000") & " - " & Nome, "Fnt6", 12)
             ' With all flags False this counts every entry of the club. Each flag below
             ' selects one rental kind instead.
-            .DrawText(5, 20.6 + sngDeltaRicevuta, LMP.T("Iscritti:") & " " & Str(CalcolaTotaleAtleti(intSocieta, nazSocieta, False, False, False, False)), _
+            .DrawText(5, 20.6 + sngDeltaRicevuta, LMP.T("Iscritti:") & " " & Str(Prints.STD.StdPdf.Instance.CalcolaTotaleAtleti(intSocieta, nazSocieta, False, False, False, False)), _
             "Fnt1", 12)
             sngY = 20.2
-            intIscritti = CalcolaTotaleAtleti(intSocieta, nazSocieta, True, False, False, False)
+            intIscritti = Prints.STD.StdPdf.Instance.CalcolaTotaleAtleti(intSocieta, nazSocieta, True, False, False, False)
             ' A rental line is printed only when its count is above zero, and each printed
             ' line moves the next one down by 0.4.
             If intIscritti > 0 Then
@@ -293,19 +293,19 @@ Partial Public Class ExpPDF
                 sngY -= 0.4
             End If
 
-            intIscritti = CalcolaTotaleAtleti(intSocieta, nazSocieta, False, True, False, False)
+            intIscritti = Prints.STD.StdPdf.Instance.CalcolaTotaleAtleti(intSocieta, nazSocieta, False, True, False, False)
             If intIscritti > 0 Then
                 .DrawText(5, sngY, Trim(Gara.Noleggi(1).Descrizione) & ": " & Str(intIscritti), "Fnt1", 12)
                 sngY -= 0.4
             End If
 
-            intIscritti = CalcolaTotaleAtleti(intSocieta, False, False, True, False, False)
+            intIscritti = Prints.STD.StdPdf.Instance.CalcolaTotaleAtleti(intSocieta, nazSocieta, False, False, True, False)
             If intIscritti > 0 Then
                 .DrawText(5, sngY, Trim(Gara.Noleggi(2).Descrizione) & ": " & Str(intIscritti), "Fnt1", 12)
                 sngY -= 0.4
             End If
 
-            intIscritti = CalcolaTotaleAtleti(intSocieta, False, False, False, True, False)
+            intIscritti = Prints.STD.StdPdf.Instance.CalcolaTotaleAtleti(intSocieta, nazSocieta, False, False, False, True)
             If intIscritti > 0 Then
                 .DrawText(5, sngY, Trim(Gara.Noleggi(3).Descrizione) & ": " & Str(intIscritti), "Fnt1", 12)
                 sngY -= 0.4

@@ -24,26 +24,26 @@ Partial Public Class ExpPDF
         Dim testoClassifica As String = LMP.T("SCORE TEAM")
 
         With pdf
-            If Not PDF.InizializzaPDF(pdf, StrPercorsoFilePdf, LMP.T("Score Team"), clsPDFCreator.pdfPaperSize.pdfA4, 0, 0, clsPDFCreator.pdfPageOrientation.pdfPortrait) Then
+            If Not Obterex.PDF.InizializzaPDF(pdf, StrPercorsoFilePdf, LMP.T("Score Team"), clsPDFCreator.pdfPaperSize.pdfA4, 0, 0, clsPDFCreator.pdfPageOrientation.pdfPortrait) Then
                 Return False
             End If
-            Call PDF.SetFontsImmagini(pdf)
+            Call Obterex.PDF.SetFontsImmagini(pdf)
             If Obterex.MyEngine.Instance.Opzioni.StampaBandiera Then
                 ' ASCII85 encoding is switched on only when flags are printed. It is set before
                 ' the flag images for all athletes are loaded.
                 pdf.EncodeASCII85 = True
-                PDF.SetImmaginiNazioni(pdf, Gara.Atleti.Values.ToArray)
+                Obterex.PDF.SetImmaginiNazioni(pdf, Gara.Atleti.Values.ToArray)
             End If
             .BeginPage()
             ' The header time is taken once the first page has begun. The same value is reused on
             ' every later page header.
             startTime = Now
-            Call PDF.AggiungiNumeroPagina(pdf)
-            PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
+            Call Obterex.PDF.AggiungiNumeroPagina(pdf)
+            Obterex.PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
 
             ' The per-category call moves ypos down as it draws. The page-break check below
             ' compares it with the top-of-page value.
-            Dim ypos As Single = PDF.GetInizioY
+            Dim ypos As Single = Obterex.PDF.GetInizioY
             ' Shared across all categories, so the column-header state carries over from one
             ' category to the next.
             Dim nIntestazione As Boolean = False
@@ -56,12 +56,12 @@ Partial Public Class ExpPDF
                     ' Start a new page only when one category per page is wanted, this category
                     ' actually drew something (ypos moved), and it is not the last one. This
                     ' avoids blank pages and a trailing empty page.
-                    If unaCategoriaPerPagina And ypos <> PDF.GetInizioY And n <> Gara.Categorie.Values.Count - 1 Then
+                    If unaCategoriaPerPagina And ypos <> Obterex.PDF.GetInizioY And n <> Gara.Categorie.Values.Count - 1 Then
                         .EndPage()
                         .BeginPage()
-                        PDF.AggiungiNumeroPagina(pdf)
-                        PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
-                        ypos = PDF.GetInizioY
+                        Obterex.PDF.AggiungiNumeroPagina(pdf)
+                        Obterex.PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
+                        ypos = Obterex.PDF.GetInizioY
                     End If
                     n += 1
                 Next
@@ -76,7 +76,7 @@ Partial Public Class ExpPDF
             ' The last page is closed before the footer pass and before the file is written.
             ' ClosePDFFile must come last.
             .EndPage()
-            Call PDF.AggiungiFondoPagina(pdf)
+            Call Obterex.PDF.AggiungiFondoPagina(pdf)
             .ClosePDFFile()
 
         End With
@@ -98,20 +98,20 @@ Partial Public Class ExpPDF
         Dim testoClassifica As String = LMP.T("CLASSIFICA") & " ISF"
 
         With pdf
-            If Not PDF.InizializzaPDF(pdf, StrPercorsoFilePdf, LMP.T("Classifica"), clsPDFCreator.pdfPaperSize.pdfA4, 0, 0, clsPDFCreator.pdfPageOrientation.pdfPortrait) Then
+            If Not Obterex.PDF.InizializzaPDF(pdf, StrPercorsoFilePdf, LMP.T("Classifica"), clsPDFCreator.pdfPaperSize.pdfA4, 0, 0, clsPDFCreator.pdfPageOrientation.pdfPortrait) Then
                 Return False
             End If
-            Call PDF.SetFontsImmagini(pdf)
+            Call Obterex.PDF.SetFontsImmagini(pdf)
             If Obterex.MyEngine.Instance.Opzioni.StampaBandiera Then
                 pdf.EncodeASCII85 = True
-                PDF.SetImmaginiNazioni(pdf, Gara.Atleti.Values.ToArray)
+                Obterex.PDF.SetImmaginiNazioni(pdf, Gara.Atleti.Values.ToArray)
             End If
             .BeginPage()
             startTime = Now
-            Call PDF.AggiungiNumeroPagina(pdf)
-            PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
+            Call Obterex.PDF.AggiungiNumeroPagina(pdf)
+            Obterex.PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
 
-            Dim ypos As Single = PDF.GetInizioY
+            Dim ypos As Single = Obterex.PDF.GetInizioY
             Dim nIntestazione As Boolean = False
 
             If tutte Then
@@ -121,12 +121,12 @@ Partial Public Class ExpPDF
 
                     ' Same rule as the score-team export: break only after a category that drew
                     ' something and was not the last.
-                    If unaCategoriaPerPagina And ypos <> PDF.GetInizioY And n <> Gara.Categorie.Values.Count - 1 Then
+                    If unaCategoriaPerPagina And ypos <> Obterex.PDF.GetInizioY And n <> Gara.Categorie.Values.Count - 1 Then
                         .EndPage()
                         .BeginPage()
-                        PDF.AggiungiNumeroPagina(pdf)
-                        PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
-                        ypos = PDF.GetInizioY
+                        Obterex.PDF.AggiungiNumeroPagina(pdf)
+                        Obterex.PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
+                        ypos = Obterex.PDF.GetInizioY
                     End If
                     n += 1
                 Next
@@ -137,7 +137,7 @@ Partial Public Class ExpPDF
             End If
 
             .EndPage()
-            Call PDF.AggiungiFondoPagina(pdf)
+            Call Obterex.PDF.AggiungiFondoPagina(pdf)
             .ClosePDFFile()
 
         End With
@@ -157,20 +157,20 @@ Partial Public Class ExpPDF
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
         With pdf
-            If Not PDF.InizializzaPDF(pdf, StrPercorsoFilePdf, LMP.T("Griglia"), clsPDFCreator.pdfPaperSize.pdfA4, 0, 0, clsPDFCreator.pdfPageOrientation.pdfPortrait) Then
+            If Not Obterex.PDF.InizializzaPDF(pdf, StrPercorsoFilePdf, LMP.T("Griglia"), clsPDFCreator.pdfPaperSize.pdfA4, 0, 0, clsPDFCreator.pdfPageOrientation.pdfPortrait) Then
                 Return False
             End If
-            Call PDF.SetFontsImmagini(pdf)
+            Call Obterex.PDF.SetFontsImmagini(pdf)
             If Obterex.MyEngine.Instance.Opzioni.StampaBandiera Then
                 pdf.EncodeASCII85 = True
-                PDF.SetImmaginiNazioni(pdf, Gara.Atleti.Values.ToArray)
+                Obterex.PDF.SetImmaginiNazioni(pdf, Gara.Atleti.Values.ToArray)
             End If
             .BeginPage()
             startTime = Now
-            Call PDF.AggiungiNumeroPagina(pdf)
-            PDF.AggiungiIntestazione(pdf, LMP.T("GRIGLIA DI PARTENZA"), Gara, startTime)
+            Call Obterex.PDF.AggiungiNumeroPagina(pdf)
+            Obterex.PDF.AggiungiIntestazione(pdf, LMP.T("GRIGLIA DI PARTENZA"), Gara, startTime)
 
-            Dim ypos As Single = PDF.GetInizioY
+            Dim ypos As Single = Obterex.PDF.GetInizioY
             Dim nIntestazione As Boolean = False
 
             If tutte Then
@@ -185,12 +185,12 @@ Partial Public Class ExpPDF
 
                     ' n counts only the categories that were printed, while the limit uses the
                     ' total number of merged categories.
-                    If unaCategoriaPerPagina And ypos <> PDF.GetInizioY And n <> Gara.Accorpate.Count - 1 Then
+                    If unaCategoriaPerPagina And ypos <> Obterex.PDF.GetInizioY And n <> Gara.Accorpate.Count - 1 Then
                         .EndPage()
                         .BeginPage()
-                        PDF.AggiungiNumeroPagina(pdf)
-                        PDF.AggiungiIntestazione(pdf, LMP.T("GRIGLIA DI PARTENZA"), Gara, startTime)
-                        ypos = PDF.GetInizioY
+                        Obterex.PDF.AggiungiNumeroPagina(pdf)
+                        Obterex.PDF.AggiungiIntestazione(pdf, LMP.T("GRIGLIA DI PARTENZA"), Gara, startTime)
+                        ypos = Obterex.PDF.GetInizioY
                     End If
                     n += 1
                 Next
@@ -201,7 +201,7 @@ Partial Public Class ExpPDF
             End If
 
             .EndPage()
-            Call PDF.AggiungiFondoPagina(pdf)
+            Call Obterex.PDF.AggiungiFondoPagina(pdf)
             .ClosePDFFile()
 
         End With
@@ -225,21 +225,21 @@ Partial Public Class ExpPDF
             Dim testoClassifica As String
             ' The return value is set up front; only a failed initialisation turns it to False.
             ExpPDFClassificaAccorpate = True
-            If Not PDF.InizializzaPDF(pdf, StrPercorsoFilePdf, LMP.T("Classifica"), clsPDFCreator.pdfPaperSize.pdfA4, 0, 0, clsPDFCreator.pdfPageOrientation.pdfPortrait) Then
+            If Not Obterex.PDF.InizializzaPDF(pdf, StrPercorsoFilePdf, LMP.T("Classifica"), clsPDFCreator.pdfPaperSize.pdfA4, 0, 0, clsPDFCreator.pdfPageOrientation.pdfPortrait) Then
                 ExpPDFClassificaAccorpate = False
                 Exit Function
             End If
-            Call PDF.SetFontsImmagini(pdf)
+            Call Obterex.PDF.SetFontsImmagini(pdf)
             If Obterex.MyEngine.Instance.Opzioni.StampaBandiera Then
                 pdf.EncodeASCII85 = True
-                PDF.SetImmaginiNazioni(pdf, Gara.Atleti.Values.ToArray)
+                Obterex.PDF.SetImmaginiNazioni(pdf, Gara.Atleti.Values.ToArray)
             End If
             .BeginPage()
-            Call PDF.AggiungiNumeroPagina(pdf)
+            Call Obterex.PDF.AggiungiNumeroPagina(pdf)
             testoClassifica = GetTestoClassifica(False)
-            PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
+            Obterex.PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
 
-            Dim ypos As Single = PDF.GetInizioY
+            Dim ypos As Single = Obterex.PDF.GetInizioY
             Dim nIntestazione As Boolean = False
 
 
@@ -263,13 +263,13 @@ Partial Public Class ExpPDF
                     Dim statistiche As String = GetStatisticheClassifica(_categoria, False)
                     CreaPDFClassificaCategoria(pdf, posizioni, _categoria, statistiche, ypos, nIntestazione, startTime, False, Helpers.Instance.MostraPunti(), "")
 
-                    If unaCategoriaPerPagina And ypos <> PDF.GetInizioY And n < Gara.Accorpate.Count Then
+                    If unaCategoriaPerPagina And ypos <> Obterex.PDF.GetInizioY And n < Gara.Accorpate.Count Then
                         .EndPage()
                         .BeginPage()
-                        PDF.AggiungiNumeroPagina(pdf)
+                        Obterex.PDF.AggiungiNumeroPagina(pdf)
                         testoClassifica = GetTestoClassifica(False)
-                        PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
-                        ypos = PDF.GetInizioY
+                        Obterex.PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
+                        ypos = Obterex.PDF.GetInizioY
                     End If
                 Next
             Else
@@ -281,7 +281,7 @@ Partial Public Class ExpPDF
             End If
 
             .EndPage()
-            Call PDF.AggiungiFondoPagina(pdf)
+            Call Obterex.PDF.AggiungiFondoPagina(pdf)
             .ClosePDFFile()
 
         End With
@@ -299,21 +299,21 @@ Partial Public Class ExpPDF
         Dim pdf As New clsPDFCreator
         With pdf
             Dim testoClassifica As String
-            If Not PDF.InizializzaPDF(pdf, StrPercorsoFilePdf, LMP.T("Classifica"), clsPDFCreator.pdfPaperSize.pdfA4, 0, 0, clsPDFCreator.pdfPageOrientation.pdfPortrait) Then
+            If Not Obterex.PDF.InizializzaPDF(pdf, StrPercorsoFilePdf, LMP.T("Classifica"), clsPDFCreator.pdfPaperSize.pdfA4, 0, 0, clsPDFCreator.pdfPageOrientation.pdfPortrait) Then
                 Return False
             End If
-            Call PDF.SetFontsImmagini(pdf)
+            Call Obterex.PDF.SetFontsImmagini(pdf)
             If Obterex.MyEngine.Instance.Opzioni.StampaBandiera Then
                 pdf.EncodeASCII85 = True
-                PDF.SetImmaginiNazioni(pdf, Gara.Atleti.Values.ToArray)
+                Obterex.PDF.SetImmaginiNazioni(pdf, Gara.Atleti.Values.ToArray)
             End If
 
             .BeginPage()
-            Call PDF.AggiungiNumeroPagina(pdf)
+            Call Obterex.PDF.AggiungiNumeroPagina(pdf)
             testoClassifica = GetTestoClassifica(False)
-            PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
+            Obterex.PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
 
-            Dim ypos As Single = PDF.GetInizioY
+            Dim ypos As Single = Obterex.PDF.GetInizioY
             Dim nIntestazione As Boolean = False
 
             For Each sc As DatiSottoclassifica In scs
@@ -395,7 +395,7 @@ Partial Public Class ExpPDF
             Next
 
             .EndPage()
-            Call PDF.AggiungiFondoPagina(pdf)
+            Call Obterex.PDF.AggiungiFondoPagina(pdf)
             .ClosePDFFile()
 
         End With

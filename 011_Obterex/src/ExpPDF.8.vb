@@ -79,7 +79,7 @@ Partial Public Class ExpPDF
             Dim maxX As Integer = CInt(IIf(MyEngine.Instance.Opzioni.StampaBandiera, 4.9, 5.3))
             ' Rows follow the order returned by GetPosizioni for each table type.
             For Each dati In manager.GetPosizioni(TypeClassificaArgeAlp.Staffetta)
-                .DrawText(1, y, TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                .DrawText(1, y, PDF.TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 If MyEngine.Instance.Opzioni.StampaBandiera Then
                     StampaNazione(clsPDF, dati.Team.Nazione, 0 + 6.4, y)
                 End If
@@ -129,7 +129,7 @@ Partial Public Class ExpPDF
             y -= 0.5
 
             For Each dati In manager.GetPosizioni(TypeClassificaArgeAlp.Individuale)
-                .DrawText(1, y, TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                .DrawText(1, y, PDF.TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 If MyEngine.Instance.Opzioni.StampaBandiera Then
                     StampaNazione(clsPDF, dati.Team.Nazione, 0 + 6.4, y)
                 End If
@@ -180,7 +180,7 @@ Partial Public Class ExpPDF
             .DrawText(13, y, LMP.T("Totale"), "Fnt6", 8, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
             y -= 0.5
             For Each dati In manager.GetPosizioni(TypeClassificaArgeAlp.Finale)
-                .DrawText(1, y, TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                .DrawText(1, y, PDF.TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 If MyEngine.Instance.Opzioni.StampaBandiera Then
                     StampaNazione(clsPDF, dati.Team.Nazione, 0 + 6.4, y)
                 End If
@@ -264,7 +264,7 @@ Partial Public Class ExpPDF
             y -= 0.5
 
             For Each dati In manager.GetPosizioni(TypeClassificaTrofeoRegioni.Individuale)
-                .DrawText(1, y, TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                .DrawText(1, y, PDF.TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 If MyEngine.Instance.Opzioni.StampaBandiera Then
                     StampaNazione(clsPDF, dati.Team.Nazione, 0 + 6.4, y)
                 End If
@@ -301,7 +301,7 @@ Partial Public Class ExpPDF
             y -= 0.5
 
             For Each dati In manager.GetPosizioni(TypeClassificaTrofeoRegioni.Staffetta)
-                .DrawText(1, y, TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                .DrawText(1, y, PDF.TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 If MyEngine.Instance.Opzioni.StampaBandiera Then
                     StampaNazione(clsPDF, dati.Team.Nazione, 0 + 6.4, y)
                 End If
@@ -331,7 +331,7 @@ Partial Public Class ExpPDF
             .DrawText(13, y, LMP.T("Totale"), "Fnt6", 8, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
             y -= 0.5
             For Each dati In manager.GetPosizioni(TypeClassificaTrofeoRegioni.Finale)
-                .DrawText(1, y, TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                .DrawText(1, y, PDF.TroncaStringa(clsPDF, dati.Team.Nome, maxX), "Fnt1", 10, PDF.clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 If MyEngine.Instance.Opzioni.StampaBandiera Then
                     StampaNazione(clsPDF, dati.Team.Nazione, 0 + 6.4, y)
                 End If

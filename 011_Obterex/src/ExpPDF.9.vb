@@ -18,7 +18,7 @@ Partial Public Class ExpPDF
                                atleta As DatiAtleta,
                                tempi As DatiSITempi) As Boolean
 
-        If MyEngine.Instance.Opzioni.StampaUnicode Then Return Instance.StampaSequenza(StrPercorsoFilePdf, atleta, tempi)
+        If MyEngine.Instance.Opzioni.StampaUnicode Then Return Prints.STD.StdPdf.Instance.StampaSequenza(StrPercorsoFilePdf, atleta, tempi)
 
         Dim doc As New clsPDFCreator
         With doc
@@ -155,7 +155,7 @@ Partial Public Class ExpPDF
     ''' followed by a total.
     ''' </summary>
     Public Function StampaLanterne(StrPercorsoFilePdf As String) As Boolean
-        If MyEngine.Instance.Opzioni.StampaUnicode Then Return Instance.StampaLanterne(StrPercorsoFilePdf)
+        If MyEngine.Instance.Opzioni.StampaUnicode Then Return Prints.STD.StdPdf.Instance.StampaLanterne(StrPercorsoFilePdf)
 
         Dim doc As New clsPDFCreator
         Dim linea As Single = 25.6
@@ -219,7 +219,7 @@ Partial Public Class ExpPDF
     ''' course. The counts come from the planned courses, not from punches.
     ''' </summary>
     Public Function StampaLanternePassaggi(StrPercorsoFilePdf As String) As Boolean
-        If MyEngine.Instance.Opzioni.StampaUnicode Then Return Instance.StampaLanternePassaggi(StrPercorsoFilePdf)
+        If MyEngine.Instance.Opzioni.StampaUnicode Then Return Prints.STD.StdPdf.Instance.StampaLanternePassaggi(StrPercorsoFilePdf)
 
         Dim doc As New clsPDFCreator
         Dim linea As Single = 25.6
@@ -302,7 +302,7 @@ Partial Public Class ExpPDF
     ''' </summary>
     Public Function StampaElencoGPS(ByRef StrPercorso As String) As Boolean
 
-        If MyEngine.Instance.Opzioni.StampaUnicode Then Return Instance.StampaElencoGPS(StrPercorso)
+        If MyEngine.Instance.Opzioni.StampaUnicode Then Return Prints.STD.StdPdf.Instance.StampaElencoGPS(StrPercorso)
 
         ' Taken once so that every page header shows the same print time.
         Dim tInizioStampa As DateTime = DateTime.Now
@@ -388,7 +388,7 @@ Partial Public Class ExpPDF
     ''' </summary>
     Public Function StampaPercorsiAtleta(ByRef StrPercorso As String, include As List(Of DatiAtleta), Optional titolo As String = "LISTA PERCORSI") As Boolean
 
-        If MyEngine.Instance.Opzioni.StampaUnicode Then Return Instance.StampaPercorsiAtleta(StrPercorso, include, titolo)
+        If MyEngine.Instance.Opzioni.StampaUnicode Then Return Prints.STD.StdPdf.Instance.StampaPercorsiAtleta(StrPercorso, include, titolo)
 
         ' Captured once so all page headers carry the same time.
         Dim tTempo As DateTime = DateTime.Now

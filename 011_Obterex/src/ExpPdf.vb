@@ -79,22 +79,22 @@ Partial Public Class ExpPDF
             For Each myAtl In Gara.OrdinaTempiGrigliaSenzaPartenzaLibera
                 If aggiungiCheck Then
                     'Modalita' di stampa nel caso di Trofeo NEW
-                    objPdf.DrawText(1.6, y, TsToString(myAtl.TempoPartenza), "Fnt1", 10, , 0)
+                    objPdf.DrawText(1.6, y, Engine.Utils.Instance.TsToString(myAtl.TempoPartenza), "Fnt1", 10, , 0)
                     objPdf.DrawText(3.2, y, String.Format("{0}", myAtl.Pettorale), "Fnt1", 10, 0)
                     objPdf.DrawText(4.4, y, String.Format("{0}", myAtl.CalleRo), "Fnt1", 10, 0)
 
-                    objPdf.DrawText(6.1, y, TroncaStringa(objPdf, Trim(myAtl.GetNome), 4.1), "Fnt1", 10, 0)
+                    objPdf.DrawText(6.1, y, PDF.TroncaStringa(objPdf, Trim(myAtl.GetNome), 4.1), "Fnt1", 10, 0)
                     ' With the course column the club is cut to 3.9 cm, so it ends at 14.1,
                     ' before the category at 14.3. Otherwise 10.2 + 4.8 = 15.0 ends before
                     ' 15.3.
-                    objPdf.DrawText(10.2, y, TroncaStringa(objPdf, Trim(myAtl.Societa), IIf(multiPercorso, 3.9, 4.8)), "Fnt1", 10, 0)
+                    objPdf.DrawText(10.2, y, PDF.TroncaStringa(objPdf, Trim(myAtl.Societa), IIf(multiPercorso, 3.9, 4.8)), "Fnt1", 10, 0)
 
                     If multiPercorso Then
-                        objPdf.DrawText(14.3, y, TroncaStringa(objPdf, Gara.GetNomeCategoria(Trim(myAtl.Categoria)), "Fnt1", 8, 1.7), "Fnt1", 8, 0)
-                        objPdf.DrawText(16.0, y, TroncaStringa(objPdf, Trim(myAtl.Percorso), "Fnt1", 8, 2.0), "Fnt1", 8, 0)
+                        objPdf.DrawText(14.3, y, PDF.TroncaStringa(objPdf, Gara.GetNomeCategoria(Trim(myAtl.Categoria)), "Fnt1", 8, 1.7), "Fnt1", 8, 0)
+                        objPdf.DrawText(16.0, y, PDF.TroncaStringa(objPdf, Trim(myAtl.Percorso), "Fnt1", 8, 2.0), "Fnt1", 8, 0)
 
                     Else
-                        objPdf.DrawText(15.3, y, TroncaStringa(objPdf, Gara.GetNomeCategoria(Trim(myAtl.Categoria)), 3), "Fnt1", 10, 0)
+                        objPdf.DrawText(15.3, y, PDF.TroncaStringa(objPdf, Gara.GetNomeCategoria(Trim(myAtl.Categoria)), 3), "Fnt1", 10, 0)
                     End If
                     If Not BlnCreaGrigliaPDF Then
                         objPdf.DrawText(18.3, y, "[  ]", "Fnt1", 10, 0)
@@ -102,14 +102,14 @@ Partial Public Class ExpPDF
                         objPdf.DrawText(19.5, y, "[  ]", "Fnt1", 10, 0)
                     End If
                 Else
-                    objPdf.DrawText(1.6, y, TsToString(myAtl.TempoPartenza), "Fnt1", 10, , 0)
+                    objPdf.DrawText(1.6, y, Engine.Utils.Instance.TsToString(myAtl.TempoPartenza), "Fnt1", 10, , 0)
                     objPdf.DrawText(3.4, y, Trim(myAtl.Pettorale), "Fnt1", 10, , 0)
                     objPdf.DrawText(4.9, y, Trim(myAtl.CalleRo), "Fnt1", 10, , 0)
-                    objPdf.DrawText(6.9, y, TroncaStringa(objPdf, Trim(myAtl.GetNome), 4.5), "Fnt1", 10, 0)
-                    objPdf.DrawText(11.2, y, TroncaStringa(objPdf, Trim(myAtl.Societa), 4.5), "Fnt1", 10, 0)
-                    objPdf.DrawText(15.9, y, TroncaStringa(objPdf, myAtl.Categoria, "Fnt1", 8, 2), "Fnt1", 8, 0)
+                    objPdf.DrawText(6.9, y, PDF.TroncaStringa(objPdf, Trim(myAtl.GetNome), 4.5), "Fnt1", 10, 0)
+                    objPdf.DrawText(11.2, y, PDF.TroncaStringa(objPdf, Trim(myAtl.Societa), 4.5), "Fnt1", 10, 0)
+                    objPdf.DrawText(15.9, y, PDF.TroncaStringa(objPdf, myAtl.Categoria, "Fnt1", 8, 2), "Fnt1", 8, 0)
 
-                    If multiPercorso Then objPdf.DrawText(17.9, y, TroncaStringa(objPdf, myAtl.Percorso, "Fnt1", 8, 3), "Fnt1", 8, 0)
+                    If multiPercorso Then objPdf.DrawText(17.9, y, PDF.TroncaStringa(objPdf, myAtl.Percorso, "Fnt1", 8, 3), "Fnt1", 8, 0)
                 End If
                 y -= 0.4
                 ' Rows step down 0.4 cm from 25.6, so a page holds about 60 runners before y
@@ -390,7 +390,7 @@ Partial Public Class ExpPDF
             .DrawText(1.6, sngY, Trim(atleta.Pettorale), "Fnt1", 10, , 0)
             .DrawText(3.0, sngY, Trim(atleta.CalleRo), "Fnt1", 10, , 0)
 
-            .DrawText(4.8, (sngY), TroncaStringa(clPDF, Trim(atleta.GetNome()), 5), "Fnt1", 10, 0)
+            .DrawText(4.8, (sngY), PDF.TroncaStringa(clPDF, Trim(atleta.GetNome()), 5), "Fnt1", 10, 0)
 
             ' -1 is True as an Integer, so multi is non-zero when a course or second card
             ' column follows the club.
@@ -398,19 +398,19 @@ Partial Public Class ExpPDF
 
             ' 9.8 + 3.9 = 13.7 keeps the club clear of the column at 13.8. On its own, 9.8 +
             ' 4.9 ends before the category at 14.8.
-            .DrawText(9.8, sngY, TroncaStringa(clPDF, Trim(atleta.Societa), IIf(multi <> 0, 3.9, 4.9)), "Fnt1", 10, 0)
+            .DrawText(9.8, sngY, PDF.TroncaStringa(clPDF, Trim(atleta.Societa), IIf(multi <> 0, 3.9, 4.9)), "Fnt1", 10, 0)
 
             ' The second card takes the place of the course: when both apply, only the card is
             ' printed.
             If MyEngine.Instance.Opzioni.StampaGrigliaCard2 Then
-                .DrawText(13.8, sngY, TroncaStringa(clPDF, Gara.GetNomeCategoria(Trim(atleta.Categoria)), "Fnt1", 8, 2), "Fnt1", 8)
-                .DrawText(15.8, sngY, TroncaStringa(clPDF, atleta.CalleRo2, "Fnt1", 8, 2), "Fnt1", 8, 0)
+                .DrawText(13.8, sngY, PDF.TroncaStringa(clPDF, Gara.GetNomeCategoria(Trim(atleta.Categoria)), "Fnt1", 8, 2), "Fnt1", 8)
+                .DrawText(15.8, sngY, PDF.TroncaStringa(clPDF, atleta.CalleRo2, "Fnt1", 8, 2), "Fnt1", 8, 0)
 
             ElseIf stampaPercorso Then
-                .DrawText(13.8, sngY, TroncaStringa(clPDF, Gara.GetNomeCategoria(Trim(atleta.Categoria)), "Fnt1", 8, 2), "Fnt1", 8)
-                .DrawText(15.8, sngY, TroncaStringa(clPDF, Trim(atleta.Percorso), "Fnt1", 8, 2), "Fnt1", 8, 0)
+                .DrawText(13.8, sngY, PDF.TroncaStringa(clPDF, Gara.GetNomeCategoria(Trim(atleta.Categoria)), "Fnt1", 8, 2), "Fnt1", 8)
+                .DrawText(15.8, sngY, PDF.TroncaStringa(clPDF, Trim(atleta.Percorso), "Fnt1", 8, 2), "Fnt1", 8, 0)
             Else
-                .DrawText(14.8, sngY, TroncaStringa(clPDF, Gara.GetNomeCategoria(Trim(atleta.Categoria)), 3), "Fnt1", 10, 0)
+                .DrawText(14.8, sngY, PDF.TroncaStringa(clPDF, Gara.GetNomeCategoria(Trim(atleta.Categoria)), 3), "Fnt1", 10, 0)
             End If
             ' Shifting by 0.5 cm puts the boxes at 18.3, 18.9 and 19.5, the same places as in
             ' the full grid.

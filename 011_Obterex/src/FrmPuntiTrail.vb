@@ -74,16 +74,18 @@ Public Class FrmPuntiTrail
         nome.Editor.EnableEdit = False
         Grid(r, COL_NOME) = nome
         Grid(r, COL_PARTE) = New SourceGrid.Cells.Cell(p.Parte, GetType(Integer))
-        Grid(r, COL_VARIANTE) = New SourceGrid.Cells.CheckBox("", p.Variante)
-        Grid(r, COL_VARIANTE).AddController(New ValueChangedTrailPoint(Me))
+        Dim variante As New SourceGrid.Cells.CheckBox("", p.Variante)
+        variante.AddController(New ValueChangedTrailPoint(Me))
+        Grid(r, COL_VARIANTE) = variante
         Grid(r, COL_CORRETTO) = New SourceGrid.Cells.Cell(p.Corretto, New SourceGrid.Cells.Editors.ComboBox(GetType(String), Risposte, True))
         Grid(r, COL_RANGE) = New SourceGrid.Cells.Cell(p.Range, GridEditors.Instance.CreaEditorTrailRange())
         Grid(r, COL_ATEMPO) = New SourceGrid.Cells.CheckBox("", p.ATempo)
         Grid(r, COL_ANNULLATO) = New SourceGrid.Cells.CheckBox("", p.Annullato)
         Grid(r, COL_START) = New SourceGrid.Cells.Cell(p.PuntoStart, GetType(Integer))
         Grid(r, COL_TOE) = New SourceGrid.Cells.Cell(p.Toe, GetType(Integer))
-        Grid(r, COL_CODICE) = New SourceGrid.Cells.Cell(p.CodiceVariante, GetType(String))
-        Grid(r, COL_CODICE).AddController(New ValueChangedTrailPoint(Me))
+        Dim codice As New SourceGrid.Cells.Cell(p.CodiceVariante, GetType(String))
+        codice.AddController(New ValueChangedTrailPoint(Me))
+        Grid(r, COL_CODICE) = codice
         Dim codici = New Integer() {p.A, p.B, p.C, p.D, p.E, p.F, p.Z}
         For i As Integer = 0 To codici.Length - 1
             Grid(r, COL_A + i) = New SourceGrid.Cells.Cell(codici(i), GetType(Integer))

@@ -36,7 +36,7 @@ Partial Class frmLicenza
         Me.Text1.Location = New System.Drawing.Point(2, 3)
         Me.Text1.Multiline = True
         Me.Text1.Name = "Text1"
-        Me.Text1.ReadOnly = True
+        Me.Text1.Enabled = False
         Me.Text1.Size = New System.Drawing.Size(422, 141)
         Me.Text1.TabIndex = 0
         Me.Text1.Text = "Per usare Obterex occorre accettare il contratto di licenza d'uso."

@@ -52,15 +52,15 @@ Friend Module Costanti
     Friend Sub SetLimit(versione As TypeVersione)
         TipoVersione = versione
         Select Case versione
-            Case TypeVersione.Completa, TypeVersione.Demo
+            Case TypeVersione.Test, TypeVersione.Free
                 isVersionPro = False
                 IsUltimate = False
                 MaxLetture = 10
-            Case TypeVersione.Lite
+            Case TypeVersione.Standard
                 isVersionPro = True
                 IsUltimate = False
                 MaxLetture = 150
-            Case TypeVersione.Pro
+            Case TypeVersione.Professional
                 isVersionPro = True
                 IsUltimate = False
                 MaxLetture = MAXATLETI

@@ -132,7 +132,7 @@ Public Class FrmCercaAtleta
         ' the downloaded one.
         Modifica.Prog = Progressivo
         Modifica.Id = Atleta.MyId
-        Modifica.Tipo = TypeModifica.Card
+        Modifica.Tipo = TypeModifica.CalleRo
 
         Modifica.OldValue = Atleta.CalleRo.ToString
         Modifica.NewValue = Card.ToString

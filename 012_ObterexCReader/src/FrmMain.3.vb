@@ -117,7 +117,7 @@ Partial Friend Class FrmMain
 
             ' For CALLERO, the message dialog and the switch-off are each controlled by their own
             ' setting.
-            If FileGara.Sistema = TypeSistemaReader.CALLERO Then
+            If FileGara.Sistema = TypeSistemaReader.SportIdent Then
                 If Impostazioni.MostraMessaggioStazione Then
                     Dim frm As New frmSpegni
                     frm.ShowDialog()
@@ -143,7 +143,7 @@ Partial Friend Class FrmMain
 
             End If
 
-            If FileGara.Sistema = TypeSistemaReader.LJ Then
+            If FileGara.Sistema = TypeSistemaReader.Learnjoy Then
                 Try
                     LJReader.Close()
                 Catch ex As Exception
@@ -151,7 +151,7 @@ Partial Friend Class FrmMain
 
             End If
 
-            If FileGara.Sistema = TypeSistemaReader.OTS Then
+            If FileGara.Sistema = TypeSistemaReader.ObterexTS Then
                 OTSReader.Close()
             End If
         End If
@@ -420,7 +420,7 @@ ErrHandler:
 
                 ' Port and baud rate toggles by system: CALLERO enables both, SFR enables neither,
                 ' and every other system enables only the port.
-                If FileGara.Sistema = TypeSistemaReader.CALLERO Then
+                If FileGara.Sistema = TypeSistemaReader.SportIdent Then
                     tbCom.Enabled = True
                     tbBaudRate.Enabled = True
                 Else
@@ -443,7 +443,7 @@ ErrHandler:
 
             Case ReaderStato.Connesso
                 sbStatusBar.Items(0).Text = LM.T("Connessione Aperta.")
-                If FileGara.Sistema = TypeSistemaReader.CALLERO Then
+                If FileGara.Sistema = TypeSistemaReader.SportIdent Then
                     sbStatusBar.Items(3).Text = CType(FileGara, Engine.Dati.FileCallero).Port
                     sbStatusBar.Items(4).Text = SportIdent.strBautRate
                 Else
@@ -458,7 +458,7 @@ ErrHandler:
                 MnuStazioneChiudi.Enabled = True
                 MnuStazioneSpegni.Enabled = True
                 ' Spegni is always enabled when connected but is visible only for CALLERO.
-                MnuStazioneSpegni.Visible = FileGara.Sistema = TypeSistemaReader.CALLERO
+                MnuStazioneSpegni.Visible = FileGara.Sistema = TypeSistemaReader.SportIdent
                 MnuStazioneReset.Enabled = True
                 mnuRicaricaCardSFR.Visible = FileGara.Sistema = TypeSistemaReader.SFR
                 If blnFileModificato Then MnuFileSalva.Enabled = True
@@ -483,7 +483,7 @@ ErrHandler:
                 mnuRecuperoBackup.Enabled = False
                 tbConnetti.Enabled = False
                 tbDisconnetti.Enabled = True
-                tbSpegniStazione.Enabled = (FileGara.Sistema = TypeSistemaReader.CALLERO)
+                tbSpegniStazione.Enabled = (FileGara.Sistema = TypeSistemaReader.SportIdent)
                 tbModicaCallero.Enabled = CType(FileGara, Engine.Dati.FileCallero).UsaFileObterex
                 tbModificaCategoria.Enabled = CType(FileGara, Engine.Dati.FileCallero).UsaFileObterex
                 tbRicarica.Enabled = CType(FileGara, Engine.Dati.FileCallero).UsaFileObterex
@@ -511,13 +511,13 @@ ErrHandler:
         picSFR.Visible = False
         picLJ.Visible = False
         Select Case (FileGara.Sistema)
-            Case TypeSistemaReader.CALLERO
+            Case TypeSistemaReader.SportIdent
                 SiComm.Visible = True
             Case TypeSistemaReader.SFR
                 picSFR.Visible = True
-            Case TypeSistemaReader.LJ
+            Case TypeSistemaReader.Learnjoy
                 picLJ.Visible = True
-            Case TypeSistemaReader.OTS
+            Case TypeSistemaReader.ObterexTS
                 picLogo.Visible = True
         End Select
     End Sub
@@ -575,13 +575,13 @@ ErrHandler:
 
 
         Select Case (FileGara.Sistema)
-            Case TypeSistemaReader.CALLERO
+            Case TypeSistemaReader.SportIdent
                 ConnettiSI()
             Case TypeSistemaReader.SFR
                 ConnettiSFR()
-            Case TypeSistemaReader.LJ
+            Case TypeSistemaReader.Learnjoy
                 ConnettiLJ()
-            Case TypeSistemaReader.OTS
+            Case TypeSistemaReader.ObterexTS
                 ConnettiOTS()
         End Select
 

@@ -278,16 +278,16 @@ Partial Friend Class FrmMain
 			
 			'Applica limitazioni di Tipo
 			MyEngine.Instance.MaxAtleti = 20
-			If versione = TypeVersione.Demo Or ok = True Then
+			If versione = TypeVersione.Free Or ok = True Then
 			End If
 			
 			' The web server menu stays visible only for ObterexReader5.
-			If versione <> TypeVersione.ObterexReader5 Then mnuWebServer.Visible = False
+			If versione <> TypeVersione.Ultimate Then mnuWebServer.Visible = False
 			
-			If versione = TypeVersione.ObterexReader5 OrElse versione = TypeVersione.ObterexReader3 Then
+			If versione = TypeVersione.Ultimate OrElse versione = TypeVersione.Professional Then
 				ModuliUtil.Instance.CaricaModuli(Costanti.StrNomeChiave)
 			End If
-			If versione <> TypeVersione.ObterexReader5 AndAlso versione <> TypeVersione.ObterexReader3 Then
+			If versione <> TypeVersione.Ultimate AndAlso versione <> TypeVersione.Professional Then
 				MsgBox(LM.T("Per utilizzare il programma occorre inserire la chiave di attivazione."), vbOKOnly, LM.T("DEMO"))
 			End If
 			SetLimit(versione)
@@ -298,7 +298,7 @@ Partial Friend Class FrmMain
 		Catch ex As Exception
 			' Limits fall back to Nessuna before the exception leaves, so a failed key check never
 			' keeps an earlier licence level.
-			SetLimit(TypeVersione.Nessuna)
+			SetLimit(TypeVersione.Free)
 			Throw ex
 		End Try
 	End Sub

@@ -170,7 +170,7 @@ Partial Friend Class FrmMain
         Try
             MyEngine.Instance.ApriProgetto(StrPercorso)
 
-            If MyEngine.Instance.Progetto.Tipo = TypeProgetto.MultiDay Then
+            If MyEngine.Instance.Progetto.Tipo = TypeProgetto.MultiDays Then
                 ApriGaraGiorno(giorno)
             End If
 
@@ -188,7 +188,7 @@ Partial Friend Class FrmMain
                 ' False only if that also fails.
                 If IO.File.Exists(UltimoFileAperto) Then
                     MyEngine.Instance.ApriProgetto(UltimoFileAperto)
-                    If MyEngine.Instance.Progetto.Tipo = Engine.Enums.TypeProgetto.MultiDay Then
+                    If MyEngine.Instance.Progetto.Tipo = Engine.Enums.TypeProgetto.MultiDays Then
                         ApriGaraGiorno(giorno)
                     End If
                     AddLog(LM.T("ATTENZIONE: Viene riaperto l'ultimo file usato, verificare il file gara impostato"), Color.DarkOrange, True, False)
@@ -410,16 +410,16 @@ Partial Friend Class FrmMain
         For Each Tempo In FileGara.Dati
             For Each Atleta In Gara.Atleti.Values
                 If Atleta.CalleRo = Tempo.Callero Then
-                    If Atleta.Situazione = TypeSituazione.DaPartire OrElse Atleta.Situazione = TypeSituazione.Pronto Then
+                    If Atleta.Situazione = TypeSituazione.PAR OrElse Atleta.Situazione = TypeSituazione.GAR Then
                         Select Case Tempo.Stato
                             Case "CLA"
-                                Atleta.Situazione = TypeSituazione.Arrivato
+                                Atleta.Situazione = TypeSituazione.CLA
                             Case "ERR"
-                                Atleta.Situazione = TypeSituazione.Squalifica
+                                Atleta.Situazione = TypeSituazione.ERR
                             Case "MAN"
-                                Atleta.Situazione = TypeSituazione.Ritirato
+                                Atleta.Situazione = TypeSituazione.MAN
                             Case Else
-                                Atleta.Situazione = TypeSituazione.InGara
+                                Atleta.Situazione = TypeSituazione.GAR
                         End Select
                         Atleta.TempoTotale = Tempo.TempoFinale
                         Atleta.PuntiTotali = Tempo.Punti
@@ -559,9 +559,9 @@ Partial Friend Class FrmMain
         If Not FileGara.UsaFileObterex Then Exit Sub
         If Gara Is Nothing Then Exit Sub
 
-        If Gara.TipoTempoPartenza = TypePartenza.None Then
+        If Gara.TipoTempoPartenza = TypePartenza.Griglia Then
             Exit Sub
-        ElseIf Gara.TipoTempoPartenza = TypePartenza.NoCard AndAlso tempi.MancaStart Then
+        ElseIf Gara.TipoTempoPartenza = TypePartenza.SportidentGriglia AndAlso tempi.MancaStart Then
             Exit Sub
         End If
         Dim tempoPartenza As TimeSpan = tempi.TempoPartenzaSportident

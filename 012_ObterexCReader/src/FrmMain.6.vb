@@ -213,7 +213,7 @@ Partial Friend Class FrmMain
             If (y IsNot Nothing) AndAlso (Gara IsNot Nothing) Then
                 ' Arrived and in-race counters only move on the first reading of an athlete.
                 ' Re-reading an athlete who is already finished does not count them twice.
-                If y.Situazione = TypeSituazione.SituazioneNESSUNA OrElse y.Situazione = TypeSituazione.SituazioneInGara Then
+                If y.Situazione = TypeSituazione.PAR OrElse y.Situazione = TypeSituazione.GAR Then
                     StatArrivati += 1
                     StatInGara -= 1
                     UpdateStat()
@@ -221,14 +221,14 @@ Partial Friend Class FrmMain
 
                 'Aggiorniamo le statistiche atleta
                 If tempi.Stato = "CLA" Then
-                    y.Situazione = TypeSituazione.SituazioneCLA
+                    y.Situazione = TypeSituazione.CLA
                 ElseIf tempi.Stato = "ERR" Then
-                    y.Situazione = TypeSituazione.SituazioneERR
+                    y.Situazione = TypeSituazione.ERR
                 ElseIf tempi.Stato = "MAN" Then
-                    y.Situazione = TypeSituazione.SituazioneMAN
+                    y.Situazione = TypeSituazione.MAN
                 Else
                     ' Any result other than CLA, ERR or MAN is stored as FIN.
-                    y.Situazione = TypeSituazione.SituazioneFIN
+                    y.Situazione = CType(-1, TypeSituazione)
                 End If
                 y.TempoTotale = tempi.TempoFinale
                 y.PuntiTotali = intPunti
@@ -265,7 +265,7 @@ Partial Friend Class FrmMain
                 mnuUtilitaMostraMonitor_Click(Nothing, Nothing)
             End If
 
-            Monitor?.SetScarico(String.Format("{0} - {1} - {2}", y.Pettorale, y.GetNome.ToUpperInvariant(), y.Nazione), String.Format("{0} - {1}", y.Categoria, y.GetNomeSocieta), testoTempo, y.Situazione <> TypeSituazione.SituazioneCLA, situazione, CStr(IIf(y.Noleggio0, LM.T("CARD A NOLEGGIO"), "")))
+            Monitor?.SetScarico(String.Format("{0} - {1} - {2}", y.Pettorale, y.GetNome.ToUpperInvariant(), y.Nazione), String.Format("{0} - {1}", y.Categoria, y.GetNomeSocieta), testoTempo, y.Situazione <> TypeSituazione.CLA, situazione, CStr(IIf(y.Noleggio0, LM.T("CARD A NOLEGGIO"), "")))
             If Impostazioni.NotificaNoleggioPopup AndAlso y.Noleggi(0) Then
                 NotifyIcon.BalloonTipTitle = LM.T("Noleggio")
                 NotifyIcon.BalloonTipText = LM.T("Card '{0}' da ritirare.", y.CalleRo)
@@ -305,7 +305,7 @@ Partial Friend Class FrmMain
         Dim sit As SituazioneType = SituazioneType.SituazioneNESSUNA
 
         Select Case Gara.TipoGara
-            Case TypeGara.Standard
+            Case TypeGara.Normale
                 'Gara Standard
                 sit = ControlloNormale(atleta, tempi)
             Case TypeGara.Score
@@ -317,7 +317,7 @@ Partial Friend Class FrmMain
                     AddLog(" " & LM.T("Punti:") & " " & Str(intPunti) & " ", 0, False, Impostazioni.LogUnaRiga)
                 End If
 
-            Case TypeGara.SeqLibera
+            Case TypeGara.SequenzaLibera
 
                 sit = ControlloSeqLibera(atleta, tempi)
 
@@ -328,7 +328,7 @@ Partial Friend Class FrmMain
         End Select
 
         'Controllo Finish
-        If (Gara.TipoTempoFine = TypeTempoFine.Normale) Then
+        If (Gara.TipoTempoFine = TypeTempoFine.SportIdent) Then
             If Gara.UsaPuntoFinish Then
                 If Not Funzioni.PuntoValido(tempi, Gara.PuntoFinish) Then
                     sit = SituazioneType.SituazioneMAN
@@ -349,7 +349,7 @@ Partial Friend Class FrmMain
         End If
 
         'Controllo Partenza
-        If (Gara.TipoTempoPartenza = TypePartenza.Normale) Then
+        If (Gara.TipoTempoPartenza = TypePartenza.Sportident) Then
             If Gara.UsaPuntoStart Then
                 If Not Funzioni.PuntoValido(tempi, Gara.PuntoStart) Then
                     sit = SituazioneType.SituazioneMAN
@@ -550,7 +550,7 @@ Partial Friend Class FrmMain
         End If
 
         'Verifica punzonatura
-        If (tempi.StatoSequenzaEx IsNot Nothing) AndAlso tempi.StatoSequenzaEx(indexPunto) <> TypeSequenza.Punzonato Then
+        If (tempi.StatoSequenzaEx IsNot Nothing) AndAlso tempi.StatoSequenzaEx(indexPunto) <> TypeSequenza.Ok Then
             Return False
         End If
 
@@ -581,10 +581,10 @@ Partial Friend Class FrmMain
         Select Case Gara.TipoGara
             ' In linear races the punch must match the course code at the same position. In Score
             ' and SeqLibera races any course code is enough.
-            Case TypeGara.Standard, TypeGara.Staffetta
+            Case TypeGara.Normale, TypeGara.Staffetta
                 Return tempi.CodicePuntoEx(indexPunto) = percorso.SequenzaPunti(indexPunto)
 
-            Case TypeGara.Score, TypeGara.SeqLibera
+            Case TypeGara.Score, TypeGara.SequenzaLibera
                 Dim cp As Integer = tempi.CodicePuntoEx(indexPunto)
                 For i As Integer = 0 To percorso.NumeroPunti - 1
                     If (percorso.SequenzaPunti(i) = cp) Then
@@ -654,7 +654,7 @@ Partial Friend Class FrmMain
         End If
 
         'Carichiamo il tempo di partenza dell'atleta
-        If (Gara.TipoTempoPartenza = TypePartenza.Normale) OrElse (Gara.TipoTempoPartenza = TypePartenza.MancaFinishPartenza And (Not tempi.MancaStart)) Then
+        If (Gara.TipoTempoPartenza = TypePartenza.Sportident) OrElse (Gara.TipoTempoPartenza = TypePartenza.SportidentGriglia And (Not tempi.MancaStart)) Then
             Dim TempoPartenzaAtleta As TimeSpan = atleta.TempoPartenzaSportIdent
             ' The athlete's start is compared on the 12-hour dial, so a start before the race
             ' start is moved 12 hours on. For example, race start 10:00 and card start 1:05

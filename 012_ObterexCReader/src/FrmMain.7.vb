@@ -251,7 +251,7 @@ Partial Friend Class FrmMain
                         Application.DoEvents()
                         Wait(50)
                     Next
-                    If TestNumeroLong(SiComm.SiC_No) AndAlso Obterex.Engine.Utils.Instance.GetTypeCalleRo(SiComm.SiC_No) = Enums.TypeCalleRo.SIACsi9 Then
+                    If TestNumeroLong(SiComm.SiC_No) AndAlso Obterex.Engine.Utils.Instance.GetTypeCalleRo(SiComm.SiC_No) = Enums.TypeCalleRo.Siac1 Then
                         SiComm.Read_SIAC_Block3()
                         blnReadBlock3 = True
                     Else
@@ -431,11 +431,11 @@ Partial Friend Class FrmMain
             If objAtleta Is Nothing Then Continue For
             obj.Categoria = objAtleta.Categoria
             Select Case objAtleta.Situazione
-                Case Enums.TypeSituazione.Classificato
+                Case Enums.TypeSituazione.CLA
                     obj.Stato = "CLA"
-                Case Enums.TypeSituazione.Eliminato
+                Case Enums.TypeSituazione.ERR
                     obj.Stato = "ERR"
-                Case Enums.TypeSituazione.Mancante
+                Case Enums.TypeSituazione.MAN
                     obj.Stato = "MAN"
                 Case Else
                     obj.Stato = ""
@@ -469,7 +469,7 @@ Partial Friend Class FrmMain
                 ' The next leg's start is set only if that runner has not finished, has no start
                 ' time yet and is not a mass-start leg. An existing start time is never
                 ' overwritten.
-                If objNext.Situazione = TypeSituazione.Nessuna Or objNext.Situazione = TypeSituazione.Gara Then
+                If objNext.Situazione = TypeSituazione.PAR Or objNext.Situazione = TypeSituazione.GAR Then
                     If objNext.TempoPartenza.TotalSeconds = 0 And objNext.StaffettaLancio = False Then
                         objNext.TempoPartenza = tempoArrivo
                     End If
@@ -485,19 +485,19 @@ Partial Friend Class FrmMain
         If Gara IsNot Nothing Then
             ' Each missing punch is reported only when the race times use that punch. The result
             ' is empty or begins with " - ", ready to append.
-            If Gara.TipoTempoFine = TypeTempoFine.Finish AndAlso tempi.MancaFinish Then str = str & " - " & LM.T("Manca Finish")
-            If Gara.TipoTempoPartenza = TypePartenza.Start AndAlso tempi.MancaStart Then str = str & " - " & LM.T("Manca Start")
+            If Gara.TipoTempoFine = TypeTempoFine.SportIdent AndAlso tempi.MancaFinish Then str = str & " - " & LM.T("Manca Finish")
+            If Gara.TipoTempoPartenza = TypePartenza.Sportident AndAlso tempi.MancaStart Then str = str & " - " & LM.T("Manca Start")
         End If
 
         Return str
     End Function
 
     Private Sub MnuModificaNumeroCalleRo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuModificaNumeroCalleRo.Click, tbModicaCallero.Click
-        ModificaDato(Enums.TypeModifica.CalleRoAtleta)
+        ModificaDato(Enums.TypeModifica.CalleRo)
     End Sub
 
     Private Sub MnuModificaCategoria_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuModificaCategoria.Click, tbModificaCategoria.Click
-        ModificaDato(Enums.TypeModifica.CategoriaAtleta)
+        ModificaDato(Enums.TypeModifica.Categoria)
     End Sub
 
     Private Sub ModificaDato(ByVal tipo As Enums.TypeModifica)

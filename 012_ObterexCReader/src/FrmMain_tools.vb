@@ -102,7 +102,7 @@ Partial Class FrmMain
         Dim nAtleta = Gara.Atleti.Item(modifica.Id)
         If nAtleta IsNot Nothing Then
             Select Case modifica.Tipo
-                Case TypeModifica.Card
+                Case TypeModifica.CalleRo
                     AddLog(LM.T("Modifica Atleta '{0}' Card: da {1} a {2}", nAtleta.GetNome, modifica.OldValue, modifica.NewValue))
                 Case TypeModifica.Categoria
                     AddLog(LM.T("Modifica Atleta '{0}' Categoria: da {1} a {2}", nAtleta.GetNome, modifica.OldValue, modifica.NewValue))
@@ -120,7 +120,7 @@ Partial Class FrmMain
         ' it.
         SalvaFileXML(Impostazioni.UltimoFile)
 
-        If modifica.Tipo = TypeModifica.Card Then
+        If modifica.Tipo = TypeModifica.CalleRo Then
             ' Changing a card can create or remove a shared card, so the shared-card list is
             ' rebuilt.
             CaricaCalleRoDoppie()

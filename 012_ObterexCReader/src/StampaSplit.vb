@@ -165,7 +165,7 @@ Public Class StampaSplit
       e.Graphics.DrawString(Impostazioni.Traduci("Partenza"), fontI65N, System.Drawing.Brushes.Black, ColBase, offsetY)
       e.Graphics.DrawString(Impostazioni.Traduci("Arrivo"), fontI65N, System.Drawing.Brushes.Black, ColBase + 15, offsetY)
       e.Graphics.DrawString(Impostazioni.Traduci("Tempo"), fontI65N, System.Drawing.Brushes.Black, ColBase + 30, offsetY)
-      If Gara.TipoGara = TypeGara.O_Scored Then e.Graphics.DrawString(Impostazioni.Traduci("Punti"), fontI65N, System.Drawing.Brushes.Black, 50, offsetY)
+      If Gara.TipoGara = TypeGara.Score Then e.Graphics.DrawString(Impostazioni.Traduci("Punti"), fontI65N, System.Drawing.Brushes.Black, 50, offsetY)
 
       offsetY += ROW_H
 
@@ -178,7 +178,7 @@ Public Class StampaSplit
       ' The header total is net of crossings, matching the net total printed under the splits.
       If tempoAtt.TotalSeconds <> 0 Then tempo -= tempoAtt
       e.Graphics.DrawString(TsToString(tempo, tempo.Milliseconds <> 0), fontI7, System.Drawing.Brushes.Black, ColBase + 31, offsetY)
-      If Gara.TipoGara = TypeGara.O_Scored Then e.Graphics.DrawString(String.Format("{0}", Tempi.Punti), fontI7, System.Drawing.Brushes.Black, 51, offsetY)
+      If Gara.TipoGara = TypeGara.Score Then e.Graphics.DrawString(String.Format("{0}", Tempi.Punti), fontI7, System.Drawing.Brushes.Black, 51, offsetY)
     Else
       e.Graphics.DrawString(Impostazioni.Traduci("Partenza"), fontI65N, System.Drawing.Brushes.Black, ColBase, offsetY)
       e.Graphics.DrawString(Impostazioni.Traduci("Arrivo"), fontI65N, System.Drawing.Brushes.Black, ColBase + 15, offsetY)
@@ -196,7 +196,7 @@ Public Class StampaSplit
 
     offsetY += ROW_H
 
-    If Gara IsNot Nothing AndAlso Gara.TipoGara = TypeGara.O_Trail Then
+    If Gara IsNot Nothing AndAlso Gara.TipoGara = TypeGara.Trail Then
       StampaRisposteTrail(e, fontIt75, fontI6, offsetY, ColBase, False)
     Else
       Dim bol As Boolean = True
@@ -299,20 +299,20 @@ Public Class StampaSplit
 
       Dim Stato As TypeSequenza = Tempi.StatoSequenzaEx(idx)
       Select Case Stato
-        Case TypeSequenza.Corretto
+        Case TypeSequenza.Ok
           ' Only correct and missing-but-expected controls advance the running number. Wrong,
           ' unexpected and double punches print a marker instead of a number, so the numbering
           ' follows the course controls.
           cong += 1
           e.Graphics.DrawString(String.Format("{0:D2} ({1})", cong, Tempi.CodicePuntoEx(idx)), fontB8, System.Drawing.Brushes.Black, offsetX1, offsetY)
-        Case TypeSequenza.Uguale
+        Case TypeSequenza.Missing
           cong += 1
           e.Graphics.DrawString(String.Format("{0:D2} ({1})", cong, Tempi.CodicePuntoEx(idx)), fontN8, System.Drawing.Brushes.Black, offsetX1, offsetY)
-        Case TypeSequenza.Errato
+        Case TypeSequenza.Invalid
           e.Graphics.DrawString(String.Format("!! ({1})", cong, Tempi.CodicePuntoEx(idx)), fontN8, System.Drawing.Brushes.Black, offsetX1, offsetY)
-        Case TypeSequenza.NonPrevisto
+        Case TypeSequenza.Extra
           e.Graphics.DrawString(String.Format("-- ({1})", cong, Tempi.CodicePuntoEx(idx)), fontN8, System.Drawing.Brushes.Black, offsetX1, offsetY)
-        Case TypeSequenza.DoppiaPunzonatura
+        Case TypeSequenza.Duplicate
           e.Graphics.DrawString(String.Format("-D ({1})", cong, Tempi.CodicePuntoEx(idx)), fontN8, System.Drawing.Brushes.Black, offsetX1, offsetY)
       End Select
 
@@ -332,13 +332,13 @@ Public Class StampaSplit
       Dim differenza As TimeSpan
       ' A missing control keeps the previous reference time. The next split is therefore measured
       ' across the gap, and the missing row shows "??" instead of a time.
-      If Stato <> TypeSequenza.Uguale Then
+      If Stato <> TypeSequenza.Missing Then
         differenza = tempoProgressivo - tempoPrecedente
         tempoPrecedente = tempoProgressivo
       End If
 
       Select Case Stato
-        Case TypeSequenza.Corretto
+        Case TypeSequenza.Ok
           ' Hours are folded into minutes so that long legs stay readable. For example, 1h15m20s
           ' prints as "75:20".
           e.Graphics.DrawString(String.Format("{0:D2}:{1:D2}", differenza.Hours * 60 + differenza.Minutes, differenza.Seconds), fontB8, System.Drawing.Brushes.Black, offsetX2 + 1, offsetY)
@@ -346,10 +346,10 @@ Public Class StampaSplit
           If stampaStima AndAlso Not F58 AndAlso Atleta.TempiErrore IsNot Nothing AndAlso idx < Atleta.TempiErrore.Length Then
             e.Graphics.DrawString(String.Format("{0:###}", Atleta.TempiErrore(idx)), fontN8, System.Drawing.Brushes.Black, offsetX4 + 3, offsetY)
           End If
-        Case TypeSequenza.NonPrevisto, TypeSequenza.Errato, TypeSequenza.DoppiaPunzonatura
+        Case TypeSequenza.Extra, TypeSequenza.Invalid, TypeSequenza.Duplicate
           e.Graphics.DrawString(String.Format("{0:D2}:{1:D2}", differenza.Hours * 60 + differenza.Minutes, differenza.Seconds), fontN8, System.Drawing.Brushes.Black, offsetX2 + 1, offsetY)
           e.Graphics.DrawString(TsToString(tempoProgressivo), fontN8, System.Drawing.Brushes.Black, offsetX3, offsetY)
-        Case TypeSequenza.Uguale
+        Case TypeSequenza.Missing
           e.Graphics.DrawString(String.Format("??"), fontN8, System.Drawing.Brushes.Black, offsetX2 + 1, offsetY)
       End Select
       offsetY += ROW_H
@@ -821,7 +821,7 @@ Public Class StampaSplit
       e.Graphics.DrawString(Impostazioni.Traduci("Partenza"), fontI9, System.Drawing.Brushes.Black, 137, 23)
       e.Graphics.DrawString(Impostazioni.Traduci("Arrivo"), fontI9, System.Drawing.Brushes.Black, 151, 23)
       e.Graphics.DrawString(Impostazioni.Traduci("Tempo"), fontI9, System.Drawing.Brushes.Black, 166, 23)
-      If Gara.TipoGara = TypeGara.O_Scored Then e.Graphics.DrawString(Impostazioni.Traduci("Punti"), fontI9, System.Drawing.Brushes.Black, 180, 23)
+      If Gara.TipoGara = TypeGara.Score Then e.Graphics.DrawString(Impostazioni.Traduci("Punti"), fontI9, System.Drawing.Brushes.Black, 180, 23)
     Else
       e.Graphics.DrawString(Impostazioni.Traduci("Partenza"), fontI9, System.Drawing.Brushes.Black, 137, 23)
       e.Graphics.DrawString(Impostazioni.Traduci("Arrivo"), fontI9, System.Drawing.Brushes.Black, 151, 23)
@@ -843,7 +843,7 @@ Public Class StampaSplit
       If tempoAtt.TotalSeconds <> 0 Then tempoFinale -= tempoAtt
 
       e.Graphics.DrawString(TsToString(tempoFinale, tempoFinale.Milliseconds <> 0), fontB6, System.Drawing.Brushes.Black, 167, 26)
-      If Gara.TipoGara = TypeGara.O_Scored Then e.Graphics.DrawString(String.Format("{0}", Tempi.Punti), fontB6, System.Drawing.Brushes.Black, 181, 26)
+      If Gara.TipoGara = TypeGara.Score Then e.Graphics.DrawString(String.Format("{0}", Tempi.Punti), fontB6, System.Drawing.Brushes.Black, 181, 26)
     Else
       e.Graphics.DrawString(GetTempoPartenzaSenzaGara(tempoPartenzaGara, Tempi), fontB6, System.Drawing.Brushes.Black, 138, 26)
       e.Graphics.DrawString(GetTempoArrivo(tempoPartenzaGara, Tempi), fontB6, System.Drawing.Brushes.Black, 152, 26)
@@ -859,7 +859,7 @@ Public Class StampaSplit
       End If
     End If
 
-    If Gara IsNot Nothing AndAlso Gara.TipoGara = TypeGara.O_Trail Then
+    If Gara IsNot Nothing AndAlso Gara.TipoGara = TypeGara.Trail Then
 
       StampaRisposteTrail(e, fontIt9, fontI55, 35, 15, True)
 
@@ -890,17 +890,17 @@ Public Class StampaSplit
         Dim Stato As TypeSequenza = Tempi.StatoSequenzaEx(idx)
         Dim StampaDif As Boolean = True
         Select Case Stato
-          Case TypeSequenza.Corretto
+          Case TypeSequenza.Ok
             conta += 1
             e.Graphics.DrawString(String.Format("{0:D2} ({1})", conta, Tempi.CodicePuntoEx(idx)), fontB9, colBg, OffsetX, OffsetY)
-          Case TypeSequenza.Uguale
+          Case TypeSequenza.Missing
             conta += 1
             e.Graphics.DrawString(String.Format("{0:D2} ({1})", conta, Tempi.CodicePuntoEx(idx)), fontI9, colBg, OffsetX, OffsetY)
-          Case TypeSequenza.Errato
+          Case TypeSequenza.Invalid
             e.Graphics.DrawString(String.Format("!! ({1})", conta, Tempi.CodicePuntoEx(idx)), fontI9, colBg, OffsetX, OffsetY)
-          Case TypeSequenza.NonPrevisto
+          Case TypeSequenza.Extra
             e.Graphics.DrawString(String.Format("-- ({1})", conta, Tempi.CodicePuntoEx(idx)), fontI9, colBg, OffsetX, OffsetY)
-          Case TypeSequenza.DoppiaPunzonatura
+          Case TypeSequenza.Duplicate
             e.Graphics.DrawString(String.Format("-D ({1})", conta, Tempi.CodicePuntoEx(idx)), fontI9, colBg, OffsetX, OffsetY)
         End Select
 
@@ -920,7 +920,7 @@ Public Class StampaSplit
 
         ' As on the roll receipt, a missing control neither gets a split nor moves the reference
         ' time.
-        If Stato <> TypeSequenza.Uguale Then
+        If Stato <> TypeSequenza.Missing Then
           DiffSplit = PartenzaAtleta - TempoPrecedente
           TempoPrecedente = PartenzaAtleta
         End If
@@ -933,7 +933,7 @@ Public Class StampaSplit
         End If
 
         Select Case Stato
-          Case TypeSequenza.Corretto
+          Case TypeSequenza.Ok
             Dim StringaTemp As String = String.Format("{0:D2}:{1:D2}{2}", DiffSplit.Hours * 60 + DiffSplit.Minutes, DiffSplit.Seconds, milliDiff)
             e.Graphics.DrawString(StringaTemp, fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 2.8)
             e.Graphics.DrawString(TsToString(PartenzaAtleta, PartenzaAtleta.Milliseconds <> 0), fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 5)
@@ -944,11 +944,11 @@ Public Class StampaSplit
               End If
             End If
 
-          Case TypeSequenza.NonPrevisto, TypeSequenza.Errato, TypeSequenza.DoppiaPunzonatura
+          Case TypeSequenza.Extra, TypeSequenza.Invalid, TypeSequenza.Duplicate
             Dim StringaTemp As String = String.Format("{0:D2}:{1:D2}{2}", DiffSplit.Hours * 60 + DiffSplit.Minutes, DiffSplit.Seconds, milliDiff)
             e.Graphics.DrawString(StringaTemp, fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 2.8)
             e.Graphics.DrawString(TsToString(PartenzaAtleta, PartenzaAtleta.Milliseconds <> 0), fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 5)
-          Case TypeSequenza.Uguale
+          Case TypeSequenza.Missing
             Dim StringaTemp As String = String.Format("??", DiffSplit.Hours * 60 + DiffSplit.Minutes, DiffSplit.Seconds, milliDiff)
             e.Graphics.DrawString(StringaTemp, fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 2.8)
         End Select
@@ -1176,7 +1176,7 @@ Public Class StampaSplit
     End If
 
     ' La partenza è prima della mezzanotte, quindi:
-    If Gara.TipoTempoPartenza = TypePartenza.UsaPartenzaStart OrElse (Gara.TipoTempoPartenza = TypePartenza.UsaPuntualità And Not tempi.MancaStart) Then
+    If Gara.TipoTempoPartenza = TypePartenza.Sportident OrElse (Gara.TipoTempoPartenza = TypePartenza.SportidentGriglia And Not tempi.MancaStart) Then
       ' If the card start reads earlier than the race start it is moved 12 hours later. For
       ' example, race start 10:00 and card start 01:30 give 13:30, so the athlete starts at 03:30.
       Appo = atleta.TempoPartenzaSportIdent
@@ -1289,8 +1289,8 @@ Public Class StampaSplit
 
     If Not FileGara.UsaFileObterex Then Exit Sub
     If Gara Is Nothing Then Exit Sub
-    If Gara.TipoTempoPartenza = TypePartenza.NonUsareTempi Then Exit Sub
-    If Gara.TipoTempoPartenza = TypePartenza.UsaPuntualità AndAlso tempi.MancaStart Then Exit Sub
+    If Gara.TipoTempoPartenza = TypePartenza.Griglia Then Exit Sub
+    If Gara.TipoTempoPartenza = TypePartenza.SportidentGriglia AndAlso tempi.MancaStart Then Exit Sub
 
     ' The start source is chosen in this order: start control, second start, third start, first
     ' punch when there is one, and otherwise the card's own start. A start earlier than the race
@@ -1564,7 +1564,7 @@ Public Class StampaSplit
     If percorso Is Nothing Then Return tempoTotale
 
     For Each att As DatiAttraversamento In Gara.Attraversamenti
-      If Gara.TipoGara = TypeGara.O_Trail OrElse ContieneAttraversamento(att, percorso) Then
+      If Gara.TipoGara = TypeGara.Trail OrElse ContieneAttraversamento(att, percorso) Then
         Dim tempo As TimeSpan = TempoAttraversamento(att, tempi)
         ' Each crossing is capped at its TempoMax. For example, 3:00 measured with a 2:00 cap
         ' subtracts 2:00.
@@ -1619,11 +1619,11 @@ Public Class StampaSplit
     Dim stringaErrore As String = ""
     If Gara IsNot Nothing Then
 
-      If Gara.TipoTempoFine = TypeTempoFine.UsaTempoFinish AndAlso tempi.MancaFinish Then
+      If Gara.TipoTempoFine = TypeTempoFine.SportIdent AndAlso tempi.MancaFinish Then
         stringaErrore &= " - " & LM.T("Manca Finish")
       End If
 
-      If Gara.TipoTempoPartenza = TypePartenza.UsaPartenzaStart AndAlso tempi.MancaStart Then
+      If Gara.TipoTempoPartenza = TypePartenza.Sportident AndAlso tempi.MancaStart Then
         stringaErrore &= " - " & LM.T("Manca Start")
       End If
 
@@ -1672,7 +1672,7 @@ Public Class StampaSplit
   Private Function GetErroriPunti(situazione As SituazioneType, atleta As DatiAtleta, tempi As DatiSITempi) As String
 
     If Gara Is Nothing Then Return ""
-    If Not (Gara.TipoGara = TypeGara.Sequenza OrElse Gara.TipoGara = TypeGara.Staffetta) Then Return ""
+    If Not (Gara.TipoGara = TypeGara.Normale OrElse Gara.TipoGara = TypeGara.Staffetta) Then Return ""
     If atleta Is Nothing Then Return ""
 
     Dim percorso As DatiPercorso = Gara.GetPercorso(atleta)
@@ -1715,13 +1715,13 @@ Public Class StampaSplit
   Private Function GetListaPuntiErroriMessage(tempi As DatiSITempi) As String
 
     Dim ret As String = ""
-    Dim listaErr As List(Of Integer) = GetListaPuntiErrori(tempi, TypeSequenza.Errato)
+    Dim listaErr As List(Of Integer) = GetListaPuntiErrori(tempi, TypeSequenza.Invalid)
     If listaErr.Count > 0 Then
       ret = Gara.MessaggioPunti(listaErr, Impostazioni.Traduzioni("Sequenza non valida"))
       ret &= "  "
     End If
 
-    listaErr = GetListaPuntiErrori(tempi, TypeSequenza.Uguale)
+    listaErr = GetListaPuntiErrori(tempi, TypeSequenza.Missing)
     If listaErr.Count > 0 Then
       ret &= Gara.MessaggioPunti(listaErr, Impostazioni.Traduzioni("Manca"))
       ret &= " "
@@ -1757,11 +1757,11 @@ Public Class StampaSplit
     If percorso.SequenzaPunti.Length <= indexPunto Then Return False
     Select Case Gara.TipoGara
       ' Sequence and relay races require the same control at the same position.
-      Case TypeGara.Sequenza, TypeGara.Staffetta
+      Case TypeGara.Normale, TypeGara.Staffetta
         Return (tempi.CodicePuntoEx(indexPunto) = percorso.SequenzaPunti(indexPunto))
 
       ' Scored and offset races accept the code anywhere in the course.
-      Case TypeGara.O_Scored, TypeGara.Offset
+      Case TypeGara.Score, TypeGara.SequenzaLibera
         Dim codicePunto As Integer = tempi.CodicePuntoEx(indexPunto)
         For idx As Integer = 0 To percorso.NumeroPunti - 1
           If percorso.SequenzaPunti(idx) = codicePunto Then Return True

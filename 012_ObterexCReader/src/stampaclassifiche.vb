@@ -77,7 +77,7 @@ Public Class StampaClassifiche
                   
                   e.graphics.DrawString(TroncaStringa(e.Graphics, fntlogo,atleta.SocietaEx,60f), fntlogo,Brushes.Black, pos+10, offsetY+3 )
                   
-                  If atleta.Situazione = TypeSituazione.OK then
+                  If atleta.Situazione = TypeSituazione.CLA then
                       ' Decimals follow the engine-wide options, not the Opzioni given to
                       ' Stampa.
                       e.graphics.DrawString(Obterex.Engine.Utils.Instance.TsToString(atleta.TempoTotale,MyEngine.Instance.Opzioni.StampaDecimi), fntTprg,Brushes.Black, pos+45, offsetY )

@@ -40,7 +40,7 @@ Partial Friend Class FrmMain
             MyEngine.Instance.MaxAtleti = anniRegistro
             Costanti.SetLimit(versioneRegistro)
 
-            If versioneRegistro = TypeVersione.nessuna Or blnAAAAMMGG Then
+            If versioneRegistro = TypeVersione.Free Or blnAAAAMMGG Then
                 MsgBox("Per utilizzare il programma occorre inserire la chiave di attivazione.", MsgBoxStyle.OkOnly, LM.T("AVVISO"))
             End If
 
@@ -61,7 +61,7 @@ Partial Friend Class FrmMain
         Catch ex As Exception
             ' On any failure the limits fall back to no version before the error goes to the
             ' caller.
-            Costanti.SetLimit(TypeVersione.nessuna)
+            Costanti.SetLimit(TypeVersione.Free)
             Throw ex
         End Try
     End Sub
@@ -491,7 +491,7 @@ Partial Friend Class FrmMain
         Try
             MyEngine.Instance.ApriProgetto(StrPercorso)
 
-            If MyEngine.Instance.Progetto.Tipo = Enums.TypeProgetto.MultiGara Then
+            If MyEngine.Instance.Progetto.Tipo = Enums.TypeProgetto.MultiDays Then
                 ApriGaraGiorno(giorno)
             End If
 
@@ -661,15 +661,15 @@ Partial Friend Class FrmMain
                 If Atleta.CalleRo = tempo.Callero Then
                     ' Stato CLA maps to Scarico, ERR to Errore and MAN to Manuale. Any other value
                     ' marks the athlete as AtletaSconosciuto.
-                    If Atleta.Situazione = Enums.TypeSituazione.NessunaSituazione OrElse Atleta.Situazione = Enums.TypeSituazione.Pronto Then
+                    If Atleta.Situazione = Enums.TypeSituazione.PAR OrElse Atleta.Situazione = Enums.TypeSituazione.GAR Then
                         If tempo.Stato = "CLA" Then
-                            Atleta.Situazione = Enums.TypeSituazione.Scarico
+                            Atleta.Situazione = Enums.TypeSituazione.CLA
                         ElseIf tempo.Stato = "ERR" Then
-                            Atleta.Situazione = Enums.TypeSituazione.Errore
+                            Atleta.Situazione = Enums.TypeSituazione.ERR
                         ElseIf tempo.Stato = "MAN" Then
-                            Atleta.Situazione = Enums.TypeSituazione.Manuale
+                            Atleta.Situazione = Enums.TypeSituazione.MAN
                         Else
-                            Atleta.Situazione = Enums.TypeSituazione.AtletaSconosciuto
+                            Atleta.Situazione = CType(-1, Enums.TypeSituazione)
                         End If
 
                         Atleta.TempoTotale = tempo.TempoFinale

@@ -69,7 +69,7 @@ Partial Friend Class FrmMain
             Printer.Write(Impostazioni.Traduci("Partenza"))
             Printer.CurrentX = 170
             Printer.Write(Impostazioni.Traduci("Tempo"))
-            If Gara.TipoGara = TypeGara.PointOnLine Then
+            If Gara.TipoGara = TypeGara.Score Then
                 Printer.CurrentX = 190
                 Printer.Print(Impostazioni.Traduci("Punti"))
             Else
@@ -97,7 +97,7 @@ Partial Friend Class FrmMain
             Printer.Write(Utils.Instance.TsToString(Atleta.TempoPartenza))
             Printer.CurrentX = 171
             Printer.Write(Utils.Instance.TsToString(GetFinalTime(tempopartenza, Atleta, tempi)))
-            If Gara.TipoGara = TypeGara.PointOnLine Then
+            If Gara.TipoGara = TypeGara.Score Then
                 Printer.CurrentX = 191
                 Printer.Print(Str(intPunti))
             Else

@@ -64,7 +64,7 @@ Partial Friend Class FrmMain
 
         ' With a recalculated start and no start punch, the athlete's stored start offset is left
         ' as it is.
-        If Gara.TipoTempoPartenza = TypePartenza.TempoPartenzaRicalcolato AndAlso tempi.MancaStart Then
+        If Gara.TipoTempoPartenza = TypePartenza.SportidentGriglia AndAlso tempi.MancaStart Then
             Exit Sub
         End If
 
@@ -277,7 +277,7 @@ Partial Friend Class FrmMain
             If Not atleta Is Nothing AndAlso Not Gara Is Nothing Then
                 ' Counted only while the athlete is still in race. Situazione is overwritten just
                 ' below, so downloading the same card again does not change the counters.
-                If atleta.Situazione = TypeSituazione.InGara OrElse atleta.Situazione = TypeSituazione.TempoFinalePiuInGara Then
+                If atleta.Situazione = TypeSituazione.GAR OrElse atleta.Situazione = TypeSituazione.PAR Then
                     StatArrivati += 1
                     StatInGara -= 1
 
@@ -285,13 +285,13 @@ Partial Friend Class FrmMain
                 End If
 
                 If tempi.Stato = "CLA" Then
-                    atleta.Situazione = TypeSituazione.Classificato
+                    atleta.Situazione = TypeSituazione.CLA
                 ElseIf tempi.Stato = "ERR" Then
-                    atleta.Situazione = TypeSituazione.PunzonaturaErrata
+                    atleta.Situazione = TypeSituazione.ERR
                 ElseIf tempi.Stato = "MAN" Then
-                    atleta.Situazione = TypeSituazione.PunzonaturaMancante
+                    atleta.Situazione = TypeSituazione.MAN
                 Else
-                    atleta.Situazione = TypeSituazione.PasssatoSI
+                    atleta.Situazione = CType(-1, TypeSituazione)
                 End If
 
                 atleta.TempoTotale = tempi.TempoFinale()
@@ -364,7 +364,7 @@ Partial Friend Class FrmMain
 
         ' These checks run after the course check, so a missing finish or start turns even CLA or
         ' ERR into MAN.
-        If Gara.TipoTempoFine = TypeTempoFine.PuntoFisso Then
+        If Gara.TipoTempoFine = TypeTempoFine.SportIdent Then
             If Gara.UsaPuntoFinish Then
                 If Not Funzioni.PuntoValido(tempi, Gara.PuntoFinish) Then
                     situazione = SituazioneType.SituazioneMAN
@@ -375,7 +375,7 @@ Partial Friend Class FrmMain
             End If
         End If
 
-        If Gara.TipoTempoPartenza = TypePartenza.PuntoFisso Then
+        If Gara.TipoTempoPartenza = TypePartenza.Sportident Then
             If Gara.UsaPuntoStart Then
                 If Not Funzioni.PuntoValido(tempi, Gara.PuntoStart) Then
                     situazione = SituazioneType.SituazioneMAN
@@ -683,7 +683,7 @@ Partial Friend Class FrmMain
 
         ' And binds tighter than OrElse, so this reads: fixed start, or a recalculated start when
         ' the card has a start punch.
-        If Gara.TipoTempoPartenza = TypePartenza.PuntoFisso OrElse Gara.TipoTempoPartenza = TypePartenza.TempoPartenzaRicalcolato And Not tempi.MancaStart Then
+        If Gara.TipoTempoPartenza = TypePartenza.Sportident OrElse Gara.TipoTempoPartenza = TypePartenza.SportidentGriglia And Not tempi.MancaStart Then
             Dim partenza As TimeSpan = atleta.TempoPartenzaSportIdent
 
             If partenza < TempoPartenzaGara Then

@@ -525,11 +525,11 @@ ErrTrap:
             If atleta Is Nothing Then Continue For
             t.Categoria = atleta.Categoria
             Select Case atleta.Situazione
-                Case TypeSituazione.Arrivato
+                Case TypeSituazione.CLA
                     t.Stato = "CLA"
-                Case TypeSituazione.Errore
+                Case TypeSituazione.ERR
                     t.Stato = "ERR"
-                Case TypeSituazione.Manca
+                Case TypeSituazione.MAN
                     t.Stato = "MAN"
                 Case Else
                     t.Stato = ""
@@ -558,7 +558,7 @@ ErrTrap:
         ' Only the next runner who has not started, or has no state, gets a start time, and only
         ' if none is set yet and StaffettaLancio is False. An existing non-zero start time is
         ' never overwritten.
-        If atleta2 IsNot Nothing AndAlso (atleta2.Situazione = TypeSituazione.NonPartito Or atleta2.Situazione = TypeSituazione.None) Then
+        If atleta2 IsNot Nothing AndAlso (atleta2.Situazione = TypeSituazione.NPA Or atleta2.Situazione = TypeSituazione.PAR) Then
             If atleta2.TempoPartenza.TotalSeconds = 0 And Not atleta2.StaffettaLancio Then atleta2.TempoPartenza = tempoArrivo
         End If
     End Sub
@@ -569,10 +569,10 @@ ErrTrap:
         If Not Gara Is Nothing Then
             ' Each missing punch adds its own " - " prefixed text. For example, both missing gives
             ' " - Manca Finish - Manca Start". With no race loaded the result is empty.
-            If Gara.TipoTempoFine = TypeTempoFine.Finish AndAlso tempi.MancaFinish Then
+            If Gara.TipoTempoFine = TypeTempoFine.SportIdent AndAlso tempi.MancaFinish Then
                 str &= " - " & LM.T("Manca Finish")
             End If
-            If Gara.TipoTempoPartenza = TypePartenza.Start AndAlso tempi.MancaStart Then
+            If Gara.TipoTempoPartenza = TypePartenza.Sportident AndAlso tempi.MancaStart Then
                 str &= " - " & LM.T("Manca Start")
             End If
         End If
@@ -585,7 +585,7 @@ ErrTrap:
 #Region "Modifica"
 
     Private Sub MnuModificaNumeroCalleRo_Click(sender As Object, e As EventArgs)
-        ModificaDato(TypeModifica.NumeroCard)
+        ModificaDato(TypeModifica.CalleRo)
     End Sub
     Private Sub MnuModificaCategoria_Click(sender As Object, e As EventArgs)
         ModificaDato(TypeModifica.Categoria)

@@ -26,7 +26,7 @@ Public Class FrmModifica
 
         Select Case Me.Tipo
 
-            Case Enums.TypeModifica.Numero_Card
+            Case Enums.TypeModifica.CalleRo
 
                 lblNuovaCategoria.Visible = False
                 cmbNuovaCategoria.Visible = False
@@ -219,7 +219,7 @@ Public Class FrmModifica
 
         Select Case Tipo
 
-            Case Enums.TypeModifica.Numero_Card
+            Case Enums.TypeModifica.CalleRo
 
                 Dim card As Integer = Utils.Instance.ConvertTo(txtNuovaCard.Text, 0)
 
@@ -254,7 +254,7 @@ Public Class FrmModifica
                 Me.Modifica = New Dati.DatiModifica
                 Modifica.Prog = Progressivo
                 Modifica.Id = Atleta.MyId
-                Modifica.Tipo = Enums.TypeModifica.Numero_Card
+                Modifica.Tipo = Enums.TypeModifica.CalleRo
                 Modifica.OldValue = Atleta.CalleRo
                 Modifica.NewValue = card
                 Atleta.CalleRo = card

@@ -183,7 +183,7 @@ Partial Friend Class FrmMain
             Printer.Write(Impostazioni.Traduci("Tempo"))
             ' The points column is printed only for score orienteering, where intPunti has
             ' meaning.
-            If Me.Gara.TipoGara = Enums.TypeGara.ScoreOrienteering Then
+            If Me.Gara.TipoGara = Enums.TypeGara.Score Then
                 Printer.CurrentX = 50
                 Printer.Write(Impostazioni.Traduci("Punti"))
             End If
@@ -203,7 +203,7 @@ Partial Friend Class FrmMain
             ' start.
             tempoFinish = Me.GetFinalTime(tempoPartenzaGara, atleta, tempi)
             Printer.Write(Utils.Instance.TsToString(tempoFinish, Not (tempoFinish.Milliseconds = 0)))
-            If Me.Gara.TipoGara = Enums.TypeGara.ScoreOrienteering Then
+            If Me.Gara.TipoGara = Enums.TypeGara.Score Then
                 Printer.CurrentX = 51
                 Printer.Write(Str(intPunti))
             End If
@@ -416,7 +416,7 @@ Partial Friend Class FrmMain
         End If
 
         If (Not Me.Gara Is Nothing) Then
-            If (Me.Gara.TipoGara = Enums.TypeGara.Staffette) Then
+            If (Me.Gara.TipoGara = Enums.TypeGara.Staffetta) Then
                 If (Not atleta Is Nothing) Then
                     If (atleta.Frazione > 1) Then
                         ' From the second relay leg on, a zero start offset is flagged unless the
@@ -681,7 +681,7 @@ Partial Friend Class FrmMain
         Dim strSequenza As String
 
         'Controlla che il tipo di gara sia LO o staffetta
-        If Me.Gara.TipoGara <> Enums.TypeGara.LongOrienteering AndAlso Me.Gara.TipoGara <> Enums.TypeGara.Staffette Then
+        If Me.Gara.TipoGara <> Enums.TypeGara.Normale AndAlso Me.Gara.TipoGara <> Enums.TypeGara.Staffetta Then
             Return ""
         End If
 

@@ -1,0 +1,113 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+
+''' <summary>
+''' Points the program's data, configuration and temp folders at a new temp folder before the
+''' engine is first touched, runs a test on its own UI thread and answers the program's dialogs.
+''' </summary>
+Friend Module StartEnv
+    Friend ReadOnly Root As String = NuovaRadice()
+
+    Private Function NuovaRadice() As String
+        Dim r = Path.Combine(Path.GetTempPath(), "obterex-tests-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(r, "tmp"))
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(r, "config"))
+        Environment.SetEnvironmentVariable("APPDATA", Path.Combine(r, "config"))
+        Environment.SetEnvironmentVariable("TMPDIR", Path.Combine(r, "tmp"))
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Runs the action on a new STA thread, as the program's UI runs, within two minutes.
+    ''' </summary>
+    Friend Sub RunUi(action As Action)
+        Dim errore As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Try
+                                    action()
+                                Catch ex As Exception
+                                    errore = ex
+                                End Try
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        If Not t.Join(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("UI thread still running")
+        If errore IsNot Nothing Then Throw New TargetInvocationException(errore)
+    End Sub
+
+    ''' <summary>
+    ''' The main window as Module1.Main opens it: languages, dictionaries, frmMain, options; then
+    ''' shown, so its Load runs the licence check.
+    ''' </summary>
+    Friend Function ApriFinestra(r As Risponditore) As frmMain
+        Langs.LangConfig.Instance.Load()
+        CaricaDizionari()
+        Dim main As New frmMain
+        MyEngine.Instance.ApriOpzioni()
+        main.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>
+    ''' Fills in the race information of File → Nuovo and confirms it.
+    ''' </summary>
+    Friend Function NuovaGara(f As Form, descrizione As String) As Boolean
+        Dim frm = TryCast(f, FrmModificaGara)
+        If frm Is Nothing Then Return False
+        frm.TxtDescrizione.Text = descrizione
+        frm.cmdOk.PerformClick()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Types the file name into an open or save dialog (Mono's own file dialog) and confirms it.
+    ''' </summary>
+    Friend Function SceltaFile(f As Form, percorso As String) As Boolean
+        Dim owner = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim dlg = TryCast(owner?.GetValue(f), FileDialog)
+        If dlg Is Nothing Then Return False
+        Dim campo = Function(nome As String) GetType(FileDialog).GetField(nome, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)
+        DirectCast(campo("fileNameComboBox"), ComboBox).Text = percorso
+        DirectCast(campo("openSaveButton"), Button).PerformClick()
+        Return True
+    End Function
+End Module
+
+''' <summary>
+''' While alive, answers every modal window of the program: first the test's own handler, then
+''' message boxes with the given answer (their texts are kept).
+''' </summary>
+Friend Class Risponditore
+    Implements IDisposable
+
+    Private WithEvents Timer As New Windows.Forms.Timer With {.Interval = 100}
+    Private ReadOnly Gestore As Func(Of Form, Boolean)
+    Public ReadOnly Messaggi As New List(Of String)
+    Public Risposta As DialogResult = DialogResult.No
+
+    Public Sub New(Optional gestore As Func(Of Form, Boolean) = Nothing)
+        Me.Gestore = gestore
+        Timer.Start()
+    End Sub
+
+    Private Sub Timer_Tick(sender As Object, e As EventArgs) Handles Timer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Modal OrElse Not f.Visible Then Continue For
+            If Gestore IsNot Nothing AndAlso Gestore(f) Then Continue For
+            Dim testo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If testo IsNot Nothing Then
+                Messaggi.Add(CStr(testo.GetValue(f)))
+                f.DialogResult = Risposta
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Timer.Dispose()
+    End Sub
+End Class

@@ -1,0 +1,95 @@
+Imports System.IO
+Imports Obterex.Engine.Enums
+Imports Xunit
+
+''' <summary>
+''' The start path: the program itself up to its main window, the refusing licence check and
+''' the menus enabled for the race state.
+''' </summary>
+Public Class StartTests
+
+    ''' <summary>
+    ''' Waits up to a minute for a window whose title matches, as xdotool finds it.
+    ''' </summary>
+    Private Shared Function Finestra(titolo As String) As String
+        Dim limite = DateTime.Now.AddMinutes(1)
+        While DateTime.Now < limite
+            Dim psi As New ProcessStartInfo("xdotool", String.Format("search --name ""{0}""", titolo)) With {
+                .UseShellExecute = False, .RedirectStandardOutput = True}
+            Using p = Process.Start(psi)
+                Dim id = p.StandardOutput.ReadLine()
+                p.WaitForExit()
+                If Not String.IsNullOrEmpty(id) Then Return id
+            End Using
+            Threading.Thread.Sleep(500)
+        End While
+        Return Nothing
+    End Function
+
+    Private Shared Sub Invio(id As String)
+        Process.Start("xdotool", "windowfocus --sync " & id).WaitForExit()
+        Process.Start("xdotool", "key --window " & id & " Return").WaitForExit()
+    End Sub
+
+    <Fact>
+    Public Sub IlProgrammaChiedeLaLicenzaEApreLaFinestraPrincipale()
+        Dim dir = Path.Combine(Root, "programma")
+        Dim psi As New ProcessStartInfo("mono", """" & GetType(frmMain).Assembly.Location & """") With {.UseShellExecute = False}
+        psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(dir, "config")
+        psi.EnvironmentVariables("HOME") = dir
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        Using p = Process.Start(psi)
+            Try
+                Dim licenza = Finestra("Licenza d'uso")
+                Assert.NotNull(licenza)
+                Invio(licenza)
+                ' The refusing licence leaves the free tier and its notice.
+                Dim avviso = Finestra("AVVISO")
+                Assert.NotNull(avviso)
+                Invio(avviso)
+                Assert.NotNull(Finestra("Obterex - Gestione Gare"))
+                Assert.False(p.HasExited)
+            Finally
+                If Not p.HasExited Then p.Kill()
+            End Try
+        End Using
+        ' The accepted licence is remembered in the saved options.
+        Dim opzioni = Directory.GetFiles(dir, "*Opzioni34.xml", SearchOption.AllDirectories)
+        Assert.Single(opzioni)
+        Assert.Contains("<VisualizzaLicenza33>False</VisualizzaLicenza33>", IO.File.ReadAllText(opzioni(0)), StringComparison.OrdinalIgnoreCase)
+    End Sub
+
+    <Fact>
+    Public Sub FasciaGratuitaMenuPerStatoERifiutoDelCentounesimoAtleta()
+        RunUi(Sub()
+                  Using r As New Risponditore(Function(f) NuovaGara(f, "Limite"))
+                      Dim main = ApriFinestra(r)
+                      Assert.Contains(r.Messaggi, Function(m) m.Contains("100 Atleti"))
+                      Assert.Equal(TypeVersione.Free, TipoVersione)
+                      Assert.Equal(100, MyEngine.Instance.MaxAtleti)
+
+                      ' No race open: only the file commands and the lists.
+                      Assert.False(main.mnuFileSave.Enabled)
+                      Assert.False(main.MnuPreGara.Enabled)
+                      Assert.False(main.MnuStampe.Enabled)
+                      Assert.False(main.MnuEsporta.Enabled)
+                      Assert.True(main.MnuElenchi.Enabled)
+
+                      main.mnuFileNew_Click(Nothing, EventArgs.Empty)
+                      Assert.True(main.mnuFileSave.Enabled)
+                      Assert.True(main.MnuPreGara.Enabled)
+                      Assert.True(main.MnuStampe.Enabled)
+                      Assert.False(main.MnuStampeGriglia.Enabled)
+                      Assert.False(main.MnuGara.Enabled)
+
+                      For i = 1 To 100
+                          Assert.True(main.NuovaIscrizione("T" & i, "Nome", "Cognome" & i, 0, "", "ITA", "", False, "ITA", "", "", Nothing))
+                      Next
+                      Assert.False(main.NuovaIscrizione("T101", "Nome", "Cognome101", 0, "", "ITA", "", False, "ITA", "", "", Nothing))
+                      Assert.Equal(100, MyEngine.Instance.Gara.Atleti.Count)
+                      Assert.Contains(r.Messaggi, Function(m) m.Contains("Impossibile inserire ulteriori concorrenti"))
+                      main.Close()
+                  End Using
+              End Sub)
+    End Sub
+End Class
