@@ -552,7 +552,7 @@ Public Class FileVisual
         _CloseButton = True
         ' Starts from the shared visual print configuration. ApriFile overwrites it only when the
         ' file has a prints node.
-        _GraficaCustom = Obterex.Prints.IOCPrintConfig.GetConfig(Obterex.Prints.IOCConfigs.VISUALCONFIG)
+        _GraficaCustom = Obterex.Prints.IOCPrintConfig.GetConfig(Obterex.Prints.IOCConfigs.Custom)
     End Sub
 
     ''' <summary>

@@ -49,7 +49,7 @@ Friend Class FrmVisual
         Me.File = filevisual
 
         Dim config As Obterex.Prints.IOCConfigs = filevisual.Grafica
-        If filevisual.Grafica = Obterex.Prints.IOCConfigs.Visualizzazione_CustomCfg Then
+        If filevisual.Grafica = Obterex.Prints.IOCConfigs.Custom Then
             Me.Video = New Obterex.Prints.IocVideo(filevisual.GraficaCustom)
         Else
             Me.Video = New Obterex.Prints.IocVideo(Obterex.Prints.IOCPrintConfig.GetConfig(config))
@@ -127,11 +127,11 @@ Friend Class FrmVisual
             MyEngine.Instance.ApriProgetto(OggThisFolder)
             ' Multi-day projects need one extra step. GiornoGara opens a single day, while
             ' MultiDay and CumulativoCrono compute the points across days.
-            If MyEngine.Instance.Progetto.Tipo = Engine.Enums.TypeProgetto.MutivantaggioLudico Then
+            If MyEngine.Instance.Progetto.Tipo = Engine.Enums.TypeProgetto.MultiDays Then
                 Select Case File.ModVisual
-                    Case Engine.Enums.ModalitaVisual.GiornoGara
+                    Case Engine.Enums.ModalitaVisual.Gara
                         ApriGaraGiorno(File.Giorno)
-                    Case Engine.Enums.ModalitaVisual.MultiDay, Engine.Enums.ModalitaVisual.CumulativoCrono
+                    Case Engine.Enums.ModalitaVisual.MultidaysPunti, Engine.Enums.ModalitaVisual.MultidaysTempo
                         Obterex.MyEngine.Instance.Progetto.CalcolaPunteggiMD()
                 End Select
                 frmMain._sbStatusBar_Panel1.Text = ""
@@ -201,7 +201,7 @@ Friend Class FrmVisual
 
     Private Sub VisualizzaClassificaCategoria(categoria As DatiCategoria)
         Dim pb As PictureBox = GetNextPictureBox()
-        Dim bmp = Video.ExportResultList(Me.Gara, categoria, RigaVisualizzata, Me.File.ModVisual = Engine.Enums.ModalitaVisual.CumulativoCrono)
+        Dim bmp = Video.ExportResultList(Me.Gara, categoria, RigaVisualizzata, Me.File.ModVisual = Engine.Enums.ModalitaVisual.MultidaysTempo)
 
         pb.Image = bmp
         SwitchPictureBox()
@@ -241,7 +241,7 @@ Friend Class FrmVisual
         If Gara.TipoGara = Engine.Enums.TypeGara.Staffetta Then
             bmp = Video.ExportPodiumRelay2(Me.Gara, categoria)
         Else
-            bmp = Video.ExportPodium2(Me.Gara, categoria, Me.File.ModVisual = Engine.Enums.ModalitaVisual.CumulativoCrono)
+            bmp = Video.ExportPodium2(Me.Gara, categoria, Me.File.ModVisual = Engine.Enums.ModalitaVisual.MultidaysTempo)
         End If
 
         pb.Image = bmp
@@ -253,7 +253,7 @@ Friend Class FrmVisual
 
     Private Sub VisualizzaPodio(categoria As DatiCategoria)
         Dim pb As PictureBox = GetNextPictureBox()
-        Dim bmp = Video.ExportPodium(Me.Gara, categoria, Me.File.ModVisual = Engine.Enums.ModalitaVisual.CumulativoCrono, True)
+        Dim bmp = Video.ExportPodium(Me.Gara, categoria, Me.File.ModVisual = Engine.Enums.ModalitaVisual.MultidaysTempo, True)
 
         pb.Image = bmp
         SwitchPictureBox()
@@ -369,7 +369,7 @@ Friend Class FrmVisual
             End If
         Else
             If BlnClassifiche Then
-                Max = Video.GetMaxResult(Me.Gara, cat, Me.File.ModVisual = Engine.Enums.ModalitaVisual.CumulativoCrono)
+                Max = Video.GetMaxResult(Me.Gara, cat, Me.File.ModVisual = Engine.Enums.ModalitaVisual.MultidaysTempo)
             Else
                 Max = Video.GetMaxStartList(Me.Gara, cat)
             End If
@@ -602,7 +602,7 @@ Friend Class FrmVisual
         Dim gareValide As New List(Of DatiGaraHeader)
 
         For Each g In Obterex.MyEngine.Instance.Progetto.Gare
-            If (g.StatoGara >= Engine.Enums.StatusGara.Confermata AndAlso g.ClassificaMD = True) Then
+            If (g.StatoGara >= Engine.Enums.TypeStatoGara.GaraChiusa AndAlso g.ClassificaMD = True) Then
                 gareValide.Add(g)
                 gareVal += 1
             End If

@@ -60,11 +60,11 @@ Public Class frmCategorie
 
             ' Only race projects are prepared. Gara mode opens the chosen day, and the two video
             ' modes compute the scores.
-            If (MyEngine.Instance.Progetto.Tipo = Enums.TypeProgetto.Gara) Then
+            If (MyEngine.Instance.Progetto.Tipo = Enums.TypeProgetto.MultiDays) Then
                 Select Case File.ModVisual
                     Case ModalitaVisual.Gara
                         ApriGaraGiorno(File.Giorno)
-                    Case ModalitaVisual.ConVideoOrizzontale, ModalitaVisual.ConVideoVerticale
+                    Case ModalitaVisual.MultidaysTempo, ModalitaVisual.MultidaysPunti
                         MyEngine.Instance.Progetto.CalcolaPunteggiMD()
                 End Select
             End If

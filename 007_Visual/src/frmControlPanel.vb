@@ -30,7 +30,7 @@ Public Class frmControlPanel
 
         Me.Gara = gara
         Me.Schermata = config
-        Me.Multidays = file.ModVisual = ModalitaVisual.Multidays
+        Me.Multidays = file.ModVisual = ModalitaVisual.MultidaysTempo
 
         ' Chiamata richiesta dalla finestra di progettazione.
         InitializeComponent()

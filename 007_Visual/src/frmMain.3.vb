@@ -626,11 +626,11 @@ ErrHandler:
     ''' </summary>
     Private Sub ClassificaMultidays_CheckedChanged(sender As Object, e As EventArgs) Handles optGeneralePunti.CheckedChanged, optGeneraleTempo.CheckedChanged, optGaraSingola.CheckedChanged
         If optGaraSingola.Checked Then
-            File.ModVisual = ModalitaVisual.GaraSingola
+            File.ModVisual = ModalitaVisual.Gara
         ElseIf optGeneraleTempo.Checked Then
-            File.ModVisual = ModalitaVisual.GeneraleTempo
+            File.ModVisual = ModalitaVisual.MultidaysTempo
         Else
-            File.ModVisual = ModalitaVisual.GeneralePunti
+            File.ModVisual = ModalitaVisual.MultidaysPunti
         End If
     End Sub
 
@@ -730,9 +730,9 @@ ErrHandler:
             If Obterex.MyEngine.Instance.Progetto.Tipo = TypeProgetto.MULTIDAYS Then
                 'Analisi Classifiche
                 Select Case File.ModVisual
-                    Case ModalitaVisual.GaraSingola
+                    Case ModalitaVisual.Gara
                         ApriGaraGiorno(File.Giorno)
-                    Case ModalitaVisual.GeneraleTempo, ModalitaVisual.GeneralePunti
+                    Case ModalitaVisual.MultidaysTempo, ModalitaVisual.MultidaysPunti
                         Obterex.MyEngine.Instance.Progetto.CalcolaPunteggiMD()
                 End Select
             End If

@@ -119,20 +119,20 @@ Partial Friend Class frmMain
                 AllowedConfigs.Add(tp)
             Next
         ElseIf MyEngine.Instance.Opzioni.Extra.Contains(229992) Then
-            AllowedConfigs.Add(IOCConfigs.Icestock)
-            AllowedConfigs.Add(IOCConfigs.Curling)
-            AllowedConfigs.Add(IOCConfigs.HockeyPrato)
-            AllowedConfigs.Add(IOCConfigs.HockeyGhiaccio)
-            AllowedConfigs.Add(IOCConfigs.HockeyandIcestock)
+            AllowedConfigs.Add(CType(-1, IOCConfigs))
+            AllowedConfigs.Add(CType(-1, IOCConfigs))
+            AllowedConfigs.Add(CType(-1, IOCConfigs))
+            AllowedConfigs.Add(CType(-1, IOCConfigs))
+            AllowedConfigs.Add(IOCConfigs.Custom)
         ElseIf MyEngine.Instance.Opzioni.Extra.Contains(444844) Then
-            AllowedConfigs.Add(IOCConfigs.Icestock)
-            AllowedConfigs.Add(IOCConfigs.HockeyPrato)
-            AllowedConfigs.Add(IOCConfigs.Curling)
-            AllowedConfigs.Add(IOCConfigs.HockeyandIcestock)
+            AllowedConfigs.Add(CType(-1, IOCConfigs))
+            AllowedConfigs.Add(CType(-1, IOCConfigs))
+            AllowedConfigs.Add(CType(-1, IOCConfigs))
+            AllowedConfigs.Add(IOCConfigs.Custom)
         ElseIf MyEngine.Instance.Opzioni.Extra.Contains(733444) Then
-            AllowedConfigs.Add(IOCConfigs.Icestock)
-            AllowedConfigs.Add(IOCConfigs.HockeyPrato)
-            AllowedConfigs.Add(IOCConfigs.HockeyandIcestock)
+            AllowedConfigs.Add(CType(-1, IOCConfigs))
+            AllowedConfigs.Add(CType(-1, IOCConfigs))
+            AllowedConfigs.Add(IOCConfigs.Custom)
         End If
     End Sub
 
@@ -140,7 +140,7 @@ Partial Friend Class frmMain
         ' SelectedItem goes through CInt, so the items must be IOCConfigs or numeric values.
         ' Custom layout editing is enabled only for HockeyandIcestock.
         File.Grafica = CInt(cmbTipoGrafica.SelectedItem)
-        If File.Grafica = IOCConfigs.HockeyandIcestock Then
+        If File.Grafica = IOCConfigs.Custom Then
             cmdGraficaCustom.Enabled = True
         Else
             cmdGraficaCustom.Enabled = False

@@ -69,7 +69,7 @@ Module Module1
 
             Chiave = file
             ' Any version other than Upgrade4 stops the program at once through End.
-            If version <> Obterex.Engine.Enums.TypeVersione.Upgrade4 Then
+            If version <> Obterex.Engine.Enums.TypeVersione.Ultimate Then
                 MessageBox.Show(LM.T("Per utilizzare il programma occore licenza Ultimate"))
                 End
             End If

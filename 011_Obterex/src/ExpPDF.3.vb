@@ -321,7 +321,7 @@ Partial Public Class ExpPDF
         ' Only races that are at least archived and have the multi-race standing enabled get a
         ' column. numGare sizes the header.
         For Each sGara As DatiGaraHeader In MyEngine.Instance.Progetto.Gare
-            If sGara.StatoGara >= EnumStatoGara.Archiviata AndAlso sGara.ClassificaMD Then
+            If sGara.StatoGara >= Engine.Enums.TypeStatoGara.GaraChiusa AndAlso sGara.ClassificaMD Then
                 gareMD.Add(sGara)
                 numGare = numGare + 1
             End If

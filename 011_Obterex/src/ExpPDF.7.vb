@@ -365,7 +365,7 @@ Partial Public Class ExpPDF
 
                         ' When the Categoria filter bit is set, only the category whose name
                         ' matches sc.Categoria is printed.
-                        If CBool(sc.Filtri And FiltroSottoClassifica.Categoria) Then
+                        If CBool(sc.Filtri And TypeFiltroSC.Categoria) Then
                             If Not cat.Nome = sc.Categoria Then
                                 Continue For
                             End If

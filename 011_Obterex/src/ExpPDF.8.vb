@@ -397,7 +397,7 @@ Partial Public Class ExpPDF
                 ' Cells are read left to right until the first empty cell, so a gap in a row ends
                 ' that row.
                 While True
-                    Dim cella As Cell = griglia(rr, c)
+                    Dim cella As ICell = griglia(rr, c)
                     If cella Is Nothing Then Exit While
 
                     ' Every grid column gets the same 2-unit width starting at x = 2, however wide

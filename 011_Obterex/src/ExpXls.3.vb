@@ -38,7 +38,7 @@ Partial Public Class ExpXls
                 For Each garaHeader As DatiGaraHeader In MyEngine.Instance.Progetto.Gare
                     ' Only days at least classified and flagged for the multi-day standing count
                     ' toward the threshold.
-                    If garaHeader.StatoGara >= StatoGara.Classificata AndAlso garaHeader.ClassificaMD Then
+                    If garaHeader.StatoGara >= TypeStatoGara.GaraChiusa AndAlso garaHeader.ClassificaMD Then
                         gareMain.Add(garaHeader)
                         contagare += 1
                     End If

@@ -194,7 +194,7 @@ Partial Class frmMain
         End If
         ' Trail positions are checked or recalculated before the PDF is built.
         ControllaCalcoloPosizioniTrail()
-        StampePdf.Instance.StampaClassificaTrailMD(True, vbNullString, MyEngine.Instance.Opzioni.UnaCategoriaPerPagina)
+        StampePdf.Instance.StampaClassificaTrailMD(True, Nothing, MyEngine.Instance.Opzioni.UnaCategoriaPerPagina)
     End Sub
 
     Private Sub mnuMDStampeClassificaIstitutoGssTrailo_Click(sender As Object, e As EventArgs) Handles mnuMDStampeClassificaIstitutoGssTrailo.Click

@@ -26,7 +26,7 @@ Public Class SalvaPdf
             Dim Ris As Boolean = False
             Select Case tipo
                 Case TipoEsportaPdf.GriglieStaffette
-                    Ris = ExpPDF.Instance.EsportaStaffetteCategorie(dlg.FileName, True, Nothing, False, False, "STAFFETTE")
+                    Ris = Prints.STD.StdPdf.Instance.EsportaStaffetteCategorie(dlg.FileName, True, Nothing, False, False, "STAFFETTE")
                 ' GriglieAccorpate and GriglieAccorpateSenza call the same exporter. Only the last
                 ' argument differs, True versus False.
                 Case TipoEsportaPdf.GriglieAccorpate
@@ -34,13 +34,13 @@ Public Class SalvaPdf
                 Case TipoEsportaPdf.GriglieAccorpateSenza
                     Ris = ExpPDF.Instance.EsportaGrigliaCategorieAccorpate(dlg.FileName, True, Nothing, False, False)
                 Case TipoEsportaPdf.StaffetteSocieta
-                    Ris = ExpPDF.Instance.EsportaStaffetteSocieta(dlg.FileName, True, Nothing, False, False)
+                    Ris = Prints.STD.StdPdf.Instance.EsportaStaffetteSocieta(dlg.FileName, True, Nothing, False, False)
                 Case TipoEsportaPdf.ClassificaAccorpate
                     Ris = ExpPDF.Instance.ExpPDFClassificaAccorpate(dlg.FileName, True, Nothing, False)
                 Case TipoEsportaPdf.ClassificaSocieta
                     Ris = ExpPDF.Instance.ExpPDFClassificaSocieta(dlg.FileName)
                 Case TipoEsportaPdf.ClassificaStaffette
-                    Ris = ExpPDF.Instance.EsportaClassificaStaffette(dlg.FileName, True, Nothing, False, 0)
+                    Ris = Prints.STD.StdPdf.Instance.EsportaClassificaStaffette(dlg.FileName, True, Nothing, False, 0)
                 Case TipoEsportaPdf.ClassificaSocietaNazGSS
                     Ris = ExpPDF.Instance.ExpPDFClassificaSocietaGSS(dlg.FileName)
                 Case TipoEsportaPdf.ClassificaSocietaRegGSS

@@ -52,7 +52,7 @@ Public Class StampePdf
 
             ' The same exporter serves relay and group grids. StampaGrigliaGruppi passes
             ' "GRUPPI" and True where this passes "STAFFETTE" and False.
-            ExpPDF.Instance.EsportaStaffetteCategorie(fileName, tutte, categoria, unaCategoriaPerPagina, True, "STAFFETTE", False)
+            Prints.STD.StdPdf.Instance.EsportaStaffetteCategorie(fileName, tutte, categoria, unaCategoriaPerPagina, True, "STAFFETTE", False)
 
             ' Reached only when the export returns without throwing. On failure no file is
             ' opened and the message box below is shown instead.
@@ -69,7 +69,7 @@ Public Class StampePdf
             Dim fileName As String
             fileName = GetFreeFile("Stampa", "pdf")
 
-            ExpPDF.Instance.EsportaStaffetteSocieta(fileName, tutte, societa, unaCategoriaPerPagina, True)
+            Prints.STD.StdPdf.Instance.EsportaStaffetteSocieta(fileName, tutte, societa, unaCategoriaPerPagina, True)
 
             OpenLink(fileName)
         Catch ex As Exception
@@ -84,7 +84,7 @@ Public Class StampePdf
 
             ' The multi-course flag comes from the current race, not from the caller.
             ' categoria and frazione are passed through unchanged.
-            ExpPDF.Instance.EsportaFrazionisti(fileName, Gara.MultiPercorso, aggiungiCheck, categoria, frazione)
+            Prints.STD.StdPdf.Instance.EsportaFrazionisti(fileName, Gara.MultiPercorso, aggiungiCheck, categoria, frazione)
 
             OpenLink(fileName)
         Catch ex As Exception
@@ -156,7 +156,7 @@ Public Class StampePdf
             Dim fileName As String
             fileName = GetFreeFile("Stampa", "pdf")
 
-            ExpPDF.Instance.EsportaStaffetteCategorie(fileName, tutte, categoria, unaCategoriaPerPagina, True, "GRUPPI", True)
+            Prints.STD.StdPdf.Instance.EsportaStaffetteCategorie(fileName, tutte, categoria, unaCategoriaPerPagina, True, "GRUPPI", True)
 
             OpenLink(fileName)
         Catch ex As Exception
@@ -264,7 +264,7 @@ Public Class StampePdf
             Dim fileName As String
             fileName = GetFreeFile("Stampa", "pdf")
 
-            ExpPDF.Instance.ExpPDFPosizioniSocieta(fileName, tutte, societa)
+            Prints.STD.StdPdf.Instance.ExpPDFPosizioniSocieta(fileName, tutte, societa)
 
             OpenLink(fileName)
         Catch ex As Exception
@@ -279,7 +279,7 @@ Public Class StampePdf
             Dim fileName As String
             fileName = GetFreeFile("Stampa", "pdf")
 
-            ExpPDF.Instance.ExpPDFStimaErrori(fileName, tutte, categoria, unaCategoriaPerPagina)
+            Prints.STD.StdPdf.Instance.ExpPDFStimaErrori(fileName, tutte, categoria, unaCategoriaPerPagina)
 
             OpenLink(fileName)
 
@@ -299,7 +299,7 @@ Public Class StampePdf
             FrmWait.Show()
             Application.DoEvents()
 
-            ExpPDF.Instance.ExpPDFFoglioFirma(fileName, tutte, categoria)
+            Prints.STD.StdPdf.Instance.ExpPDFFoglioFirma(fileName, tutte, categoria)
             frmMain.Instance.ResetWaitForm()
 
             OpenLink(fileName)
@@ -426,7 +426,7 @@ Public Class StampePdf
             With MyEngine.Instance.Opzioni
                 Dim uuu = .UnaCategoriaPerPagina
 
-                ExpPDF.Instance.EsportaClassificaGSSTrail(fileName, grado1, grado2, classificaPunti, uuu)
+                Prints.STD.StdPdf.Instance.EsportaClassificaGSSTrail(fileName, grado1, grado2, classificaPunti, uuu)
 
                 .UnaCategoriaPerPagina = uuu
             End With
@@ -445,7 +445,7 @@ Public Class StampePdf
         Try
             Dim fileName As String
             fileName = GetFreeFile("Stampa", "pdf")
-            ExpPDF.Instance.EsportaClassificaStaffette(fileName, tutte, categoria, unaCategoriaPerPagina, frazione)
+            Prints.STD.StdPdf.Instance.EsportaClassificaStaffette(fileName, tutte, categoria, unaCategoriaPerPagina, frazione)
 
 
             OpenLink(fileName)
@@ -678,7 +678,7 @@ Public Class StampePdf
                 listaCategorie.AddRange(Gara.Categorie.Values)
             End If
 
-            ExpPDF.Instance.ExpPDFGriglieMD(fileName, unaCategoriaPerPagina, listaCategorie, stampaVacanti)
+            Prints.STD.StdPdf.Instance.ExpPDFGriglieMD(fileName, unaCategoriaPerPagina, listaCategorie, stampaVacanti)
 
             OpenLink(fileName)
 
@@ -701,7 +701,7 @@ Public Class StampePdf
                 listaSocieta.AddRange(Gara.GetSocietaIscritte)
             End If
 
-            ExpPDF.Instance.ExpPDFGriglieSocietaMD(fileName, unaCategoriaPerPagina, listaSocieta)
+            Prints.STD.StdPdf.Instance.ExpPDFGriglieSocietaMD(fileName, unaCategoriaPerPagina, listaSocieta)
 
             OpenLink(fileName)
 
@@ -732,7 +732,7 @@ Public Class StampePdf
                 Next
             End If
 
-            ExpPDF.Instance.ExpPDFClassificaMD(fileName, classificaPunti, unaCategoriaPerPagina, listaCategorie, circuito)
+            Prints.STD.StdPdf.Instance.ExpPDFClassificaMD(fileName, classificaPunti, unaCategoriaPerPagina, listaCategorie, circuito)
 
             OpenLink(fileName)
 
@@ -778,7 +778,7 @@ Public Class StampePdf
             ' The positions are stored before this call, so anything taken from them during
             ' the export reflects this run's settings. The loop above must stay ahead of the
             ' export.
-            ExpPDF.Instance.ExpPDFClassificaMD(fileName, classificaPunti, unaCategoriaPerPagina, listaCategorie, circuito)
+            Prints.STD.StdPdf.Instance.ExpPDFClassificaMD(fileName, classificaPunti, unaCategoriaPerPagina, listaCategorie, circuito)
 
             OpenLink(fileName)
 
@@ -802,7 +802,7 @@ Public Class StampePdf
                 Next
             End If
 
-            ExpPDF.Instance.ExpPDFClassificaTrailMD(fileName, unaCategoriaPerPagina, listaCategorie)
+            Prints.STD.StdPdf.Instance.ExpPDFClassificaTrailMD(fileName, unaCategoriaPerPagina, listaCategorie)
 
             OpenLink(fileName)
 
@@ -816,7 +816,7 @@ Public Class StampePdf
             Dim fileName As String
             fileName = GetFreeFile("Stampa", "pdf")
 
-            ExpPDF.Instance.EsportaClassificaGSSTrailMD(fileName, True, True, unaCategoriaPerPagina)
+            Prints.STD.StdPdf.Instance.EsportaClassificaGSSTrailMD(fileName, True, True, unaCategoriaPerPagina)
 
             OpenLink(fileName)
 
@@ -996,7 +996,7 @@ Public Class StampePdf
                         ' This exporter takes tutte and categoria directly rather than
                         ' listaCategorie, so the accorpate flag has no effect on relay
                         ' results.
-                        res = ExpPDF.Instance.EsportaClassificaStaffetteTrail(fileName, tutte, categoria, uuu)
+                        res = Prints.STD.StdPdf.Instance.EsportaClassificaStaffetteTrail(fileName, tutte, categoria, uuu)
 
                         .UnaCategoriaPerPagina = uuu
                     End With

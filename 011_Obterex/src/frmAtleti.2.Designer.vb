@@ -48,4 +48,30 @@ Partial Class frmAtleti
     Friend WithEvents mnuMainuscoloMinuscolo As ToolStripMenuItem
     Friend WithEvents PrimoPuntoToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents MnuCerca As ToolStripMenuItem
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents cmdCerca As Button
+    Friend WithEvents cmdVacante As Button
+    Friend WithEvents MVPToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents LimitiCategoriaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MaxIscrizioniToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnuControlloOmonimi As ToolStripMenuItem
+    Friend WithEvents mnuControlliCertificatiMedici As ToolStripMenuItem
+    Friend WithEvents ControllaTuttoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents mnuCompatibilitaPercorso As ToolStripMenuItem
+    Friend WithEvents mnuComponentiSprintRelay As ToolStripMenuItem
+    Friend WithEvents mnuCercaTessereMancantiAuto As ToolStripMenuItem
+    Friend WithEvents mnuTrim As ToolStripMenuItem
+    Friend WithEvents mnuRicaricaNomeSocieta As ToolStripMenuItem
+    Friend WithEvents mnuSalvaSocietaElenco As ToolStripMenuItem
+    Friend WithEvents mnuSalvaAtletiNellElenco As ToolStripMenuItem
+    Friend WithEvents mnuCreaSpaziLiberi As ToolStripMenuItem
+    Friend WithEvents mnuCancellaTutti As ToolStripMenuItem
+    Friend WithEvents mnuMultidays As ToolStripMenuItem
+    Friend WithEvents mnuMDSpostaAtleta As ToolStripMenuItem
+    Friend WithEvents mnuSpostaTutti As ToolStripMenuItem
+    Friend WithEvents mnuDuplicaMD As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem5 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem6 As ToolStripSeparator
+    Friend WithEvents mnuCancellaTuttiSep As ToolStripSeparator
 End Class

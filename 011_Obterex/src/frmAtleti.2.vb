@@ -93,7 +93,7 @@ Partial Public Class frmAtleti
 
 #End Region
 
-    Private Sub mnuCompatibilitaPercorso_Click(sender As Object, e As EventArgs)
+    Private Sub mnuCompatibilitaPercorso_Click(sender As Object, e As EventArgs) Handles mnuCompatibilitaPercorso.Click
         If FormControlloSI IsNot Nothing Then
             If FormControlloSI.Visible Then
                 Return
@@ -161,7 +161,7 @@ Partial Public Class frmAtleti
     End Sub
 
 
-    Private Sub Frm_HelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub Frm_HelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Help.ShowHelp(Me, FileGuida, HelpNavigator.TopicId, "1039")
     End Sub
 
@@ -181,7 +181,7 @@ Partial Public Class frmAtleti
         RefreshGrid()
     End Sub
 
-    Private Sub mnuTrim_Click(sender As Object, e As EventArgs)
+    Private Sub mnuTrim_Click(sender As Object, e As EventArgs) Handles mnuTrim.Click
         For Each a In AtletiList
             a.Nome = a.Nome.Trim
             a.Cognome = a.Cognome.Trim
@@ -190,13 +190,13 @@ Partial Public Class frmAtleti
         RefreshGrid()
     End Sub
 
-    Private Sub cmdCerca_Click(sender As Object, e As EventArgs)
+    Private Sub cmdCerca_Click(sender As Object, e As EventArgs) Handles cmdCerca.Click
         MnuCerca_Click(Nothing, Nothing)
     End Sub
 
 #Region "Controlli"
 
-    Private Sub mnuComponentiSprintRelay_Click(sender As Object, e As EventArgs)
+    Private Sub mnuComponentiSprintRelay_Click(sender As Object, e As EventArgs) Handles mnuComponentiSprintRelay.Click
         Dim frm As New frmFrazione("Controllo frazione femminile")
         If frm.ShowDialog = DialogResult.OK Then
             ' The chosen leg is stored before the sprint relay check runs, which reads it.
@@ -206,7 +206,7 @@ Partial Public Class frmAtleti
 
     End Sub
 
-    Private Sub mnuSalvaAtletiNellElenco_Click(sender As Object, e As EventArgs)
+    Private Sub mnuSalvaAtletiNellElenco_Click(sender As Object, e As EventArgs) Handles mnuSalvaAtletiNellElenco.Click
         If Gara Is Nothing Then Return
         If MessageBox.Show("L'elenco atleti attuale verrà cancellato, continuare?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Return
 
@@ -262,19 +262,19 @@ Partial Public Class frmAtleti
         Elenchi.Instance.SalvaAtletiDB()
     End Sub
 
-    Private Sub mnuControlloOmonimi_Click(sender As Object, e As EventArgs)
+    Private Sub mnuControlloOmonimi_Click(sender As Object, e As EventArgs) Handles mnuControlloOmonimi.Click
         Controllo(TipoControllo.Omonimi)
         AbilitaFiltri()
     End Sub
 
-    Private Sub mnuControlliCertificatiMedici_Click(sender As Object, e As EventArgs)
+    Private Sub mnuControlliCertificatiMedici_Click(sender As Object, e As EventArgs) Handles mnuControlliCertificatiMedici.Click
         Controllo(TipoControllo.Certificati)
         AbilitaFiltri()
     End Sub
 
 #End Region
 
-    Private Sub mnuDuplicaMD_Click(sender As Object, e As EventArgs)
+    Private Sub mnuDuplicaMD_Click(sender As Object, e As EventArgs) Handles mnuDuplicaMD.Click
         If SelectedGrid.SelectedDataRows.Length <= 0 Then
             MessageBox.Show(LM.T("Selezionare un atleta"), LM.T("Duplica"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return

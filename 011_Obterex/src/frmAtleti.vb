@@ -194,7 +194,7 @@ Partial Public Class frmAtleti
         Me.RefreshGrid()
     End Sub
 
-    Private Sub mnuCercaTessereMancantiAuto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCercaTessereMancantiAuto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCercaTessereMancantiAuto.Click
         Dim modifiche As Integer = 0
 
         For Each atleta As Dati.DatiAtleta In AtletiList
@@ -376,7 +376,7 @@ Partial Public Class frmAtleti
         Me.RefreshGrid()
     End Sub
 
-    Private Sub mnuRicaricaNomeSocieta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuRicaricaNomeSocieta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRicaricaNomeSocieta.Click
         For Each atleta As Dati.DatiAtleta In AtletiList
             If atleta.Vacante Then
                 Continue For
@@ -422,7 +422,7 @@ Partial Public Class frmAtleti
         NascondiColonne()
     End Sub
     
-    Private Sub mnuCreaSpaziLiberi_Click(sender As Object, e As EventArgs)
+    Private Sub mnuCreaSpaziLiberi_Click(sender As Object, e As EventArgs) Handles mnuCreaSpaziLiberi.Click
         Dim frm As New frmCreaSpaziLiberi
         If frm.ShowDialog = Windows.Forms.DialogResult.Cancel Then
             Return
@@ -471,7 +471,7 @@ Partial Public Class frmAtleti
         Me.RefreshGrid()
     End Sub
 
-    Private Sub CancellaTuttiToolStripMenuItem_Click(ByVal Sender As Object, ByVal e As EventArgs)
+    Private Sub CancellaTuttiToolStripMenuItem_Click(ByVal Sender As Object, ByVal e As EventArgs) Handles mnuCancellaTutti.Click
         If MessageBox.Show(LM.T("Cancellare tutti gli atleti visualizzati?"), LM.T("ATTENZIONE!"), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
             Return
         End If
@@ -495,7 +495,7 @@ Partial Public Class frmAtleti
         Me.SelectedGrid.Refresh()
     End Sub
 
-    Private Sub mnuSalvaSocietaElenco_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSalvaSocietaElenco_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSalvaSocietaElenco.Click
         Dim cont As Integer = 0
         For Each at As Dati.DatiAtleta In AtletiList
             If Not Managers.Elenchi.Instance.Societa.ContainsKey(at.NazioneSocieta) Then

@@ -348,7 +348,7 @@ Partial Friend Class frmMain
 
     Public Sub StampaPDF(ByRef tipo As TipoStampaPDF, Optional ByVal categoria As DatiCategoria = Nothing, Optional ByVal societa As DatiSocieta = Nothing, Optional ByRef showWait As Boolean = True, Optional ByVal stampaPagato As Boolean = False)
 
-        Dim doc As PdfDocument
+        Dim doc As Boolean
         Dim nomeFileFinale As String
 
         ' Any runtime error from here on, including one inside the exporters, jumps to errGen.
@@ -369,7 +369,7 @@ Partial Friend Class frmMain
             Case TipoStampaPDF.Griglia
                 doc = PdfExport.ExpPDF.Instance.EsportaGrigliaPDF(nomeFileFinale)
             Case TipoStampaPDF.Griglia2
-                doc = PdfExport.ExpPDF.Instance.EsportaGrigliaPDF2(nomeFileFinale, msgPrivacy:=False)
+                doc = PdfExport.ExpPDF.Instance.EsportaGrigliaPDF2(nomeFileFinale, MyEngine.Instance.Opzioni.StampaMinutiMancanti)
             Case TipoStampaPDF.GrigliaCategorie
                 ' A Nothing category prints all categories and follows the one-category-per-page
                 ' option. A single category always passes False for that argument.
@@ -590,7 +590,7 @@ errGen:
 
         nomeFile = Exp.GetFreeFile("Stampa", "pdf")
         ' titolo defaults to "LISTA ATLETI". stampaTempi defaults to True.
-        PdfExport.ExpPDF.Instance.StampaSelezionati(nomeFile, include, stampaTempi, titolo)
+        Prints.STD.StdPdf.Instance.StampaSelezionati(nomeFile, include, stampaTempi, titolo)
         OpenLink(nomeFile)
         Exit Sub
 
@@ -607,7 +607,7 @@ errGen:
         On Error GoTo errGen
 
         nomeFile = Exp.GetFreeFile("Stampa", "pdf")
-        PdfExport.ExpPDF.Instance.StampaElencoRicevute(nomeFile)
+        Prints.STD.StdPdf.Instance.StampaElencoRicevute(nomeFile)
         OpenLink(nomeFile)
         Exit Sub
 
@@ -661,7 +661,7 @@ errGen:
 
         nomeFile = Exp.GetFreeFile("Stampa", "pdf")
         ' soloNoleggiate is passed through unchanged to the exporter.
-        PdfExport.ExpPDF.Instance.StampaCalleRo(nomeFile, soloNoleggiate)
+        Prints.STD.StdPdf.Instance.StampaCalleRo(nomeFile, soloNoleggiate)
         OpenLink(nomeFile)
         Exit Sub
 

@@ -27,7 +27,7 @@ Partial Friend Class frmMain
 
         Dim files As String = Exp.GetFreeFile("Stampa", "pdf")
 
-        ExpPDF.Instance.StampaPunti(files, soloPercorsi)
+        Prints.STD.StdPdf.Instance.StampaPunti(files, soloPercorsi)
 
         OpenLink(files)
         Exit Sub
@@ -119,7 +119,7 @@ L0:
 
         Dim files As String = Exp.GetFreeFile("Stampa", "pdf")
 
-        ExpPDF.Instance.StampaElencoSocieta(files, stampaIncassato)
+        Prints.STD.StdPdf.Instance.StampaElencoSocieta(files, stampaIncassato)
 
         OpenLink(files)
         Exit Sub

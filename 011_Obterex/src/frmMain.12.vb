@@ -243,7 +243,7 @@ L0:     MsgBox(LM.T("Errore caricamento 'visual.exe'."), MsgBoxStyle.Exclamation
 
     Private Sub EsportaIof30Fiso(ByVal tipo As TipoEsportaIof30)
         ' verifica che la gara sia chiusa
-        If Gara.StatoGara <= StatoGara.Chiusa Then
+        If Gara.StatoGara < TypeStatoGara.GaraChiusa Then
             If MessageBox.Show(LM.T("La gara non è ancora stata chiusa, esportare il file lo stesso?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
         End If
         ' This warns when a relay race is exported as an individual result file. Answering No
@@ -288,7 +288,7 @@ L0:     MsgBox(LM.T("Errore caricamento 'visual.exe'."), MsgBoxStyle.Exclamation
 
     Private Sub EsportaIof30FisoAccorpate()
         ' verifica che la gara sia chiusa
-        If Gara.StatoGara <= StatoGara.Chiusa Then
+        If Gara.StatoGara < TypeStatoGara.GaraChiusa Then
             If MessageBox.Show(LM.T("La gara non è ancora stata chiusa, esportare il file lo stesso?"), "", MessageBoxButtons.YesNo) = DialogResult.No Then Exit Sub
         End If
         ' verifica i nomi breve delle categorie

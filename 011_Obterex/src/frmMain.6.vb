@@ -109,8 +109,8 @@ Partial Class frmMain
 
   Private Sub EsportaGrigliaCategorie(ByVal spaziLiberi As Boolean)
     ' The comparison relies on StatoGara values being ordered by race progress, so any stage at or
-    ' beyond GriglieCreate allows the export.
-    If Gara.StatoGara < StatoGara.GriglieCreate Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
+    ' beyond Griglie allows the export.
+    If Gara.StatoGara < TypeStatoGara.Griglie Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
 
     Dim lRet As Boolean
     Dim sdlg As New SaveFileDialog
@@ -146,7 +146,7 @@ L1:
   End Sub
 
   Public Sub MnuEsportaPdfGrigliaSocieta_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuEsportaPdfGrigliaSocieta.Click
-    If Gara.StatoGara < StatoGara.GriglieCreate Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
+    If Gara.StatoGara < TypeStatoGara.Griglie Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
 
     Dim lRet As Boolean
     Dim sdlg As New SaveFileDialog
@@ -182,7 +182,7 @@ L1:
   End Sub
 
   Public Sub MnuEsportaPdfGrigliaTempi_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuEsportaPdfGrigliaTempi.Click
-    If Gara.StatoGara < StatoGara.GriglieCreate Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
+    If Gara.StatoGara < TypeStatoGara.Griglie Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
 
     Dim lRet As Boolean
     Dim sDlg As New SaveFileDialog
@@ -219,7 +219,7 @@ L1:
   Public Sub MnuExpHtmlCategoria_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuExpHtmlCategoria.Click
     Dim sNamePagina As String = ""
 
-    If Gara.StatoGara < StatoGara.GriglieCreate Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
+    If Gara.StatoGara < TypeStatoGara.Griglie Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
 
     '-- Selezione Categoria
     Dim sel As New FrmSelCategorie
@@ -254,7 +254,7 @@ L0:
   End Sub
 
   Public Sub MnuExpHtmlCategorie_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuExpHtmlCategorie.Click
-    If Gara.StatoGara < StatoGara.GriglieCreate Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
+    If Gara.StatoGara < TypeStatoGara.Griglie Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
 
     Dim lFile As Short
 
@@ -283,7 +283,7 @@ L0:
   Public Sub MnuExpHtmlClassCategorie_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuExpHtmlClassCategorie.Click
     ' Rankings require the race to have reached Started, not just GriglieCreate as the grid
     ' exports do.
-    If Gara.StatoGara < StatoGara.Started Then MsgBox(LM.T("Impossibile esportare file, non è ancora stata data la partenza."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
+    If Gara.StatoGara < TypeStatoGara.Partenza Then MsgBox(LM.T("Impossibile esportare file, non è ancora stata data la partenza."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
 
     '-- Selezione Categoria
     Dim sel As New FrmSelCategorie
@@ -317,7 +317,7 @@ L0:
     Dim lFile As Integer
     Dim lRet As Boolean
 
-    If Gara.StatoGara < StatoGara.Started Then MsgBox(LM.T("Impossibile esportare file, non è ancora stata data la partenza."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
+    If Gara.StatoGara < TypeStatoGara.Partenza Then MsgBox(LM.T("Impossibile esportare file, non è ancora stata data la partenza."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
     lFile = FreeFile()
     Dim sdlg As New SaveFileDialog
     sdlg.FileName = LM.T("Classifica.html")
@@ -338,7 +338,7 @@ L0:
     Dim sNamePagina As String = ""
     Dim lFile As Short
 
-    If Gara.StatoGara < StatoGara.GriglieCreate Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
+    If Gara.StatoGara < TypeStatoGara.Griglie Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
     lFile = FreeFile()
     Dim sdlg As New SaveFileDialog
     sdlg.FileName = LM.T("Griglia.html")
@@ -371,7 +371,7 @@ L0:
   Public Sub MnuExpTxtCategoria_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuExpTxtCategoria.Click
     Dim lFile As Short
 
-    If Gara.StatoGara < StatoGara.GriglieCreate Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
+    If Gara.StatoGara < TypeStatoGara.Griglie Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
 
     '-- Selezione Categoria
     Dim sel As New FrmSelCategorie
@@ -405,7 +405,7 @@ L0:
     Dim lFile As Short
     Dim lRet As Boolean
 
-    If Gara.StatoGara < StatoGara.GriglieCreate Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
+    If Gara.StatoGara < TypeStatoGara.Griglie Then MsgBox(LM.T("Impossibile esportare file, griglie non ancora create."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
     lFile = FreeFile()
     Dim sdlg As New SaveFileDialog
     sdlg.FileName = LM.T("Griglia Categorie.txt")
@@ -426,7 +426,7 @@ L0:
   End Sub
 
   Public Sub MnuExpTxtClassCategorie_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuExpTxtClassCategorie.Click
-    If Gara.StatoGara < StatoGara.Started Then MsgBox(LM.T("Impossibile esportare file, non è ancora stata data la partenza."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
+    If Gara.StatoGara < TypeStatoGara.Partenza Then MsgBox(LM.T("Impossibile esportare file, non è ancora stata data la partenza."), vbExclamation + vbOKOnly, "Obterex") : Exit Sub
 
     '-- Selezione Categoria
     Dim sel As New FrmSelCategorie

@@ -278,7 +278,7 @@ Err_Renamed:
     End Sub
     Public Sub MnuImportaCronoAuto_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MnuImportaCronoAuto.Click
         ' Nothing is passed where the file import passes the chosen .oc2 path.
-        Dim f As New FrmCrono(Nothing)
+        Dim f As New FrmCrono()
         f.ShowDialog()
     End Sub
 

@@ -276,10 +276,10 @@ L0:
         ' Times can be entered only in state 7, the state in which the status bar reads "Gara in
         ' corso."
         MnuTempi.Enabled = (stato = 7)
-        ' This relies on TypeSist being ordered so that Sportident and every system after it
+        ' This relies on TypeSistema being ordered so that SportIdent and every system after it
         ' compare greater than or equal. Reordering that enum changes which races get SportIdent
         ' commands.
-        If Gara IsNot Nothing AndAlso Gara.Sistema >= TypeSist.Sportident Then    '2.15.02 10/08/2015
+        If Gara IsNot Nothing AndAlso Gara.Sistema >= TypeSistema.SportIdent Then    '2.15.02 10/08/2015
             MnuGaraSportident.Enabled = (stato = 7)
         Else
             MnuGaraSportident.Enabled = False
@@ -295,7 +295,7 @@ L0:
         MnuImportaCronoFile.Enabled = (stato = 7)       '14/3/2018  
         MnuImportaCronoAuto.Enabled = (stato = 7)       '14/3/2018  
 
-        If Gara IsNot Nothing AndAlso Gara.Sistema >= TypeSist.Sportident Then    '2.15.02 10/08/2015
+        If Gara IsNot Nothing AndAlso Gara.Sistema >= TypeSistema.SportIdent Then    '2.15.02 10/08/2015
             MnuImportaObterexCalleRo.Enabled = (stato = 7)
             MnuImportaObterexCalleRoImposta.Enabled = (stato = 7)  '27/04/2015 8pm
         Else
@@ -497,7 +497,7 @@ L0:
         tbToolBar.Items(8).Enabled = (stato = 6)
         tbToolBar.Items(12).Enabled = (stato = 7)       '25/3/2018
 
-        If Gara IsNot Nothing AndAlso Gara.Sistema >= TypeSist.Sportident Then    '2.15.02 10/08/2015
+        If Gara IsNot Nothing AndAlso Gara.Sistema >= TypeSistema.SportIdent Then    '2.15.02 10/08/2015
             tbToolBar.Items(13).Enabled = (stato = 7)
             tbToolBar.Items(14).Enabled = (stato = 7)
         Else

@@ -20,6 +20,6 @@ Public Class FileStampa
     Public TempoPartenza As String = Nothing
     Public Description As String = Nothing
     Public UsaListType As Boolean = False
-    Public ListType As Obterex.Engine.Enums.TypeLista = Obterex.Engine.Enums.TypeLista.NonDefinito
+    Public ListType As Obterex.Engine.Enums.TypeLista = Obterex.Engine.Enums.TypeLista.Normal
     Public UseText As Boolean = False
 End Class

@@ -14,7 +14,7 @@ Friend Class FrmArrivo
         mDoc = doc
         If punto Is Nothing Then
             punto = New Dati.DatiPunto
-            punto.Type = Enums.TypePunto.Arrivo
+            punto.Type = Enums.TypePunto.Finish
         End If
         mPunto = punto
         Call Carica()

@@ -137,33 +137,33 @@ Public Class ImportOcad
 					If cp.size.Contains("x") Then
 						Dim dim1 As String() = cp.size.Split("x"c)
 						If dim1 IsNot Nothing AndAlso dim1.Length >= 2 Then
-							p.Dimension = TypeDimensioni.Mura
+							p.Dimension = TypeDimensioni.Dimensione
 							p.Dim1 = dim1(0)
 							p.Dim2 = dim1(1)
 						End If
 					ElseIf cp.size.Contains("/") Then
 						Dim dim1 As String() = cp.size.Split("/"c)
 						If dim1 IsNot Nothing AndAlso dim1.Length >= 2 Then
-							p.Dimension = TypeDimensioni.Trinceramento
+							p.Dimension = TypeDimensioni.AltezzaPendio
 							p.Dim1 = dim1(0)
 							p.Dim2 = dim1(1)
 						End If
 					ElseIf cp.size.Contains(";") Then
 						Dim dim1 As String() = cp.size.Split(";"c)
 						If dim1 IsNot Nothing AndAlso dim1.Length >= 2 Then
-							p.Dimension = TypeDimensioni.Pareti
+							p.Dimension = TypeDimensioni.AltezzaDueOggetti
 							p.Dim1 = dim1(0)
 							p.Dim2 = dim1(1)
 						End If
 					Else
-						p.Dimension = TypeDimensioni.DimensioneSingola
+						p.Dimension = TypeDimensioni.Altezza
 						p.Dim1 = cp.size
 					End If
 
 				End If
 				Select Case cp.type
 					Case "s"
-						p.Type = TypePunto.Punto
+						p.Type = TypePunto.Start
 						' A start code that does not convert to a non-negative integer (the
 						' fallback is -1) is blanked in Code. Name keeps the original text.
 						Dim ctrl As Integer = Utils.Instance.ConvertTo(p.Code, -1)
@@ -173,7 +173,7 @@ Public Class ImportOcad
 
 						p.ImgA = 1001
 					Case "c"
-						p.Type = TypePunto.Rilevamento
+						p.Type = TypePunto.Normal
 						p.Text = cp.text
 					Case "f"
 						Continue For
@@ -1297,7 +1297,7 @@ Public Class ImportOcad
 			p = New DatiPunto
 			p.Name = String.Format("S{0}", Cambi.Count + 1)
 			p.ImgA = type
-			p.Type = TypePunto.Cambio
+			p.Type = TypePunto.Special
 			p.Dim1 = "0"
 			Cambi(type) = p
 			Return p
@@ -1322,7 +1322,7 @@ Public Class ImportOcad
 			Else
 				p = New DatiPunto
 				p.ImgA = 10010
-				p.Type = TypePunto.Arrivo
+				p.Type = TypePunto.Finish
 				p.Name = code
 				p.Dim1 = distance
 				Arrivi(code) = p
@@ -1338,7 +1338,7 @@ Public Class ImportOcad
 			Else
 				p = New DatiPunto
 				p.ImgA = 10010
-				p.Type = TypePunto.Arrivo
+				p.Type = TypePunto.Finish
 				' Count includes plain finishes. If one plain finish already exists, the first
 				' finish reached through a marker is named AS2.
 				p.Name = String.Format("AS{0}", Arrivi.Count + 1)
@@ -1366,7 +1366,7 @@ Public Class ImportOcad
 
 		Dim ex As New DatiPunto
 		ex.Name = String.Format("X{0}", PuntiExtra.Count + 1)
-		ex.Type = TypePunto.Cambio
+		ex.Type = TypePunto.Special
 		ex.ImgA = 10001
 
 		Dim pOcad As OcadControlPoint = GetPunto(String.Format("{0}", controlTratto.value))

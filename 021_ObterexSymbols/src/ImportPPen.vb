@@ -82,26 +82,26 @@ Public Class ImportPPen
                                 If s.Contains("x") Then
                                     Dim sSplit() = s.Split("x")
                                     If sSplit IsNot Nothing AndAlso sSplit.Length >= 2 Then
-                                        nPunto.Dimension = Engine.Enums.TypeDimensioni.Ellisse
+                                        nPunto.Dimension = Engine.Enums.TypeDimensioni.Dimensione
                                         nPunto.Dim1 = sSplit(0)
                                         nPunto.Dim2 = sSplit(1)
                                     End If
                                 ElseIf s.Contains("/") Then
                                     Dim sSplit() = s.Split("/")
                                     If sSplit IsNot Nothing AndAlso sSplit.Length >= 2 Then
-                                        nPunto.Dimension = Engine.Enums.TypeDimensioni.CerchioLineaRif
+                                        nPunto.Dimension = Engine.Enums.TypeDimensioni.AltezzaPendio
                                         nPunto.Dim1 = sSplit(0)
                                         nPunto.Dim2 = sSplit(1)
                                     End If
                                 ElseIf s.Contains("|") Then
                                     Dim sSplit() = s.Split("|")
                                     If sSplit IsNot Nothing AndAlso sSplit.Length >= 2 Then
-                                        nPunto.Dimension = Engine.Enums.TypeDimensioni.DoppioCerchio
+                                        nPunto.Dimension = Engine.Enums.TypeDimensioni.AltezzaDueOggetti
                                         nPunto.Dim1 = sSplit(0)
                                         nPunto.Dim2 = sSplit(1)
                                     End If
                                 Else
-                                    nPunto.Dimension = Engine.Enums.TypeDimensioni.Cerchio
+                                    nPunto.Dimension = Engine.Enums.TypeDimensioni.Altezza
                                     nPunto.Dim1 = s
                                 End If
                             End If
@@ -115,12 +115,12 @@ Public Class ImportPPen
                 ' Types not listed here leave nPunto.Type at its default.
                 Select Case iPnt.Type
                     Case Impex.PPenPoint.PPControlPointType.Start
-                        nPunto.Type = Engine.Enums.TypePunto.Partenza
+                        nPunto.Type = Engine.Enums.TypePunto.Start
                         If String.IsNullOrEmpty(nPunto.Name) Then nPunto.Name = "START"
                     Case Impex.PPenPoint.PPControlPointType.Point
-                        nPunto.Type = Engine.Enums.TypePunto.Punto
+                        nPunto.Type = Engine.Enums.TypePunto.Normal
                     Case Impex.PPenPoint.PPControlPointType.Finish
-                        nPunto.Type = Engine.Enums.TypePunto.Arrivo
+                        nPunto.Type = Engine.Enums.TypePunto.Finish
                         ' The finish symbol depends on the point's own code, not on a description
                         ' icon. Only the exact codes 14.1, 14.2 and 14.3 set ImgA; any other
                         ' finish code leaves it unset.
@@ -136,14 +136,14 @@ Public Class ImportPPen
                     ' exchange gets an ImgA symbol, so after import the three differ only by that
                     ' and by their default names.
                     Case Impex.PPenPoint.PPControlPointType.CrossingPoint
-                        nPunto.Type = Engine.Enums.TypePunto.Traguardo
+                        nPunto.Type = Engine.Enums.TypePunto.Special
                         If String.IsNullOrEmpty(nPunto.Name) Then nPunto.Name = "CROSSING"
                     Case Impex.PPenPoint.PPControlPointType.MapExchange
-                        nPunto.Type = Engine.Enums.TypePunto.Traguardo
+                        nPunto.Type = Engine.Enums.TypePunto.Special
                         nPunto.ImgA = 10006
                         If String.IsNullOrEmpty(nPunto.Name) Then nPunto.Name = "MAPEX"
                     Case Impex.PPenPoint.PPControlPointType.MapIssue
-                        nPunto.Type = Engine.Enums.TypePunto.Traguardo
+                        nPunto.Type = Engine.Enums.TypePunto.Special
                         If String.IsNullOrEmpty(nPunto.Name) Then nPunto.Name = "MAPISSUE"
                 End Select
 
@@ -157,7 +157,7 @@ Public Class ImportPPen
             symFile.Points.AddRange(Arrivi.Values)
             Dim iErrori As New List(Of Engine.Dati.DatiErrore)
 
-            If arriviSbagliati Then iErrori.Add(New Engine.Dati.DatiErrore(Engine.Enums.TypeErrore.Avviso, "Le varianti non sono state importate."))
+            If arriviSbagliati Then iErrori.Add(New Engine.Dati.DatiErrore(Engine.Enums.TypeErrore.Warning, "Le varianti non sono state importate."))
             ' The log dialog is shown only when at least one warning was collected. Otherwise the
             ' import ends with no message.
             If iErrori.Count > 0 Then

@@ -236,7 +236,7 @@ Public Class LDImage
                  TypePunto.Finish
                 Me.DisegnaPunto(g, punto, type, y, id, progress)
 
-            Case TypePunto.Special, TypePunto.Image
+            Case TypePunto.Special, CType(-1, TypePunto)
                 Me.DisegnaSpecial(g, punto, y)
                 ' Resetting to 0 makes the next point row get a thick line on its top edge.
                 progress = 0
@@ -256,7 +256,7 @@ Public Class LDImage
             If (type = TypeLista.Score) Then
                 strg = String.Format("{0}Pt", punto.Score)
                 fnt = Me.FontNumberAS
-            ElseIf type = TypeLista.Blank Then
+            ElseIf type = TypeLista.SequenzaLibera Then
                 strg = "-"
 
             End If
@@ -282,20 +282,20 @@ Public Class LDImage
         ' Column F (x 500–600) holds an image, one value, a "AxB" pair, or two values split across
         ' the cell.
         Select Case punto.Dimension
-            Case TypeDimensioni.Immagine
+            Case TypeDimensioni.None
                 ' Lato F
                 Me.DisegnaImage(g, punto.ImgF, 500, y)
 
-            Case TypeDimensioni.Testo
+            Case TypeDimensioni.Altezza
                 sz = g.MeasureString(punto.Dim1, Me.FontBox1)
                 g.DrawString(punto.Dim1, Me.FontBox1, Brushes.Black, 500 + (100 - sz.Width) / 2, y + (100 - sz.Height) / 2)
 
-            Case TypeDimensioni.Quadrato
+            Case TypeDimensioni.Dimensione
                 Dim t As String = String.Format("{0}x{1}", punto.Dim1, punto.Dim2)
                 sz = g.MeasureString(t, Me.FontBox1)
                 g.DrawString(t, Me.FontBox1, Brushes.Black, 500 + (100 - sz.Width) / 2, y + (100 - sz.Height) / 2)
 
-            Case TypeDimensioni.TestoSopra, TypeDimensioni.TestoSotto
+            Case TypeDimensioni.AltezzaPendio, TypeDimensioni.AltezzaDueOggetti
                 ' Each value gets a box two thirds of the cell wide and half its height. The
                 ' second value is offset by one such box right and down.
                 Const w As Double = 100 / 1.5
@@ -305,7 +305,7 @@ Public Class LDImage
                 sz = g.MeasureString(punto.Dim2, Me.FontBox2)
                 g.DrawString(punto.Dim2, Me.FontBox2, Brushes.Black, 500 + w + (w - sz.Width) / 2, y + h + (h - sz.Height) / 2)
 
-                If punto.Dimension = TypeDimensioni.TestoSopra Then
+                If punto.Dimension = TypeDimensioni.AltezzaPendio Then
                     Dim p As Pen = New Pen(Color.Black, 2)
                     ' The diagonal runs from the bottom-left to the top-right of column F.
                     g.DrawLine(p, 500, y + PIXEL_BOX, 600, y)
@@ -395,7 +395,7 @@ Public Class LDImage
                  TypePunto.Finish
                 Me.DisegnaPuntoTxt(g, punto, type, y, id, progress)
 
-            Case TypePunto.Special, TypePunto.Image
+            Case TypePunto.Special, CType(-1, TypePunto)
                 Me.DisegnaSpecialTxt(g, punto, y)
                 progress = 0
         End Select
@@ -412,7 +412,7 @@ Public Class LDImage
             If (type = TypeLista.Score) Then
                 strg = String.Format("{0}Pt", punto.Score)
                 fnt = Me.FontNumberAS
-            ElseIf type = TypeLista.Blank Then
+            ElseIf type = TypeLista.SequenzaLibera Then
                 strg = "-"
             End If
             sz = g.MeasureString(strg, fnt)

@@ -67,13 +67,13 @@ Public Class LDStampa
         For Each Key In categorie.Keys
             Dim cat As DatiCategoriaLista = fl.GetCategoria(Key)
             If cat Is Nothing Then
-                logs.Add(New DatiErrore(TypeErrore.BadCode, String.Format("Categoria mancante '{0}'", Key)))
+                logs.Add(New DatiErrore(TypeErrore.Errore, String.Format("Categoria mancante '{0}'", Key)))
                 Continue For
             End If
 
             Dim per As DatiPercorsoLista = fl.GetPercorso(cat.Course)
             If per Is Nothing Then
-                logs.Add(New DatiErrore(TypeErrore.BadCode, String.Format("Manca percorso categoria '{0}'", cat.Name)))
+                logs.Add(New DatiErrore(TypeErrore.Errore, String.Format("Manca percorso categoria '{0}'", cat.Name)))
                 Return Nothing
             End If
 

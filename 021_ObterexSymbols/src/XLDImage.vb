@@ -267,7 +267,7 @@ Public Class XLDImage
     ''' </summary>
     Private Sub AggiungiPunto(ByVal gfx As PdfSharp.Drawing.XGraphics, ByVal punto As DatiPunto, ByVal type As Engine.Enums.TypeLista, ByVal x As Double, ByRef y As Double, ByRef id As Integer, ByRef progress As Integer)
         Select Case punto.Type
-            Case Engine.Enums.TypePunto.Intermedio, Engine.Enums.TypePunto.Variabile
+            Case Engine.Enums.TypePunto.Normal, Engine.Enums.TypePunto.Finish
                 Me.DisegnaPunto(gfx, punto, type, x, y, id, progress)
             Case Engine.Enums.TypePunto.Start, Engine.Enums.TypePunto.Finish
                 Me.DisegnaSpecial(gfx, punto, x, y)
@@ -280,7 +280,7 @@ Public Class XLDImage
     ''' G and H. y, id and progress belong to the caller and are advanced here.
     ''' </summary>
     Private Sub DisegnaPunto(ByVal gfx As PdfSharp.Drawing.XGraphics, ByVal punto As DatiPunto, ByVal type As Engine.Enums.TypeLista, ByVal x As Double, ByRef y As Double, ByRef id As Integer, ByRef progress As Integer)
-        If punto.Type = Engine.Enums.TypePunto.Intermedio Then
+        If punto.Type = Engine.Enums.TypePunto.Normal Then
             Dim num As String = id.ToString
             Dim fontNumero As PdfSharp.Drawing.XFont = Me.FontNumberA
             ' Score lists show the point value in a small italic font. Edmondson lists show a dash
@@ -288,7 +288,7 @@ Public Class XLDImage
             If type = Engine.Enums.TypeLista.Score Then
                 num = String.Format("{0}Pt", punto.Score)
                 fontNumero = Me.FontNumberAS
-            ElseIf type = Engine.Enums.TypeLista.Edmondson Then
+            ElseIf type = Engine.Enums.TypeLista.SequenzaLibera Then
                 num = "-"
             End If
             If Not String.IsNullOrEmpty(num) Then
@@ -308,13 +308,13 @@ Public Class XLDImage
         Me.DisegnaImage(gfx, punto.ImgD, x + Pixel_Box * 3, y, Pixel_Box, Pixel_Box)
         Me.DisegnaImage(gfx, punto.ImgE, x + Pixel_Box * 4, y, Pixel_Box, Pixel_Box)
         Select Case punto.Dimension
-            Case Engine.Enums.TypeDimensioni.ImmaginePiena
+            Case Engine.Enums.TypeDimensioni.None
                 Me.DisegnaImage(gfx, punto.ImgF, x + Pixel_Box * 5, y, Pixel_Box, Pixel_Box)
-            Case Engine.Enums.TypeDimensioni.ColonnaUnica
+            Case Engine.Enums.TypeDimensioni.Altezza
                 If Not String.IsNullOrEmpty(punto.Dim1) Then
                     gfx.DrawString(punto.Dim1, Me.FontBox1, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
                 End If
-            Case Engine.Enums.TypeDimensioni.ColonnaDoppia
+            Case Engine.Enums.TypeDimensioni.Dimensione
                 ' For example Dim1 "2" and Dim2 "3" print as "2x3".
                 Dim str As String = String.Format("{0}x{1}", punto.Dim1, punto.Dim2)
                 If Not String.IsNullOrEmpty(str) Then
@@ -322,14 +322,14 @@ Public Class XLDImage
                 End If
             ' Dim1 goes in the top-left quarter of the cell and Dim2 in the bottom-right quarter.
             ' Only FracLR adds the diagonal, from bottom-left to top-right.
-            Case Engine.Enums.TypeDimensioni.FracLR_Piccolo, Engine.Enums.TypeDimensioni.FracRL_Piccolo
+            Case Engine.Enums.TypeDimensioni.AltezzaPendio, Engine.Enums.TypeDimensioni.AltezzaDueOggetti
                 If Not String.IsNullOrEmpty(punto.Dim1) Then
                     gfx.DrawString(punto.Dim1, Me.FontBox2, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5, y, Pixel_Box / 2, Pixel_Box / 2), PdfSharp.Drawing.XStringFormats.Center)
                 End If
                 If Not String.IsNullOrEmpty(punto.Dim2) Then
                     gfx.DrawString(punto.Dim2, Me.FontBox2, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5.5, y + Pixel_Box / 2, Pixel_Box / 2, Pixel_Box / 2), PdfSharp.Drawing.XStringFormats.Center)
                 End If
-                If punto.Dimension = Engine.Enums.TypeDimensioni.FracLR_Piccolo Then
+                If punto.Dimension = Engine.Enums.TypeDimensioni.AltezzaPendio Then
                     gfx.DrawLine(Pen1, x + 5 * Pixel_Box, y + Pixel_Box, x + 6 * Pixel_Box, y)
                 End If
         End Select
@@ -357,7 +357,7 @@ Public Class XLDImage
             gfx.DrawLine(Pen2, x, y, x + Pixel_Box * 8, y)
         End If
         ' A Variabile row closes a group, so the next row gets a thick line above it.
-        If punto.Type = Engine.Enums.TypePunto.Variabile Then
+        If punto.Type = Engine.Enums.TypePunto.Finish Then
             progress = 0
         Else
             progress += 1
@@ -402,7 +402,7 @@ Public Class XLDImage
 
     Private Sub AggiungiPuntoTXT(ByVal gfx As PdfSharp.Drawing.XGraphics, ByVal punto As DatiPunto, ByVal type As Engine.Enums.TypeLista, ByVal x As Double, ByRef y As Double, ByRef id As Integer, ByRef progress As Integer)
         Select Case punto.Type
-            Case Engine.Enums.TypePunto.Intermedio, Engine.Enums.TypePunto.Variabile
+            Case Engine.Enums.TypePunto.Normal, Engine.Enums.TypePunto.Finish
                 Me.DisegnaPuntoTXT(gfx, punto, type, x, y, id, progress)
             Case Engine.Enums.TypePunto.Start, Engine.Enums.TypePunto.Finish
                 Me.DisegnaSpecialTXT(gfx, punto, x, y)
@@ -415,13 +415,13 @@ Public Class XLDImage
     ''' Variabile, then the description text over the remaining six boxes.
     ''' </summary>
     Private Sub DisegnaPuntoTXT(ByVal gfx As PdfSharp.Drawing.XGraphics, ByVal punto As DatiPunto, ByVal type As Engine.Enums.TypeLista, ByVal x As Double, ByRef y As Double, ByRef id As Integer, ByRef progress As Integer)
-        If punto.Type = Engine.Enums.TypePunto.Intermedio Then
+        If punto.Type = Engine.Enums.TypePunto.Normal Then
             Dim num As String = id.ToString
             Dim fontNumero As PdfSharp.Drawing.XFont = Me.FontNumberA
             If type = Engine.Enums.TypeLista.Score Then
                 num = String.Format("{0}Pt", punto.Score)
                 fontNumero = Me.FontNumberAS
-            ElseIf type = Engine.Enums.TypeLista.Edmondson Then
+            ElseIf type = Engine.Enums.TypeLista.SequenzaLibera Then
                 num = "-"
             End If
             If Not String.IsNullOrEmpty(num) Then
@@ -450,7 +450,7 @@ Public Class XLDImage
         gfx.DrawLine(Pen2, x, y, x, y + Pixel_Box)
         gfx.DrawLine(Pen2, x + Pixel_Box * 8, y, x + Pixel_Box * 8, y + Pixel_Box)
 
-        If punto.Type = Engine.Enums.TypePunto.Variabile Then
+        If punto.Type = Engine.Enums.TypePunto.Finish Then
             progress = 0
         Else
             progress += 1

@@ -16,7 +16,7 @@ namespace Obterex.TV {
 		/// Last status and sub judice flag seen by ProgressTime. Comparing against them is how
 		/// status changes reach the brushes and the position.
 		/// </summary>
-		TypeSituazione LastSituazione = TypeSituazione.NC;
+		TypeSituazione LastSituazione = TypeSituazione.DIS;
 		private bool LastSJ = false;
 		NameMode _NameMode;
 		bool _ShowClass = false;
@@ -113,13 +113,13 @@ namespace Obterex.TV {
 			get {
 				if ( TVEngine.Instance.Configuration.Mode == ApplicationMode.Replay ) {
 					if ( TVEngine.Instance.TimeProgress < MyAtleta.TempoPartenza ) {
-						if ( MyAtleta.Situazione == TypeSituazione.NT )
-							return TypeSituazione.NT;
-						return TypeSituazione.Attesa;
+						if ( MyAtleta.Situazione == TypeSituazione.NPA )
+							return TypeSituazione.NPA;
+						return TypeSituazione.PAR;
 					} else if ( TVEngine.Instance.TimeProgress < MyAtleta.TempoArrivo ) {
-						if ( MyAtleta.Situazione == TypeSituazione.NT )
-							return TypeSituazione.NT;
-						return TypeSituazione.InGara;
+						if ( MyAtleta.Situazione == TypeSituazione.NPA )
+							return TypeSituazione.NPA;
+						return TypeSituazione.GAR;
 					} else {
 						return MyAtleta.Situazione;
 					}
@@ -159,8 +159,8 @@ namespace Obterex.TV {
 				// non-positive result, shows "-".
 				int pos = -1;
 				switch ( Situazione ) {
-					case TypeSituazione.Ok:
-					case TypeSituazione.InGara:
+					case TypeSituazione.CLA:
+					case TypeSituazione.GAR:
 						pos = gara.GetPosizioneProvvisoria( cat, MyAtleta, time );
 						break;
 					default:
@@ -199,31 +199,31 @@ namespace Obterex.TV {
 				LastSJ = MyAtleta.SubJudice;
 
 				switch ( LastSituazione ) {
-					case TypeSituazione.Ok:
+					case TypeSituazione.CLA:
 						if ( NameMode == NameMode.Point )
 							return Utils.Instance.TsToString( MyAtleta.GetTempoRadio( TVEngine.Instance.Gara, Punto, PassaggioPunto ) );
 						return Utils.Instance.TsToString( MyAtleta.TempoTotale );
-					case TypeSituazione.InGara:
-					case TypeSituazione.Attesa:
+					case TypeSituazione.GAR:
+					case TypeSituazione.PAR:
 						if ( NameMode == NameMode.Point )
 							return Utils.Instance.TsToString( MyAtleta.GetTempoRadio( TVEngine.Instance.Gara, Punto, PassaggioPunto ) );
 						// Example: clock 1:05:30 minus start 0:40:00 shows 0:25:30. In replay,
 						// before the start, this difference is negative.
 						TimeSpan t = TVEngine.Instance.TimeProgress - MyAtleta.TempoPartenza;
 						return Utils.Instance.TsToString( t );
-					case TypeSituazione.OutTime:
+					case TypeSituazione.FTM:
 						return "OT";
-					case TypeSituazione.NT:
+					case TypeSituazione.NPA:
 						return "DNS";
-					case TypeSituazione.WP:
+					case TypeSituazione.ERR:
 						return "WP";
-					case TypeSituazione.MP:
+					case TypeSituazione.MAN:
 						return "MP";
-					case TypeSituazione.NP:
+					case TypeSituazione.RIT:
 						return "DNF";
-					case TypeSituazione.SQ:
+					case TypeSituazione.SQU:
 						return "SQ";
-					case TypeSituazione.NC:
+					case TypeSituazione.DIS:
 						return "NC";
 				}
 				return "";
@@ -236,8 +236,8 @@ namespace Obterex.TV {
 		public Brush PositionBrush {
 			get {
 				switch ( Situazione ) {
-					case TypeSituazione.InGara:
-					case TypeSituazione.Attesa:
+					case TypeSituazione.GAR:
+					case TypeSituazione.PAR:
 						return Brushes.Transparent;
 					default:
 						return TimeBrush;
@@ -263,22 +263,22 @@ namespace Obterex.TV {
 					return Brushes.Transparent;
 
 				switch ( Situazione ) {
-					case TypeSituazione.Ok:
+					case TypeSituazione.CLA:
 						// Yellow marks sub judice only when its display is enabled; otherwise a
 						// finished competitor is green.
 						if ( TVEngine.Instance.Configuration.MostraSJ && MyAtleta.SubJudice )
 							return TVEngine.Instance.Configuration.YellowBackgroundBrush;
 						return TVEngine.Instance.Configuration.GreenBackgroundBrush;
-					case TypeSituazione.Attesa:
-					case TypeSituazione.InGara:
+					case TypeSituazione.PAR:
+					case TypeSituazione.GAR:
 						return Brushes.Transparent;
-					case TypeSituazione.NP:
-					case TypeSituazione.SQ:
+					case TypeSituazione.RIT:
+					case TypeSituazione.SQU:
 						return TVEngine.Instance.Configuration.RedBackgroundBrush;
-					case TypeSituazione.OutTime:
-					case TypeSituazione.WP:
-					case TypeSituazione.MP:
-					case TypeSituazione.NC:
+					case TypeSituazione.FTM:
+					case TypeSituazione.ERR:
+					case TypeSituazione.MAN:
+					case TypeSituazione.DIS:
 						return TVEngine.Instance.Configuration.OrangeBackgroundBrush;
 					default:
 						return TVEngine.Instance.Configuration.WhiteBackgroundBrush;
@@ -326,26 +326,26 @@ namespace Obterex.TV {
 
 				// Driven by the relay team's status, not the competitor's own.
 				switch ( staffetta.Situazione ) {
-					case TypeSituazione.Ok:
-					case TypeSituazione.InGara:
-					case TypeSituazione.Attesa:
+					case TypeSituazione.CLA:
+					case TypeSituazione.GAR:
+					case TypeSituazione.PAR:
 						if ( staffetta.GetTempoFrazione( MyAtleta.Frazione, out TimeSpan t ) )
 							return Utils.Instance.TsToString( t );
 						else
 							return "-:--:--";
-					case TypeSituazione.OutTime:
+					case TypeSituazione.FTM:
 						return "OT";
-					case TypeSituazione.NT:
+					case TypeSituazione.NPA:
 						return "DNS";
-					case TypeSituazione.WP:
+					case TypeSituazione.ERR:
 						return "WP";
-					case TypeSituazione.MP:
+					case TypeSituazione.MAN:
 						return "MP";
-					case TypeSituazione.NP:
+					case TypeSituazione.RIT:
 						return "DNF";
-					case TypeSituazione.SQ:
+					case TypeSituazione.SQU:
 						return "SQ";
-					case TypeSituazione.NC:
+					case TypeSituazione.DIS:
 						return "NC";
 				}
 				return "";

@@ -1,7 +1,5 @@
 using Obterex.Engine;
 using Obterex.Engine.Compare;
-using Obterex.Engine.Components;
-using Obterex.Engine.Data;
 using Obterex.Engine.Dati;
 using Obterex.TV.Data;
 using System;
@@ -625,7 +623,7 @@ namespace Obterex.TV
         {
             switch(msg.Type)
             {
-                case Obterex.Net.NetUpdateType.Passaggio:
+                case Obterex.Net.NetUpdateType.RadioPoint:
                     if (this.AutoShowMode == AutoShowMode.RadioPoint
                         && msg.RadioPoint == RadioPointAuto + 0x10000 * (RadioPointPassaggio - 1))
                     {
@@ -641,7 +639,7 @@ namespace Obterex.TV
                         UpdateAutoAtleta(atleta, DelayAutoShow, AutoShowTime);
                     }
                     break;
-                case Obterex.Net.NetUpdateType.End:
+                case Obterex.Net.NetUpdateType.FinishLine:
                     if (this.AutoShowMode == AutoShowMode.Finishers)
                     {
                         UpdateAutoAtleta(atleta, 0, AutoShowTime);

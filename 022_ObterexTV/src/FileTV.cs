@@ -664,7 +664,7 @@ namespace Obterex.TV
                 // Multi-race projects also need a single race chosen, so NumeroGara selects it. If
                 // the number is out of range, this throws into the same fallback path as a bad
                 // file.
-                if (MyEngine.Instance.Progetto.Tipo == TypeProgetto.Competizione_a_milioni)
+                if (MyEngine.Instance.Progetto.Tipo == TypeProgetto.MultiDays)
                 {
                     ApriGaraGiorno(NumeroGara);
                 }
@@ -691,7 +691,7 @@ namespace Obterex.TV
                     {
                         MyEngine.Instance.ApriProgetto(UltimoFileAperto);
 
-                        if (MyEngine.Instance.Progetto.Tipo == TypeProgetto.Competizione_a_milioni)
+                        if (MyEngine.Instance.Progetto.Tipo == TypeProgetto.MultiDays)
                         {
                             ApriGaraGiorno(NumeroGara);
                         }

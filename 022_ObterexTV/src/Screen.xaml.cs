@@ -1,5 +1,4 @@
 using Obterex.Engine.Dati;
-using Obterex.TV.Controls;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -299,7 +298,7 @@ namespace Obterex.TV
             bool staffetta = false;
             if (TVEngine.Instance.Gara != null)
             {
-                staffetta = TVEngine.Instance.Gara.TipoGara == Engine.Enums.TypeGara.Relay;
+                staffetta = TVEngine.Instance.Gara.TipoGara == Engine.Enums.TypeGara.Staffetta;
             }
 
             ShowAthleteEx<T>(function, staffetta, atleti, punto, passaggio);

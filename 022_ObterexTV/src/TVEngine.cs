@@ -125,12 +125,12 @@ namespace Obterex.TV {
 
 			switch ( update.Type ) {
 				case NetUpdateType.Ping:
-				case NetUpdateType.Pong:
+				case NetUpdateType.PingResponse:
 					Dispatcher.Invoke( () => { PingStatus = PingStatus.Connected; } );
 					return;
-				case NetUpdateType.Pang:
+				case NetUpdateType.RegisterOk:
 					return;
-				case NetUpdateType.Apri:
+				case NetUpdateType.UpdateAll:
 					ApriGara();
 					UpdateData?.Invoke( null, update );
 					break;
@@ -142,17 +142,17 @@ namespace Obterex.TV {
 				return;
 
 			switch ( update.Type ) {
-				case NetUpdateType.Partenza:
+				case NetUpdateType.StartTime:
 					atleta.TempoPartenza = update.Time;
 					break;
-				case NetUpdateType.Punto:
+				case NetUpdateType.RadioPoint:
 					// A later time for the same radio point overwrites the earlier one.
 					atleta.PuntiRadio[ update.RadioPoint ] = update.Time;
 					break;
-				case NetUpdateType.Arrivo:
+				case NetUpdateType.FinishLine:
 				// Finish and status updates both reset status, sub judice and finish time, then
 				// recompute the total.
-				case NetUpdateType.Situazione:
+				case NetUpdateType.Status:
 					atleta.Situazione = update.Status;
 					atleta.SubJudice = update.SJ;
 					atleta.TempoArrivo = update.Time;

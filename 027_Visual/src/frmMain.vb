@@ -724,11 +724,11 @@ L0:
     ''' </summary>
     Private Sub ClassificaMultidays_CheckedChanged(sender As Object, e As EventArgs) Handles optGeneraleTempo.CheckedChanged, optGeneralePunti.CheckedChanged, optGaraSingola.CheckedChanged
         If optGaraSingola.Checked Then
-            File.ModVisual = ModalitaVisual.GaraSingola
+            File.ModVisual = ModalitaVisual.Gara
         ElseIf optGeneraleTempo.Checked Then
-            File.ModVisual = ModalitaVisual.ClassificaGeneraleTempo
+            File.ModVisual = ModalitaVisual.MultidaysTempo
         Else
-            File.ModVisual = ModalitaVisual.ClassificaGeneralePunti
+            File.ModVisual = ModalitaVisual.MultidaysPunti
         End If
     End Sub
 
