@@ -18,9 +18,9 @@ Public Class FrmTempo
     End Sub
 	
     Private Sub CmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdOk.Click
-        ' Keeps the date from Tempo and replaces only hour, minute and second; any milliseconds
-        ' become zero.
-        Tempo = New Date(Tempo.Year, Tempo.Month, Tempo.Day, CInt(txtOra.Value), CInt(txtMin.Value), CInt(txtSec.Value))
+        ' Keeps the date and the fraction of a second from Tempo and replaces only hour, minute and
+        ' second, so an unchanged time gives the same Tempo.
+        Tempo = New Date(Tempo.Year, Tempo.Month, Tempo.Day, CInt(txtOra.Value), CInt(txtMin.Value), CInt(txtSec.Value)).AddTicks(Tempo.Ticks Mod TimeSpan.TicksPerSecond)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 

@@ -102,6 +102,12 @@ Partial Friend Class frmMain
         ResetLabels()
 
         File.GaraAperta = False
+        Impostazioni.ApriFile(Impostazioni.PercorsoFile)
+
+        CaricaImpostazioni()
+        WebData = New GenericSendData(Of CronoData)(Impostazioni.WebServer, 5, Impostazioni.BloccaWebServer)
+        AddHandler WebData.ErrorServer, AddressOf ErrorServer
+
         On Error GoTo L0
         strPercorso = Path.Combine(CartellaDati, "time.cfg")
         If System.IO.File.Exists(strPercorso) Then File.LoadXml(strPercorso)
@@ -127,12 +133,6 @@ Partial Friend Class frmMain
                 File.GaraAperta = False
             End If
         End If
-
-        Impostazioni.ApriFile(Impostazioni.PercorsoFile)
-
-        CaricaImpostazioni()
-        WebData = New GenericSendData(Of CronoData)(Impostazioni.WebServer, 5, Impostazioni.BloccaWebServer)
-        AddHandler WebData.ErrorServer, AddressOf ErrorServer
 
         FrmLog.Left = Me.Left
         FrmLog.Top = Me.Top + Me.Height
@@ -239,14 +239,12 @@ L0:
         Catch ex
         End Try
         Salva(Path.Combine(CartellaDati, "time.cfg"))
-        If String.IsNullOrEmpty(StrPercorsoFile) Then
-            MnuSalvaConNome_Click(MnuSalvaConNome, New System.EventArgs())
-        Else
-            Try
-                FileCopy(Path.Combine(CartellaDati, "time.cfg"), StrPercorsoFile)
-            Catch ex
-            End Try
-        End If
+        ' Until Save or Save as chooses a file, the race is kept in time.cfg only.
+        If String.IsNullOrEmpty(StrPercorsoFile) Then Return
+        Try
+            FileCopy(Path.Combine(CartellaDati, "time.cfg"), StrPercorsoFile)
+        Catch ex
+        End Try
         If MnuAutoSaveLog.Checked Then
             FrmLog.SalvaLog(Path.ChangeExtension(StrPercorsoFile, "rtf"))
         End If

@@ -76,7 +76,7 @@ Partial Friend Class frmMain
     Private FrmLog As FrmLog
 
     ''' <summary>
-    ''' Nothing until created. Any send through it must first test for Nothing.
+    ''' Created in frmMain_Load before anything there that can fail.
     ''' </summary>
     Private WebData As GenericSendData(Of CronoData)
     Private FrmWebServer As FrmWebServer

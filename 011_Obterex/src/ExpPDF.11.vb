@@ -229,9 +229,9 @@ Partial Public Class ExpPDF
         StampaBlocco(doc, GetTestoClassifica(stampaPodio), dataStampa, y, cambioPagina,
             Sub(yy) IntestazioneCategoria(doc, yy, categoria, True), Continua(categoria.Nome),
             Sub(yy)
-                PDF.Testate(doc, yy, {1.5, 2.4}, "Pos.", "Nome")
-                PDF.Testate(doc, yy, {9.5, 13.9, 14.8, 15.8}, "Società", "Naz", "Score", "Tempo")
-                If mostraPunti Then PDF.Testata(doc, 18.2, yy, "Punti")
+                PDF.TestateColonne(doc, yy, {1.5, 2.4}, "Pos.", "Nome")
+                PDF.TestateColonne(doc, yy, {9.5, 13.9, 14.8, 15.8}, "Società", "Naz", "Score", "Tempo")
+                If mostraPunti Then PDF.TestataColonna(doc, 18.2, yy, "Punti")
             End Sub,
             Podio(atleti, stampaPodio),
             Function(atl, yy)
@@ -268,10 +268,10 @@ Partial Public Class ExpPDF
         StampaBlocco(doc, GetTestoClassifica(stampaPodio), dataStampa, y, cambioPagina,
             Sub(yy) IntestazioneCategoria(doc, yy, categoria, False), Continua(categoria.Nome),
             Sub(yy)
-                PDF.Testate(doc, yy, {1.5, 2.4, 9.5, 13.9}, "Pos.", "Nome", "Società", "Naz")
-                If penalita Then PDF.Testate(doc, yy, {14.8, 16.2}, "Penalità", "Punti")
-                PDF.Testata(doc, 17.4, yy, "Tempo")
-                If catOriginale Then PDF.Testata(doc, 18.8, yy, "Cat.")
+                PDF.TestateColonne(doc, yy, {1.5, 2.4, 9.5, 13.9}, "Pos.", "Nome", "Società", "Naz")
+                If penalita Then PDF.TestateColonne(doc, yy, {14.8, 16.2}, "Penalità", "Punti")
+                PDF.TestataColonna(doc, 17.4, yy, "Tempo")
+                If catOriginale Then PDF.TestataColonna(doc, 18.8, yy, "Cat.")
             End Sub,
             Podio(atleti, stampaPodio),
             Function(atl, yy)
@@ -305,7 +305,7 @@ Partial Public Class ExpPDF
         Dim decimi = MyEngine.Instance.Opzioni.StampaDecimi
         StampaBlocco(doc, GetTestoClassifica(stampaPodio), dataStampa, y, cambioPagina,
             Sub(yy) IntestazioneCategoria(doc, yy, categoria, False), Continua(categoria.Nome),
-            Sub(yy) PDF.Testate(doc, yy, {1.5, 2.4, 8.5, 12.9, 14.2, 16.2, 18.2}, "Pos.", "Nome", "Società", "Naz", "Qualif.", "Finale", "Totale"),
+            Sub(yy) PDF.TestateColonne(doc, yy, {1.5, 2.4, 8.5, 12.9, 14.2, 16.2, 18.2}, "Pos.", "Nome", "Società", "Naz", "Qualif.", "Finale", "Totale"),
             Podio(atleti, stampaPodio),
             Function(atl, yy)
                 ' A qualification of 10 hours or more means none: no position and no pursuit time.
@@ -357,8 +357,8 @@ Partial Public Class ExpPDF
     End Sub
 
     Private Sub IntestazioneTempo(doc As clsPDFCreator, y As Single)
-        PDF.Testate(doc, y, {1.4, 2.6}, "Pos.", "Nome")
-        PDF.Testate(doc, y, {9.1, 14.7, 15.6}, "Società", "Naz", "Tempo")
+        PDF.TestateColonne(doc, y, {1.4, 2.6}, "Pos.", "Nome")
+        PDF.TestateColonne(doc, y, {9.1, 14.7, 15.6}, "Società", "Naz", "Tempo")
     End Sub
 
     ''' <summary>
@@ -404,7 +404,7 @@ Partial Public Class ExpPDF
 #Region "Classifiche società"
 
     Private Sub IntestazioneClassificaSocieta(doc As clsPDFCreator, y As Single)
-        PDF.Testate(doc, y, {1.6, 3.6, 6.6}, "Pos.", "Codice", "Società")
+        PDF.TestateColonne(doc, y, {1.6, 3.6, 6.6}, "Pos.", "Codice", "Società")
         doc.DrawText(19.4, y, LMP.T("Punti"), "Fnt6", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)
     End Sub
 
@@ -429,11 +429,11 @@ Partial Public Class ExpPDF
             ScriviDestra(doc, 10.8 + t * 1.5, y, IIf(numGare < 19, LMP.T("Giorno") & " ", "") & String.Join("/", giorni), IIf(numGare > 6, 6, 8))
         Next
         Scrivi(doc, 19.4, y, LMP.T("Totale"), 8)
-        PDF.Riga(doc, 0.5, y - 0.1, 20.5, 0.03)
+        PDF.TracciaRiga(doc, 0.5, y - 0.1, 20.5, 0.03)
     End Sub
 
     Private Sub IntestazioneClassificaSocietaGSS(doc As clsPDFCreator, y As Single)
-        PDF.Testate(doc, y, {1.5, 2.5, 8, 16.5, 18.3}, "Pos.", "Società", "Gruppo", "Parziali", "Punti")
+        PDF.TestateColonne(doc, y, {1.5, 2.5, 8, 16.5, 18.3}, "Pos.", "Società", "Gruppo", "Parziali", "Punti")
     End Sub
 
     Private Sub ExpPDFClassificaSocietaCategoriaGSS(doc As clsPDFCreator, categoria As DatiCategoria, ByRef y As Single, dataStampa As Date)

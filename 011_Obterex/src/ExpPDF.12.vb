@@ -12,7 +12,7 @@ Partial Public Class ExpPDF
     ''' when the start is printed as absolute); y moves down two rows.
     ''' </summary>
     Private Sub RigaMinuto(doc As clsPDFCreator, tempo As TimeSpan, ByRef y As Single, g As DatiGara)
-        PDF.Riga(doc, 1.4, y + 0.3, 19.6, 0.05)
+        PDF.TracciaRiga(doc, 1.4, y + 0.3, 19.6, 0.05)
         If MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluto Then tempo = tempo.Add(g.TempoPartenza)
         y -= 0.4
         Scrivi(doc, 1.5, y, Engine.Utils.Instance.TsToString(tempo), 11, , "Fnt6")
@@ -25,16 +25,16 @@ Partial Public Class ExpPDF
     ''' </summary>
     Private Sub IntestazioneGriglia2(doc As clsPDFCreator, tempo As TimeSpan, ByRef y As Single, stampaPercorso As Boolean, g As DatiGara)
         RigaMinuto(doc, tempo, y, g)
-        PDF.Testate(doc, y, {1.6, 3, 4.8, 9.8}, "Pett.", "Callero", "Nome", "Società")
+        PDF.TestateColonne(doc, y, {1.6, 3, 4.8, 9.8}, "Pett.", "Callero", "Nome", "Società")
         If MyEngine.Instance.Opzioni.StampaGrigliaCard2 Then
-            PDF.Testate(doc, y, {13.8, 15.8}, "Categoria", "Backup")
+            PDF.TestateColonne(doc, y, {13.8, 15.8}, "Categoria", "Backup")
         ElseIf stampaPercorso Then
-            PDF.Testate(doc, y, {13.8, 15.8}, "Categoria", "Percorso")
+            PDF.TestateColonne(doc, y, {13.8, 15.8}, "Categoria", "Percorso")
         Else
-            PDF.Testata(doc, 14.8, y, "Categoria")
+            PDF.TestataColonna(doc, 14.8, y, "Categoria")
         End If
         Dim l As Single = IIf(stampaPercorso, 0.5, 0)
-        PDF.Testate(doc, y, {17.8 + l, 18.4 + l, 19 + l}, "PA", "NP", "MO")
+        PDF.TestateColonne(doc, y, {17.8 + l, 18.4 + l, 19 + l}, "PA", "NP", "MO")
     End Sub
 
     ''' <summary>
@@ -295,14 +295,14 @@ Partial Public Class ExpPDF
         PDF.AggiungiNumeroPagina(doc)
         PDF.AggiungiIntestazione(doc, LMP.T("CRONOLOGICO"), Gara, dataStampa)
         Dim x As Single = 2
-        PDF.Testata(doc, x, 25.6, "Prog.")
+        PDF.TestataColonna(doc, x, 25.6, "Prog.")
         x += 2
-        PDF.Testata(doc, x, 25.6, "Tempo")
+        PDF.TestataColonna(doc, x, 25.6, "Tempo")
         x += 2
         For Each c In {New KeyValuePair(Of Boolean, String)(pettorale, "Pett."), New KeyValuePair(Of Boolean, String)(nome, "Nome"),
                        New KeyValuePair(Of Boolean, String)(societa, "Società"), New KeyValuePair(Of Boolean, String)(stato, "Stato")}
             If Not c.Key Then Continue For
-            PDF.Testata(doc, x, 25.6, c.Value)
+            PDF.TestataColonna(doc, x, 25.6, c.Value)
             x += IIf(c.Value = "Pett.", 2, 4)
         Next
     End Sub
@@ -322,7 +322,7 @@ Partial Public Class ExpPDF
         Dim riserva = 2.5 + 0.4 * categoria.Frazionisti + 0.3 * Math.Ceiling(p.NumeroPunti / 63)
         StampaBlocco(doc, intestazione, dataStampa, y, cambioPagina,
             Sub(yy) IntestazioneCategoria(doc, yy, categoria, True), Continua(categoria.Nome),
-            Sub(yy) PDF.Testate(doc, yy, {3.2, 4.9, 8.9, 16.4, 17.7}, "Pett.", "Nome", "Naz", "Punti", "Tempo"),
+            Sub(yy) PDF.TestateColonne(doc, yy, {3.2, 4.9, 8.9, 16.4, 17.7}, "Pett.", "Nome", "Naz", "Punti", "Tempo"),
             Gara.GetPosizioniScoreTeam(categoria),
             Function(sq, yy)
                 Dim cla = sq.STSituazione = TypeSituazione.CLA
@@ -376,12 +376,12 @@ Partial Public Class ExpPDF
         StampaBlocco(doc, intestazione, dataStampa, y, cambioPagina,
             Sub(yy) IntestazioneCategoria(doc, yy, categoria, True), Continua(categoria.Nome),
             Sub(yy)
-                PDF.Testate(doc, yy, {3.2, 4.9, 8.7, 9.7}, "Pett.", "Nome", "Anno", "Naz")
+                PDF.TestateColonne(doc, yy, {3.2, 4.9, 8.7, 9.7}, "Pett.", "Nome", "Anno", "Naz")
                 If completa Then
                     Scrivi(doc, 15.2, yy, LMP.T("Gara") & "1", 10, , "Fnt6")
                     Scrivi(doc, 17.7, yy, LMP.T("Gara") & "2", 10, , "Fnt6")
                 Else
-                    PDF.Testata(doc, 17.7, yy, "Tempo")
+                    PDF.TestataColonna(doc, 17.7, yy, "Tempo")
                 End If
             End Sub,
             If(isf.GetClassifica(categoria.Nome, tipo), New List(Of DatiTeamISF)),
@@ -422,7 +422,7 @@ Partial Public Class ExpPDF
     ''' </summary>
     Private Sub TestaSquadra(doc As clsPDFCreator, y As Single, posizione As String, grande As Boolean, pettorale As Integer, nome As String, tempo As String)
         If grande Then
-            PDF.Riga(doc, 1, y + 0.35, 20, 0.025)
+            PDF.TracciaRiga(doc, 1, y + 0.35, 20, 0.025)
             doc.DrawText(2.2, y - 0.6, posizione, "Fnt6", 18, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)
         Else
             doc.DrawText(2.2, y, posizione, "Fnt6", 12, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)

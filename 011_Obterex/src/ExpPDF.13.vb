@@ -37,7 +37,7 @@ Partial Public Class ExpPDF
             StampaBlocco(doc, titolo, data, y, cambioPagina,
                 Sub(yy) Scrivi(doc, 2, yy, LMP.T("Percorso:") & " " & p.Nome, 14, , "Fnt6"), LMP.T("...Percorso:") & " " & p.Nome,
                 Sub(yy)
-                    PDF.Testate(doc, yy, {1.5, 2.5, 3.6, 10.1, 14.8, 15.8, 18}, "Pos.", "P.C.", "Nome", "Società", "Naz", "Categoria", "Tempo")
+                    PDF.TestateColonne(doc, yy, {1.5, 2.5, 3.6, 10.1, 14.8, 15.8, 18}, "Pos.", "P.C.", "Nome", "Società", "Naz", "Categoria", "Tempo")
                 End Sub,
                 Podio(ClassificaPercorso(p), soloPodio),
                 Function(atl, yy)
@@ -95,13 +95,13 @@ Partial Public Class ExpPDF
             If unaCategoriaPerPagina AndAlso y <> PDF.GetInizioY Then NuovaPagina(doc, titolo, data, y)
             StampaBlocco(doc, titolo, data, y, cambioPagina,
                 Sub(yy) PDF.AggiungiIntestazioneCategoria(doc, yy, c.Nome, iscritti:=LMP.T("Liberi") & String.Format(": {0}", vacanti.Count)), Continua(c.Nome),
-                Sub(yy) PDF.Testate(doc, yy, {1.6, 2.9, 4.6, 11.1, 18}, "Pett.", "Si-Card", "Nome", "Società", "Partenza"),
+                Sub(yy) PDF.TestateColonne(doc, yy, {1.6, 2.9, 4.6, 11.1, 18}, "Pett.", "Si-Card", "Nome", "Società", "Partenza"),
                 vacanti.SelectMany(Function(a) Enumerable.Repeat(a, IIf(x3, 3, 1))),
                 Function(atl, yy)
                     Scrivi(doc, 1.6, yy, atl.Pettorale.ToString)
                     ScriviDestra(doc, 4.2, yy, IIf(atl.CalleRo > 0, atl.CalleRo.ToString, ""))
-                    PDF.Riga(doc, 4.6, yy - 0.05, 10.8, 0.01)
-                    PDF.Riga(doc, 11.1, yy - 0.05, 17.6, 0.01)
+                    PDF.TracciaRiga(doc, 4.6, yy - 0.05, 10.8, 0.01)
+                    PDF.TracciaRiga(doc, 11.1, yy - 0.05, 17.6, 0.01)
                     Scrivi(doc, 18, yy, GetTempoPartenza(atl, assoluto, False))
                     Return yy - 0.6
                 End Function)

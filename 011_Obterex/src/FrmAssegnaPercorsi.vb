@@ -1,8 +1,9 @@
 Imports Obterex.Engine.Dati
 
 ''' <summary>
-''' Courses of the athletes of a multi-course race (relays, one man relay): set by hand for the
-''' selected athletes, or for everyone by AssegnaPercorsi.
+''' Courses of the athletes of a multi-course race (relays, one man relay), or the course variants
+''' of the runners of a Trail-O relay: set by hand for the selected athletes, or for everyone by
+''' AssegnaPercorsi.
 ''' </summary>
 Public Class FrmAssegnaPercorsi
 
@@ -12,11 +13,17 @@ Public Class FrmAssegnaPercorsi
         End Get
     End Property
 
+    Private ReadOnly Property Varianti As Boolean
+        Get
+            Return AssegnaPercorsi.Instance.VariantiTrail
+        End Get
+    End Property
+
     Private Sub FrmAssegnaPercorsi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LM.Translate(Me)
         lvAtleti.Columns.Add(LM.T("Pett."), 50)
         lvAtleti.Columns.Add(LM.T("Nome"), 220)
-        lvAtleti.Columns.Add(LM.T("Percorso"), 200)
+        lvAtleti.Columns.Add(If(Varianti, LM.T("Variante"), LM.T("Percorso")), 200)
         For Each cat As DatiCategoria In Gara.Categorie.Values
             cmbCategoria.Items.Add(cat)
         Next
@@ -26,7 +33,12 @@ Public Class FrmAssegnaPercorsi
     Private Sub cmbCategoria_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbCategoria.SelectedIndexChanged
         Dim cat = TryCast(cmbCategoria.SelectedItem, DatiCategoria)
         cmbPercorso.Items.Clear()
-        If cat IsNot Nothing Then cmbPercorso.Items.AddRange(AssegnaPercorsi.Instance.PercorsiCategoria(cat).ToArray())
+        If cat Is Nothing Then
+        ElseIf Not Varianti Then
+            cmbPercorso.Items.AddRange(AssegnaPercorsi.Instance.PercorsiCategoria(cat).ToArray())
+        ElseIf Gara.GetPercorso(cat) IsNot Nothing Then
+            cmbPercorso.Items.AddRange(Gara.GetPercorso(cat).GetVariantiTrail().ToArray())
+        End If
         CaricaAtleti()
     End Sub
 
@@ -37,7 +49,7 @@ Public Class FrmAssegnaPercorsi
         For Each at As DatiAtleta In Gara.GetAtletiCategoria(cat)
             Dim item = lvAtleti.Items.Add(at.Pettorale.ToString())
             item.SubItems.Add(at.GetNome())
-            item.SubItems.Add(at.Percorso)
+            item.SubItems.Add(If(Varianti, at.VarianteTrail, at.Percorso))
             item.Tag = at
         Next
     End Sub
@@ -52,14 +64,18 @@ Public Class FrmAssegnaPercorsi
             Exit Sub
         End If
         For Each item As ListViewItem In lvAtleti.SelectedItems
-            CType(item.Tag, DatiAtleta).Percorso = CStr(cmbPercorso.SelectedItem)
+            Dim at = CType(item.Tag, DatiAtleta)
+            If Varianti Then at.VarianteTrail = CStr(cmbPercorso.SelectedItem) Else at.Percorso = CStr(cmbPercorso.SelectedItem)
         Next
         CaricaAtleti()
     End Sub
 
     Private Sub cmdAutomatico_Click(sender As Object, e As EventArgs) Handles cmdAutomatico.Click
-        AssegnaPercorsi.Instance.RiassegnaPercorsi()
+        Dim scartate = AssegnaPercorsi.Instance.RiassegnaPercorsi()
         CaricaAtleti()
+        If scartate.Count > 0 Then
+            MessageBox.Show(LM.T("Varianti del percorso insufficienti per i frazionisti delle categorie: {0}", String.Join(", ", scartate.ToArray())), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
     End Sub
 
     Private Sub FrmAssegnaPercorsi_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed

@@ -97,7 +97,7 @@ Partial Class FrmIscrizioniConfig
         '
         'cmdOk
         '
-        Me.cmdOk.Location = New System.Drawing.Point(230, 150)
+        Me.cmdOk.Location = New System.Drawing.Point(230, 120)
         Me.cmdOk.Name = "cmdOk"
         Me.cmdOk.Size = New System.Drawing.Size(86, 28)
         Me.cmdOk.TabIndex = 7
@@ -106,7 +106,7 @@ Partial Class FrmIscrizioniConfig
         '
         'cmdAnnulla
         '
-        Me.cmdAnnulla.Location = New System.Drawing.Point(322, 150)
+        Me.cmdAnnulla.Location = New System.Drawing.Point(322, 120)
         Me.cmdAnnulla.Name = "cmdAnnulla"
         Me.cmdAnnulla.Size = New System.Drawing.Size(86, 28)
         Me.cmdAnnulla.TabIndex = 8
@@ -117,7 +117,7 @@ Partial Class FrmIscrizioniConfig
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(420, 190)
+        Me.ClientSize = New System.Drawing.Size(420, 160)
         Me.Controls.Add(Me.cmdAnnulla)
         Me.Controls.Add(Me.cmdOk)
         Me.Controls.Add(Me.GroupBox1)

@@ -90,7 +90,7 @@ Public Class FrmOOLImport
                 End If
                 a.ImportOOL = True
                 a.RicalcolaQuota(Gara)
-                If en.CustomEntryFee >= 0 Then
+                If en.CustomEntryFee > 0 Then
                     a.Quota = en.CustomEntryFee
                     a.QuotaManuale = True
                 End If

@@ -74,6 +74,17 @@ Namespace PDF
             Next
         End Sub
 
+        ''' <summary>
+        ''' Loads the QR code of a bib as image "QR" + bib.
+        ''' </summary>
+        Public Sub CaricaQR(doc As clsPDFCreator, pettorale As Integer)
+            Dim file = Path.Combine(Path.GetTempPath, "QR" & pettorale & ".png")
+            Using img = Gma.QrCodeNet.Utils.Instance.GetImage(pettorale.ToString)
+                img.Save(file, Drawing.Imaging.ImageFormat.Png)
+            End Using
+            doc.LoadImgFromBMPFile("QR" & pettorale, file)
+        End Sub
+
         Public Sub AggiungiNumeroPagina(doc As clsPDFCreator)
             doc.DrawText(20, 1, LMP.T("Pagina") & " " & doc.Pages, "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)
         End Sub
@@ -91,7 +102,7 @@ Namespace PDF
             doc.DrawText(1, 27.5, Trim(String.Format("{0}   {1:D}", luogo, dataGara)), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
             doc.DrawText(20, 28.6, dataStampa.ToString("dd/MM/yyyy HH:mm"), "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)
             doc.DrawImg("Img1", 16, 28, 3.58, 0.87)
-            Riga(doc, 1, 27, 20, 0.03)
+            TracciaRiga(doc, 1, 27, 20, 0.03)
         End Sub
 
         ''' <summary>
@@ -100,7 +111,7 @@ Namespace PDF
         ''' </summary>
         Public Sub AggiungiFondoPagina(doc As clsPDFCreator)
             doc.StartObject("Footers", clsPDFCreator.pdfObjectType.pdfAllPages)
-            Riga(doc, 1, 1.5, 20, 0.03)
+            TracciaRiga(doc, 1, 1.5, 20, 0.03)
             doc.DrawText(1, 1, "Obterex " & StrVersione & " " & strNomeVersione & " " & StrPieDiPagina & "       " & LMP.T("Licenza:") & " " & strNomeChiave, "Fnt5", 7, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
             doc.EndObject()
         End Sub
@@ -167,10 +178,10 @@ Namespace PDF
 
         Private Sub StampaDataHeader(doc As clsPDFCreator, x As Single, y As Single, pettorale As Boolean)
             Select Case MyEngine.Instance.Opzioni.StampaAnnoMode
-                Case TypeStampaAnno.Anno : Testata(doc, x, y, "Anno")
-                Case TypeStampaAnno.Data : Testata(doc, x, y, "Data")
-                Case TypeStampaAnno.Eta : Testata(doc, x, y, "Età")
-                Case TypeStampaAnno.Pettorale : If pettorale Then Testata(doc, x, y, "Pett.")
+                Case TypeStampaAnno.Anno : TestataColonna(doc, x, y, "Anno")
+                Case TypeStampaAnno.Data : TestataColonna(doc, x, y, "Data")
+                Case TypeStampaAnno.Eta : TestataColonna(doc, x, y, "Età")
+                Case TypeStampaAnno.Pettorale : If pettorale Then TestataColonna(doc, x, y, "Pett.")
             End Select
         End Sub
 
@@ -201,40 +212,40 @@ Namespace PDF
         ''' </summary>
         Public Sub IntestazioneGriglia(doc As clsPDFCreator, aggiungiCheck As Boolean, stampaPercorso As Boolean, Optional y As Single = 26)
             If aggiungiCheck Then
-                Testate(doc, y, {1.6, 3.2, 4.4, 6.1, 10.2}, "Tempo", "Pett.", "Callero", "Nome", "Società")
+                TestateColonne(doc, y, {1.6, 3.2, 4.4, 6.1, 10.2}, "Tempo", "Pett.", "Callero", "Nome", "Società")
                 If stampaPercorso Then
-                    Testate(doc, y, {14.3, 16}, "Categoria", "Percorso")
+                    TestateColonne(doc, y, {14.3, 16}, "Categoria", "Percorso")
                 Else
-                    Testata(doc, 15.3, y, "Categoria")
+                    TestataColonna(doc, 15.3, y, "Categoria")
                 End If
-                Testate(doc, y, {18.3, 18.9, 19.5}, "PA", "NP", "MO")
+                TestateColonne(doc, y, {18.3, 18.9, 19.5}, "PA", "NP", "MO")
             Else
-                Testate(doc, y, {1.6, 3.4, 4.9, 6.9, 11.2, 15.9}, "Tempo", "Pett.", "Callero", "Nome", "Società", "Categoria")
-                If stampaPercorso Then Testata(doc, 17.9, y, "Percorso")
+                TestateColonne(doc, y, {1.6, 3.4, 4.9, 6.9, 11.2, 15.9}, "Tempo", "Pett.", "Callero", "Nome", "Società", "Categoria")
+                If stampaPercorso Then TestataColonna(doc, 17.9, y, "Percorso")
             End If
         End Sub
 
         Public Sub IntestazioneGrigliaSocieta(doc As clsPDFCreator, y As Single, stampaPagato As Boolean, isMain As Boolean, stampaQuote As Boolean)
-            Testate(doc, y, {1.6, 3.1, 5.1, 9.6, 11.1}, "Pett.", "SI", "Nome", IIf(isMain, "Gare", "Partenza"), "Categoria")
+            TestateColonne(doc, y, {1.6, 3.1, 5.1, 9.6, 11.1}, "Pett.", "SI", "Nome", IIf(isMain, "Gare", "Partenza"), "Categoria")
             If stampaQuote Then
                 doc.DrawText(14.8, y, LMP.T("Quota"), "Fnt6", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)
-                If stampaPagato Then Testata(doc, 15.1, y, "P.")
+                If stampaPagato Then TestataColonna(doc, 15.1, y, "P.")
             End If
-            Testata(doc, IIf(stampaPagato, 15.7, 15.1), y, "Noleggio")
+            TestataColonna(doc, IIf(stampaPagato, 15.7, 15.1), y, "Noleggio")
         End Sub
 
         Public Sub IntestazioneGrigliaCategorie(doc As clsPDFCreator, y As Single, Optional stampaGare As Boolean = False)
-            Testate(doc, y, {1.6, 2.6, 4.1}, "Pett.", "Si-Card", "Nome")
+            TestateColonne(doc, y, {1.6, 2.6, 4.1}, "Pett.", "Si-Card", "Nome")
             StampaDataHeader(doc, 9.7, y, False)
-            Testate(doc, y, {11.1, 17.2, 18}, "Società", "Naz", IIf(stampaGare, "Gare", "Partenza"))
+            TestateColonne(doc, y, {11.1, 17.2, 18}, "Società", "Naz", IIf(stampaGare, "Gare", "Partenza"))
         End Sub
 
         Public Sub IntestazioneClassificaNew(doc As clsPDFCreator, y As Single, stampaPercorso As Boolean)
-            Testate(doc, y, {1.4, 2.6}, "Pos.", "Nome")
+            TestateColonne(doc, y, {1.4, 2.6}, "Pos.", "Nome")
             StampaDataHeader(doc, 7.7, y, True)
-            Testata(doc, 9.1, y, "Società")
-            If stampaPercorso Then Testata(doc, 12.8, y, "Percorso")
-            Testate(doc, y, {14.7, 15.6, 18.3}, "Naz", "Tempo", "Punti")
+            TestataColonna(doc, 9.1, y, "Società")
+            If stampaPercorso Then TestataColonna(doc, 12.8, y, "Percorso")
+            TestateColonne(doc, y, {14.7, 15.6, 18.3}, "Naz", "Tempo", "Punti")
         End Sub
 
         ''' <summary>
@@ -242,20 +253,20 @@ Namespace PDF
         ''' club (perSocieta), else the club.
         ''' </summary>
         Public Sub IntestazioneClassificaSplint(doc As clsPDFCreator, y As Single, score As Boolean, perSocieta As Boolean)
-            Testate(doc, y, {1.5, 3.6, 10.1}, "Pos.", "Nome", IIf(perSocieta, "Categoria", "Società"))
-            If score Then Testata(doc, 14.5, y, "Punti")
-            Testata(doc, 16.1, y, "Tempo")
+            TestateColonne(doc, y, {1.5, 3.6, 10.1}, "Pos.", "Nome", IIf(perSocieta, "Categoria", "Società"))
+            If score Then TestataColonna(doc, 14.5, y, "Punti")
+            TestataColonna(doc, 16.1, y, "Tempo")
         End Sub
 
         Public Sub IntestazioneListaAtletiGPS(doc As clsPDFCreator, y As Single)
             Dim card2 As Single = IIf(MyEngine.Instance.Opzioni.StampaGrigliaCard2, 1.4, 0)
-            Testate(doc, y, {1.1, 1.9}, "Pett.", "Card")
-            If card2 > 0 Then Testata(doc, 3.3, y, "Card2")
-            Testate(doc, y, {3.4 + card2, 7.9 + card2, 12.9 + card2, 15.7 + card2}, "Nome", "Società", "Categoria", "GPS")
+            TestateColonne(doc, y, {1.1, 1.9}, "Pett.", "Card")
+            If card2 > 0 Then TestataColonna(doc, 3.3, y, "Card2")
+            TestateColonne(doc, y, {3.4 + card2, 7.9 + card2, 12.9 + card2, 15.7 + card2}, "Nome", "Società", "Categoria", "GPS")
         End Sub
 
         Public Sub IntestazioneListaPercorsiAtleta(doc As clsPDFCreator, y As Single)
-            Testate(doc, y, {0.5, 1.4, 5.4, 6.6, 8.1, 10.6}, "Pett.", "Nome", "Società", "Categoria", "Percorso", "Sequenza")
+            TestateColonne(doc, y, {0.5, 1.4, 5.4, 6.6, 8.1, 10.6}, "Pett.", "Nome", "Società", "Categoria", "Percorso", "Sequenza")
         End Sub
 
         ''' <summary>
@@ -343,13 +354,13 @@ Namespace PDF
             Next
             Dim r = yTop
             Do While r > yBottom - 0.01
-                Riga(doc, xs(0), r, xs(xs.Length - 1), 0.02)
+                TracciaRiga(doc, xs(0), r, xs(xs.Length - 1), 0.02)
                 r -= rowHeight
             Loop
-            Riga(doc, xs(0), yBottom, xs(xs.Length - 1), 0.02)
+            TracciaRiga(doc, xs(0), yBottom, xs(xs.Length - 1), 0.02)
         End Sub
 
-        Friend Sub Riga(doc As clsPDFCreator, x1 As Single, y As Single, x2 As Single, spessore As Single)
+        Friend Sub TracciaRiga(doc As clsPDFCreator, x1 As Single, y As Single, x2 As Single, spessore As Single)
             doc.SetLineWidth(spessore)
             doc.SetColorStroke(RGB(0, 0, 0))
             doc.MoveTo(x1, y)
@@ -359,13 +370,13 @@ Namespace PDF
         ''' <summary>
         ''' A translated column title in bold 10.
         ''' </summary>
-        Friend Sub Testata(doc As clsPDFCreator, x As Single, y As Single, testo As String, Optional size As Single = 10)
+        Friend Sub TestataColonna(doc As clsPDFCreator, x As Single, y As Single, testo As String, Optional size As Single = 10)
             doc.DrawText(x, y, LMP.T(testo), "Fnt6", size, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
         End Sub
 
-        Friend Sub Testate(doc As clsPDFCreator, y As Single, xs As Double(), ParamArray testi As String())
+        Friend Sub TestateColonne(doc As clsPDFCreator, y As Single, xs As Double(), ParamArray testi As String())
             For i = 0 To testi.Length - 1
-                Testata(doc, xs(i), y, testi(i))
+                TestataColonna(doc, xs(i), y, testi(i))
             Next
         End Sub
 

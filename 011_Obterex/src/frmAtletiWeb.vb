@@ -1,3 +1,4 @@
+Imports Obterex.Net
 Imports Obterex.Engine.Dati
 
 ''' <summary>
@@ -42,7 +43,8 @@ Public Class frmAtletiWeb
     Private Sub cmdFiltro_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdFiltro.Click
         Dim frm As New FrmCercaFiltroWeb(Atleti)
         AddHandler frm.UpdateChanged, Sub() Mostra(frm.AtletiFiltrati)
-        frm.ShowDialog()
+        ' Left open beside the list, which follows each change of the filter.
+        frm.Show(Me)
     End Sub
 
     Private Sub cmdModifica_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdModifica.Click, lstAtleti.DoubleClick

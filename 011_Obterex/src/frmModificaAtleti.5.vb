@@ -55,4 +55,13 @@ Partial Public Class frmModificaAtleti
         MessageBox.Show(LM.T("Aggiunta società '{0}' all'elenco.", soc.Nome), LM.T("Società"), MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
+    ''' <summary>
+    ''' The Trail-O relay variants of the course of the chosen category.
+    ''' </summary>
+    Private Sub CaricaVariantiTrail()
+        cmbVariante.Items.Clear()
+        Dim per As DatiPercorso = Gara.GetPercorso(Gara.GetCategoria(CmbCategoria.Text))
+        If per IsNot Nothing Then cmbVariante.Items.AddRange(per.GetVariantiTrail().ToArray())
+    End Sub
+
 End Class

@@ -105,7 +105,7 @@ Friend Module FormsAComune
                       End Try
                   End Using
               End Sub)
-        If Errori.Count > 0 Then Throw Errori(0)
+        If Errori.Count > 0 Then Throw New InvalidOperationException("Passi nella finestra falliti", Errori(0))
     End Sub
 
 End Module

@@ -250,6 +250,39 @@ Public Class FormsAPreGara
     End Sub
 
     <Fact>
+    Public Sub AssegnaPercorsi_StaffettaTrail_VariantiDiverse_VariantiInsufficientiSegnalate()
+        Dim squadre As New List(Of List(Of DatiAtleta))
+        Dim messaggi As Integer
+        ConFinestra(Sub(main, r)
+                        Dim g = NuovaGara(TypeStatoGara.AtletiInseriti, TypeGara.Trail)
+                        g.TrailMode = TrailMode.Relay
+                        For Each c In {"H|P|a,b", "D|Q|a"}
+                            Dim v = c.Split("|"c)
+                            Dim per = Percorso(g, v(1))
+                            per.PuntiTrail.Add(New DatiPuntoPercorsoTrail)
+                            For Each codice In v(2).Split(","c)
+                                per.PuntiTrail.Add(New DatiPuntoPercorsoTrail With {.Variante = True, .CodiceVariante = codice})
+                            Next
+                            Categoria(g, v(0), v(1)).Frazionisti = 2
+                            Dim squadra As New List(Of DatiAtleta) From {Atleta(g, v(0) & "1", v(0)), Atleta(g, v(0) & "2", v(0))}
+                            Dim sta As New DatiStaffetta(g) With {.Nome = v(0), .Pettorale = squadre.Count + 1}
+                            sta.Atleti.AddRange(squadra.ConvertAll(Function(a) a.MyId))
+                            g.AddStaffetta(sta)
+                            squadre.Add(squadra)
+                        Next
+                        Dim prima = r.Messaggi.Count
+                        Scegli(main, main.MnuPreGaraAssegnaPercorsi)
+                        messaggi = r.Messaggi.Count - prima
+                    End Sub,
+                    Su(Of FrmAssegnaPercorsi)(Sub(f) Clic(f, "cmdAutomatico")))
+        Assert.Equal(1, messaggi)
+        Dim varianti = squadre(0).ConvertAll(Function(a) a.VarianteTrail)
+        varianti.Sort()
+        Assert.Equal(New String() {"a", "b"}, varianti.ToArray())
+        Assert.True(squadre(1).TrueForAll(Function(a) String.IsNullOrEmpty(a.VarianteTrail)))
+    End Sub
+
+    <Fact>
     Public Sub OrdineGriglia_ScambioDiPartenza_SenzaAtletaRifiutato()
         Dim a1, a2 As DatiAtleta
         Dim messaggi As Integer
@@ -266,6 +299,7 @@ Public Class FormsAPreGara
                         messaggi = r.Messaggi.Count - prima
                     End Sub,
                     Su(Of FrmOrdineGriglia)(Sub(f)
+                                                Ctl(Of ListBox)(f, "lstAtleti").SelectedIndex = -1
                                                 Clic(f, "cmdGiu")
                                                 Ctl(Of ListBox)(f, "lstAtleti").SelectedIndex = 0
                                                 Clic(f, "cmdGiu")

@@ -1,0 +1,304 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Obterex.Engine.Dati
+Imports Obterex.Engine.Enums
+Imports Obterex.Engine.Managers
+Imports Xunit
+
+''' <summary>
+''' The controls of Options → Settings, of the entries screen and of the athlete form, used from
+''' the main window's menus on a race built through the engine.
+''' </summary>
+Public Class HandlersTests
+
+    ''' <summary>
+    ''' A race with a file, so that closing the entries screen saves it (automatic saving).
+    ''' </summary>
+    Private Shared Function GaraConFile() As DatiGara
+        Dim g = NuovaGara(TypeStatoGara.AtletiInseriti)
+        MyEngine.Instance.Progetto.FileCorrente = Path.Combine(StartEnv.Root, Guid.NewGuid().ToString("N") & ".og4")
+        Percorso(g, "A")
+        Categoria(g, "M21", "A")
+        Return g
+    End Function
+
+    Private Shared Sub Voce(f As Form, nome As String)
+        f.MainMenuStrip.Items.Find(nome, True)(0).PerformClick()
+    End Sub
+
+    Private Shared Sub Seleziona(f As frmAtleti, a As DatiAtleta)
+        Dim lista = CType(f.GridAtleti.DataSource, IList)
+        f.GridAtleti.Selection.FocusRow(lista.IndexOf(a) + 1)
+    End Sub
+
+    ''' <summary>
+    ''' Surnames shown by the filtered grid, or Nothing while the full list is shown.
+    ''' </summary>
+    Private Shared Function Filtrati(f As frmAtleti) As String
+        If Not f.GridFiltro.Visible Then Return Nothing
+        Return String.Join(",", CType(f.GridFiltro.DataSource, IList).Cast(Of DatiAtleta).Select(Function(a) a.Cognome).OrderBy(Function(s) s))
+    End Function
+
+    <Fact>
+    Public Sub Impostazioni_OkSalvaNelFileDelleOpzioni()
+        Dim opz = MyEngine.Instance.Opzioni
+        Dim riavvia, portaAbilitata, bolloDisabilitato As Boolean
+        ConFinestra(Sub(main, r)
+                        Scegli(main, main.mnuOpzioniImpostazioni)
+                        opz.PosizioniPodio = 1
+                        opz.WebServerPort = 1
+                        MyEngine.Instance.ApriOpzioni()
+                    End Sub,
+                    Su(Of FrmImpostazioni)(Sub(f)
+                                               Ctl(Of TabControl)(f, "TabControl1").SelectedTab = Ctl(Of TabPage)(f, "TabRete")
+                                               Ctl(Of CheckBox)(f, "chkAbilitaWebServer").Checked = True
+                                               portaAbilitata = Ctl(Of TextBox)(f, "txtPortaWebServer").Enabled
+                                               riavvia = Ctl(Of Label)(f, "lblRiavvia").Visible
+                                               Ctl(Of CheckBox)(f, "chkAbilitaWebServer").Checked = False
+                                               Scrivi(f, "txtPortaWebServer", "9090")
+                                               Ctl(Of NumericUpDown)(f, "udPodio").Value = 7
+                                               Ctl(Of ComboBox)(f, "cmbStampaAnno").SelectedItem = TypeStampaAnno.Eta
+                                               Ctl(Of RadioButton)(f, "OptBackup5").Checked = True
+                                               Scrivi(f, "TxtPercorso", "/dati/crono.oc2")
+                                               Ctl(Of CheckBox)(f, "chkEsenteDaBollo").Checked = False
+                                               Ctl(Of CheckBox)(f, "chkStampaMarcaDaBollo").Checked = True
+                                               Ctl(Of CheckBox)(f, "chkEsenteDaBollo").Checked = True
+                                               bolloDisabilitato = Not Ctl(Of CheckBox)(f, "chkStampaMarcaDaBollo").Checked AndAlso Not Ctl(Of GroupBox)(f, "GroupBox1").Enabled
+                                               Clic(f, "CmdOk")
+                                           End Sub))
+        Assert.True(portaAbilitata)
+        Assert.True(riavvia)
+        Assert.True(bolloDisabilitato)
+        ' Read back from the options file over the values changed in memory.
+        Assert.Equal(7, opz.PosizioniPodio)
+        Assert.Equal(9090, opz.WebServerPort)
+        Assert.False(opz.EnableWebServer)
+        Assert.Equal(TypeStampaAnno.Eta, opz.StampaAnnoMode)
+        Assert.Equal(5, opz.LivelliBackup)
+        Assert.Equal("/dati/crono.oc2", opz.PercorsoCrono)
+        Assert.False(opz.StampaMarcaDaBollo)
+    End Sub
+
+    <Fact>
+    Public Sub Impostazioni_AnnullaNonSalva_PortaNonNumericaOFuoriIntervalloRifiutata()
+        Dim opz = MyEngine.Instance.Opzioni
+        Dim decimi As Boolean, porta As Integer
+        Dim dopoLettere As String = Nothing, dopoUscita As String = Nothing
+        Dim messaggi As Integer
+        ConFinestra(Sub(main, r)
+                        decimi = opz.StampaDecimi
+                        porta = opz.WebServerPort
+                        Dim prima = r.Messaggi.Count
+                        Scegli(main, main.mnuOpzioniImpostazioni)
+                        messaggi = r.Messaggi.Count - prima
+                    End Sub,
+                    Su(Of FrmImpostazioni)(Sub(f)
+                                               Ctl(Of TabControl)(f, "TabControl1").SelectedTab = Ctl(Of TabPage)(f, "TabRete")
+                                               Ctl(Of CheckBox)(f, "chkAbilitaWebServer").Checked = True
+                                               Dim txt = Ctl(Of TextBox)(f, "txtPortaWebServer")
+                                               txt.Text = "80a"
+                                               dopoLettere = txt.Text
+                                               txt.Text = "70000"
+                                               txt.Focus()
+                                               Ctl(Of CheckBox)(f, "chkAbilitaWebServer").Focus()
+                                               dopoUscita = txt.Text
+                                               Ctl(Of CheckBox)(f, "chkStampaDecimi").Checked = Not decimi
+                                               Clic(f, "CmdAnnulla")
+                                           End Sub))
+        Assert.Equal("", dopoLettere)
+        Assert.Equal(porta.ToString(), dopoUscita)
+        Assert.Equal(2, messaggi)
+        Assert.Equal(decimi, opz.StampaDecimi)
+        Assert.False(opz.EnableWebServer)
+        Assert.Equal(porta, opz.WebServerPort)
+    End Sub
+
+    <Fact>
+    Public Sub Concorrenti_AggiungiNuovo_EntraNellaGaraSalvata()
+        Dim g As DatiGara = Nothing
+        ConFinestra(Sub(main, r)
+                        g = GaraConFile()
+                        Scegli(main, main.MnuIscrizioni)
+                    End Sub,
+                    Su(Of frmAtleti)(Sub(f) Clic(f, "cmdAggiungi")),
+                    Su(Of frmModificaAtleti)(Sub(f)
+                                                 Scrivi(f, "txtCognome", "Verdi")
+                                                 Scrivi(f, "TxtNome", "Anna")
+                                                 Scrivi(f, "TxtCodiceSocieta", "7")
+                                                 Scrivi(f, "TxtSocieta", "Club 7")
+                                                 Ctl(Of ComboBox)(f, "CmbCategoria").SelectedIndex = 0
+                                                 Clic(f, "CmdSalva")
+                                             End Sub))
+        Dim a = g.Atleti.Values.Single()
+        Assert.Equal("Verdi", a.Cognome)
+        Assert.Equal("M21", a.Categoria)
+        Assert.Equal(1, a.Pettorale)
+        Assert.True(File.Exists(MyEngine.Instance.PercorsoFile))
+    End Sub
+
+    <Fact>
+    Public Sub Concorrenti_Apri_ModificaLAtletaSelezionato()
+        Dim rossi As DatiAtleta = Nothing
+        ConFinestra(Sub(main, r)
+                        Dim g = GaraConFile()
+                        Atleta(g, "Bianchi", "M21")
+                        rossi = Atleta(g, "Rossi", "M21")
+                        Scegli(main, main.MnuIscrizioni)
+                    End Sub,
+                    Su(Of frmAtleti)(Sub(f)
+                                         Seleziona(f, rossi)
+                                         Voce(f, "ApriToolStripMenuItem")
+                                     End Sub),
+                    Su(Of frmModificaAtleti)(Sub(f)
+                                                 Scrivi(f, "TxtNome", "Giulia")
+                                                 Clic(f, "CmdSalva")
+                                             End Sub))
+        Assert.Equal("Giulia", rossi.Nome)
+    End Sub
+
+    <Fact>
+    Public Sub Concorrenti_Elimina_SoloDopoConferma()
+        Dim g As DatiGara = Nothing
+        Dim rossi As DatiAtleta = Nothing
+        Dim dopoNo As Integer
+        Dim risp As Risponditore = Nothing
+        ConFinestra(Sub(main, r)
+                        g = GaraConFile()
+                        Atleta(g, "Bianchi", "M21")
+                        rossi = Atleta(g, "Rossi", "M21")
+                        risp = r
+                        Scegli(main, main.MnuIscrizioni)
+                    End Sub,
+                    Su(Of frmAtleti)(Sub(f)
+                                         Seleziona(f, rossi)
+                                         Clic(f, "cmdCancella")
+                                         dopoNo = CType(f.GridAtleti.DataSource, IList).Count
+                                         risp.Risposta = DialogResult.Yes
+                                         Clic(f, "cmdCancella")
+                                     End Sub))
+        Assert.Equal(2, dopoNo)
+        Assert.Equal("Bianchi", g.Atleti.Values.Single().Cognome)
+    End Sub
+
+    <Fact>
+    Public Sub Concorrenti_ControlliEFiltri_MostranoGliAtletiCheLiToccano()
+        Dim trovati As New Dictionary(Of String, String)
+        Dim tornaAllElenco As Boolean = True
+        ConFinestra(Sub(main, r)
+                        Dim g = GaraConFile()
+                        Dim b = Percorso(g, "B")
+                        b.NumeroPunti = 1
+                        b.SequenzaPunti(0) = 31
+                        Dim a = g.GetPercorso("A")
+                        a.NumeroPunti = 1
+                        a.SequenzaPunti(0) = 31
+                        g.GetCategoria("M21").Intervallo = 2
+                        Categoria(g, "W21", "B")
+                        Categoria(g, "M35", "Z")
+                        Dim dati = {"Rossi|M21|1|7|10:00|T1", "Bianchi|M21|1|7|10:02|T2", "Verdi|W21|3|8|10:00|", "Neri|M35|4|9|0:00|T4",
+                                    "Gialli|XX|5|10|10:30|T5", "Bianco|W21|6|11|10:40|T2", "{Libero}|M21|0|0|10:10|"}
+                        For Each d In dati
+                            Dim v = d.Split("|"c)
+                            Dim at = Atleta(g, v(0), v(1), CInt(v(3)))
+                            at.Pettorale = CInt(v(2))
+                            at.TempoPartenza = TimeSpan.Parse(v(4))
+                            at.Tessera = v(5)
+                            at.Vacante = v(0) = "{Libero}"
+                        Next
+                        If Not Elenchi.Instance.Societa.ContainsKey("ITA") Then Elenchi.Instance.Societa("ITA") = New Dictionary(Of Integer, ElencoSocieta)
+                        Elenchi.Instance.Societa("ITA")(7) = New ElencoSocieta With {.Codice = 7, .Nome = "Club 7", .Nazione = "ITA"}
+                        Scegli(main, main.MnuIscrizioni)
+                    End Sub,
+                    Su(Of frmAtleti)(Sub(f)
+                                         For Each nome In {"PettoraliToolStripMenuItem", "PercorsiToolStripMenuItem", "TempoPartenzaToolStripMenuItem",
+                                                           "CategorieToolStripMenuItem", "AtletiStessaSocietàToolStripMenuItem", "AtletiGiàIscrittiToolStripMenuItem",
+                                                           "PrimoPuntoToolStripMenuItem", "mnuTessereMancanti", "SpaziLiberiToolStripMenuItem",
+                                                           "CategoriaToolStripMenuItem", "SocietàToolStripMenuItem"}
+                                             Voce(f, nome)
+                                             trovati(nome) = Filtrati(f)
+                                             Clic(f, "cmdFiltro")
+                                             tornaAllElenco = tornaAllElenco AndAlso f.GridAtleti.Visible AndAlso Not f.cmdFiltro.Visible
+                                         Next
+                                     End Sub),
+                    Su(Of FrmSelCategorie)(Sub(f)
+                                               Dim cmb = Ctl(Of ComboBox)(f, "CmbCategoria")
+                                               cmb.SelectedItem = cmb.Items.Cast(Of DatiCategoria).First(Function(c) c.Nome = "W21")
+                                               Clic(f, "CmdOk")
+                                           End Sub),
+                    Su(Of FrmSelezionaSocieta)(Sub(f)
+                                                   Dim lst = Ctl(Of ListBox)(f, "listSocieta")
+                                                   lst.SelectedItem = lst.Items.Cast(Of ElencoSocieta).First(Function(s) s.Codice = 7)
+                                                   Clic(f, "cmdOk")
+                                               End Sub))
+        Assert.Equal("Bianchi,Rossi", trovati("PettoraliToolStripMenuItem"))
+        Assert.Equal("Gialli,Neri", trovati("PercorsiToolStripMenuItem"))
+        Assert.Equal("Neri", trovati("TempoPartenzaToolStripMenuItem"))
+        Assert.Equal("Gialli", trovati("CategorieToolStripMenuItem"))
+        Assert.Equal("Bianchi,Rossi", trovati("AtletiStessaSocietàToolStripMenuItem"))
+        Assert.Equal("Bianchi,Bianco", trovati("AtletiGiàIscrittiToolStripMenuItem"))
+        Assert.Equal("Rossi,Verdi", trovati("PrimoPuntoToolStripMenuItem"))
+        Assert.Equal("Verdi", trovati("mnuTessereMancanti"))
+        Assert.Equal("{Libero}", trovati("SpaziLiberiToolStripMenuItem"))
+        Assert.Equal("Bianco,Verdi", trovati("CategoriaToolStripMenuItem"))
+        Assert.Equal("Bianchi,Rossi", trovati("SocietàToolStripMenuItem"))
+        Assert.True(tornaAllElenco)
+    End Sub
+
+    <Fact>
+    Public Sub SchedaAtleta_CardDallElenco_SocietaAggiuntaAllElenco()
+        Dim g As DatiGara = Nothing
+        Dim cognome As String = Nothing
+        ConFinestra(Sub(main, r)
+                        g = GaraConFile()
+                        Elenchi.Instance.Atleti("TST") = New Dictionary(Of String, ElencoAtleta) From {
+                            {"TB1", New ElencoAtleta With {.Tessera = "TB1", .Cognome = "Blu", .Nome = "Marco", .CalleRo = 987654, .CodiceSocieta = 4321, .Data = New Date(1990, 5, 1)}}}
+                        Scegli(main, main.MnuIscrizioni)
+                    End Sub,
+                    Su(Of frmAtleti)(Sub(f) Clic(f, "cmdAggiungi")),
+                    Su(Of frmModificaAtleti)(Sub(f)
+                                                 Dim card = Ctl(Of TextBox)(f, "TxtCard")
+                                                 card.Text = "987654"
+                                                 card.Focus()
+                                                 Ctl(Of TextBox)(f, "TxtNome").Focus()
+                                                 cognome = Ctl(Of TextBox)(f, "txtCognome").Text
+                                                 Ctl(Of ComboBox)(f, "cmbNazioneSocieta").Text = "TST"
+                                                 Scrivi(f, "TxtSocieta", "Orient Blu")
+                                                 Clic(f, "cmdAggiungiSocieta")
+                                                 Ctl(Of ComboBox)(f, "CmbCategoria").SelectedIndex = 0
+                                                 Clic(f, "CmdSalva")
+                                             End Sub))
+        Assert.Equal("Blu", cognome)
+        Dim a = g.Atleti.Values.Single()
+        Assert.Equal("TB1", a.Tessera)
+        Assert.Equal(987654, a.CalleRo)
+        Assert.Equal("Orient Blu", New Elenchi().GetSocieta("TST")(4321).Nome)
+    End Sub
+
+    <Fact>
+    Public Sub SchedaAtleta_CategoriaMultidaysSbloccataEBloccata()
+        Dim stati As New List(Of Boolean)
+        Dim md As DatiAtletaMD = Nothing
+        ConFinestra(Sub(main, r)
+                        Dim g = GaraConFile()
+                        md = New DatiAtletaMD(New DatiAtleta With {.Cognome = "Rossi", .Nome = "Anna", .Categoria = "M21"})
+                        g.AddAtleta(md)
+                        Scegli(main, main.MnuIscrizioni)
+                    End Sub,
+                    Su(Of frmAtleti)(Sub(f)
+                                         Seleziona(f, md)
+                                         Clic(f, "cmdApri")
+                                     End Sub),
+                    Su(Of frmModificaAtleti)(Sub(f)
+                                                 Dim cat = Ctl(Of ComboBox)(f, "CmbCategoria")
+                                                 stati.Add(cat.Enabled)
+                                                 Clic(f, "cmdAbilitaCategoria")
+                                                 stati.Add(cat.Enabled)
+                                                 stati.Add(Ctl(Of Button)(f, "cmdAbilitaCategoria").Visible)
+                                                 Clic(f, "cmdDisabilitaCategoria")
+                                                 stati.Add(cat.Enabled)
+                                                 stati.Add(Ctl(Of Button)(f, "cmdAbilitaCategoria").Visible)
+                                             End Sub))
+        Assert.Equal({False, True, False, False, True}, stati.ToArray())
+    End Sub
+
+End Class
