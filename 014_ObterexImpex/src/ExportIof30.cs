@@ -34,10 +34,17 @@ namespace Obterex.Impex
 
         public void ExportResults(String file, DatiGara gara, IofExtension extension)
         {
+            using (XmlWriter writer = GetWriter(file))
+            {
+                ExportResults(writer, gara, extension);
+            }
+        }
+
+        public void ExportResults(XmlWriter writer, DatiGara gara, IofExtension extension)
+        {
             // Every export opens the root in the header writer and closes it with the lone
             // WriteEndElement before the document end; changing the header means keeping that
             // pairing.
-            using (XmlWriter writer = GetWriter(file))
             {
                 writer.WriteStartDocument();
                 {
@@ -98,6 +105,13 @@ namespace Obterex.Impex
         public void ExportResultsTeam(String file, DatiGara gara, IofExtension extension)
         {
             using (XmlWriter writer = GetWriter(file))
+            {
+                ExportResultsTeam(writer, gara, extension);
+            }
+        }
+
+        public void ExportResultsTeam(XmlWriter writer, DatiGara gara, IofExtension extension)
+        {
             {
                 writer.WriteStartDocument();
                 {
@@ -1032,7 +1046,8 @@ namespace Obterex.Impex
         #region export preview
         /// <summary>
         /// esporta su <paramref name="stream"/> in formato IOF xml, pensato per essere usato per anteprime.
-        /// Il documento è scritto senza dichiarazione xml; viene esportata solo la lista di partenza.
+        /// Il documento è scritto senza dichiarazione xml: la lista di partenza, oppure (Risultati, Full)
+        /// la lista dei risultati, a squadre nelle staffette.
         /// </summary>
         /// <param name="stream"></param>
         /// <param name="exportType"></param>
@@ -1048,6 +1063,14 @@ namespace Obterex.Impex
                 if (exportType == IofExport.StartList)
                 {
                     Instance.ExportStartList(xmlWriter, gara, extension);
+                }
+                else if (gara.TipoGara == TypeGara.Staffetta)
+                {
+                    Instance.ExportResultsTeam(xmlWriter, gara, extension);
+                }
+                else
+                {
+                    Instance.ExportResults(xmlWriter, gara, extension);
                 }
                 xmlWriter.Flush();
             }

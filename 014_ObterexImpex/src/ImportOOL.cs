@@ -2,7 +2,6 @@ using Obterex.Engine.Dati;
 using System;
 using System.Collections.Generic;
 using System.Xml;
-using Newtonsoft.Json;
 
 namespace Obterex.Impex
 {

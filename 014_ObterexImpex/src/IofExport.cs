@@ -16,6 +16,10 @@ namespace Obterex.Impex
     public enum IofExport
     {
         StartList,
+        /// <summary>The result list (team results in a relay).</summary>
+        Risultati,
+        /// <summary>The whole race as a result list: every competitor with start, status and result.</summary>
+        Full,
     }
 
     public enum IofExtension

@@ -284,7 +284,7 @@ namespace Obterex.Prints
             foreach (string res in resFont)
             {
                 string tempFileName = System.IO.Path.GetTempFileName();
-                Utils.Instance.SaveResourceFile(this.GetType().Assembly, res, tempFileName);
+                Evnovo.Utils.Instance.SaveResourceFile(this.GetType().Assembly, res, tempFileName);
                 FontCollection.AddFontFile(tempFileName);
             }
 
@@ -295,33 +295,33 @@ namespace Obterex.Prints
             // name.
             System.Drawing.FontFamily fontFamily = FontCollection.Families[0];
 
-            FontMain = new XFont("Arial", 0.35, XFontStyle.Bold, options);
-            FontHeader12 = new XFont("Arial", 0.42, XFontStyle.Bold, options);
-            FontHeader10 = new XFont("Arial", 0.35, XFontStyle.Regular, options);
-            FontHeader10Bold = new XFont("Arial", 0.35, XFontStyle.Bold, options);
-            FontHeader08 = new XFont("Arial", 0.28, XFontStyle.Regular, options);
-            FontHCol08 = new XFont(fontFamily, 0.28, XFontStyle.Bold, options);
+            FontMain = new XFont("Arial", 0.35, XFontStyleEx.Bold, options);
+            FontHeader12 = new XFont("Arial", 0.42, XFontStyleEx.Bold, options);
+            FontHeader10 = new XFont("Arial", 0.35, XFontStyleEx.Regular, options);
+            FontHeader10Bold = new XFont("Arial", 0.35, XFontStyleEx.Bold, options);
+            FontHeader08 = new XFont("Arial", 0.28, XFontStyleEx.Regular, options);
+            FontHCol08 = new XFont(fontFamily.Name, 0.28, XFontStyleEx.Bold, options);
 
-            FontCol07 = new XFont(fontFamily, 0.24, XFontStyle.Regular, options);
-            FontCol08 = new XFont(fontFamily, 0.28, XFontStyle.Regular, options);
-            FontCol08B = new XFont(fontFamily, 0.28, XFontStyle.Bold, options);
+            FontCol07 = new XFont(fontFamily.Name, 0.24, XFontStyleEx.Regular, options);
+            FontCol08 = new XFont(fontFamily.Name, 0.28, XFontStyleEx.Regular, options);
+            FontCol08B = new XFont(fontFamily.Name, 0.28, XFontStyleEx.Bold, options);
 
-            FontPageNo08 = new XFont("Arial", 0.28, XFontStyle.Regular, options);
+            FontPageNo08 = new XFont("Arial", 0.28, XFontStyleEx.Regular, options);
 
-            FontFooter08 = new XFont("Arial", 0.28, XFontStyle.Regular, options);
-            FontFooter07 = new XFont("Arial", 0.24, XFontStyle.Regular, options);
+            FontFooter08 = new XFont("Arial", 0.28, XFontStyleEx.Regular, options);
+            FontFooter07 = new XFont("Arial", 0.24, XFontStyleEx.Regular, options);
 
-            FontSplit = new XFont(fontFamily, 0.24, XFontStyle.Regular, options);
-            FontSplitMin = new XFont(fontFamily, 0.20, XFontStyle.Regular, options);
-            FontSplitGrassetto = new XFont(fontFamily, 0.24, XFontStyle.Bold, options);
-            FontSplitBarrato = new XFont(fontFamily, 0.24, XFontStyle.Strikeout, options);
-            FontSplitItalic = new XFont(fontFamily, 0.24, XFontStyle.Italic, options);
+            FontSplit = new XFont(fontFamily.Name, 0.24, XFontStyleEx.Regular, options);
+            FontSplitMin = new XFont(fontFamily.Name, 0.20, XFontStyleEx.Regular, options);
+            FontSplitGrassetto = new XFont(fontFamily.Name, 0.24, XFontStyleEx.Bold, options);
+            FontSplitBarrato = new XFont(fontFamily.Name, 0.24, XFontStyleEx.Strikeout, options);
+            FontSplitItalic = new XFont(fontFamily.Name, 0.24, XFontStyleEx.Italic, options);
 
-            FontLegendTitle = new XFont(fontFamily, 0.28, XFontStyle.Bold, options);
-            FontLegendText = new XFont(fontFamily, 0.24, XFontStyle.Regular, options);
-            FontLegendTextGrassetto = new XFont(fontFamily, 0.24, XFontStyle.Bold, options);
+            FontLegendTitle = new XFont(fontFamily.Name, 0.28, XFontStyleEx.Bold, options);
+            FontLegendText = new XFont(fontFamily.Name, 0.24, XFontStyleEx.Regular, options);
+            FontLegendTextGrassetto = new XFont(fontFamily.Name, 0.24, XFontStyleEx.Bold, options);
 
-            FontTestoFoto = new XFont(fontFamily, 0.35, XFontStyle.Bold, options);
+            FontTestoFoto = new XFont(fontFamily.Name, 0.35, XFontStyleEx.Bold, options);
 
             // Photos are looked up as <WRE>.jpg, first in the Custom subfolder and then in this
             // folder.
@@ -361,7 +361,6 @@ namespace Obterex.Prints
                 PdfPage page = pdf.AddPage();
                 page.Size = PdfSharp.PageSize.A4;
                 XGraphics gfx = XGraphics.FromPdfPage(page, XGraphicsUnit.Centimeter);
-                gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                 // The sample strings stand in for place and race name; the page only shows the
                 // layout of the by-country header.
@@ -696,7 +695,6 @@ namespace Obterex.Prints
                             PdfPage page1 = pdf.AddPage();
                             page1.Size = PdfSharp.PageSize.A4;
                             gfx = XGraphics.FromPdfPage(page1, XGraphicsUnit.Centimeter);
-                            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                             pages.Add(gfx);
 
@@ -830,7 +828,6 @@ namespace Obterex.Prints
                             PdfPage page1 = pdf.AddPage();
                             page1.Size = PdfSharp.PageSize.A4;
                             gfx = XGraphics.FromPdfPage(page1, XGraphicsUnit.Centimeter);
-                            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                             pages.Add(gfx);
 
@@ -978,7 +975,6 @@ namespace Obterex.Prints
                     PdfPage page1 = pdf.AddPage();
                     page1.Size = PdfSharp.PageSize.A4;
                     gfx = XGraphics.FromPdfPage(page1, XGraphicsUnit.Centimeter);
-                    gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                     pages.Add(gfx);
 
@@ -1159,7 +1155,6 @@ namespace Obterex.Prints
                             PdfPage page1 = pdf.AddPage();
                             page1.Size = PdfSharp.PageSize.A4;
                             gfx = XGraphics.FromPdfPage(page1, XGraphicsUnit.Centimeter);
-                            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                             pages.Add(gfx);
 
@@ -1324,7 +1319,6 @@ namespace Obterex.Prints
                     PdfPage page1 = pdf.AddPage();
                     page1.Size = PdfSharp.PageSize.A4;
                     gfx = XGraphics.FromPdfPage(page1, XGraphicsUnit.Centimeter);
-                    gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                     pages.Add(gfx);
 
@@ -1562,7 +1556,6 @@ namespace Obterex.Prints
                             PdfPage page1 = pdf.AddPage();
                             page1.Size = PdfSharp.PageSize.A4;
                             gfx = XGraphics.FromPdfPage(page1, XGraphicsUnit.Centimeter);
-                            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                             pages.Add(gfx);
 
@@ -1740,7 +1733,6 @@ namespace Obterex.Prints
                             PdfPage page1 = pdf.AddPage();
                             page1.Size = PdfSharp.PageSize.A4;
                             gfx = XGraphics.FromPdfPage(page1, XGraphicsUnit.Centimeter);
-                            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                             pages.Add(gfx);
 
@@ -2119,7 +2111,6 @@ namespace Obterex.Prints
                             PdfPage page = pdf.AddPage();
                             page.Size = PdfSharp.PageSize.A4;
                             gfx = XGraphics.FromPdfPage(page, XGraphicsUnit.Centimeter);
-                            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                             pages.Add(gfx);
 
@@ -2236,7 +2227,6 @@ namespace Obterex.Prints
                             PdfPage page = pdf.AddPage();
                             page.Size = PdfSharp.PageSize.A4;
                             gfx = XGraphics.FromPdfPage(page, XGraphicsUnit.Centimeter);
-                            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                             pages.Add(gfx);
 
@@ -2386,7 +2376,6 @@ namespace Obterex.Prints
                             PdfPage page = pdf.AddPage();
                             page.Size = PdfSharp.PageSize.A4;
                             gfx = XGraphics.FromPdfPage(page, XGraphicsUnit.Centimeter);
-                            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                             pages.Add(gfx);
 
@@ -2607,7 +2596,6 @@ namespace Obterex.Prints
                             PdfPage page = pdf.AddPage();
                             page.Size = PdfSharp.PageSize.A4;
                             gfx = XGraphics.FromPdfPage(page, XGraphicsUnit.Centimeter);
-                            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                             pages.Add(gfx);
 
@@ -2710,7 +2698,6 @@ namespace Obterex.Prints
                             PdfPage page = pdf.AddPage();
                             page.Size = PdfSharp.PageSize.A4;
                             gfx = XGraphics.FromPdfPage(page, XGraphicsUnit.Centimeter);
-                            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                             pages.Add(gfx);
 
@@ -2908,7 +2895,6 @@ namespace Obterex.Prints
                             page = pdf.AddPage();
                             page.Size = PdfSharp.PageSize.A4;
                             gfx = XGraphics.FromPdfPage(page, XGraphicsUnit.Centimeter);
-                            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
                             pages.Add(gfx);
 
@@ -3285,24 +3271,24 @@ namespace Obterex.Prints
             if (LogoImage == null && Config.Logo.Image != null)
             {
                 // XImages are created once from the config's GDI+ images and reused on every page.
-                LogoImage = XImage.FromGdiPlusImage(Config.Logo.Image);
+                LogoImage = XImageGdi.FromGdiPlusImage(Config.Logo.Image);
             }
 
             // logo sport
             if (LogoSport == null && Config.LogoSport.Image != null)
             {
-                LogoSport = XImage.FromGdiPlusImage(Config.LogoSport.Image);
+                LogoSport = XImageGdi.FromGdiPlusImage(Config.LogoSport.Image);
             }
 
             //logo sponsor
             if (LogoSponsor == null && Config.LogoSponsor.Image != null)
             {
-                LogoSponsor = XImage.FromGdiPlusImage(Config.LogoSponsor.Image);
+                LogoSponsor = XImageGdi.FromGdiPlusImage(Config.LogoSponsor.Image);
             }
 
             if (LogoObterex == null && Config.LogoObterex.Image != null)
             {
-                LogoObterex = XImage.FromGdiPlusImage(Config.LogoObterex.Image);
+                LogoObterex = XImageGdi.FromGdiPlusImage(Config.LogoObterex.Image);
             }
 
             if (LogoImage != null)
@@ -3451,7 +3437,6 @@ namespace Obterex.Prints
             page = pdf.AddPage();
             page.Size = PdfSharp.PageSize.A4;
             gfx = XGraphics.FromPdfPage(page, XGraphicsUnit.Centimeter);
-            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
             // The class appears in the title only with StampaCategoriaTitolo.
             string luogo = Config.StampaCategoriaTitolo ? FormatDescrizioneGara(categoria, gara.DescrizioneGara) : (gara.DescrizioneGara);
 
@@ -3470,7 +3455,6 @@ namespace Obterex.Prints
             page = pdf.AddPage();
             page.Size = PdfSharp.PageSize.A4;
             gfx = XGraphics.FromPdfPage(page, XGraphicsUnit.Centimeter);
-            gfx.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic;
 
             CreateCommon(page, gfx, gara.Luogo, FormatDescrizioneGara(categoria, gara.DescrizioneGara));
             CreateHeader(page, gfx, split ? "Split Time" : "Result", gara, now);
@@ -4356,7 +4340,7 @@ namespace Obterex.Prints
             {
                 // The placeholder is loaded once and reused; athlete photos are read from disk on
                 // every call.
-                ImgVuota = XImage.FromGdiPlusImage(ImgLib.GetResImage(GetType().Assembly, "Obterex.Prints.IOC.Images.FotoVuota.png"));
+                ImgVuota = XImageGdi.FromGdiPlusImage(ImgLib.GetResImage(GetType().Assembly, "Obterex.Prints.IOC.Images.FotoVuota.png"));
             }
             XImage img = ImgVuota;
 

@@ -151,7 +151,7 @@ namespace Obterex.Prints
             {
                 var resFile = Path.GetTempFileName();
 
-                Utils.Instance.SaveResourceFile(this.GetType().Assembly, item, resFile);
+                Evnovo.Utils.Instance.SaveResourceFile(this.GetType().Assembly, item, resFile);
 
                 this.FontCollection.AddFontFile(resFile);
             }
@@ -1407,7 +1407,7 @@ namespace Obterex.Prints
 
             foreach (var gara in MyEngine.Instance.Progetto.Gare)
             {
-                if (gara.StatoGara >= StatoGara.Chiusa)
+                if (gara.StatoGara >= TypeStatoGara.GaraChiusa)
                     if (gara.ClassificaMD)
                         count++;
             }
@@ -1427,7 +1427,7 @@ namespace Obterex.Prints
 
             if (cfg.Image.Width <= 1) return false;
 
-            g.DrawImage(cfg.Image, cfg.X, cfg.Y, cfg.W, cfg.H);
+            g.DrawImage(cfg.Image, (float)cfg.X, (float)cfg.Y, (float)cfg.W, (float)cfg.H);
 
             return true;
         }

@@ -19,7 +19,7 @@ Public Class CronoTests
     <Fact>
     Public Sub IlProgrammaSiAvviaFinoAllaFinestraPrincipale()
         Dim dir = Path.Combine(Root, "avvio")
-        Dim psi As New ProcessStartInfo("mono", """" & GetType(Crono.frmMain).Assembly.Location & """") With {.UseShellExecute = False}
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "crono.exe") & """") With {.UseShellExecute = False, .RedirectStandardError = True}
         psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(dir, "config")
         psi.EnvironmentVariables("HOME") = dir
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
@@ -37,6 +37,7 @@ Public Class CronoTests
                         s.WaitForExit()
                     End Using
                 End While
+                If p.HasExited Then Console.WriteLine("ERR " & p.StandardError.ReadToEnd())
                 Assert.True(trovata)
                 Assert.False(p.HasExited)
             Finally
@@ -179,6 +180,7 @@ Public Class CronoTests
                           main.mnuWebServer.PerformClick()
                           Assert.Equal("/ORServer.raceinfo.jsp", srv.Prossima())
                           Dim coda = Application.OpenForms.OfType(Of Crono.FrmWebServer).Single()
+                          Console.WriteLine("CTX " & If(Threading.SynchronizationContext.Current?.GetType().FullName, "none"))
                           Dim limite = DateTime.Now.AddSeconds(15)
                           While Not coda.lblTest.Text.Contains(srv.Indirizzo) AndAlso DateTime.Now < limite
                               Application.DoEvents()

@@ -1,5 +1,6 @@
 using System;
 using System.IO;
+using System.Runtime.CompilerServices;
 using Obterex;
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
@@ -22,6 +23,16 @@ namespace Engine.Tests
             Environment.SetEnvironmentVariable("APPDATA", Path.Combine(Root, "config"));
             Environment.SetEnvironmentVariable("TMPDIR", Path.Combine(Root, "tmp"));
             Directory.CreateDirectory(Path.Combine(Root, "tmp"));
+            Avvia();
+        }
+
+        /// <summary>
+        /// Mono may start the engine as soon as it compiles a method that names it, so the engine
+        /// is named only in a method compiled after the folders above are set.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.NoInlining)]
+        private static void Avvia()
+        {
             MyEngine.Instance.MaxAtleti = 50;
         }
 

@@ -30,7 +30,7 @@ namespace Obterex.Engine.Dati
     {
       get
       {
-        return Decrypt(PasswordFtpH, "");
+        return Decrypt(PasswordFtpH, "KEY_HERE");
       }
       set
       {

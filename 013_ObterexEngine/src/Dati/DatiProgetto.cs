@@ -468,12 +468,20 @@ namespace Obterex.Engine.Dati
         }
 
         /// <summary>
-        /// Path of the project's image of this type; "" where it has none.
+        /// Path of the project's image of this type; a project without one gets the default.
         /// </summary>
         private string GetImage(ImageResType type)
         {
+            string file = CercaImmagine(type);
+            if (file != "") return file;
+            SetImageDefault(type);
+            return CercaImmagine(type);
+        }
+
+        private string CercaImmagine(ImageResType type)
+        {
             string dir = Path.Combine(TempDirectory ?? "", "Immagini");
-            if (!Directory.Exists(dir)) return "";
+            if (TempDirectory == null || !Directory.Exists(dir)) return "";
             string[] files = Directory.GetFiles(dir, type + ".*");
             return files.Length > 0 ? files[0] : "";
         }
@@ -488,7 +496,7 @@ namespace Obterex.Engine.Dati
 
         private void RimuoviImmagine(ImageResType type)
         {
-            string file = GetImage(type);
+            string file = CercaImmagine(type);
             if (file != "") File.Delete(file);
         }
 

@@ -6,7 +6,6 @@ using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using Evnovo.Langs;
-using Ionic.Zip;
 using Obterex.Engine;
 using Obterex.Engine.Compare;
 using Obterex.Engine.Dati;
@@ -430,12 +429,12 @@ namespace Obterex.Prints.STD
                 Cursor.Current = Cursors.WaitCursor;
 
                 // creazione dei font dalle opzioni
-                XFont fontStampaNumero = (opzioni.stampaNumero) ? new XFont(opzioni.StrCarNumero, ConvertFontSize(opzioni.IntDimCarNumero), opzioni.BlnBoldNumero ? XFontStyle.Bold : XFontStyle.Regular, Options) : null;
-                XFont fontStampaNome = (opzioni.stampaNome) ? new XFont(opzioni.StrCarNome, ConvertFontSize(opzioni.IntDimCarNome), opzioni.BlnBoldNome ? XFontStyle.Bold : XFontStyle.Regular, Options) : null;
-                XFont fontStampaTempo = (opzioni.stampaTempo) ? new XFont(opzioni.StrCarTempo, ConvertFontSize(opzioni.IntDimCarTempo), opzioni.BlnBoldTempo ? XFontStyle.Bold : XFontStyle.Regular, Options) : null;
-                XFont fontStampaIntestazione = (opzioni.stampaIntestazione) ? new XFont(opzioni.StrCarIntestazione, ConvertFontSize(opzioni.IntDimCarIntestazione), opzioni.BlnBoldIntestazione ? XFontStyle.Bold : XFontStyle.Regular, Options) : null;
-                XFont fontStampaSocieta = opzioni.stampaCodiceSocieta ? new XFont("Arial", 0.42, XFontStyle.Regular, Options) : null;
-                XFont fontStampaBarCode = (opzioni.stampaBarCode) ? new XFont("BARCODE", ConvertFontSize(opzioni.IntDimCarBarcode), XFontStyle.Regular, Options) : null;
+                XFont fontStampaNumero = (opzioni.stampaNumero) ? new XFont(opzioni.StrCarNumero, ConvertFontSize(opzioni.IntDimCarNumero), opzioni.BlnBoldNumero ? XFontStyleEx.Bold : XFontStyleEx.Regular, Options) : null;
+                XFont fontStampaNome = (opzioni.stampaNome) ? new XFont(opzioni.StrCarNome, ConvertFontSize(opzioni.IntDimCarNome), opzioni.BlnBoldNome ? XFontStyleEx.Bold : XFontStyleEx.Regular, Options) : null;
+                XFont fontStampaTempo = (opzioni.stampaTempo) ? new XFont(opzioni.StrCarTempo, ConvertFontSize(opzioni.IntDimCarTempo), opzioni.BlnBoldTempo ? XFontStyleEx.Bold : XFontStyleEx.Regular, Options) : null;
+                XFont fontStampaIntestazione = (opzioni.stampaIntestazione) ? new XFont(opzioni.StrCarIntestazione, ConvertFontSize(opzioni.IntDimCarIntestazione), opzioni.BlnBoldIntestazione ? XFontStyleEx.Bold : XFontStyleEx.Regular, Options) : null;
+                XFont fontStampaSocieta = opzioni.stampaCodiceSocieta ? new XFont("Arial", 0.42, XFontStyleEx.Regular, Options) : null;
+                XFont fontStampaBarCode = (opzioni.stampaBarCode) ? new XFont("BARCODE", ConvertFontSize(opzioni.IntDimCarBarcode), XFontStyleEx.Regular, Options) : null;
                 XImage immagine = null;
                 // If the background image cannot be loaded, bibs are printed without a background
                 // instead of failing.

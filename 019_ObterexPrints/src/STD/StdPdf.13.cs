@@ -243,7 +243,7 @@ namespace Obterex.Prints.STD
             {
                 // Only races whose runners have finished and that belong to the multi-day ranking
                 // count.
-                if (gara.StatoGara >= StatoGara.FineGaraAtleti && gara.ClassificaMD)
+                if (gara.StatoGara >= TypeStatoGara.GaraChiusa && gara.ClassificaMD)
                 {
                     Gare.Add(gara);
                     TotaleGareValide++;

@@ -598,7 +598,7 @@ namespace Obterex.Prints.STD
                         {
                             // With the CATEGORIA filter, only the category named in scT.Categoria
                             // is printed.
-                            if ((scT.Filtri & FilterSC.CATEGORIA) == FilterSC.CATEGORIA)
+                            if ((scT.Filtri & TypeFiltroSC.Categoria) == TypeFiltroSC.Categoria)
                             {
                                 if (c.Nome != scT.Categoria)
                                 {

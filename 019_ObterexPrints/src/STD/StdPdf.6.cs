@@ -281,10 +281,10 @@ namespace Obterex.Prints.STD
         {
             //Font
             double parY = y;
-            XFont fontBarkCode = new XFont("3 of 9 Barcode", ConvertPointsToCm(fontSizeBar), XFontStyle.Regular, Options);
-            XFont fontLittleBarkCode = new XFont(MainFontName, ConvertPointsToCm(fontSizeBar), XFontStyle.Regular, Options);
-            XFont fontNumberName = new XFont(MainFontName, ConvertPointsToCm(fontSizeNome), XFontStyle.Regular, Options);
-            XFont fontPart = new XFont(MainFontName, ConvertPointsToCm(fontSizePart), XFontStyle.Regular, Options);
+            XFont fontBarkCode = new XFont("3 of 9 Barcode", ConvertPointsToCm(fontSizeBar), XFontStyleEx.Regular, Options);
+            XFont fontLittleBarkCode = new XFont(MainFontName, ConvertPointsToCm(fontSizeBar), XFontStyleEx.Regular, Options);
+            XFont fontNumberName = new XFont(MainFontName, ConvertPointsToCm(fontSizeNome), XFontStyleEx.Regular, Options);
+            XFont fontPart = new XFont(MainFontName, ConvertPointsToCm(fontSizePart), XFontStyleEx.Regular, Options);
             //pett
             gfx.DrawString($"*{atleta.Pettorale:D4}*", fontBarkCode, XBrushes.Black, x, parY);
             // The readable number beside the barcode comes from GetPettorale(Gara), not from

@@ -574,7 +574,7 @@ namespace Obterex.Prints.STD
                         }
                         else
                         {
-                            gfx.DrawString(GetTempoPartenza(atl, partenzeAnticipate), Font, XBrushes.Black, 9.6, y);
+                            gfx.DrawString(GetTempoPartenza(atl, partenzeAnticipate, false), Font, XBrushes.Black, 9.6, y);
                         }
                     }
                 }
@@ -641,7 +641,7 @@ namespace Obterex.Prints.STD
 
                 gfx.DrawString(LMP.T("TOTALE:", null), Font, XBrushes.Black, 11.1, y);
                 DrawTextRight(gfx, Font, 14.8, y, string.Format("{0:F2}", totale));
-                gfx.DrawString(GetIscritti(atleti), Font, XBrushes.Black, 18, y);
+                gfx.DrawString(GetIscritti(atleti, stampaVacanti), Font, XBrushes.Black, 18, y);
                 y += ROW_HEIGHT;
 
                 if (MyEngine.Instance.Opzioni.StampaFirmaSocieta)
@@ -663,7 +663,7 @@ namespace Obterex.Prints.STD
                 {
                     gfx.DrawString(LMP.T("TOTALE:", null), Font, XBrushes.Black, 11.1, y);
                     DrawTextRight(gfx, Font, 14.8, y, string.Format("{0:F2}", totale));
-                    gfx.DrawString(GetIscritti(atleti), Font, XBrushes.Black, 18, y);
+                    gfx.DrawString(GetIscritti(atleti, stampaVacanti), Font, XBrushes.Black, 18, y);
                     y += ROW_HEIGHT;
                 }
 

@@ -1,7 +1,4 @@
 using Evnovo.Nations;
-using Gma.QrCodeNet.Encoding;
-using Gma.QrCodeNet.Encoding.Windows.Render;
-using Ionic.Zip;
 using Obterex.Engine;
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
@@ -411,7 +408,7 @@ namespace Obterex.Prints.STD
             gfx.DrawLine(penFooter, 1, STOP_Y_AREA, 20, STOP_Y_AREA);
             // Invariant culture keeps the slashes literal in every locale.
             DrawTextRightPos(gfx, FontFooter07, 20, 28.05, string.Format(CultureInfo.InvariantCulture, "{0:dd/MM/yyyy HH:mm}", dataStampa));
-            gfx.DrawImage(LogoObterex, 1, 28.1, 2, 0.45);
+            gfx.DrawImage(XImageGdi.FromGdiPlusImage(LogoObterex), 1, 28.1, 2, 0.45);
             XRect rect = new XRect(0, 28.1, A4_WIDTH_CM, 0.8);
             gfx.DrawString(Footer, FontFooter07I, XBrushes.Black, rect, XStringFormats.TopCenter);
         }
@@ -426,7 +423,6 @@ namespace Obterex.Prints.STD
             page.Size = PageSize.A4;
             page.Orientation = oriententation;
             gfx = XGraphics.FromPdfPage(page, XGraphicsUnit.Centimeter);
-            gfx.MFEH = PdfFontEmbedding.Automatic;
             Gfxs.Add(gfx);
         }
 
@@ -550,7 +546,7 @@ namespace Obterex.Prints.STD
                 // are not cached, so each lookup scans the list again.
                 if (dn.IsoA3 == nazione || dn.IOC == nazione)
                 {
-                    Image bmp = DatiNazione.GetBandieraNazione(dn);
+                    XImage bmp = XImageGdi.FromGdiPlusImage(DatiNazione.GetBandieraNazione(dn));
                     ImmaginiNazione[nazione] = bmp;
                     return bmp;
                 }

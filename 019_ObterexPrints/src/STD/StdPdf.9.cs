@@ -140,36 +140,36 @@ namespace Obterex.Prints.STD
 
             // Sizes are in page units matching ConvertPointsToCm. For example, 0.32 is about 9 pt
             // and 0.42 about 12 pt.
-            Font = new XFont(fontName, 0.32, XFontStyle.Regular, Options);
-            FontSmall = new XFont(fontName, 0.26, XFontStyle.Regular, Options);
-            FontSplit = new XFont("Arial", 0.22, XFontStyle.Regular, Options);
+            Font = new XFont(fontName, 0.32, XFontStyleEx.Regular, Options);
+            FontSmall = new XFont(fontName, 0.26, XFontStyleEx.Regular, Options);
+            FontSplit = new XFont("Arial", 0.22, XFontStyleEx.Regular, Options);
 
-            Font10B = new XFont("Arial", 0.32, XFontStyle.Bold, Options);
-            FontHeader06 = new XFont(fontName, 0.22, XFontStyle.Bold, Options);
-            FontHeader08B = new XFont(fontName, 0.28, XFontStyle.Bold, Options);
-            FontHeader10B = new XFont(fontName, 0.35, XFontStyle.Bold, Options);
-            FontHeader11B = new XFont(fontName, 0.39, XFontStyle.Bold, Options);
-            FontHeader12B = new XFont(fontName, 0.42, XFontStyle.Bold, Options);     //Convert dal docto alla font metrica PDF. 1 Punto = 0.03527
-            FontHeader18B = new XFont(fontName, ConvertPointsToCm(18), XFontStyle.Bold, Options); //Convert dal docto alla font metrica PDF. 1 Punto = 0.03527
+            Font10B = new XFont("Arial", 0.32, XFontStyleEx.Bold, Options);
+            FontHeader06 = new XFont(fontName, 0.22, XFontStyleEx.Bold, Options);
+            FontHeader08B = new XFont(fontName, 0.28, XFontStyleEx.Bold, Options);
+            FontHeader10B = new XFont(fontName, 0.35, XFontStyleEx.Bold, Options);
+            FontHeader11B = new XFont(fontName, 0.39, XFontStyleEx.Bold, Options);
+            FontHeader12B = new XFont(fontName, 0.42, XFontStyleEx.Bold, Options);     //Convert dal docto alla font metrica PDF. 1 Punto = 0.03527
+            FontHeader18B = new XFont(fontName, ConvertPointsToCm(18), XFontStyleEx.Bold, Options); //Convert dal docto alla font metrica PDF. 1 Punto = 0.03527
 
-            FontIntestazione = new XFont(fontName, 0.49, XFontStyle.Bold, Options);
-            FontIntestazioneUnicode = new XFont(fontName, 0.49, XFontStyle.Bold, Options);
-            FontDesc = new XFont(fontName, 0.42, XFontStyle.Regular, Options);
+            FontIntestazione = new XFont(fontName, 0.49, XFontStyleEx.Bold, Options);
+            FontIntestazioneUnicode = new XFont(fontName, 0.49, XFontStyleEx.Bold, Options);
+            FontDesc = new XFont(fontName, 0.42, XFontStyleEx.Regular, Options);
 
-            FontFooter07 = new XFont("Arial", 0.24, XFontStyle.Regular, Options);
-            FontFooter07I = new XFont("Arial", 0.24, XFontStyle.Italic, Options);
+            FontFooter07 = new XFont("Arial", 0.24, XFontStyleEx.Regular, Options);
+            FontFooter07I = new XFont("Arial", 0.24, XFontStyleEx.Italic, Options);
 
-            Font07 = new XFont(fontName, 0.24, XFontStyle.Regular, Options);
-            Font06 = new XFont(fontName, 0.22, XFontStyle.Regular, Options);
-            Font05 = new XFont(fontName, ConvertPointsToCm(5), XFontStyle.Regular, Options);
-            FontTeamMD = new XFont(fontName, 0.24, XFontStyle.Italic, Options);
+            Font07 = new XFont(fontName, 0.24, XFontStyleEx.Regular, Options);
+            Font06 = new XFont(fontName, 0.22, XFontStyleEx.Regular, Options);
+            Font05 = new XFont(fontName, ConvertPointsToCm(5), XFontStyleEx.Regular, Options);
+            FontTeamMD = new XFont(fontName, 0.24, XFontStyleEx.Italic, Options);
 
-            FontTermica10 = new XFont(fontName, 0.35, XFontStyle.Regular, Options);
-            FontTermica12 = new XFont(fontName, 0.42, XFontStyle.Regular, Options);
-            FontTermica12B = new XFont(fontName, 0.42, XFontStyle.Bold, Options);
-            FontTermica14 = new XFont(fontName, 0.49, XFontStyle.Regular, Options);
-            FontTermica14B = new XFont(fontName, 0.49, XFontStyle.Bold, Options);
-            FontTermica16B = new XFont(fontName, 0.56, XFontStyle.Bold, Options);
+            FontTermica10 = new XFont(fontName, 0.35, XFontStyleEx.Regular, Options);
+            FontTermica12 = new XFont(fontName, 0.42, XFontStyleEx.Regular, Options);
+            FontTermica12B = new XFont(fontName, 0.42, XFontStyleEx.Bold, Options);
+            FontTermica14 = new XFont(fontName, 0.49, XFontStyleEx.Regular, Options);
+            FontTermica14B = new XFont(fontName, 0.49, XFontStyleEx.Bold, Options);
+            FontTermica16B = new XFont(fontName, 0.56, XFontStyleEx.Bold, Options);
 
             LogoObterex = Evnovo.Image.ImgLib.GetResImage(GetType().Assembly, "Obterex.Prints.IOC.Images.LogoObterex.png");
             string Authors = string.Format(" © 1998-{0} Northwind Timing - www.northwind-timing.example", Math.Max(2025, DateTime.Now.Year));

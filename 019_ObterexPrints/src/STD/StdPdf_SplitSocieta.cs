@@ -28,18 +28,18 @@ namespace Obterex.Prints.STD
             bool stampascore = Gara.TipoGara == TypeGara.Score;
             // gfx is null on the first call, so this also creates the first page; 4.8 is the room
             // kept for the club line, the column header and a runner.
-            if (y + 4.8 >= this.STOP_Y_AREA || gfx == null)
+            if (y + 4.8 >= STOP_Y_AREA || gfx == null)
             {
                 CreatePage(document, LMP.T("SPLIT SOCIETA'"), dataStampa, out page, out gfx);
-                y = this.START_Y_AREA_PRINT;
-                y = y + this.ROW_HEIGHT;
+                y = START_Y_AREA_PRINT;
+                y = y + ROW_HEIGHT;
                 cambioPagina = false;
             }
 
             gfx.DrawString(LMP.T("Società:") + " " + societa.ToString(), FontIntestazioneUnicode, XBrushes.Black, 2.0, y);
             y = y + 0.8;
             IntestazioneClassificaSplitSocieta(gfx, ref y, stampascore);
-            y = y + this.ROW_HEIGHT;
+            y = y + ROW_HEIGHT;
 
             // Starts at 10 and only grows, so the page-break check below reserves room for the
             // longest split table met so far in this club, never fewer than 10 controls.
@@ -57,23 +57,23 @@ namespace Obterex.Prints.STD
                         gfx.DrawString(LMP.T("...Società:") + " " + societa.ToString().Trim(), FontIntestazioneUnicode, XBrushes.Black, 2.0, y);
                         y = y + 0.8;
                         IntestazioneClassificaSplitSocieta(gfx, ref y, stampascore);
-                        y = y + this.ROW_HEIGHT;
+                        y = y + ROW_HEIGHT;
                         cambioPagina = false;
                     }
                     this.StampaAtletaSplitSocieta(gfx, y, atleta, stampascore);
-                    y = y + this.ROW_HEIGHT;
+                    y = y + ROW_HEIGHT;
                     // Split
                     y = this.PDFTempiSplint(gfx, atleta, y - 0.2);
-                    y = y + this.ROW_HEIGHT;
+                    y = y + ROW_HEIGHT;
                     maxpunti = Math.Max(maxpunti, atleta.NumeroPunti);
                     // Breaks before the next runner when the space left cannot hold a split table
                     // of maxpunti controls (0.6 per row from GetNumeroRighe) plus a 2.4 margin.
-                    if (y + 0.6 * this.GetNumeroRighe(maxpunti) + 2.4 > this.STOP_Y_AREA)
+                    if (y + 0.6 * this.GetNumeroRighe(maxpunti) + 2.4 > STOP_Y_AREA)
                     {
                         cambioPagina = true;
                         CreatePage(document, LMP.T("SPLIT SOCIETA'"), dataStampa, out page, out gfx);
-                        y = this.START_Y_AREA_PRINT;
-                        y = y + this.ROW_HEIGHT;
+                        y = START_Y_AREA_PRINT;
+                        y = y + ROW_HEIGHT;
                     }
                 }
             }

@@ -24,7 +24,7 @@ namespace Obterex.Prints.STD
             {
                 DateTime dataStampa = DateTime.Now;
                 bool cambioPagina = false;
-                double y = this.START_Y_AREA_PRINT;
+                double y = START_Y_AREA_PRINT;
 
                 PdfDocument document = this.InizializzaPdf(strPercorsoFilePdf, LMP.T("Staffette" ));
                 if (document == null)
@@ -35,8 +35,8 @@ namespace Obterex.Prints.STD
                 // The first page is created before the loop so gfx is never null when the first
                 // category is drawn.
                 CreatePage(document, LMP.T(titolo), dataStampa, out page, out gfx);
-                y = this.START_Y_AREA_PRINT;
-                y = y + this.ROW_HEIGHT;
+                y = START_Y_AREA_PRINT;
+                y = y + ROW_HEIGHT;
                 cambioPagina = false;
                 if (tutte)
                 {
@@ -51,14 +51,14 @@ namespace Obterex.Prints.STD
                             this.CreaStaffetteCategoria(document, cat, ref y, ref cambioPagina, ref gfx, ref page, dataStampa, stampaVacanti, titolo, stampaTempoPartenzaTutti);
                         // y is left exactly at START_Y_AREA_PRINT, which is what marks the page as
                         // still empty for the next category.
-                        if (unaCategoriaPerPagina && y != this.START_Y_AREA_PRINT)
+                        if (unaCategoriaPerPagina && y != START_Y_AREA_PRINT)
                         {
                             // i counts every category, so no empty page is added after the last
                             // one.
                             if (i != (this.Gara.Categorie.Values.Count - 1))
                             {
                                 CreatePage(document, LMP.T(titolo), dataStampa, out page, out gfx);
-                                y = this.START_Y_AREA_PRINT;
+                                y = START_Y_AREA_PRINT;
                             }
                         }
                         i++;
@@ -91,11 +91,11 @@ namespace Obterex.Prints.STD
             string titolo, bool stampaTempoPartenzaTutti)
         {
             // 3.2 is the room kept for the category title, the table header and the first team.
-            if (y + 3.2 > this.STOP_Y_AREA)
+            if (y + 3.2 > STOP_Y_AREA)
             {
                 CreatePage(document, LMP.T(titolo), dataStampa, out page, out gfx);
-                y = this.START_Y_AREA_PRINT;
-                y = y + this.ROW_HEIGHT;
+                y = START_Y_AREA_PRINT;
+                y = y + ROW_HEIGHT;
             }
 
             this.AggiungiIntestazioneCategoria(gfx, ref y, categoria.Nome, "", "", "", true, "");
@@ -103,7 +103,7 @@ namespace Obterex.Prints.STD
 
             // Intestazione tabella
             this.IntestazioneGrigliaCategorieStaffette(gfx, ref y);
-            y = y + this.ROW_HEIGHT;
+            y = y + ROW_HEIGHT;
 
             // stampa staffette
             foreach (DatiStaffetta pett in this.Gara.OrdinaGrigliaStaffette(categoria))
@@ -117,7 +117,7 @@ namespace Obterex.Prints.STD
                         this.FontHeader10B, XBrushes.Black, 2.0, y);
                     y = y + 0.8;
                     this.IntestazioneGrigliaCategorieStaffette(gfx, ref y);
-                    y = y + this.ROW_HEIGHT;
+                    y = y + ROW_HEIGHT;
                     cambioPagina = false;
                 }
 
@@ -131,7 +131,7 @@ namespace Obterex.Prints.STD
 
                 gfx.DrawString(LMP.T("Società:") + " " + pett.GetNomeSocieta(), this.FontSmall, XBrushes.Black, 12.0, y);
 
-                y = y + this.ROW_HEIGHT;
+                y = y + ROW_HEIGHT;
                 int ins = 0;
                 // stampa atleti della staffetta
                 foreach (DatiAtleta atleta in pett.GetAtleti())
@@ -157,23 +157,23 @@ namespace Obterex.Prints.STD
                         gfx.DrawString("-- . -- . --", this.Font, XBrushes.Black, 18.0, y);
 
 
-                    y = y + this.ROW_HEIGHT;
+                    y = y + ROW_HEIGHT;
                 }
 
                 // stampa fino con vuote
                 for (int t = ins + 1; t <= categoria.Frazionisti; t++)
                 {
                     this.DrawTextRight(gfx, this.Font, 2.0, y, t.ToString());
-                    y = y + this.ROW_HEIGHT;
+                    y = y + ROW_HEIGHT;
                 }
                 // Breaks when the space left is under one row per leg, i.e. too little for the
                 // next team's legs; cambioPagina makes that team repeat the category header.
-                if (y > this.STOP_Y_AREA - (this.ROW_HEIGHT * categoria.Frazionisti))
+                if (y > STOP_Y_AREA - (ROW_HEIGHT * categoria.Frazionisti))
                 {
                     cambioPagina = true;
                     CreatePage(document, LMP.T("STAFFETTE"), dataStampa, out page, out gfx);
-                    y = this.START_Y_AREA_PRINT;
-                    y = y + this.ROW_HEIGHT;
+                    y = START_Y_AREA_PRINT;
+                    y = y + ROW_HEIGHT;
                 }
 
             }
@@ -297,9 +297,9 @@ namespace Obterex.Prints.STD
                             cambioPagina = true;
                         }
 
-                        y = y + this.ROW_HEIGHT;
+                        y = y + ROW_HEIGHT;
                     }
-                    y = y + this.ROW_HEIGHT;
+                    y = y + ROW_HEIGHT;
                 }
                 this.PrintPagesNo(this.Gfxs);
                 document.Save(strPercorso);

@@ -28,7 +28,7 @@ namespace Obterex.Prints.STD
 
             // Starting at STOP_Y_AREA forces a new page for the first category, which is also what
             // creates gfx.
-            double y = this.STOP_Y_AREA;
+            double y = STOP_Y_AREA;
 
             if (tutte)
             {
@@ -43,8 +43,8 @@ namespace Obterex.Prints.STD
                         // Pushing y to STOP_Y_AREA makes the next category open a new page. It is
                         // skipped when the page is still empty or this is the last category; count
                         // includes categories skipped as empty.
-                        if (unaCategoriaPerPagina && y != this.START_Y_AREA_PRINT && count < this.Gara.Categorie.Count)
-                            y = this.STOP_Y_AREA;
+                        if (unaCategoriaPerPagina && y != START_Y_AREA_PRINT && count < this.Gara.Categorie.Count)
+                            y = STOP_Y_AREA;
                         // Only categories that were printed have Modificata cleared.
                         cat.Modificata = false;
                     }
@@ -86,11 +86,11 @@ namespace Obterex.Prints.STD
                 return;
 
             // nuova pagina
-            if (y + this.ROW_HEIGHT > this.STOP_Y_AREA)
+            if (y + ROW_HEIGHT > STOP_Y_AREA)
             {
                 CreatePage(document, LMP.T("STIMA ERRORI"), dataStampa, out page, out gfx);
-                y = this.START_Y_AREA_PRINT;
-                y = y + this.ROW_HEIGHT;
+                y = START_Y_AREA_PRINT;
+                y = y + ROW_HEIGHT;
             }
 
             this.AggiungiIntestazioneCategoria(gfx, ref y, categoria.Nome, "", "", "", true, "");
@@ -99,11 +99,11 @@ namespace Obterex.Prints.STD
             y = y + 0.3;
             foreach (DatiAtleta atleta in atleti)
             {
-                if (y + this.ROW_HEIGHT > this.STOP_Y_AREA)
+                if (y + ROW_HEIGHT > STOP_Y_AREA)
                 {
                     CreatePage(document, LMP.T("STIMA ERRORI"), dataStampa, out page, out gfx);
-                    y = this.START_Y_AREA_PRINT;
-                    y = y + this.ROW_HEIGHT;
+                    y = START_Y_AREA_PRINT;
+                    y = y + ROW_HEIGHT;
 
                     gfx.DrawString(LMP.T("...Categoria:") + " " + categoria.Nome.Trim(),
                             this.FontIntestazioneUnicode, XBrushes.Black, 2.0, y);
@@ -148,12 +148,12 @@ namespace Obterex.Prints.STD
                         {
                             // Columns are ROW_HEIGHT apart starting at 4.5; each value is
                             // right-aligned 0.35 inside its column.
-                            double x = 4.5 + (i * this.ROW_HEIGHT);
+                            double x = 4.5 + (i * ROW_HEIGHT);
                             // Controls with a positive value get a shaded cell behind the number.
                             if (atleta.TempiErrore[i] > 0)
                             {
                                 XSolidBrush brush = new XSolidBrush(XColor.FromArgb(255, 127, 127));
-                                gfx.DrawRectangle(brush, x, (y - 0.25), this.ROW_HEIGHT, 0.3);
+                                gfx.DrawRectangle(brush, x, (y - 0.25), ROW_HEIGHT, 0.3);
                             }
                             // Values above 100 use the smaller Font06 so the wider number still
                             // fits the column.
@@ -204,7 +204,7 @@ namespace Obterex.Prints.STD
             {
                 // Control numbers are two digits, e.g. 1 prints as "01".
                 string stringa = (i + 1).ToString("D2");
-                gfx.DrawString(stringa, this.Font06, XBrushes.Black, 4.6 + (this.ROW_HEIGHT * i), y);
+                gfx.DrawString(stringa, this.Font06, XBrushes.Black, 4.6 + (ROW_HEIGHT * i), y);
             }
             if (percorso.NumeroPunti < 28)
                 gfx.DrawString(LMP.T("Tempo"), this.Font06, XBrushes.Black, 19.0, y);
