@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 Imports System.Threading
+Imports System.Collections.Concurrent
 Imports Obterex.Engine.Dati
 
 ''' <summary>
@@ -9,6 +10,7 @@ Imports Obterex.Engine.Dati
 ''' </summary>
 Friend Module CronoEnv
     Friend ReadOnly Root As String = NuovaRadice()
+    Private UiThread As Thread
 
     Private Function NuovaRadice() As String
         Dim r = Path.Combine(Path.GetTempPath(), "crono-tests-" & Guid.NewGuid().ToString("N"))
@@ -39,22 +41,36 @@ Friend Module CronoEnv
         Return f
     End Function
 
+    Private ReadOnly Azioni As New BlockingCollection(Of Action)
+
     ''' <summary>
-    ''' Runs the action on a new STA thread, as the program's UI runs, within two minutes.
+    ''' Runs the action within two minutes on the one STA thread of all the tests, as the program's
+    ''' UI runs (Mono's WinForms hands async completions to the thread of the first window).
     ''' </summary>
     Friend Sub RunUi(action As Action)
+        If UiThread Is Nothing Then
+            UiThread = New Thread(Sub()
+                                      For Each a In Azioni.GetConsumingEnumerable()
+                                          a()
+                                      Next
+                                  End Sub)
+            UiThread.IsBackground = True
+            UiThread.SetApartmentState(ApartmentState.STA)
+            UiThread.Start()
+        End If
         Dim errore As Exception = Nothing
-        Dim t As New Thread(Sub()
-                                Try
-                                    action()
-                                Catch ex As Exception
-                                    errore = ex
-                                End Try
-                            End Sub)
-        t.IsBackground = True
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        If Not t.Join(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("UI thread still running")
+        Using fatto As New ManualResetEventSlim
+            Azioni.Add(Sub()
+                           Try
+                               action()
+                           Catch ex As Exception
+                               errore = ex
+                           Finally
+                               fatto.Set()
+                           End Try
+                       End Sub)
+            If Not fatto.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("UI thread still running")
+        End Using
         If errore IsNot Nothing Then Throw New TargetInvocationException(errore)
     End Sub
 

@@ -19,7 +19,7 @@ Public Class CronoTests
     <Fact>
     Public Sub IlProgrammaSiAvviaFinoAllaFinestraPrincipale()
         Dim dir = Path.Combine(Root, "avvio")
-        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "crono.exe") & """") With {.UseShellExecute = False, .RedirectStandardError = True}
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "crono.exe") & """") With {.UseShellExecute = False}
         psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(dir, "config")
         psi.EnvironmentVariables("HOME") = dir
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
@@ -31,13 +31,12 @@ Public Class CronoTests
                     Threading.Thread.Sleep(500)
                     ' The main window's Load makes the data folder; then the window is on screen.
                     If Not Directory.Exists(Path.Combine(dir, "config")) OrElse Directory.GetDirectories(Path.Combine(dir, "config"), "*Crono4", SearchOption.AllDirectories).Length = 0 Then Continue While
-                    Dim x As New ProcessStartInfo("xdotool", "search --name ""^Obterex Crono$""") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+                    Dim x As New ProcessStartInfo("xdotool", "search --onlyvisible --name ""^Obterex Crono$""") With {.UseShellExecute = False, .RedirectStandardOutput = True}
                     Using s = Process.Start(x)
                         trovata = Not String.IsNullOrEmpty(s.StandardOutput.ReadLine())
                         s.WaitForExit()
                     End Using
                 End While
-                If p.HasExited Then Console.WriteLine("ERR " & p.StandardError.ReadToEnd())
                 Assert.True(trovata)
                 Assert.False(p.HasExited)
             Finally
@@ -180,7 +179,6 @@ Public Class CronoTests
                           main.mnuWebServer.PerformClick()
                           Assert.Equal("/ORServer.raceinfo.jsp", srv.Prossima())
                           Dim coda = Application.OpenForms.OfType(Of Crono.FrmWebServer).Single()
-                          Console.WriteLine("CTX " & If(Threading.SynchronizationContext.Current?.GetType().FullName, "none"))
                           Dim limite = DateTime.Now.AddSeconds(15)
                           While Not coda.lblTest.Text.Contains(srv.Indirizzo) AndAlso DateTime.Now < limite
                               Application.DoEvents()

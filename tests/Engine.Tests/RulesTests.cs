@@ -43,6 +43,21 @@ namespace Engine.Tests
         }
 
         [Fact]
+        public void SavedOperationsAreReadBackOneByOne()
+        {
+            string file = Path.Combine(Path.GetTempPath(), Guid.NewGuid() + ".xml");
+            FileOperazioni elenco = new FileOperazioni();
+            elenco.Operazioni.Add(new DatiOperazione { NomeFile = "a.html", Tempo = 1 });
+            elenco.Operazioni.Add(new DatiOperazione { NomeFile = "b.html", Tempo = 2 });
+            using (XmlWriter writer = elenco.GetWriter(file))
+                elenco.ToXml(writer);
+
+            FileOperazioni letto = new FileOperazioni();
+            letto.LoadXml(file);
+            Assert.Equal(new[] { "a.html", "b.html" }, letto.Operazioni.ConvertAll(o => o.NomeFile).ToArray());
+        }
+
+        [Fact]
         public void AbsentElementTakesTheSavedDefault()
         {
             XmlDocument doc = new XmlDocument();

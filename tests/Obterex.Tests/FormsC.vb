@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Obterex.Engine.Dati
 Imports Obterex.Engine.Enums
@@ -66,7 +65,7 @@ Public Class FormsCTests
                         Arrivato(g, "Verdi", "Open", TypeSesso.M, 30, 12)
 
                         ' The list of sub-rankings is refused by the free tier ...
-                        GetType(frmMain).GetMethod("MnuElenchiSottoclassifiche_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, {Nothing, EventArgs.Empty})
+                        Scegli(main, main.MnuElenchiSottoclassifiche)
                         Assert.Contains(r.Messaggi, Function(m) m.Contains("Ultimate"))
                         ' ... so its window is opened as the item opens it.
                         Elenchi.Instance.SottoClassifiche.Clear()

@@ -15,15 +15,13 @@ namespace Obterex.Engine.Dati
         {
             writer.WriteStartElement("operazioni");
             base.ToXml(writer);
-            // Every operation is nested in one "operazione" element, while LoadXml reads
-            // "operazione" children of the root; the two shapes must be kept in step when changing
-            // either.
-            writer.WriteStartElement("operazione");
+            // One "operazione" element per operation, as LoadXml reads them.
             foreach (var dati in Operazioni)
             {
+                writer.WriteStartElement("operazione");
                 dati.ToXml(writer);
+                writer.WriteEndElement();
             }
-            writer.WriteEndElement();
             writer.WriteEndElement();
 
         }
