@@ -24,7 +24,7 @@ Friend Class FrmAttivazione
             If GetTipoVersione(TxtNome.Text, TxtChiave.Text, demo) = Engine.Enums.TypeVersione.Free Then
                 MsgBox(LM.T("Chiave non riconosciuta."), MsgBoxStyle.Exclamation, LM.T("Attivazione"))
                 bytTentativi = bytTentativi + 1
-                REM mut
+                If bytTentativi > bytMaxTentativi Then Me.Close()
             Else
                 SalvaChiave()
                 CaricaChiave()

@@ -76,7 +76,7 @@ Public Class FrmSottoClassifica
             .NomeBreve = Trim(txtNomeBreve.Text)
             .Filtri = TypeFiltroSC.None
             For Each f In Filtri
-                REM mut
+                If f.Key.Checked Then .Filtri = .Filtri Or f.Value
             Next
             .Categoria = cmbCategoria.Text
             .Percorso = cmbPercorso.Text

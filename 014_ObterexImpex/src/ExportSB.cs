@@ -70,7 +70,7 @@ namespace Obterex.Impex {
                 }
                
                 TimeSpan split2 = SoloTempoPositivo(da.TempoSprintFinale);
-                sw.WriteLine("{0:D1}:{1:D2}", split2.Minutes, split2.Seconds);
+                sw.WriteLine("{0:D1}:{1:D2}", split2.Hours * 60 + split2.Minutes, split2.Seconds);
             }
             // A blank line separates one category from the next.
             sw.WriteLine();

@@ -112,8 +112,8 @@ namespace Obterex.Impex
 						case SLChanges.StartStatus:
 							TypeSituazione os = SLChange.ParseStatus(item.OldValue);
 							TypeSituazione ns = SLChange.ParseStatus(item.NewValue);
-							// A change whose new status is NonPartito is never applied.
-							if (os == ath.Situazione && ns != TypeSituazione.NPA)
+							// A change whose new status is PAR (not started yet) is never applied.
+							if (os == ath.Situazione && ns != TypeSituazione.PAR)
 							{
 								ath.Situazione = ns;
 								err = false;

@@ -2810,10 +2810,6 @@ namespace Obterex.Prints
                             y += ROW_HEIGHT;
                         }
 
-                        // totText is never filled here, so teams that are not Ok get an empty
-                        // total line.
-                        string totText = "";
-
                         TimeSpan totTime = new TimeSpan();
                         // With a leg limit, the total is the cumulative time at the last shown
                         // leg, index frazioneX - 1.
@@ -2825,6 +2821,7 @@ namespace Obterex.Prints
                         {
                             staffetta.GetTempoFrazioneFM(frazioneX - 1, out totTime);
                         }
+                        string totText = ResultTextTime(situazione, totTime);
 
                         if (situazione == TypeSituazione.CLA)
                         {

@@ -336,8 +336,9 @@ namespace Obterex.Prints.STD
                 }
                 catch { }
             }
-            if (stampaQR)
-                gfx.DrawString($"QR:{atleta.Pettorale}", FontSmall, XBrushes.Black, x + 1.4, y - 5.4);
+            string qr = stampaQR ? Path.Combine(CartellaQR, atleta.Pettorale + ".bmp") : "";
+            if (File.Exists(qr))
+                gfx.DrawImage(XImage.FromFile(qr), x + 1.4, y + 5.4, 2.5, 2.5);
             // Start time is off here because it is printed separately below in a larger font.
             StampaEtichettaPiccola(gfx, atleta, x + 4, y + 6, 5.9, false);
             //tempo di partenza
@@ -351,6 +352,9 @@ namespace Obterex.Prints.STD
             gfx.DrawString("evnovo.it", FontFooter07, XBrushes.Black, x, y + 8.4);
         }
 
+        /// <summary>Folder of the QR bitmaps that StampaCartellino draws.</summary>
+        private string CartellaQR = "";
+
         /// <summary>
         /// Writes one QR bitmap per athlete, named after the bib, into a new GUID temp folder.
         /// Athletes sharing a bib write the same file. If the folder cannot be created, nothing is
@@ -358,7 +362,7 @@ namespace Obterex.Prints.STD
         /// </summary>
         private void CaricaImmaginiQR(List<DatiAtleta> atleti)
         {
-            string basePath = Utils.Instance.GetTempPathGuid();
+            string basePath = CartellaQR = Utils.Instance.GetTempPathGuid();
             try
             {
 
