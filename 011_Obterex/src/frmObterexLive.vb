@@ -117,7 +117,7 @@ Public Class frmObterexLive
                         Size = ExportJson.Instance.Griglie(ms, True, Gara, chkTempoAssoluto.Checked)
                     End If
                 ElseIf type = 4 Then
-                    Obterex.Impex.ExportIof30.Instance.ExportMS(ms, Impex.IofExport.StartList, Impex.IofExtension.Standard, Gara)
+                    Obterex.Impex.ExportIof30.Instance.ExportMS(ms, Impex.IofExport.Full, Impex.IofExtension.Standard, Gara)
                     ' This export reports no length, so the stream position after writing is used
                     ' as the byte count.
                     Size = ms.Position

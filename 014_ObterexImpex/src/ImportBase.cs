@@ -34,10 +34,16 @@ namespace Obterex.Impex
             return double.TryParse(GetNodeValue(node, name, string.Empty).Trim(), NumberStyles.Float, CultureInfo.InvariantCulture, out value) ? value : def;
         }
 
+        /// <summary>
+        /// ISO dates ("2026-12-14", with or without a time) or "14.12.2026".
+        /// </summary>
         protected DateTime GetNodeValue(XmlNode node, string name, DateTime def)
         {
             DateTime value;
-            return DateTime.TryParse(GetNodeValue(node, name, string.Empty).Trim(), CultureInfo.InvariantCulture, DateTimeStyles.None, out value) ? value : def;
+            string text = GetNodeValue(node, name, string.Empty).Trim();
+            if (DateTime.TryParseExact(text, "d.M.yyyy", CultureInfo.InvariantCulture, DateTimeStyles.None, out value))
+                return value;
+            return DateTime.TryParse(text, CultureInfo.InvariantCulture, DateTimeStyles.None, out value) ? value : def;
         }
     }
 }

@@ -109,7 +109,10 @@ namespace Obterex.LiveCenter
             chkLearnjoyServer.Checked = Config.UseLearnjoy;
             txtLearnjoyIndirizzo.Text = Config.LearnjoyUrl;
             txtLearnjoyFiltroDispositivi.Text = Config.LearnjoyFilter;
-            udLearnjoyFiltroControllo.Value = Config.LearnjoyFilterControl;
+            if (Config.LearnjoyFilterControl >= udLearnjoyFiltroControllo.Minimum && Config.LearnjoyFilterControl <= udLearnjoyFiltroControllo.Maximum)
+            {
+                udLearnjoyFiltroControllo.Value = Config.LearnjoyFilterControl;
+            }
             chkLearnjoyLocalTime.Checked = Config.LearnjoyUseLocalTime;
 
             chkSendSirap.Checked = Config.SendSirapClient;

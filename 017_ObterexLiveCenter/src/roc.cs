@@ -72,9 +72,8 @@ namespace Obterex.LiveCenter
                 }
                 catch (Exception ex)
                 {
-                    // OnLog is invoked without a null check, so with no subscriber the
-                    // NullReferenceException ends this thread.
-                    OnLog.Invoke(ex.Message, true);
+                    // A failed poll is only logged; the thread polls again.
+                    OnLog?.Invoke(ex.Message, true);
 
                 }
                 // Ogni 5 secondi aggiorna i dati
@@ -186,10 +185,9 @@ namespace Obterex.LiveCenter
 
             List<PunchData> all = new List<PunchData>();
 
-            // CRLF is turned into CR before splitting. A reply with LF-only line endings stays one
-            // line, and only its first row is parsed.
+            // CRLF is turned into CR before splitting, and CR and LF alike end a line.
             data = data.Replace("\r\n", "\r");
-            string[] values = data.Split('\r');
+            string[] values = data.Split('\r', '\n');
             if (values == null || values.Length == 0)
                 return all;
 

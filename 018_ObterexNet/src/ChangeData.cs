@@ -26,13 +26,13 @@ namespace Obterex.Net
         public override string GetSendString()
         {
             // Each card is appended only when positive, so with both zero the query carries just
-            // the bib, e.g. "chargecard.html?pett=12".
+            // the bib, e.g. "changecard.html?pett=12".
             if (Type == WebCallbackType.ChangeCard)
             {
                 string cards = "";
                 if (Card1 > 0) cards = string.Format("&card1={0}", Card1);
                 if (Card2 > 0) cards += string.Format("&card2={0}", Card2);
-                return string.Format("chargecard.html?pett={0}{1}", Pettorale, cards);
+                return string.Format("changecard.html?pett={0}{1}", Pettorale, cards);
             }
             if (Type == WebCallbackType.ChangeState)
             {
@@ -53,17 +53,16 @@ namespace Obterex.Net
                         state = "ga";
                         break;
                 }
-                return string.Format("chargestate.html?pett={0}&state={1}", Pettorale, state);
+                return string.Format("changestate.html?pett={0}&state={1}", Pettorale, state);
             }
             if (Type == WebCallbackType.ChangeClass)
             {
                 // Name is inserted as is, without URL encoding.
-                return string.Format("chargeclass.html?pett={0}&class={1}", Pettorale, Name);
+                return string.Format("changeclass.html?pett={0}&class={1}", Pettorale, Name);
             }
             if (Type == WebCallbackType.ChangeCourse)
             {
-                // Course changes reuse the "class" parameter name for the course name.
-                return string.Format("chargecourse.html?pett={0}&class={1}", Pettorale, Name);
+                return string.Format("changecourse.html?pett={0}&course={1}", Pettorale, Name);
             }
             // Any other Type yields an empty path, so the request goes to the bare server address.
             return "";

@@ -107,6 +107,20 @@ namespace Obterex.Net
 
         
 
+		/// <summary>
+		/// Unpacks the web pages into a new folder of this process and serves it on the port (every
+		/// interface); throws when the port is taken.
+		/// </summary>
+		public static void Start(Int32 port)
+		{
+			Stop();
+			String folder = Obterex.Engine.Utils.Instance.GetUserTempPathGuid();
+			Obterex.Engine.Exports.ExportJson.Instance.CreaWebServer(folder, Gara);
+			ORHttpServer server = new ORHttpServer(folder, port);
+			ServerThread = server.Listen();
+			Server = server;
+		}
+
 		public static void Stop()
 		{
 			if (Server == null)
@@ -1875,8 +1889,8 @@ namespace Obterex.Net
 
         Boolean EsportaIofXml(HttpProcessor p, String file, DatiGara gara)
         {
-            Impex.IofExport sorgente = (Obterex.Impex.IofExport)(-1);
-            Impex.IofExtension ext = (Obterex.Impex.IofExtension)(-1);
+            Impex.IofExport sorgente = Obterex.Impex.IofExport.Risultati;
+            Impex.IofExtension ext = Obterex.Impex.IofExtension.Fiso;
             using (MemoryStream m = new MemoryStream())
             {
                 Obterex.Impex.ExportIof30.Instance.ExportMS(m, sorgente, ext, gara);

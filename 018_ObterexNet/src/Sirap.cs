@@ -164,10 +164,7 @@ namespace Obterex.Net
                 // With BloccaInvioDatiServer set, no retry is made and the queue waits for
                 // Restart.
                 if (!BloccaInvioDatiServer)
-                {
                     StartRetry();
-                    InProgess = false;
-                }
                 OnErrorServer();
             }
         }

@@ -200,9 +200,9 @@ namespace Obterex.Reader.Forms
             byte bPort;
             try
             {
-                // The port number comes from the "COMn" text. A missing port or a number over 255
-                // fails the byte conversion and shows the message.
-                bPort = Convert.ToByte(cmbComPort.Text.Replace("COM", ""));
+                // The port number ends the name ("COM3", "/dev/ttyS0"). A missing port or a number
+                // over 255 fails the byte conversion and shows the message.
+                bPort = Convert.ToByte(System.Text.RegularExpressions.Regex.Match(cmbComPort.Text, @"\d+$").Value);
             }
             catch
             {

@@ -30,6 +30,7 @@ namespace Obterex.Reader.Forms {
 		private Button cmdClose;
 		private Button cmdSpegniStazione;
 		private Label lblCard;
+		private AxSI_Comm.AxSiComm SiComm;
 
 		public FrmCard() {
 			InitializeComponent();
@@ -157,9 +158,9 @@ namespace Obterex.Reader.Forms {
 
 			// Se la porta non è valida, esco
 			try {
-				// "COM3" gives 3; a name that is not COM followed by 0 to 255 throws and stops
-				// here.
-				nPort = Convert.ToByte(cmbComPort.Text.Replace("COM", ""));
+				// The number ending the name: "COM3" gives 3, "/dev/ttyS0" 0; a name ending in no
+				// number from 0 to 255 throws and stops here.
+				nPort = Convert.ToByte(System.Text.RegularExpressions.Regex.Match(cmbComPort.Text, @"\d+$").Value);
 			} catch {
 				MessageBox.Show("Selezionare porta");
 				return;

@@ -353,6 +353,7 @@ namespace Obterex.Reader.Forms
         }
 
         private System.Windows.Forms.Button cmdApriConnessione;
+        private AxSI_Comm.AxSiComm SiComm;
         public System.Windows.Forms.ComboBox cmbComPort;
         public System.Windows.Forms.Label lblSerialPort;
         public System.Windows.Forms.ComboBox CmbBaud;

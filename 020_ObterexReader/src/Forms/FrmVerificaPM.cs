@@ -248,9 +248,9 @@ namespace Obterex.Reader.Forms
             Byte bPort;
             try
             {
-                // The port number comes from the name, so "COM3" gives 3. A non-numeric rest or a
-                // number over 255 shows the port message.
-                bPort = Convert.ToByte(this.cmbComPort.Text.Replace("COM", ""));
+                // The port number ends the name, so "COM3" gives 3 and "/dev/ttyS0" 0. A name with
+                // no number at its end or a number over 255 shows the port message.
+                bPort = Convert.ToByte(System.Text.RegularExpressions.Regex.Match(this.cmbComPort.Text, @"\d+$").Value);
             }
             catch
             {
@@ -689,7 +689,7 @@ namespace Obterex.Reader.Forms
                 return codici;
             }
             // Start appears only when the race uses a start time. Finish is always appended.
-            if (gara.TipoTempoPartenza > TypeTempoPartenza.NO)
+            if (gara.TipoTempoPartenza > TypePartenza.Griglia)
             {
                 codici.Add(NUMERO_START);
             }
@@ -889,8 +889,10 @@ namespace Obterex.Reader.Forms
                                     this.Log(Color.DarkOrange, this.LM.T("Verificare la correttezza della sequenza e modificare la sequenza manualmente"));
                                 }
                                 // The code is removed even when the time was not added, so the
-                                // warning is not repeated on later reads.
+                                // warning is not repeated on later reads; a second punch of the
+                                // card at this station is not added again.
                                 mancanti.Remove(this.StationNumber);
+                                break;
                             }
                         }
                     }
