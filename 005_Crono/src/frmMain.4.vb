@@ -102,6 +102,12 @@ Partial Friend Class frmMain
         ResetLabels()
 
         File.GaraAperta = False
+        Impostazioni.ApriFile(Impostazioni.PercorsoFile)
+
+        CaricaImpostazioni()
+        WebData = New GenericSendData(Of CronoData)(Impostazioni.WebServer, 5, Impostazioni.BloccaWebServer)
+        AddHandler WebData.ErrorServer, AddressOf ErrorServer
+
         On Error GoTo L0
         strPercorso = Path.Combine(CartellaDati, "time.cfg")
         If System.IO.File.Exists(strPercorso) Then File.LoadXml(strPercorso)
@@ -127,12 +133,6 @@ Partial Friend Class frmMain
                 File.GaraAperta = False
             End If
         End If
-
-        Impostazioni.ApriFile(Impostazioni.PercorsoFile)
-
-        CaricaImpostazioni()
-        WebData = New GenericSendData(Of CronoData)(Impostazioni.WebServer, 5, Impostazioni.BloccaWebServer)
-        AddHandler WebData.ErrorServer, AddressOf ErrorServer
 
         FrmLog.Left = Me.Left
         FrmLog.Top = Me.Top + Me.Height
@@ -240,7 +240,7 @@ L0:
         End Try
         Salva(Path.Combine(CartellaDati, "time.cfg"))
         ' Until Save or Save as chooses a file, the race is kept in time.cfg only.
-        If String.IsNullOrEmpty(StrPercorsoFile) Then MnuSalvaConNome_Click(MnuSalvaConNome, New System.EventArgs()) : Return
+        If String.IsNullOrEmpty(StrPercorsoFile) Then Return
         Try
             FileCopy(Path.Combine(CartellaDati, "time.cfg"), StrPercorsoFile)
         Catch ex

@@ -108,14 +108,21 @@ namespace Obterex.Net
         
 
 		/// <summary>
-		/// Unpacks the web pages into a new folder of this process and serves it on the port (every
-		/// interface); throws when the port is taken.
+		/// Unpacks the web pages (WebServer.zip) into a new folder of this process and serves it on
+		/// the port (every interface); throws when the port is taken.
 		/// </summary>
 		public static void Start(Int32 port)
 		{
 			Stop();
 			String folder = Obterex.Engine.Utils.Instance.GetUserTempPathGuid();
-			Obterex.Engine.Exports.ExportJson.Instance.CreaWebServer(folder, Gara);
+			try
+			{
+				Obterex.Engine.Exports.ExportJson.Instance.CreaWebServer(folder, Gara);
+			}
+			catch (FileNotFoundException)
+			{
+				// No WebServer.zip beside the program: no pages, the data files are still served.
+			}
 			ORHttpServer server = new ORHttpServer(folder, port);
 			ServerThread = server.Listen();
 			Server = server;

@@ -160,28 +160,34 @@ namespace Obterex.Prints
             // pt, title 54 x 0.6 = 32.4 pt, title1 70 x 0.6 = 42 pt, title2 60 x 0.6 = 36 pt.
             var zoomJAP = .6f;
 
-            this.TitleFont = new Font(this.FontCollection.Families[0], FONT_SIZE_TITLE, FontStyle.Bold);
+            // libgdiplus (Mono) draws a private font as empty boxes: where a family of the same
+            // name is installed (the font that stands in for it), that one is drawn.
+            var family = this.FontCollection.Families[0];
+            if (Array.Exists(new InstalledFontCollection().Families, f => f.Name == family.Name))
+                family = new FontFamily(family.Name);
 
-            this.TextFont = new Font(this.FontCollection.Families[0], FONT_SIZE_TEXT, FontStyle.Bold);
+            this.TitleFont = new Font(family, FONT_SIZE_TITLE, FontStyle.Bold);
+
+            this.TextFont = new Font(family, FONT_SIZE_TEXT, FontStyle.Bold);
             // The list-row CJK font is a fixed 20 pt smaller, 56 - 20 = 36 pt, rather than scaled
             // by zoomJAP.
-            this.TextFontCH = new Font(this.FontCollection.Families[0], FONT_SIZE_TEXT - 20, FontStyle.Bold);
+            this.TextFontCH = new Font(family, FONT_SIZE_TEXT - 20, FontStyle.Bold);
 
-            this.TextFontPodium = new Font(this.FontCollection.Families[0], FONT_SIZE_TEXT_PODIUM, FontStyle.Bold);
+            this.TextFontPodium = new Font(family, FONT_SIZE_TEXT_PODIUM, FontStyle.Bold);
 
-            this.TextFontPodiumD = new Font(this.FontCollection.Families[0], FONT_SIZE_TEXT_PODIUM_D, FontStyle.Bold);
+            this.TextFontPodiumD = new Font(family, FONT_SIZE_TEXT_PODIUM_D, FontStyle.Bold);
 
-            this.TitleFont1 = new Font(this.FontCollection.Families[0], FONT_SIZE_TITLE_1, FontStyle.Bold);
-            this.TitleFont2 = new Font(this.FontCollection.Families[0], FONT_SIZE_TITLE_2, FontStyle.Bold);
+            this.TitleFont1 = new Font(family, FONT_SIZE_TITLE_1, FontStyle.Bold);
+            this.TitleFont2 = new Font(family, FONT_SIZE_TITLE_2, FontStyle.Bold);
 
-            this.TextFontPodiumD_CH = new Font(this.FontCollection.Families[0], FONT_SIZE_TEXT_PODIUM_D * zoomJAP, FontStyle.Bold);
+            this.TextFontPodiumD_CH = new Font(family, FONT_SIZE_TEXT_PODIUM_D * zoomJAP, FontStyle.Bold);
             // Second reduction for long CJK category names: 56 x 0.6 x 0.7 = 23.52 pt.
-            this.TextFontPodiumD_CH_R = new Font(this.FontCollection.Families[0], (FONT_SIZE_TEXT_PODIUM_D * zoomJAP * 0.7f), FontStyle.Bold);
+            this.TextFontPodiumD_CH_R = new Font(family, (FONT_SIZE_TEXT_PODIUM_D * zoomJAP * 0.7f), FontStyle.Bold);
 
-            this.TitleFont_CH = new Font(this.FontCollection.Families[0], FONT_SIZE_TITLE * zoomJAP, FontStyle.Bold);
+            this.TitleFont_CH = new Font(family, FONT_SIZE_TITLE * zoomJAP, FontStyle.Bold);
 
-            this.TitleFont1_CH = new Font(this.FontCollection.Families[0], FONT_SIZE_TITLE_1 * zoomJAP, FontStyle.Bold);
-            this.TitleFont2_CH = new Font(this.FontCollection.Families[0], FONT_SIZE_TITLE_2 * zoomJAP, FontStyle.Bold);
+            this.TitleFont1_CH = new Font(family, FONT_SIZE_TITLE_1 * zoomJAP, FontStyle.Bold);
+            this.TitleFont2_CH = new Font(family, FONT_SIZE_TITLE_2 * zoomJAP, FontStyle.Bold);
 
             // The nation list is read once here. Nations added later are not matched until a new
             // instance is created.

@@ -27,24 +27,6 @@ Partial Friend Class frmSimboli
     Public WithEvents _ImgD2_11 As System.Windows.Forms.PictureBox
     Public WithEvents _ImgD5_0 As System.Windows.Forms.PictureBox
 
-    ''' <summary>
-    ''' Each list holds picture boxes in the order that decides their symbol. A handler finds the
-    ''' sender's position with IndexOf on its own list, so the number in a control's name does not
-    ''' set its code.
-    ''' </summary>
-    Dim ImgC1 As New List(Of PictureBox)
-    Dim ImgD1 As New List(Of PictureBox)
-    Dim ImgD2 As New List(Of PictureBox)
-    Dim ImgD3 As New List(Of PictureBox)
-    Dim ImgD4 As New List(Of PictureBox)
-    Dim ImgD5 As New List(Of PictureBox)
-    Dim ImgD6 As New List(Of PictureBox)
-    Dim ImgE1 As New List(Of PictureBox)
-    Dim ImgF1 As New List(Of PictureBox)
-    Dim ImgG1 As New List(Of PictureBox)
-    Dim ImgG2 As New List(Of PictureBox)
-    Dim ImgG3 As New List(Of PictureBox)
-    Dim ImgH1 As New List(Of PictureBox)
 
 #End Region
 

@@ -89,7 +89,7 @@ namespace Net.Tests
         }
 
         /// <summary>
-        /// GET on this machine; the status, content type, one header and the body.
+        /// GET on this machine: the status, the headers and the body.
         /// </summary>
         public static string Get(int port, string path, out HttpStatusCode status, out WebHeaderCollection headers)
         {
