@@ -16,6 +16,7 @@ Friend Module CronoEnv
         Dim r = Path.Combine(Path.GetTempPath(), "crono-tests-" & Guid.NewGuid().ToString("N"))
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(r, "config"))
         Environment.SetEnvironmentVariable("APPDATA", Path.Combine(r, "config"))
+        Environment.SetEnvironmentVariable("HOME", r)
         Directory.CreateDirectory(Path.Combine(r, "config"))
         Obterex.Langs.LangConfig.Instance.Load()
         Obterex.Langs.LangConfig.Instance.Update()
