@@ -7,6 +7,7 @@ using System.Windows.Forms;
 using Obterex.Engine.Dati;
 using Obterex.LiveCenter;
 using Obterex.Net;
+using Reader.Tests;
 using Xunit;
 
 namespace LiveCenter.Tests
@@ -15,7 +16,7 @@ namespace LiveCenter.Tests
     {
         public LiveCenterTests()
         {
-            Assert.NotNull(TestEnv.Root);
+            Assert.NotNull(UiTest.Root);
         }
 
         private static List<PunchData> Run(DatiLiveConfig config, bool externalApp, Func<List<PunchData>, bool> done)
@@ -25,7 +26,7 @@ namespace LiveCenter.Tests
             {
                 frm.OnPunch += a => punches.Add(a.Punch);
                 frm.Show();
-                Assert.True(TestEnv.Wait(() => done(punches)), TestEnv.Field<TextBox>(frm, "txtLog").Text);
+                Assert.True(UiTest.Wait(() => done(punches)), UiTest.Field<TextBox>(frm, "txtLog").Text);
                 frm.Close();
             }
             return punches;
@@ -38,7 +39,7 @@ namespace LiveCenter.Tests
         [Fact]
         public void PunchesOfEverySourceAreRaisedOnce()
         {
-            TestEnv.RunUi(() =>
+            UiTest.RunUi(() =>
             {
                 using (var server = new LocalServer())
                 {
@@ -84,7 +85,7 @@ namespace LiveCenter.Tests
                 var roc = new ROC(5, true, server.Url + "getpunches.php");
                 roc.OnPunch += a => punches.Enqueue(a.Punch);
                 roc.Start();
-                Assert.True(TestEnv.Wait(() => punches.Count >= 2));
+                Assert.True(UiTest.Wait(() => punches.Count >= 2));
                 roc.Stop();
                 Assert.Equal(new[] { 300, 301 }, punches.Select(p => p.Card));
             }
@@ -97,7 +98,7 @@ namespace LiveCenter.Tests
         [Fact]
         public void SettingsRefuseASirapLoopThenSave()
         {
-            TestEnv.RunUi(() =>
+            UiTest.RunUi(() =>
             {
                 var config = new DatiLiveConfig { LearnjoyFilterControl = 5000, UseSirap = true, SendSirapClient = true };
                 using (var boxes = new TestEnv.MessageBoxes())
@@ -105,13 +106,13 @@ namespace LiveCenter.Tests
                 {
                     frm.Show();
                     Application.DoEvents();
-                    TestEnv.Field<TextBox>(frm, "txtROCEventId").Text = "7";
-                    TestEnv.Field<Button>(frm, "cmdOk").PerformClick();
+                    UiTest.Field<TextBox>(frm, "txtROCEventId").Text = "7";
+                    UiTest.Field<Button>(frm, "cmdOk").PerformClick();
                     Assert.Equal(DialogResult.None, frm.DialogResult);
                     Assert.Equal(0, config.RocEventId);
                     Assert.Single(boxes.Texts);
-                    TestEnv.Field<TextBox>(frm, "txtSendSirapPort").Text = "10001";
-                    TestEnv.Field<Button>(frm, "cmdOk").PerformClick();
+                    UiTest.Field<TextBox>(frm, "txtSendSirapPort").Text = "10001";
+                    UiTest.Field<Button>(frm, "cmdOk").PerformClick();
                     frm.Close();
                 }
                 Assert.Equal(7, config.RocEventId);
@@ -126,9 +127,9 @@ namespace LiveCenter.Tests
         [Fact]
         public void UsbStationPunchesAreRaisedAndSentToObterex()
         {
-            TestEnv.RunUi(() =>
+            UiTest.RunUi(() =>
             {
-                string file = Path.Combine(TestEnv.Root, "station.txt");
+                string file = Path.Combine(UiTest.Root, "station.txt");
                 File.WriteAllLines(file, new[] { "station no=31 mode=2 extended=1 autosend=1", "backup card=2345678 time=10:05:00", "backup card=7654321 time=10:06:10" });
                 Environment.SetEnvironmentVariable("OBTEREX_STATION_FILE", file);
                 using (var server = new LocalServer())

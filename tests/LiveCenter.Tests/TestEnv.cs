@@ -1,7 +1,6 @@
 using System;
 using System.Collections.Concurrent;
 using System.Collections.Generic;
-using System.IO;
 using System.Linq;
 using System.Net;
 using System.Net.Sockets;
@@ -10,58 +9,13 @@ using System.Text;
 using System.Threading;
 using System.Windows.Forms;
 
+using Reader.Tests;
+
 namespace LiveCenter.Tests
 {
-    /// <summary>
-    /// Points the engine's folders at a temp folder and runs each test on one STA thread, as the
-    /// window runs in its host.
-    /// </summary>
+    /// <summary>Free ports and message boxes, with UiTest of Reader.Tests.</summary>
     internal static class TestEnv
     {
-        public static readonly string Root = Path.Combine(Path.GetTempPath(), "livecenter-tests-" + Guid.NewGuid().ToString("N"));
-        private static readonly BlockingCollection<Action> Actions = new BlockingCollection<Action>();
-
-        static TestEnv()
-        {
-            Directory.CreateDirectory(Path.Combine(Root, "tmp"));
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Root, "config"));
-            Environment.SetEnvironmentVariable("APPDATA", Path.Combine(Root, "config"));
-            Environment.SetEnvironmentVariable("TMPDIR", Path.Combine(Root, "tmp"));
-            var ui = new Thread(() => { foreach (Action a in Actions.GetConsumingEnumerable()) a(); }) { IsBackground = true };
-            ui.SetApartmentState(ApartmentState.STA);
-            ui.Start();
-        }
-
-        public static void RunUi(Action action)
-        {
-            Exception error = null;
-            using (var done = new ManualResetEventSlim())
-            {
-                Actions.Add(() => { try { action(); } catch (Exception ex) { error = ex; } finally { done.Set(); } });
-                if (!done.Wait(TimeSpan.FromMinutes(1)))
-                    throw new TimeoutException("UI thread still running");
-            }
-            if (error != null)
-                throw new TargetInvocationException(error);
-        }
-
-        /// <summary>Pumps messages until the condition holds, at most 20 seconds.</summary>
-        public static bool Wait(Func<bool> condition)
-        {
-            DateTime end = DateTime.Now.AddSeconds(20);
-            while (!condition() && DateTime.Now < end)
-            {
-                Application.DoEvents();
-                Thread.Sleep(20);
-            }
-            return condition();
-        }
-
-        public static T Field<T>(object form, string name)
-        {
-            return (T)form.GetType().GetField(name, BindingFlags.Instance | BindingFlags.NonPublic).GetValue(form);
-        }
-
         public static int FreePort()
         {
             var l = new TcpListener(IPAddress.Loopback, 0);

@@ -13,13 +13,13 @@ namespace Reader.Tests
     {
         public ReaderTests()
         {
-            Assert.NotNull(TestEnv.Root);
+            Assert.NotNull(UiTest.Root);
         }
 
         [Fact]
         public void CardPutOnTheStationReachesOnCardIn()
         {
-            TestEnv.RunUi(() =>
+            UiTest.RunUi(() =>
             {
                 TestEnv.Station("card no=2345678 start=10:00:00 finish=10:31:15 punches=31@10:05:00,32@10:12:30");
                 var cards = new List<int>();
@@ -27,8 +27,8 @@ namespace Reader.Tests
                 {
                     frm.OnCardIn += cards.Add;
                     TestEnv.Connect(frm);
-                    Assert.True(TestEnv.Wait(() => cards.Count > 0));
-                    Assert.Equal("2345678", TestEnv.Field<Label>(frm, "lblCard").Text);
+                    Assert.True(UiTest.Wait(() => cards.Count > 0));
+                    Assert.Equal("2345678", UiTest.Field<Label>(frm, "lblCard").Text);
                     frm.Close();
                 }
                 Assert.Equal(new[] { 2345678 }, cards);
@@ -42,7 +42,7 @@ namespace Reader.Tests
         [Fact]
         public void BackupReadMarksReadCardsInRaceAndOthersNotStarted()
         {
-            TestEnv.RunUi(() =>
+            UiTest.RunUi(() =>
             {
                 DatiGara g = TestEnv.NuovaGara();
                 DatiAtleta letto = TestEnv.Atleta(g, 2345678, TypeSituazione.PAR);
@@ -57,11 +57,11 @@ namespace Reader.Tests
                 {
                     frm.OnModifiche += l => lette = l;
                     TestEnv.Connect(frm);
-                    TestEnv.Field<CheckBox>(frm, "chkFiltra").Checked = true;
-                    TestEnv.Field<DateTimePicker>(frm, "dtFiltroData").Value = DateTime.Today;
+                    UiTest.Field<CheckBox>(frm, "chkFiltra").Checked = true;
+                    UiTest.Field<DateTimePicker>(frm, "dtFiltroData").Value = DateTime.Today;
                     TestEnv.Click(frm, "cmdLeggi");
-                    RichTextBox log = TestEnv.Field<RichTextBox>(frm, "txtLog");
-                    Assert.True(TestEnv.Wait(() => log.Text.Contains("Lettura Completata")), log.Text);
+                    RichTextBox log = UiTest.Field<RichTextBox>(frm, "txtLog");
+                    Assert.True(UiTest.Wait(() => log.Text.Contains("Lettura Completata")), log.Text);
                     TestEnv.Click(frm, "cmdModificheRapide");
                     TestEnv.Click(frm, "cmdGA");
                     TestEnv.Click(frm, "cmdNP");
@@ -79,7 +79,7 @@ namespace Reader.Tests
         [Fact]
         public void BackupReadInTheOldProtocolKeepsTheCardSeries()
         {
-            TestEnv.RunUi(() =>
+            UiTest.RunUi(() =>
             {
                 TestEnv.Station("station no=31 mode=2 extended=0",
                     "backup card=312345 time=10:05:00",
@@ -90,8 +90,8 @@ namespace Reader.Tests
                     frm.OnModifiche += l => lette = l;
                     TestEnv.Connect(frm);
                     TestEnv.Click(frm, "cmdLeggi");
-                    RichTextBox log = TestEnv.Field<RichTextBox>(frm, "txtLog");
-                    Assert.True(TestEnv.Wait(() => log.Text.Contains("Lettura Completata")), log.Text);
+                    RichTextBox log = UiTest.Field<RichTextBox>(frm, "txtLog");
+                    Assert.True(UiTest.Wait(() => log.Text.Contains("Lettura Completata")), log.Text);
                     Assert.Contains("Non Esteso", log.Text);
                     TestEnv.Click(frm, "cmdModificheRapide");
                     frm.Close();
@@ -107,7 +107,7 @@ namespace Reader.Tests
         [Fact]
         public void VerificaPMFillsTheMissingControlOnce()
         {
-            TestEnv.RunUi(() =>
+            UiTest.RunUi(() =>
             {
                 DatiGara g = TestEnv.NuovaGara();
                 DatiAtleta pm = TestEnv.Atleta(g, 2345678, TypeSituazione.MAN, 31, 33);
@@ -118,8 +118,8 @@ namespace Reader.Tests
                 {
                     TestEnv.Connect(frm);
                     TestEnv.Click(frm, "cmdLeggi");
-                    RichTextBox log = TestEnv.Field<RichTextBox>(frm, "txtLog");
-                    Assert.True(TestEnv.Wait(() => log.Text.Contains("Lettura Completata")), log.Text);
+                    RichTextBox log = UiTest.Field<RichTextBox>(frm, "txtLog");
+                    Assert.True(UiTest.Wait(() => log.Text.Contains("Lettura Completata")), log.Text);
                     frm.Close();
                 }
                 Assert.Equal(3, pm.NumeroPunti);

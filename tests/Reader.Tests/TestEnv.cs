@@ -1,9 +1,6 @@
 using System;
-using System.Collections.Concurrent;
 using System.IO;
-using System.Reflection;
 using System.Runtime.CompilerServices;
-using System.Threading;
 using System.Windows.Forms;
 using Obterex;
 using Obterex.Engine.Dati;
@@ -12,67 +9,21 @@ using Obterex.Engine.Enums;
 namespace Reader.Tests
 {
     /// <summary>
-    /// Points the engine's folders at a temp folder, feeds the stand-in station from a temp file
-    /// and runs each test on one STA thread, as the forms run in their host.
+    /// The stand-in station's data file, the forms' controls and a race for the reader forms.
     /// </summary>
     internal static class TestEnv
     {
-        public static readonly string Root = Path.Combine(Path.GetTempPath(), "reader-tests-" + Guid.NewGuid().ToString("N"));
-        private static readonly BlockingCollection<Action> Actions = new BlockingCollection<Action>();
-
-        static TestEnv()
-        {
-            Directory.CreateDirectory(Path.Combine(Root, "tmp"));
-            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Root, "config"));
-            Environment.SetEnvironmentVariable("APPDATA", Path.Combine(Root, "config"));
-            Environment.SetEnvironmentVariable("TMPDIR", Path.Combine(Root, "tmp"));
-            var ui = new Thread(() => { foreach (Action a in Actions.GetConsumingEnumerable()) a(); }) { IsBackground = true };
-            ui.SetApartmentState(ApartmentState.STA);
-            ui.Start();
-        }
-
-        /// <summary>Runs the test body on the UI thread within a minute.</summary>
-        public static void RunUi(Action action)
-        {
-            Exception error = null;
-            using (var done = new ManualResetEventSlim())
-            {
-                Actions.Add(() => { try { action(); } catch (Exception ex) { error = ex; } finally { done.Set(); } });
-                if (!done.Wait(TimeSpan.FromMinutes(1)))
-                    throw new TimeoutException("UI thread still running");
-            }
-            if (error != null)
-                throw new TargetInvocationException(error);
-        }
-
         /// <summary>The stand-in station's data file, one item a line.</summary>
         public static void Station(params string[] lines)
         {
-            string file = Path.Combine(Root, Guid.NewGuid().ToString("N") + ".txt");
+            string file = Path.Combine(UiTest.Root, Guid.NewGuid().ToString("N") + ".txt");
             File.WriteAllLines(file, lines);
             Environment.SetEnvironmentVariable("OBTEREX_STATION_FILE", file);
         }
 
-        /// <summary>Pumps messages until the condition holds, at most 15 seconds.</summary>
-        public static bool Wait(Func<bool> condition)
-        {
-            DateTime end = DateTime.Now.AddSeconds(15);
-            while (!condition() && DateTime.Now < end)
-            {
-                Application.DoEvents();
-                Thread.Sleep(20);
-            }
-            return condition();
-        }
-
-        public static T Field<T>(object form, string name)
-        {
-            return (T)form.GetType().GetField(name, BindingFlags.Instance | BindingFlags.Public | BindingFlags.NonPublic).GetValue(form);
-        }
-
         public static void Click(Form form, string button)
         {
-            Field<Button>(form, button).PerformClick();
+            UiTest.Field<Button>(form, button).PerformClick();
             Application.DoEvents();
         }
 
@@ -81,7 +32,7 @@ namespace Reader.Tests
         {
             form.Show();
             Application.DoEvents();
-            ComboBox port = Field<ComboBox>(form, "cmbComPort");
+            ComboBox port = UiTest.Field<ComboBox>(form, "cmbComPort");
             port.Items.Clear();
             port.Items.Add("COM1");
             port.SelectedIndex = 0;
@@ -94,7 +45,7 @@ namespace Reader.Tests
         public static DatiGara NuovaGara()
         {
             MyEngine.Instance.MaxAtleti = 100;
-            MyEngine.Instance.NuovoProgetto(Path.Combine(Root, Guid.NewGuid().ToString("N") + ".og4"), TypeProgetto.SingleDay);
+            MyEngine.Instance.NuovoProgetto(Path.Combine(UiTest.Root, Guid.NewGuid().ToString("N") + ".og4"), TypeProgetto.SingleDay);
             DatiProgetto p = MyEngine.Instance.Progetto;
             p.Gara = p.CreaNuovaGara();
             var per = new DatiPercorso { Nome = "A", NumeroPunti = 3 };

@@ -14,9 +14,11 @@ namespace Obterex.Engine.Dati
         public int Pettorale { get; set; }
         public TimeSpan Tempo { get; set; }
 
+        /// <summary>A new time has no bib yet: -4, as for a missing bib when read back.</summary>
         public DatiTempo(int id)
         {
             Id = id;
+            Pettorale = -4;
         }
 
         public void ToXml(XmlWriter writer)
