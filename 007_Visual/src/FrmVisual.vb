@@ -275,7 +275,7 @@ Friend Class FrmVisual
 
     Private Sub VisualizzaPartenzeStaffette(categoria As DatiCategoria)
         Dim pb As PictureBox = GetNextPictureBox()
-        Dim bmp = Video.ExportStartRelay(Gara, frmMain.File.Frazione, categoria, RigaVisualizzata)
+        Dim bmp = Video.ExportStartRelay(Gara, Me.File.Frazione, categoria, RigaVisualizzata)
 
         pb.Image = bmp
         SwitchPictureBox()

@@ -270,7 +270,6 @@ Public Class frmControlPanel
                         Video.ExportPodiumRelay(file, Gara, Cat1)
                     Case TipoSchermata.PodioFlag
                         Video.ExportPodiumRelay2(file, Gara, Cat1)
-                        Video.ExportPodium2(file, Gara, Cat1, Multidays)
                 End Select
 
             Else

@@ -199,8 +199,9 @@ Partial Friend Class frmMain
         If Obterex.MyEngine.Instance.Opzioni.Extra.Contains(281979) Then chkTV.Visible = True
 
         ' This runs after Apri or CaricaDati above, so the combo is filled and set to the last
-        ' config whatever File.Grafica was loaded.
-        If AllowedConfigs.Count > 1 Then
+        ' config whatever File.Grafica was loaded; a single allowed config is shown too, so that
+        ' it is the one chosen.
+        If AllowedConfigs.Count > 0 Then
             cmbTipoGrafica.Visible = True
             cmbTipoGrafica.Items.Clear()
             For Each c As IOCConfigs In AllowedConfigs
@@ -252,9 +253,14 @@ ErrHandler:
         End If
     End Sub
 
+    ''' <summary>
+    ''' Closes the settings file as File › Nuovo does (asking to save changes) and forgets its path,
+    ''' so that Save asks for a new one. Cancel keeps the file open.
+    ''' </summary>
     Public Sub mnuFileClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileClose.Click
-
-        MsgBox("Aggiunge il codice per 'mnuFileClose_Click'.")
+        Dim aperto As FileVisual = File
+        mnuFileNew_Click(mnuFileNew, New System.EventArgs())
+        If File IsNot aperto Then StrPercorsoFile = ""
     End Sub
 
     Public Sub mnuFileOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileOpen.Click
@@ -397,8 +403,7 @@ ErrHandler:
         TxtFileGara.Text = File.NomeGara
         txtWebServer.Text = File.Http
 
-        ' NumericUpDown.Value throws outside Minimum..Maximum, so the stored value is clamped. For
-        ' example, the -1 written by cmdAddSponsor becomes Minimum whenever Minimum is above -1.
+        ' NumericUpDown.Value throws outside Minimum..Maximum, so the stored value is clamped.
         If CDec(File.Aggiornamento) < udFrequenzaAggiornamento.Minimum Then
             udFrequenzaAggiornamento.Value = udFrequenzaAggiornamento.Minimum
         ElseIf CDec(File.Aggiornamento) > udFrequenzaAggiornamento.Maximum Then
@@ -563,7 +568,7 @@ ErrHandler:
         ' image is cleared.
         ImageSponsor.Image = Nothing
         File.Sponsors.Add(s)
-        File.Aggiornamento = -1
+        File.FileModificato = True
     End Sub
 
     Private Sub cmdRimuoviSponsor_Click(sender As Object, e As System.EventArgs) Handles cmdRimuoviSponsor.Click
@@ -702,7 +707,7 @@ ErrHandler:
     ''' copy. StrPercorso is used only when File.UsaFile is set. Returns False after showing the
     ''' error if either step fails.
     ''' </summary>
-    Private Function ApriGara(ByVal StrPercorso As String) As Boolean
+    Friend Function ApriGara(ByVal StrPercorso As String) As Boolean
         Dim temp As String = Path.GetTempFileName
         Dim tentativi As Integer = 0
 

@@ -104,10 +104,9 @@ Partial Friend Class frmMain
     End Sub
 
     ''' <summary>
-    ''' This list is shared by every instance. It must be assigned before LoadConfigs runs, because
-    ''' LoadConfigs clears and refills it.
+    ''' This list is shared by every instance; LoadConfigs clears and refills it.
     ''' </summary>
-    Friend Shared AllowedConfigs As List(Of IOCConfigs)
+    Friend Shared AllowedConfigs As New List(Of IOCConfigs)
 
     Private Sub LoadConfigs()
         AllowedConfigs.Clear()
@@ -119,26 +118,17 @@ Partial Friend Class frmMain
                 AllowedConfigs.Add(tp)
             Next
         ElseIf MyEngine.Instance.Opzioni.Extra.Contains(229992) Then
-            AllowedConfigs.Add(CType(-1, IOCConfigs))
-            AllowedConfigs.Add(CType(-1, IOCConfigs))
-            AllowedConfigs.Add(CType(-1, IOCConfigs))
-            AllowedConfigs.Add(CType(-1, IOCConfigs))
             AllowedConfigs.Add(IOCConfigs.Custom)
         ElseIf MyEngine.Instance.Opzioni.Extra.Contains(444844) Then
-            AllowedConfigs.Add(CType(-1, IOCConfigs))
-            AllowedConfigs.Add(CType(-1, IOCConfigs))
-            AllowedConfigs.Add(CType(-1, IOCConfigs))
             AllowedConfigs.Add(IOCConfigs.Custom)
         ElseIf MyEngine.Instance.Opzioni.Extra.Contains(733444) Then
-            AllowedConfigs.Add(CType(-1, IOCConfigs))
-            AllowedConfigs.Add(CType(-1, IOCConfigs))
             AllowedConfigs.Add(IOCConfigs.Custom)
         End If
     End Sub
 
     Private Sub cmbTipoGrafica_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbTipoGrafica.SelectedIndexChanged
         ' SelectedItem goes through CInt, so the items must be IOCConfigs or numeric values.
-        ' Custom layout editing is enabled only for HockeyandIcestock.
+        ' Custom layout editing is enabled only for Custom.
         File.Grafica = CInt(cmbTipoGrafica.SelectedItem)
         If File.Grafica = IOCConfigs.Custom Then
             cmdGraficaCustom.Enabled = True

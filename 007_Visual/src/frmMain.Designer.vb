@@ -25,7 +25,7 @@ Partial Class frmMain
     Friend WithEvents mnuHelpAbout As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CmdVisual As System.Windows.Forms.Button
     Friend WithEvents sbStatusBar As System.Windows.Forms.StatusStrip
-    Private WithEvents _sbStatusBar_Panel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents _sbStatusBar_Panel1 As System.Windows.Forms.ToolStripStatusLabel
     Private WithEvents _sbStatusBar_Panel2 As System.Windows.Forms.ToolStripStatusLabel
     Private WithEvents _sbStatusBar_Panel3 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents dlgCommonDialogOpen As System.Windows.Forms.OpenFileDialog

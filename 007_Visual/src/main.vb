@@ -68,7 +68,7 @@ Module Module1
             MyEngine.Instance.MaxAtleti = 20
 
             Chiave = file
-            ' Any version other than Upgrade4 stops the program at once through End.
+            ' Any version other than Ultimate stops the program at once through End.
             If version <> Obterex.Engine.Enums.TypeVersione.Ultimate Then
                 MessageBox.Show(LM.T("Per utilizzare il programma occore licenza Ultimate"))
                 End

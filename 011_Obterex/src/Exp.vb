@@ -89,7 +89,7 @@ Module Exp
         Return res
     End Function
 
-    Public Function GetFreeFileOris(reportType As String) As String
+    Public Function GetFreeFileOris(Optional reportType As String = "") As String
         Dim prefix As String = "Stampa"
         Dim estensione As String = "pdf"
         If Not MyEngine.Instance.Gara Is Nothing AndAlso Prints.IOC.Instance.Config.PrintNameFile Then

@@ -133,7 +133,7 @@ Public Class FrmCercaFiltro
         ' CheckPettorale; it is rewritten to "7". Setting the text re-checks chkPettorale through
         ' txtPettorale_TextChanged, which it already is.
         If chkPettorale.Checked AndAlso txtPettorale.Text.StartsWith("0") Then
-            Dim p As Integer = ConvertTo(txtPettorale.Text, 0)
+            Dim p As Integer = Evnovo.Utils.Instance.ConvertTo(txtPettorale.Text, 0)
             txtPettorale.Text = String.Format("{0}", p)
         End If
 
@@ -196,7 +196,7 @@ Public Class FrmCercaFiltro
     Private Function CheckCallero(ByVal at As DatiAtleta) As Boolean
         ' With the -1 fallback, text that gives no number, or a negative one, makes the CalleRo
         ' filter reject everyone.
-        Dim n1 As Integer = ConvertTo(txtCallero.Text, -1)
+        Dim n1 As Integer = Evnovo.Utils.Instance.ConvertTo(txtCallero.Text, -1)
         If n1 < 0 Then Return False
         ' An athlete matches on either of the two cards.
         Return n1 = at.CalleRo OrElse n1 = at.CalleRo2
@@ -368,7 +368,7 @@ Public Class FrmCercaFiltro
         If Not Tree.SelectedNode.Name.StartsWith("AT") Then Return
         Dim s1 As String = Tree.SelectedNode.Name.Substring(2)
         If Not TestNumero(s1) Then Return
-        Dim i1 As Integer = ConvertTo(s1)
+        Dim i1 As Integer = Evnovo.Utils.Instance.ConvertTo(s1)
         ' The number after "AT" is looked up in Gara.Atleti. A node whose id is not in Gara.Atleti
         ' selects nothing.
         If Not Gara.Atleti.ContainsKey(i1) Then Return

@@ -34,7 +34,7 @@ Public Class FrmScegliCalleRo
             End If
         Next
         ' Carica la lista
-        For Each val In lst
+        For Each val As Integer In lst
             lstLibere.Items.Add(val)
         Next
     End Sub

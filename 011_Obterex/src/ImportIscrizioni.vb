@@ -114,12 +114,12 @@ Public Class ImportIscrizioni
     Private Function ControlloAtletaOld(atleta As DatiAtleta) As Boolean
         ' IgnoraDiff accepts everyone, Ignora silently rejects a match, and any other mode asks
         ' the user.
-        If Gara.ModIscrizioni = Enums.TypeImportaIscrizioni.ImportaTutto Then Return True
+        If Gara.ModIscrizioni = Engine.Enums.TypeImportaIscrizioni.ImportaTutto Then Return True
         Dim aEsistente As DatiAtleta = Gara.ControlloGiaIscritto(atleta.GetNome(), atleta.Tessera, atleta.CalleRo.ToString(System.Globalization.CultureInfo.InvariantCulture), atleta.MyId)
 
         If aEsistente Is Nothing Then
             Return True
-        ElseIf Gara.ModIscrizioni = Enums.TypeImportaIscrizioni.NonImportare Then
+        ElseIf Gara.ModIscrizioni = Engine.Enums.TypeImportaIscrizioni.NonImportare Then
             Return False
         End If
         Dim msg As String = LM.T("Un atleta con dati simili risulta già iscritto:") & vbCrLf

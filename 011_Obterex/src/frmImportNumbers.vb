@@ -51,7 +51,7 @@ Public Class frmImportNumbers
                     If (values Is Nothing) Then Continue While
 
                     For Each value In values
-                        Dim val = ConvertTo(value, -1)
+                        Dim val = Evnovo.Utils.Instance.ConvertTo(value, -1)
                         ' Negative results, including a -1 from ConvertTo, are dropped; duplicates
                         ' are kept.
                         If val >= 0 Then ListNumbers.Add(val)

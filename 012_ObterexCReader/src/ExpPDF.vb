@@ -20,7 +20,7 @@ Public Class ExpPDF
             doc.Info.Keywords = ""
 
             ' The graphics below work in centimetres, so 0.22 is the font height in centimetres.
-            Dim font As New XFont("Arial", 0.22, XFontStyle.Regular)
+            Dim font As New XFont("Arial", 0.22, XFontStyleEx.Regular)
             Dim penq As New XPen(XColors.Black, 0.02)
             Dim penf As New XPen(XColors.Black, 0.06)
 
@@ -32,7 +32,7 @@ Public Class ExpPDF
             Dim creaNuovaPagina = True, cntRiga As Integer = 0
             Dim margineTop As Single = 0.8
             Dim margineLeft As Single = 0.4
-            Dim DarkGainsboro As XBrush = New XSolidBrush(System.Drawing.Color.FromArgb(200, 200, 200))
+            Dim DarkGainsboro As XBrush = New XSolidBrush(XColor.FromArgb(200, 200, 200))
             Dim posizioneY As Single = 0, creaNuovaPag As Boolean = True
 
             ' Highest numeric priority first, as OridinaNoteData orders it.
@@ -50,7 +50,6 @@ Public Class ExpPDF
                     page.Size = PageSize.A4
                     page.Orientation = PageOrientation.Portrait
                     gfx = XGraphics.FromPdfPage(page, XGraphicsUnit.Centimeter)
-                    gfx.MFEH = PdfFontEmbedding.Automatic
 
                 End If
 

@@ -79,6 +79,35 @@ Partial Friend Class FrmMain
         End Get
     End Property
 
+    ''' <summary>
+    ''' Languages first, so the licence message and the menus are translated; the settings before
+    ''' what reads them (time separators, port names, web server); the licence before the menus
+    ''' are set for the state with no file open.
+    ''' </summary>
+    Private Sub FrmMain_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Obterex.Langs.LangConfig.Instance.Load()
+        If Obterex.Langs.LangConfig.Instance.Update() Then Obterex.Langs.LangConfig.Instance.Save()
+        CaricaDizionario()
+
+        ApriFileImpostazioniXML(FileOpzioni)
+        SportIdent.InitModule(Impostazioni)
+        CaricaChiave()
+
+        CaricaPorte()
+        CaricaBaudRate()
+        ForzaCaricamentoStampanti()
+
+        WebResults = New Obterex.Net.CalleroResults(Impostazioni.WebServer, 5, Impostazioni.BloccaInvioDatiServer)
+        AddHandler WebResults.ErrorServer, AddressOf ErrorServer
+        AddHandler LJReader.CardReadedEvent, AddressOf LeggiCardLJ
+        AddHandler OTSReader.OnCardIn, AddressOf LeggiCardOTS
+
+        Stato = ReaderStato.FileNonAperto
+        AbilitaMenu()
+        CambiaStato(StatoMessaggio.Nessuno)
+        LM.Translate(Me)
+    End Sub
+
     Private Sub FrmMain_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Leave
     End Sub
 

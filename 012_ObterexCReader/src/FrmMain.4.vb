@@ -25,24 +25,6 @@ Partial Friend Class FrmMain
 	'               Gestione La lettura
 	'---------------------------------------------------------------------------------------------------------------------
 	
-	Private LastCard As Integer
-	Dim Sirap As Sirap
-	Private ServerFile As String
-	Private UltimoFileAperto As String
-	Private CurrentFile As String
-	Private SFRReader As SFR_U5_ShowClass
-	Private LJReader As LearnJoy.LearnJoy
-	Private OTSReader As Obterex.Ts.Cnx
-	Public Impostazioni As Opzioni
-	Public Stato As ReaderStato
-	Public FileGara As Obterex.Engine.Dati.FileReader
-	Public indexDati As Short
-	Public blnFileModificato As Boolean
-	Public blnReadyToRead As Boolean
-	Public WithEvents MnuFileSalva As System.Windows.Forms.ToolStripMenuItem
-	Friend WithEvents mnuWebServer As System.Windows.Forms.ToolStripMenuItem
-	Public WithEvents Log As System.Windows.Forms.RichTextBox
-	Friend WithEvents SiComm As AxSI_Comm.AxSiComm
 	
 	Public Sub ConnettiLJ()
 		Try
@@ -304,7 +286,7 @@ Partial Friend Class FrmMain
 	End Sub
 	
 	Public Sub MnuStazioneReset_Click(eventSender As System.Object, eventArgs As System.EventArgs) Handles MnuStazioneReset.Click
-		ResetSI()
+		Reset()
 	End Sub
 	
 	Public Sub Reset()
@@ -355,8 +337,6 @@ Partial Friend Class FrmMain
 	
 	
 	
-	Dim ModuloInsider As Boolean
-	Dim ModuloExtreme As Boolean
 	
 	Private Function ApriFileImpostazioniXML(ByRef StrPercorsoFile As String) As Boolean
 		Try
@@ -471,16 +451,16 @@ Partial Friend Class FrmMain
             If detail.Length <> 2 Then Continue For
             If detail(0) = "Finish" Then
                 tempi.MancaFinish = False
-                tempi.TempoArrivoSportIdent = Utils.StringToTs(detail(1))
+                tempi.TempoArrivoSportIdent = Utils.Instance.StringToTs(detail(1))
             ElseIf detail(0) = "Start" Then
                 tempi.MancaStart = False
-                tempi.TempoPartenzaSportident = Utils.StringToTs(detail(1))
+                tempi.TempoPartenzaSportident = Utils.Instance.StringToTs(detail(1))
             ElseIf detail(0) = "Number" Then
             Else
                 Dim punto As Integer = detail(0).ConvertTo(-1)
                 If punto > 0 Then
                     tempi.CodicePunto(tempi.NumeroPunzonature) = punto
-                    tempi.TempoSplit(tempi.NumeroPunzonature) = Utils.StringToTs(detail(1))
+                    tempi.TempoSplit(tempi.NumeroPunzonature) = Utils.Instance.StringToTs(detail(1))
                     tempi.NumeroPunzonature += 1
                 End If
             End If
@@ -543,7 +523,7 @@ Partial Friend Class FrmMain
 		Dim tempi As DatiSITempi = GetDatiSITempi(card)
 		tempi.MancaFinish = True
 		tempi.MancaStart = True
-		tempi.Type = TypeSistema.SFR
+		tempi.Type = TypeSistema.ObterexTS
 		tempi.Callero = card
 		tempi.NumeroPunzonature = 0
 		For Each p As PointData In tag.Points
@@ -669,8 +649,8 @@ Partial Friend Class FrmMain
 			AddLog(LM.T("Errore salvataggio dati Card: ") & Str(Card), System.Drawing.Color.Red.ToArgb(), True, False)
 			AddLog(ex.Message, System.Drawing.Color.Red.ToArgb, True, False)
 		End Try
-		' Runs after the save attempt whether or not saving succeeded.
-		AnalizzaCard(TempiSportIdent)
+		' Runs after the save attempt whether or not saving succeeded, once the reading exists.
+		If TempiSportIdent IsNot Nothing Then AnalizzaCard(TempiSportIdent)
 	End Sub
 	
 End Class

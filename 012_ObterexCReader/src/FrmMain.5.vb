@@ -151,6 +151,7 @@ Partial Friend Class FrmMain
             atleta = New DatiSITempi
             If Not TestCards.Contains(cardNumber) Then
                 FileGara.Dati.Add(atleta)
+                indexDati += 1
             End If
         End If
 

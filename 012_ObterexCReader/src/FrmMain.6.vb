@@ -99,7 +99,7 @@ Partial Friend Class FrmMain
             If y Is Nothing Then
                 If (Impostazioni.ApriModificaCallero) Then
                     Beep(TipoBeep.NonTrovata)
-                    ModificaDato()
+                    ModificaDato(TypeModifica.CalleRo)
                     y = FindIndexAtleta(callero)
                 End If
             End If

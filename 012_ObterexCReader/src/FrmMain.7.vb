@@ -110,7 +110,7 @@ Partial Friend Class FrmMain
             Else
                 FileGara.UsaStampante = False
                 FileGara.Stampante = ""
-                FileGara.TipoPagina = TypePageFormat.A4
+                FileGara.TipoPagina = System.Drawing.Printing.PaperKind.A4
                 Return False
             End If
 
@@ -502,7 +502,7 @@ Partial Friend Class FrmMain
 
     Private Sub ModificaDato(ByVal tipo As Enums.TypeModifica)
         Dim objForm As FrmModifica
-        Dim objModifica As Modifica
+        Dim objModifica As DatiModifica
 
         ' Tries to load the event file once; without it, no edit is possible.
         If Gara Is Nothing Then ApriFileObterex(FileGara.NomeFileObterex, FileGara.Giorno)
@@ -518,7 +518,7 @@ Partial Friend Class FrmMain
 
     Private Sub ModificaPercorso(ByVal atleta As DatiAtleta, ByVal tempi As DatiSITempi)
         Dim objForm As FrmModificaPercorso
-        Dim objModifica As Modifica
+        Dim objModifica As DatiModifica
 
         If Gara Is Nothing Then ApriFileObterex(FileGara.NomeFileObterex, FileGara.Giorno)
         If Gara Is Nothing Then Exit Sub
@@ -532,7 +532,7 @@ Partial Friend Class FrmMain
 
     Private Function CercaAtleta(ByVal callero As Integer) As DatiAtleta
         Dim objForm As FrmCercaAtleta
-        Dim objMod As Modifica
+        Dim objMod As DatiModifica
 
         objForm = New FrmCercaAtleta(Gara, callero, FileGara.ProgMod)
         objForm.ShowDialog()

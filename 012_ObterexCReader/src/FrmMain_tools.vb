@@ -70,29 +70,6 @@ Partial Class FrmMain
         CommandKO
         LenStringKO
     End Enum
-    Private TestCards As List(Of Int32)
-    Private WebResults As CalleroResults
-    Private Sirap As Sirap
-    Private PrinterSettings As System.Drawing.Printing.PrinterSettings
-    Public FileSymbols As Obterex.Engine.Dati.FileSymbols
-    Private Monitor As frmMonitor
-    Private FrmScarico As FrmScarico
-    Public Impostazioni As Opzioni
-
-    Friend WithEvents tbCom As ToolStripComboBox
-    Friend WithEvents tbBaudRate As ToolStripComboBox
-
-    Public Stato As ReaderStato
-
-    'Letture Card
-    Public FileGara As FileReader
-    Public imgLogo As Image
-    Public RefreshImmagini As Boolean
-
-    Private Delegate Sub DLeggiCardLJ(e As CardReadedArgs)
-    Public LastAtleta As DatiAtleta
-
-    Private FormVerifica As FrmVerificaPercorso
 
     ''' <summary>
     ''' Records a change to an entry. The change is appended and saved even when the runner id is

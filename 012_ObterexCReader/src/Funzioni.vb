@@ -1,7 +1,9 @@
 Imports Obterex.Engine.Dati
 
 Module Funzioni
-    Public Declare Function GetTickCount Lib "kernel32" Alias "GetTickCount" () As Integer
+    Public Function GetTickCount() As Integer
+        Return Environment.TickCount
+    End Function
 
 #Region "DA SPOSTARE IN UNA LIBRERIA"
 

@@ -170,14 +170,14 @@ Public Class StampaSplit
       offsetY += ROW_H
 
       ' Milliseconds are shown only when the value has any.
-      e.Graphics.DrawString(TsToString(Atleta.TempoPartenza, Atleta.TempoPartenza.Milliseconds <> 0), fontI7, System.Drawing.Brushes.Black, ColBase + 1, offsetY)
+      e.Graphics.DrawString(Utils.Instance.TsToString(Atleta.TempoPartenza, Atleta.TempoPartenza.Milliseconds <> 0), fontI7, System.Drawing.Brushes.Black, ColBase + 1, offsetY)
       e.Graphics.DrawString(GetTempoArrivo(tempoPartenzaGara, Tempi), fontI7, System.Drawing.Brushes.Black, ColBase + 16, offsetY)
       Dim tempo As TimeSpan = GetFinalTime(tempoPartenzaGara, Atleta, Tempi)
 
       Dim tempoAtt As TimeSpan = GetTempoAttraversamenti(Atleta, Tempi)
       ' The header total is net of crossings, matching the net total printed under the splits.
       If tempoAtt.TotalSeconds <> 0 Then tempo -= tempoAtt
-      e.Graphics.DrawString(TsToString(tempo, tempo.Milliseconds <> 0), fontI7, System.Drawing.Brushes.Black, ColBase + 31, offsetY)
+      e.Graphics.DrawString(Utils.Instance.TsToString(tempo, tempo.Milliseconds <> 0), fontI7, System.Drawing.Brushes.Black, ColBase + 31, offsetY)
       If Gara.TipoGara = TypeGara.Score Then e.Graphics.DrawString(String.Format("{0}", Tempi.Punti), fontI7, System.Drawing.Brushes.Black, 51, offsetY)
     Else
       e.Graphics.DrawString(Impostazioni.Traduci("Partenza"), fontI65N, System.Drawing.Brushes.Black, ColBase, offsetY)
@@ -189,7 +189,7 @@ Public Class StampaSplit
       e.Graphics.DrawString(GetTempoArrivo(tempoPartenzaGara, Tempi), fontI7, System.Drawing.Brushes.Black, ColBase + 16, offsetY)
 
       Dim tempo As TimeSpan = GetFinalTimeSenzaGara(Tempi)
-      e.Graphics.DrawString(TsToString(tempo, tempo.Milliseconds <> 0), fontI7, System.Drawing.Brushes.Black, ColBase + 31, offsetY)
+      e.Graphics.DrawString(Utils.Instance.TsToString(tempo, tempo.Milliseconds <> 0), fontI7, System.Drawing.Brushes.Black, ColBase + 31, offsetY)
     End If
     offsetY += ROW_H
 
@@ -234,7 +234,7 @@ Public Class StampaSplit
     StampaPieDiPaginaMini(e.Graphics, offsetY, fontI65N, fontIt)
     offsetY += ROW_H
 
-    If IsMVP(Tempi.Callero) Then
+    If Utils.Instance.IsMVP(Tempi.Callero) Then
 
     End If
 
@@ -342,13 +342,13 @@ Public Class StampaSplit
           ' Hours are folded into minutes so that long legs stay readable. For example, 1h15m20s
           ' prints as "75:20".
           e.Graphics.DrawString(String.Format("{0:D2}:{1:D2}", differenza.Hours * 60 + differenza.Minutes, differenza.Seconds), fontB8, System.Drawing.Brushes.Black, offsetX2 + 1, offsetY)
-          e.Graphics.DrawString(TsToString(tempoProgressivo), fontB8, System.Drawing.Brushes.Black, offsetX3, offsetY)
+          e.Graphics.DrawString(Utils.Instance.TsToString(tempoProgressivo), fontB8, System.Drawing.Brushes.Black, offsetX3, offsetY)
           If stampaStima AndAlso Not F58 AndAlso Atleta.TempiErrore IsNot Nothing AndAlso idx < Atleta.TempiErrore.Length Then
             e.Graphics.DrawString(String.Format("{0:###}", Atleta.TempiErrore(idx)), fontN8, System.Drawing.Brushes.Black, offsetX4 + 3, offsetY)
           End If
         Case TypeSequenza.Extra, TypeSequenza.Invalid, TypeSequenza.Duplicate
           e.Graphics.DrawString(String.Format("{0:D2}:{1:D2}", differenza.Hours * 60 + differenza.Minutes, differenza.Seconds), fontN8, System.Drawing.Brushes.Black, offsetX2 + 1, offsetY)
-          e.Graphics.DrawString(TsToString(tempoProgressivo), fontN8, System.Drawing.Brushes.Black, offsetX3, offsetY)
+          e.Graphics.DrawString(Utils.Instance.TsToString(tempoProgressivo), fontN8, System.Drawing.Brushes.Black, offsetX3, offsetY)
         Case TypeSequenza.Missing
           e.Graphics.DrawString(String.Format("??"), fontN8, System.Drawing.Brushes.Black, offsetX2 + 1, offsetY)
       End Select
@@ -372,7 +372,7 @@ Public Class StampaSplit
       End If
 
     End If
-    e.Graphics.DrawString(TsToString(tempoFinale, tempoFinale.Milliseconds <> 0), fontB8, System.Drawing.Brushes.Black, offsetX3, offsetY)
+    e.Graphics.DrawString(Utils.Instance.TsToString(tempoFinale, tempoFinale.Milliseconds <> 0), fontB8, System.Drawing.Brushes.Black, offsetX3, offsetY)
 
     ' The last leg runs from the last non-missing punch to the finish.
     Dim differenzaArrivo As TimeSpan = tempoFinale - tempoPrecedente
@@ -400,7 +400,7 @@ Public Class StampaSplit
       ' This replaces the displayed total with the net time. The header total at the top of the
       ' receipt subtracts the same amount.
       tempoFinale = tempoFinale - tempoAttraversamenti
-      e.Graphics.DrawString(TsToString(tempoFinale, tempoFinale.Milliseconds <> 0), fontB8, System.Drawing.Brushes.Black, offsetX3, offsetY)
+      e.Graphics.DrawString(Utils.Instance.TsToString(tempoFinale, tempoFinale.Milliseconds <> 0), fontB8, System.Drawing.Brushes.Black, offsetX3, offsetY)
     End If
 
     'Stampa Situazione
@@ -431,7 +431,7 @@ Public Class StampaSplit
 
     ' stringa errore (per il momento solo per l'OK) 
     Select Case Situazione
-      Case SituazioneType.SituazioneOK, SituazioneType.SituazioneOKFora
+      Case SituazioneType.SituazioneCLA
         If Not String.IsNullOrEmpty(stringaErrore) Then
           e.Graphics.DrawString(stringaErrore, fontN6, System.Drawing.Brushes.Black, marginX, offsetY)
           offsetY += ROW_H
@@ -501,7 +501,7 @@ Public Class StampaSplit
       tempoPrecedente = tempoProgressivo
 
       e.Graphics.DrawString(String.Format("{0:D2}:{1:D2}", differenza.Hours * 60 + differenza.Minutes, differenza.Seconds), fontN8, System.Drawing.Brushes.Black, offsetX2 + 1, offsetY)
-      e.Graphics.DrawString(TsToString(tempoProgressivo), fontN8, System.Drawing.Brushes.Black, offsetX3, offsetY)
+      e.Graphics.DrawString(Utils.Instance.TsToString(tempoProgressivo), fontN8, System.Drawing.Brushes.Black, offsetX3, offsetY)
       If stampaStima AndAlso Not F58 AndAlso Atleta.TempiErrore IsNot Nothing AndAlso idx < Atleta.TempiErrore.Length Then
         e.Graphics.DrawString(String.Format("{0:###}", Atleta.TempiErrore(idx)), fontN8, System.Drawing.Brushes.Black, offsetX4 + 3, offsetY)
       End If
@@ -523,7 +523,7 @@ Public Class StampaSplit
       End If
 
     End If
-    e.Graphics.DrawString(TsToString(tempoFinale, tempoFinale.Milliseconds <> 0), fontN8, System.Drawing.Brushes.Black, offsetX3, offsetY)
+    e.Graphics.DrawString(Utils.Instance.TsToString(tempoFinale, tempoFinale.Milliseconds <> 0), fontN8, System.Drawing.Brushes.Black, offsetX3, offsetY)
 
     Dim differenzaArrivo As TimeSpan = tempoFinale - tempoPrecedente
 
@@ -563,7 +563,7 @@ Public Class StampaSplit
 
     ' stringa errore (per il momento solo per l'OK) 
     Select Case Situazione
-      Case SituazioneType.SituazioneOK, SituazioneType.SituazioneOKFora
+      Case SituazioneType.SituazioneCLA
         If Not String.IsNullOrEmpty(stringaErrore) Then
           e.Graphics.DrawString(stringaErrore, fontN6, System.Drawing.Brushes.Black, marginX, offsetY)
           offsetY += ROW_H
@@ -834,7 +834,7 @@ Public Class StampaSplit
       e.Graphics.DrawString(TroncaStringa(e.Graphics, fontB6, Atleta.GetNome(), 40), fontB6, System.Drawing.Brushes.Black, 36, 26)
       e.Graphics.DrawString(TroncaStringa(e.Graphics, fontB6, Atleta.Societa, 40), fontB6, System.Drawing.Brushes.Black, 76, 26)
       e.Graphics.DrawString(TroncaStringa(e.Graphics, fontB6, Atleta.Categoria, 22), fontB6, System.Drawing.Brushes.Black, 116, 26)
-      e.Graphics.DrawString(TsToString(Atleta.TempoPartenza, Atleta.TempoPartenza.Milliseconds <> 0), fontB6, System.Drawing.Brushes.Black, 138, 26)
+      e.Graphics.DrawString(Utils.Instance.TsToString(Atleta.TempoPartenza, Atleta.TempoPartenza.Milliseconds <> 0), fontB6, System.Drawing.Brushes.Black, 138, 26)
 
       e.Graphics.DrawString(GetTempoArrivo(tempoPartenzaGara, Tempi), fontB6, System.Drawing.Brushes.Black, 152, 26)
       Dim tempoFinale As TimeSpan = GetFinalTime(tempoPartenzaGara, Atleta, Tempi)
@@ -842,13 +842,13 @@ Public Class StampaSplit
       Dim tempoAtt As TimeSpan = GetTempoAttraversamenti(Atleta, Tempi)
       If tempoAtt.TotalSeconds <> 0 Then tempoFinale -= tempoAtt
 
-      e.Graphics.DrawString(TsToString(tempoFinale, tempoFinale.Milliseconds <> 0), fontB6, System.Drawing.Brushes.Black, 167, 26)
+      e.Graphics.DrawString(Utils.Instance.TsToString(tempoFinale, tempoFinale.Milliseconds <> 0), fontB6, System.Drawing.Brushes.Black, 167, 26)
       If Gara.TipoGara = TypeGara.Score Then e.Graphics.DrawString(String.Format("{0}", Tempi.Punti), fontB6, System.Drawing.Brushes.Black, 181, 26)
     Else
       e.Graphics.DrawString(GetTempoPartenzaSenzaGara(tempoPartenzaGara, Tempi), fontB6, System.Drawing.Brushes.Black, 138, 26)
       e.Graphics.DrawString(GetTempoArrivo(tempoPartenzaGara, Tempi), fontB6, System.Drawing.Brushes.Black, 152, 26)
       Dim tempoFinale As TimeSpan = GetFinalTimeSenzaGara(Tempi)
-      e.Graphics.DrawString(TsToString(tempoFinale, tempoFinale.Milliseconds <> 0), fontB6, System.Drawing.Brushes.Black, 166, 26)
+      e.Graphics.DrawString(Utils.Instance.TsToString(tempoFinale, tempoFinale.Milliseconds <> 0), fontB6, System.Drawing.Brushes.Black, 166, 26)
     End If
 
     If ErroreTempi Then
@@ -936,7 +936,7 @@ Public Class StampaSplit
           Case TypeSequenza.Ok
             Dim StringaTemp As String = String.Format("{0:D2}:{1:D2}{2}", DiffSplit.Hours * 60 + DiffSplit.Minutes, DiffSplit.Seconds, milliDiff)
             e.Graphics.DrawString(StringaTemp, fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 2.8)
-            e.Graphics.DrawString(TsToString(PartenzaAtleta, PartenzaAtleta.Milliseconds <> 0), fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 5)
+            e.Graphics.DrawString(Utils.Instance.TsToString(PartenzaAtleta, PartenzaAtleta.Milliseconds <> 0), fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 5)
 
             If StampaErrore AndAlso Atleta.TempiErrore IsNot Nothing AndAlso idx < Atleta.TempiErrore.Length Then
               If Atleta.TempiErrore(idx) > 0 Then
@@ -947,7 +947,7 @@ Public Class StampaSplit
           Case TypeSequenza.Extra, TypeSequenza.Invalid, TypeSequenza.Duplicate
             Dim StringaTemp As String = String.Format("{0:D2}:{1:D2}{2}", DiffSplit.Hours * 60 + DiffSplit.Minutes, DiffSplit.Seconds, milliDiff)
             e.Graphics.DrawString(StringaTemp, fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 2.8)
-            e.Graphics.DrawString(TsToString(PartenzaAtleta, PartenzaAtleta.Milliseconds <> 0), fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 5)
+            e.Graphics.DrawString(Utils.Instance.TsToString(PartenzaAtleta, PartenzaAtleta.Milliseconds <> 0), fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 5)
           Case TypeSequenza.Missing
             Dim StringaTemp As String = String.Format("??", DiffSplit.Hours * 60 + DiffSplit.Minutes, DiffSplit.Seconds, milliDiff)
             e.Graphics.DrawString(StringaTemp, fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 2.8)
@@ -996,7 +996,7 @@ Public Class StampaSplit
 
       e.Graphics.DrawString(stringaFinish, fontB9, colDD, OffsetX, OffsetY)
 
-      e.Graphics.DrawString(TsToString(PartenzaAtleta, PartenzaAtleta.Milliseconds <> 0), fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 5)
+      e.Graphics.DrawString(Utils.Instance.TsToString(PartenzaAtleta, PartenzaAtleta.Milliseconds <> 0), fontI65N, Brushes.Black, OffsetX + 2, OffsetY + 5)
       Dim differenza As TimeSpan
 
       differenza = PartenzaAtleta - TempoPrecedente
@@ -1141,7 +1141,7 @@ Public Class StampaSplit
     For Each s In allSquadre
       e.Graphics.DrawString(String.Format("{0:D3}", num), fontN, System.Drawing.Brushes.Black, 5, offsetY)
       e.Graphics.DrawString(String.Format("{0}", s.Callero), fontN, System.Drawing.Brushes.Black, 12, offsetY)
-      e.Graphics.DrawString(TsToString(s.TempoFinale), fontN, System.Drawing.Brushes.Black, 27, offsetY)
+      e.Graphics.DrawString(Utils.Instance.TsToString(s.TempoFinale), fontN, System.Drawing.Brushes.Black, 27, offsetY)
       e.Graphics.DrawString(s.Stato, fontN, System.Drawing.Brushes.Black, 46, offsetY)
       offsetY += 3
       num += 1
@@ -1373,7 +1373,7 @@ Public Class StampaSplit
 
     ' For example, race start 09:00 with finish 01:10 (folded) gives 13:10 − 09:00 = 04:10.
     Dim TempoFinale As TimeSpan = TempoArrivo - tempoPartenzaGara
-    Return TsToString(TempoFinale, TempoFinale.Milliseconds <> 0)
+    Return Utils.Instance.TsToString(TempoFinale, TempoFinale.Milliseconds <> 0)
 
   End Function
 
@@ -1446,7 +1446,7 @@ Public Class StampaSplit
     If tempi Is Nothing Then Exit Sub
     If tempi.BatteryVolt <= 0 Then Exit Sub
     If Not F58 Then offsetX += 10
-    Dim sval As SiacBattery = GetSiacBattery(tempi.BatteryVolt)
+    Dim sval As SiacBattery = Utils.Instance.GetSiacBattery(tempi.BatteryVolt)
     Try
       ' The image resource name is built from the numeric battery level.
       Dim image As Image = ImgLib.GetResImage(GetType(FrmMain).Assembly, String.Format("Obterex.CReader.Battery{0}.png", CInt(sval)))
@@ -1456,7 +1456,7 @@ Public Class StampaSplit
       g.DrawString("SIAC", font, Brushes.Black, offsetX, offsetY)
 
       font = New Font("Arial", 2, FontStyle.Italic, GraphicsUnit.Millimeter)
-      g.DrawString(String.Format("{0}V {1}", tempi.BatteryVolt, FormatBatteryDate(tempi.BatteryDate)), font, Brushes.Black, offsetX, offsetY + 4.2)
+      g.DrawString(String.Format("{0}V {1}", tempi.BatteryVolt, Utils.Instance.FormatBatteryDate(tempi.BatteryDate)), font, Brushes.Black, offsetX, offsetY + 4.2)
 
       ' Aggiunta del 22/7/2019
       If CInt(sval) <= 1 Then ' Batteria in esaurimento o quasi scarica!
@@ -1484,6 +1484,16 @@ Public Class StampaSplit
     End Try
 
   End Sub
+
+  ''' <summary>
+  ''' The card's battery date (as the station gives it, e.g. 2024-03-01); a date that can't be read
+  ''' gives MinValue, which CheckBatteryDate takes as no date.
+  ''' </summary>
+  Private Function ConvertBatteryDate(data As String) As DateTime
+    Dim d As DateTime
+    If DateTime.TryParse(data, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, d) Then Return d
+    Return DateTime.MinValue
+  End Function
 
   ''' <summary>
   ''' A battery date in year 2000 or earlier counts as no date and prints nothing. Older than 4
@@ -1784,7 +1794,7 @@ Public Class StampaSplit
     Dim TempoPartenza As TimeSpan = GetFormato12(tempi.TempoPartenzaSportident)
     If TempoPartenza < tempoPartenzaGara Then TempoPartenza = TempoPartenza.Add(New TimeSpan(12, 0, 0))
     Dim TempoFinale As TimeSpan = TempoPartenza - tempoPartenzaGara
-    Return TsToString(TempoFinale, TempoFinale.Milliseconds <> 0)
+    Return Utils.Instance.TsToString(TempoFinale, TempoFinale.Milliseconds <> 0)
   End Function
 
   ''' <summary>

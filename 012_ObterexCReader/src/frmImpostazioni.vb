@@ -145,7 +145,7 @@ Friend Class FrmImpostazioni
 
         ' Saved values are loaded only once a race exists; otherwise the designer defaults stay
         ' (SportIdent, no file, manual time 10.00.00, no printer).
-        If FrmMain.Stato > FrmMain.ReaderStato.Niente Then
+        If FrmMain.Stato > FrmMain.ReaderStato.FileNonAperto Then
             For Each p As Evnovo.ComPort In cmbComPort.Items
                 ' Ports are matched by name; if the saved port is gone, nothing is selected and Ok
                 ' falls back to the first port.

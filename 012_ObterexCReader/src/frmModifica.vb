@@ -115,7 +115,7 @@ Public Class FrmModifica
         InProgress = True
         Dim AB As Engine.Dati.DatiAtleta = Nothing
         ' A result of 0 is treated as no bib and clears the other fields.
-        Dim pett As Integer = Utils.Instance.ConvertTo(txtPettorale.Text, 0)
+        Dim pett As Integer = Evnovo.Utils.Instance.ConvertTo(txtPettorale.Text, 0)
         If pett = 0 Then
             txtCategoria.Text = ""
             TxtNome.Text = ""
@@ -157,7 +157,7 @@ Public Class FrmModifica
     Private Sub CaricaCard()
 
         Dim AB As Engine.Dati.DatiAtleta = Nothing
-        Dim Card As Integer = Utils.Instance.ConvertTo(txtCardAttuale.Text, 0)
+        Dim Card As Integer = Evnovo.Utils.Instance.ConvertTo(txtCardAttuale.Text, 0)
         If Card = 0 Then
             txtCategoria.Text = ""
             TxtNome.Text = ""
@@ -232,7 +232,7 @@ Public Class FrmModifica
         Select Case Tipo
             Case Engine.Enums.TypeModifica.CalleRo
 
-                Dim nuovacard As Integer = Utils.Instance.ConvertTo(txtNuovaCard.Text, 0)
+                Dim nuovacard As Integer = Evnovo.Utils.Instance.ConvertTo(txtNuovaCard.Text, 0)
                 If nuovacard = 0 Then
                     MessageBox.Show(LM.T("Verificare nuovo numero card."), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub

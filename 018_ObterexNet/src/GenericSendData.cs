@@ -56,11 +56,12 @@ namespace Obterex.Net
             lock (Datas)
             {
                 Datas.Add(data);
+                // Only one send thread runs while InProgess is set (checked and set under the
+                // lock); each finished item starts the thread for the next.
+                if (InProgess)
+                    return;
+                InProgess = true;
             }
-            // Only one send thread runs while InProgess is set; each finished item starts the
-            // thread for the next.
-            if (InProgess)
-                return;
             StartThead();
         }
 
@@ -96,7 +97,10 @@ namespace Obterex.Net
             lock (Datas)
             {
                 if (Datas.Count <= 0)
+                {
+                    InProgess = false;
                     return;
+                }
                 actual = Datas[0];
             }
             InProgess = true;
@@ -159,7 +163,6 @@ namespace Obterex.Net
         {
             try
             {
-                InProgess = false;
                 lock (Datas)
                 {
                     if (Datas.Count > 0)
@@ -170,6 +173,8 @@ namespace Obterex.Net
                         Message = "";
                         StartThead();
                     }
+                    else
+                        InProgess = false;
                 }
             }
             catch

@@ -68,6 +68,8 @@ Friend Class FrmArrivo
 
         mPunto.Dim1 = TxtDistanza.Text
         mPunto.Name = txtNome.Text
+        ' A new finish joins the document's points.
+        If Not mDoc.File.Points.Contains(mPunto) Then mDoc.File.Points.Add(mPunto)
 
         ' cmdOk has no DialogResult of its own, so the form closes only when every check above
         ' passes.

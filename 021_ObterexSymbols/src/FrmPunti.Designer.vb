@@ -174,19 +174,19 @@ Partial Class FrmPunti
         Me.GrpDimensioni.Size = New System.Drawing.Size(584, 72)
         Me.GrpDimensioni.Text = "Dimensioni (colonna F)"
         Me.OptF8.Location = New System.Drawing.Point(10, 18)
-        Me.OptF8.Size = New System.Drawing.Size(140, 20)
+        Me.OptF8.Size = New System.Drawing.Size(100, 20)
         Me.OptF8.Text = "Altezza"
         Me.GrpDimensioni.Controls.Add(Me.OptF8)
-        Me.OptF9.Location = New System.Drawing.Point(152, 18)
-        Me.OptF9.Size = New System.Drawing.Size(140, 20)
+        Me.OptF9.Location = New System.Drawing.Point(112, 18)
+        Me.OptF9.Size = New System.Drawing.Size(110, 20)
         Me.OptF9.Text = "Dimensioni"
         Me.GrpDimensioni.Controls.Add(Me.OptF9)
-        Me.OptF10.Location = New System.Drawing.Point(294, 18)
-        Me.OptF10.Size = New System.Drawing.Size(140, 20)
+        Me.OptF10.Location = New System.Drawing.Point(224, 18)
+        Me.OptF10.Size = New System.Drawing.Size(170, 20)
         Me.OptF10.Text = "Altezza su un pendio"
         Me.GrpDimensioni.Controls.Add(Me.OptF10)
-        Me.OptF11.Location = New System.Drawing.Point(436, 18)
-        Me.OptF11.Size = New System.Drawing.Size(140, 20)
+        Me.OptF11.Location = New System.Drawing.Point(396, 18)
+        Me.OptF11.Size = New System.Drawing.Size(184, 20)
         Me.OptF11.Text = "Altezza dei due oggetti"
         Me.GrpDimensioni.Controls.Add(Me.OptF11)
         Me.TxtDim1.Location = New System.Drawing.Point(10, 42)

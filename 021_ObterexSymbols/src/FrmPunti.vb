@@ -21,6 +21,7 @@ Friend Class FrmPunti
     Public BlnColonnaE As Boolean
 
     Private Simboli As frmSimboli
+    Private ColonnaSimboli As String
 
     Public Sub New(doc As frmDocument, punto As DatiPunto)
         InitializeComponent()
@@ -110,11 +111,15 @@ Friend Class FrmPunti
     End Sub
 
     ''' <summary>
-    ''' Opens the symbol picker on the panel of the column. For column F, a dimension chosen in
-    ''' the picker's own panel is taken over when it closes.
+    ''' Opens the symbol picker, owned by this form, on the panel of the column. For column F, a
+    ''' dimension chosen in the picker's own panel is taken over when the picker is hidden.
     ''' </summary>
     Private Sub MostraSimboli(colonna As String)
-        If Simboli Is Nothing Then Simboli = New frmSimboli(Me)
+        If Simboli Is Nothing Then
+            Simboli = New frmSimboli(Me)
+            AddHandler Simboli.VisibleChanged, AddressOf Simboli_VisibleChanged
+        End If
+        ColonnaSimboli = colonna
         BlnColonnaE = colonna = "E"
         Simboli.CartellaC.Visible = colonna = "C"
         Simboli.CartellaD.Visible = colonna = "D"
@@ -127,7 +132,11 @@ Friend Class FrmPunti
         Simboli.OptF9.Checked = False
         Simboli.OptF10.Checked = False
         Simboli.OptF11.Checked = False
-        Simboli.ShowDialog(Me)
+        If Simboli.Visible Then Simboli.Activate() Else Simboli.Show(Me)
+    End Sub
+
+    Private Sub Simboli_VisibleChanged(sender As Object, e As EventArgs)
+        If Simboli.Visible OrElse ColonnaSimboli <> "F" Then Return
         With Simboli
             If .OptF8.Checked Then
                 LeggiDimensioni(OptF8, .TxtF8.Text, "")

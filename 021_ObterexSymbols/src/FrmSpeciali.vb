@@ -54,16 +54,60 @@ Friend Class FrmSpeciali
 
     End Sub
 
+    ''' <summary>
+    ''' Each row with a symbol becomes a special point of the document, named by its Punto box:
+    ''' the point of that name is updated, or a new one is added.
+    ''' </summary>
     Private Sub CmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdOk.Click
-
+        Dim I As Short
+        For I = 0 To 4
+            If IntSimboli(I + 1) <> 0 AndAlso CmbPunto(I).Text.Trim() = "" Then
+                MsgBox(LM.T("Inserire un nome"), MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
+        Next
+        For I = 0 To 4
+            If IntSimboli(I + 1) = 0 Then Continue For
+            Dim p As Obterex.Engine.Dati.DatiPunto = Doc.File.GetPunto(CmbPunto(I).Text.Trim())
+            If p Is Nothing Then
+                p = New Obterex.Engine.Dati.DatiPunto
+                p.Name = CmbPunto(I).Text.Trim()
+                Doc.File.Points.Add(p)
+            End If
+            p.Type = Obterex.Engine.Enums.TypePunto.Special
+            p.ImgA = IntSimboli(I + 1)
+            p.Dim1 = TxtDistanza(I).Text
+        Next
+        DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
     Public IntSimbolo As Short
     Dim IntIndex As Short
     Dim IntSimboli(5) As Short
 
+    Public Doc As frmDocument
+
+    Public Sub New(ByVal doc As frmDocument)
+        InitializeComponent()
+        Me.Doc = doc
+    End Sub
+
+    ''' <summary>
+    ''' The rows show the document's special points, in list order, five at most.
+    ''' </summary>
     Private Sub FrmSpeciali_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
-
+        Dim speciali = Doc.File.Points.Where(Function(p) p.Type = Obterex.Engine.Enums.TypePunto.Special).ToList()
+        For I As Short = 0 To 4
+            For Each p In speciali
+                CmbPunto(I).Items.Add(p.Name)
+            Next
+            If I >= speciali.Count Then Continue For
+            CmbPunto(I).Text = speciali(I).Name
+            TxtDistanza(I).Text = speciali(I).Dim1
+            IntIndex = I
+            IntSimbolo = speciali(I).ImgA
+            VisualizzaSimbolo()
+        Next
     End Sub
 
     Private Sub ImgSpeciale_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ImgSpeciale.Click
@@ -87,9 +131,13 @@ Friend Class FrmSpeciali
 
     End Sub
 
+    ''' <summary>
+    ''' Shows IntSimbolo, chosen in FrmElencoSpeciali, in row IntIndex and keeps it for Ok.
+    ''' </summary>
     Public Sub VisualizzaSimbolo()
-
-
+        IntSimboli(IntIndex + 1) = IntSimbolo
+        ImgSpeciale(IntIndex).Image = CType(My.Resources.ResourceManager.GetObject("bmp" & IntSimbolo), System.Drawing.Image)
+        LblNessun(IntIndex).Visible = IntSimbolo = 0
     End Sub
 
     Private Sub TxtDistanza_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtDistanza.TextChanged

@@ -1,4 +1,3 @@
-Imports Obterex.Engine
 Imports Evnovo
 Imports Obterex.Engine.Enums
 Imports Obterex.Engine.Dati

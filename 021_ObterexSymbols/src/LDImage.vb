@@ -232,11 +232,11 @@ Public Class LDImage
         ' Point types not listed here draw nothing and do not advance y, but GetH still counted
         ' them, so each leaves a blank row at the bottom.
         Select Case punto.Type
-            Case TypePunto.Start,
-                 TypePunto.Finish
+            Case TypePunto.Normal,
+                 TypePunto.Start
                 Me.DisegnaPunto(g, punto, type, y, id, progress)
 
-            Case TypePunto.Special, CType(-1, TypePunto)
+            Case TypePunto.Special, TypePunto.Finish
                 Me.DisegnaSpecial(g, punto, y)
                 ' Resetting to 0 makes the next point row get a thick line on its top edge.
                 progress = 0
@@ -247,7 +247,7 @@ Public Class LDImage
 
         Dim sz As SizeF
 
-        If punto.Type = TypePunto.Start Then
+        If punto.Type = TypePunto.Normal Then
             ' ID o punteggio
             Dim strg As String = id.ToString
             Dim fnt As Font = Me.FontNumberA
@@ -262,7 +262,7 @@ Public Class LDImage
             End If
             sz = g.MeasureString(strg, fnt)
             g.DrawString(strg, fnt, Brushes.Black, (100 - sz.Width) / 2, y + (100 - sz.Height) / 2)
-            ' Only Start-type rows consume a sequence number.
+            ' Only Normal rows consume a sequence number.
             id += 1
 
         Else
@@ -345,7 +345,7 @@ Public Class LDImage
         End If
 
         ' Incremento progress
-        If punto.Type = TypePunto.Finish Then
+        If punto.Type = TypePunto.Start Then
             progress = 0
         Else
             progress += 1
@@ -391,11 +391,11 @@ Public Class LDImage
 
     Private Sub AggiungiPuntoTxt(g As Graphics, punto As DatiPunto, type As TypeLista, ByRef y As Integer, ByRef id As Integer, ByRef progress As Integer)
         Select Case punto.Type
-            Case TypePunto.Start,
-                 TypePunto.Finish
+            Case TypePunto.Normal,
+                 TypePunto.Start
                 Me.DisegnaPuntoTxt(g, punto, type, y, id, progress)
 
-            Case TypePunto.Special, CType(-1, TypePunto)
+            Case TypePunto.Special, TypePunto.Finish
                 Me.DisegnaSpecialTxt(g, punto, y)
                 progress = 0
         End Select
@@ -405,7 +405,7 @@ Public Class LDImage
 
         Dim sz As SizeF
 
-        If punto.Type = TypePunto.Start Then
+        If punto.Type = TypePunto.Normal Then
             ' ID o punteggio
             Dim strg As String = id.ToString
             Dim fnt As Font = Me.FontNumberA
@@ -419,7 +419,7 @@ Public Class LDImage
             g.DrawString(strg, fnt, Brushes.Black, (100 - sz.Width) / 2, y + (100 - sz.Height) / 2)
             id += 1
         Else
-            ' Non-Start rows show the label centred across the first two cells (x 0–200).
+            ' Start rows show the label centred across the first two cells (x 0–200).
             sz = g.MeasureString("Partenza", Font1B)
             g.DrawString("Partenza", Font1B, Brushes.Black, (200 - sz.Width) / 2, y + (100 - sz.Height) / 2)
         End If
@@ -435,7 +435,7 @@ Public Class LDImage
         g.DrawLine(Me.Pen2, PIXEL_BOX * 8, y, PIXEL_BOX * 8, y + PIXEL_BOX)
 
         ' Incremento progress
-        If punto.Type = TypePunto.Finish Then
+        If punto.Type = TypePunto.Start Then
             progress = 0
         Else
             progress += 1

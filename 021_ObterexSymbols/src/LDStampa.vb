@@ -134,7 +134,6 @@ Public Class LDStampa
                     pdfPg = docPdf.AddPage()
                     pdfPg.Size = PdfSharp.PageSize.A4
                     xgrGraph = PdfSharp.Drawing.XGraphics.FromPdfPage(pdfPg, PdfSharp.Drawing.XGraphicsUnit.Centimeter)
-                    xgrGraph.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic
                     pX = MARGIN_X
                     pY = MARGIN_Y
                     ' copieCurrent counts columns on the page, not copies.
@@ -164,7 +163,6 @@ Public Class LDStampa
                         pdfPg = docPdf.AddPage()
                         pdfPg.Size = PdfSharp.PageSize.A4
                         xgrGraph = PdfSharp.Drawing.XGraphics.FromPdfPage(pdfPg, PdfSharp.Drawing.XGraphicsUnit.Centimeter)
-                        xgrGraph.MFEH = PdfSharp.Pdf.PdfFontEmbedding.Automatic
                     End If
 
                     Dim desc As String = descrizioneGara
@@ -268,6 +266,8 @@ Public Class LDStampa
 
     Private Sub New()
 
+        ' PDFsharp finds fonts through this resolver.
+        Obterex.Prints.PdfFontResolver.Install()
         Me.Pen = New PdfSharp.Drawing.XPen(PdfSharp.Drawing.XColors.Black, 0.03)
 
     End Sub

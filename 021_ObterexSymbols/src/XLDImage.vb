@@ -10,8 +10,8 @@ Imports Obterex.Engine.Dati
 Public Class XLDImage
 
     Private Const FONT As String = "Arial Unicode MS"
-    Private Pen1 As PdfSharp.Drawing.XPen = New PdfSharp.Drawing.XPen(System.Drawing.Color.Black, 0.015)
-    Private Pen2 As PdfSharp.Drawing.XPen = New PdfSharp.Drawing.XPen(System.Drawing.Color.Black, 0.03)
+    Private Pen1 As PdfSharp.Drawing.XPen = New PdfSharp.Drawing.XPen(PdfSharp.Drawing.XColors.Black, 0.015)
+    Private Pen2 As PdfSharp.Drawing.XPen = New PdfSharp.Drawing.XPen(PdfSharp.Drawing.XColors.Black, 0.03)
     Private Font1 As PdfSharp.Drawing.XFont
     Private Font1B As PdfSharp.Drawing.XFont
     Private Font2 As PdfSharp.Drawing.XFont
@@ -101,7 +101,7 @@ Public Class XLDImage
             y += Pixel_Box
         End If
 
-        ' id numbers only Intermedio controls, starting at 1. progress counts rows since the last
+        ' id numbers only Normal controls, starting at 1. progress counts rows since the last
         ' thick separator. Starting at 1 puts the first thick line above the third control when
         ' the list has no start row.
         Dim id As Integer = 1
@@ -122,7 +122,7 @@ Public Class XLDImage
         gfx.DrawRectangle(Pen2, x0, y0, w, h)
         ' This text sits just below the frame and is not counted in GetH, so the caller must leave
         ' room for it.
-        gfx.DrawString("www.evnovo.it", Me.FontHttp, System.Drawing.Brushes.Black, x0, y0 + h, PdfSharp.Drawing.XStringFormats.TopLeft)
+        gfx.DrawString("www.evnovo.it", Me.FontHttp, PdfSharp.Drawing.XBrushes.Black, x0, y0 + h, PdfSharp.Drawing.XStringFormats.TopLeft)
 
     End Sub
 
@@ -150,17 +150,17 @@ Public Class XLDImage
     ''' </summary>
     Private Sub InizializzaFonts(ByVal boxsize As Double)
         Dim f As Double = boxsize / 0.6
-        Me.Font1 = New PdfSharp.Drawing.XFont(Me.FONT, 0.26 * f, PdfSharp.Drawing.XFontStyle.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
-        Me.Font1B = New PdfSharp.Drawing.XFont(Me.FONT, 0.15 * f, PdfSharp.Drawing.XFontStyle.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
-        Me.Font2 = New PdfSharp.Drawing.XFont(Me.FONT, 0.22 * f, PdfSharp.Drawing.XFontStyle.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
-        Me.Font3 = New PdfSharp.Drawing.XFont(Me.FONT, 0.15 * f, PdfSharp.Drawing.XFontStyle.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
-        Me.FontBox1 = New PdfSharp.Drawing.XFont(Me.FONT, 0.27 * f, PdfSharp.Drawing.XFontStyle.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
-        Me.FontBox2 = New PdfSharp.Drawing.XFont(Me.FONT, 0.2 * f, PdfSharp.Drawing.XFontStyle.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
-        Me.FontNumberA = New PdfSharp.Drawing.XFont(Me.FONT, 0.32 * f, PdfSharp.Drawing.XFontStyle.Bold, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
-        Me.FontNumberAS = New PdfSharp.Drawing.XFont(Me.FONT, 0.15 * f, PdfSharp.Drawing.XFontStyle.Italic, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
-        Me.FontNumberB = New PdfSharp.Drawing.XFont(Me.FONT, 0.32 * f, PdfSharp.Drawing.XFontStyle.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
-        Me.FontFinish = New PdfSharp.Drawing.XFont(Me.FONT, 0.35 * f, PdfSharp.Drawing.XFontStyle.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
-        Me.FontHttp = New PdfSharp.Drawing.XFont(Me.FONT, 0.18 * f, PdfSharp.Drawing.XFontStyle.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
+        Me.Font1 = New PdfSharp.Drawing.XFont(Me.FONT, 0.26 * f, PdfSharp.Drawing.XFontStyleEx.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
+        Me.Font1B = New PdfSharp.Drawing.XFont(Me.FONT, 0.15 * f, PdfSharp.Drawing.XFontStyleEx.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
+        Me.Font2 = New PdfSharp.Drawing.XFont(Me.FONT, 0.22 * f, PdfSharp.Drawing.XFontStyleEx.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
+        Me.Font3 = New PdfSharp.Drawing.XFont(Me.FONT, 0.15 * f, PdfSharp.Drawing.XFontStyleEx.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
+        Me.FontBox1 = New PdfSharp.Drawing.XFont(Me.FONT, 0.27 * f, PdfSharp.Drawing.XFontStyleEx.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
+        Me.FontBox2 = New PdfSharp.Drawing.XFont(Me.FONT, 0.2 * f, PdfSharp.Drawing.XFontStyleEx.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
+        Me.FontNumberA = New PdfSharp.Drawing.XFont(Me.FONT, 0.32 * f, PdfSharp.Drawing.XFontStyleEx.Bold, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
+        Me.FontNumberAS = New PdfSharp.Drawing.XFont(Me.FONT, 0.15 * f, PdfSharp.Drawing.XFontStyleEx.Italic, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
+        Me.FontNumberB = New PdfSharp.Drawing.XFont(Me.FONT, 0.32 * f, PdfSharp.Drawing.XFontStyleEx.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
+        Me.FontFinish = New PdfSharp.Drawing.XFont(Me.FONT, 0.35 * f, PdfSharp.Drawing.XFontStyleEx.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
+        Me.FontHttp = New PdfSharp.Drawing.XFont(Me.FONT, 0.18 * f, PdfSharp.Drawing.XFontStyleEx.Regular, New PdfSharp.Drawing.XPdfFontOptions(PdfSharp.Pdf.PdfFontEncoding.Unicode))
     End Sub
 
 #End Region
@@ -193,7 +193,7 @@ Public Class XLDImage
             gfx.Save()
             gfx.IntersectClip(rect)
             If Not String.IsNullOrEmpty(nome) Then
-                gfx.DrawString(nome, Me.Font2, System.Drawing.Brushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
+                gfx.DrawString(nome, Me.Font2, PdfSharp.Drawing.XBrushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
             End If
             gfx.Restore()
             gfx.DrawRectangle(Pen2, x, y, 6 * Pixel_Box, Pixel_Box)
@@ -201,11 +201,11 @@ Public Class XLDImage
                 rect = New PdfSharp.Drawing.XRect(x, y + Pixel_Box / 3 * 2, 6 * Pixel_Box, Pixel_Box / 3)
                 gfx.Save()
                 gfx.IntersectClip(rect)
-                gfx.DrawString(societa, Me.Font3, System.Drawing.Brushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
+                gfx.DrawString(societa, Me.Font3, PdfSharp.Drawing.XBrushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
                 gfx.Restore()
             End If
             If Not String.IsNullOrEmpty(tempo) Then
-                gfx.DrawString(tempo, Me.Font2, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + 6 * Pixel_Box, y, 2 * Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
+                gfx.DrawString(tempo, Me.Font2, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + 6 * Pixel_Box, y, 2 * Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
             End If
             gfx.DrawRectangle(Pen2, x + 6 * Pixel_Box, y, 2 * Pixel_Box, Pixel_Box)
             y += Pixel_Box
@@ -217,7 +217,7 @@ Public Class XLDImage
             rect = New PdfSharp.Drawing.XRect(x, y, 8 * Pixel_Box, Pixel_Box)
             gfx.Save()
             gfx.IntersectClip(rect)
-            gfx.DrawString(intestazione, Me.Font2, System.Drawing.Brushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
+            gfx.DrawString(intestazione, Me.Font2, PdfSharp.Drawing.XBrushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
             gfx.Restore()
             gfx.DrawRectangle(Pen2, rect)
             y += Pixel_Box
@@ -231,25 +231,25 @@ Public Class XLDImage
             ' Text wider than 3 boxes in Font1 falls back to the smaller Font1B and is still
             ' clipped to the cell.
             Dim size As PdfSharp.Drawing.XSize = gfx.MeasureString(categoria, Me.Font1)
-            gfx.DrawString(categoria, IIf(size.Width > 3 * Pixel_Box, Me.Font1B, Me.Font1), System.Drawing.Brushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
+            gfx.DrawString(categoria, IIf(size.Width > 3 * Pixel_Box, Me.Font1B, Me.Font1), PdfSharp.Drawing.XBrushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
             gfx.Restore()
         End If
         gfx.DrawRectangle(Pen2, rect)
         If Not String.IsNullOrEmpty(lunghezza) Then
-            gfx.DrawString(lunghezza, Me.Font1, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + 3 * Pixel_Box, y, 3 * Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
+            gfx.DrawString(lunghezza, Me.Font1, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + 3 * Pixel_Box, y, 3 * Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
         End If
         gfx.DrawRectangle(Pen2, x + 3 * Pixel_Box, y, 3 * Pixel_Box, Pixel_Box)
         If Not String.IsNullOrEmpty(dislivello) Then
-            gfx.DrawString(dislivello, Me.Font1, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + 6 * Pixel_Box, y, 2 * Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
+            gfx.DrawString(dislivello, Me.Font1, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + 6 * Pixel_Box, y, 2 * Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
         End If
         gfx.DrawRectangle(Pen2, x + 6 * Pixel_Box, y, 2 * Pixel_Box, Pixel_Box)
         ' The text-only variant adds small captions in the top third of each cell, over the
         ' values.
         If usaTesto Then
             rect = New PdfSharp.Drawing.XRect(x, y, 3 * Pixel_Box, Pixel_Box / 3)
-            gfx.DrawString("Categoria", Me.Font1B, System.Drawing.Brushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
-            gfx.DrawString("Lunghezza", Me.Font1B, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + 3 * Pixel_Box, y, 3 * Pixel_Box, Pixel_Box / 3), PdfSharp.Drawing.XStringFormats.Center)
-            gfx.DrawString("Dislivello", Me.Font1B, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + 6 * Pixel_Box, y, 2 * Pixel_Box, Pixel_Box / 3), PdfSharp.Drawing.XStringFormats.Center)
+            gfx.DrawString("Categoria", Me.Font1B, PdfSharp.Drawing.XBrushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
+            gfx.DrawString("Lunghezza", Me.Font1B, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + 3 * Pixel_Box, y, 3 * Pixel_Box, Pixel_Box / 3), PdfSharp.Drawing.XStringFormats.Center)
+            gfx.DrawString("Dislivello", Me.Font1B, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + 6 * Pixel_Box, y, 2 * Pixel_Box, Pixel_Box / 3), PdfSharp.Drawing.XStringFormats.Center)
         End If
 
         y += Pixel_Box
@@ -262,21 +262,21 @@ Public Class XLDImage
 #Region "Punti"
 
     ''' <summary>
-    ''' Start and Finish reset progress to 0, so the control that follows gets a thick line above
+    ''' Special and Finish rows reset progress to 0, so the control that follows gets a thick line above
     ''' it.
     ''' </summary>
     Private Sub AggiungiPunto(ByVal gfx As PdfSharp.Drawing.XGraphics, ByVal punto As DatiPunto, ByVal type As Engine.Enums.TypeLista, ByVal x As Double, ByRef y As Double, ByRef id As Integer, ByRef progress As Integer)
         Select Case punto.Type
-            Case Engine.Enums.TypePunto.Normal, Engine.Enums.TypePunto.Finish
+            Case Engine.Enums.TypePunto.Normal, Engine.Enums.TypePunto.Start
                 Me.DisegnaPunto(gfx, punto, type, x, y, id, progress)
-            Case Engine.Enums.TypePunto.Start, Engine.Enums.TypePunto.Finish
+            Case Engine.Enums.TypePunto.Special, Engine.Enums.TypePunto.Finish
                 Me.DisegnaSpecial(gfx, punto, x, y)
                 progress = 0
         End Select
     End Sub
 
     ''' <summary>
-    ''' Columns from left: number (or image for Variabile), code, images C to E, dimensions, images
+    ''' Columns from left: number (or image for Start), code, images C to E, dimensions, images
     ''' G and H. y, id and progress belong to the caller and are advanced here.
     ''' </summary>
     Private Sub DisegnaPunto(ByVal gfx As PdfSharp.Drawing.XGraphics, ByVal punto As DatiPunto, ByVal type As Engine.Enums.TypeLista, ByVal x As Double, ByRef y As Double, ByRef id As Integer, ByRef progress As Integer)
@@ -292,16 +292,16 @@ Public Class XLDImage
                 num = "-"
             End If
             If Not String.IsNullOrEmpty(num) Then
-                gfx.DrawString(num, fontNumero, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
+                gfx.DrawString(num, fontNumero, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
             End If
-            ' Only Intermedio controls consume a number, so Variabile rows leave the sequence
+            ' Only Normal controls consume a number, so Start rows leave the sequence
             ' unbroken.
             id += 1
         Else
             Me.DisegnaImage(gfx, punto.ImgA, x, y, Pixel_Box, Pixel_Box)
         End If
         If Not String.IsNullOrEmpty(punto.PrintCode) Then
-            gfx.DrawString(punto.PrintCode, Me.FontNumberB, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
+            gfx.DrawString(punto.PrintCode, Me.FontNumberB, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
         End If
 
         Me.DisegnaImage(gfx, punto.ImgC, x + Pixel_Box * 2, y, Pixel_Box, Pixel_Box)
@@ -312,22 +312,22 @@ Public Class XLDImage
                 Me.DisegnaImage(gfx, punto.ImgF, x + Pixel_Box * 5, y, Pixel_Box, Pixel_Box)
             Case Engine.Enums.TypeDimensioni.Altezza
                 If Not String.IsNullOrEmpty(punto.Dim1) Then
-                    gfx.DrawString(punto.Dim1, Me.FontBox1, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
+                    gfx.DrawString(punto.Dim1, Me.FontBox1, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
                 End If
             Case Engine.Enums.TypeDimensioni.Dimensione
                 ' For example Dim1 "2" and Dim2 "3" print as "2x3".
                 Dim str As String = String.Format("{0}x{1}", punto.Dim1, punto.Dim2)
                 If Not String.IsNullOrEmpty(str) Then
-                    gfx.DrawString(str, Me.FontBox1, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
+                    gfx.DrawString(str, Me.FontBox1, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
                 End If
             ' Dim1 goes in the top-left quarter of the cell and Dim2 in the bottom-right quarter.
             ' Only FracLR adds the diagonal, from bottom-left to top-right.
             Case Engine.Enums.TypeDimensioni.AltezzaPendio, Engine.Enums.TypeDimensioni.AltezzaDueOggetti
                 If Not String.IsNullOrEmpty(punto.Dim1) Then
-                    gfx.DrawString(punto.Dim1, Me.FontBox2, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5, y, Pixel_Box / 2, Pixel_Box / 2), PdfSharp.Drawing.XStringFormats.Center)
+                    gfx.DrawString(punto.Dim1, Me.FontBox2, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5, y, Pixel_Box / 2, Pixel_Box / 2), PdfSharp.Drawing.XStringFormats.Center)
                 End If
                 If Not String.IsNullOrEmpty(punto.Dim2) Then
-                    gfx.DrawString(punto.Dim2, Me.FontBox2, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5.5, y + Pixel_Box / 2, Pixel_Box / 2, Pixel_Box / 2), PdfSharp.Drawing.XStringFormats.Center)
+                    gfx.DrawString(punto.Dim2, Me.FontBox2, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5.5, y + Pixel_Box / 2, Pixel_Box / 2, Pixel_Box / 2), PdfSharp.Drawing.XStringFormats.Center)
                 End If
                 If punto.Dimension = Engine.Enums.TypeDimensioni.AltezzaPendio Then
                     gfx.DrawLine(Pen1, x + 5 * Pixel_Box, y + Pixel_Box, x + 6 * Pixel_Box, y)
@@ -356,8 +356,8 @@ Public Class XLDImage
         If progress Mod 3 = 0 Then
             gfx.DrawLine(Pen2, x, y, x + Pixel_Box * 8, y)
         End If
-        ' A Variabile row closes a group, so the next row gets a thick line above it.
-        If punto.Type = Engine.Enums.TypePunto.Finish Then
+        ' A Start row closes a group, so the next row gets a thick line above it.
+        If punto.Type = Engine.Enums.TypePunto.Start Then
             progress = 0
         Else
             progress += 1
@@ -374,7 +374,7 @@ Public Class XLDImage
         Select Case (punto.ImgA)
             Case 10001, 10002, 10006, 10007, 10008, 10009, 10010
                 If Not String.IsNullOrEmpty(punto.Dim1) Then
-                    gfx.DrawString(punto.Dim1, Me.FontFinish, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x, y, 8 * Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
+                    gfx.DrawString(punto.Dim1, Me.FontFinish, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x, y, 8 * Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
                 End If
         End Select
         gfx.DrawRectangle(Pen2, x, y, 8 * Pixel_Box, Pixel_Box)
@@ -394,7 +394,11 @@ Public Class XLDImage
             If img Is Nothing Then
                 Exit Sub
             End If
-            xi = PdfSharp.Drawing.XImage.FromGdiPlusImage(img)
+            ' PDFsharp 6 reads images from a stream: the bitmap goes in as PNG.
+            Dim ms As New IO.MemoryStream()
+            img.Save(ms, System.Drawing.Imaging.ImageFormat.Png)
+            ms.Position = 0
+            xi = PdfSharp.Drawing.XImage.FromStream(ms)
             Me.Images.Item(imageId) = xi
         End If
         gfx.DrawImage(xi, x, y, w, h)
@@ -402,9 +406,9 @@ Public Class XLDImage
 
     Private Sub AggiungiPuntoTXT(ByVal gfx As PdfSharp.Drawing.XGraphics, ByVal punto As DatiPunto, ByVal type As Engine.Enums.TypeLista, ByVal x As Double, ByRef y As Double, ByRef id As Integer, ByRef progress As Integer)
         Select Case punto.Type
-            Case Engine.Enums.TypePunto.Normal, Engine.Enums.TypePunto.Finish
+            Case Engine.Enums.TypePunto.Normal, Engine.Enums.TypePunto.Start
                 Me.DisegnaPuntoTXT(gfx, punto, type, x, y, id, progress)
-            Case Engine.Enums.TypePunto.Start, Engine.Enums.TypePunto.Finish
+            Case Engine.Enums.TypePunto.Special, Engine.Enums.TypePunto.Finish
                 Me.DisegnaSpecialTXT(gfx, punto, x, y)
                 progress = 0
         End Select
@@ -412,7 +416,7 @@ Public Class XLDImage
 
     ''' <summary>
     ''' The text variant has no inner cell grid: number and code, or "Partenza" over two boxes for
-    ''' Variabile, then the description text over the remaining six boxes.
+    ''' Start, then the description text over the remaining six boxes.
     ''' </summary>
     Private Sub DisegnaPuntoTXT(ByVal gfx As PdfSharp.Drawing.XGraphics, ByVal punto As DatiPunto, ByVal type As Engine.Enums.TypeLista, ByVal x As Double, ByRef y As Double, ByRef id As Integer, ByRef progress As Integer)
         If punto.Type = Engine.Enums.TypePunto.Normal Then
@@ -425,15 +429,15 @@ Public Class XLDImage
                 num = "-"
             End If
             If Not String.IsNullOrEmpty(num) Then
-                gfx.DrawString(num, fontNumero, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
+                gfx.DrawString(num, fontNumero, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
             End If
             id += 1
 
             If Not String.IsNullOrEmpty(punto.PrintCode) Then
-                gfx.DrawString(punto.PrintCode, Me.FontNumberB, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
+                gfx.DrawString(punto.PrintCode, Me.FontNumberB, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
             End If
         Else
-            gfx.DrawString("Partenza", Me.Font1B, System.Drawing.Brushes.Black, New PdfSharp.Drawing.XRect(x, y, Pixel_Box * 2, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
+            gfx.DrawString("Partenza", Me.Font1B, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x, y, Pixel_Box * 2, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
         End If
 
 
@@ -443,14 +447,14 @@ Public Class XLDImage
             gfx.IntersectClip(rect)
             ' Text wider than the six-box area falls back to Font1B and is still clipped.
             Dim size As PdfSharp.Drawing.XSize = gfx.MeasureString(punto.Text, Me.Font1)
-            gfx.DrawString(punto.Text, IIf(size.Width > 6 * Pixel_Box, Me.Font1B, Me.Font1), System.Drawing.Brushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
+            gfx.DrawString(punto.Text, IIf(size.Width > 6 * Pixel_Box, Me.Font1B, Me.Font1), PdfSharp.Drawing.XBrushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
             gfx.Restore()
         End If
 
         gfx.DrawLine(Pen2, x, y, x, y + Pixel_Box)
         gfx.DrawLine(Pen2, x + Pixel_Box * 8, y, x + Pixel_Box * 8, y + Pixel_Box)
 
-        If punto.Type = Engine.Enums.TypePunto.Finish Then
+        If punto.Type = Engine.Enums.TypePunto.Start Then
             progress = 0
         Else
             progress += 1
@@ -469,7 +473,7 @@ Public Class XLDImage
             gfx.Save()
             gfx.IntersectClip(rect)
             Dim size As PdfSharp.Drawing.XSize = gfx.MeasureString(s, Me.Font1)
-            gfx.DrawString(s, IIf(size.Width > 6 * Pixel_Box, Me.Font1B, Me.Font1), System.Drawing.Brushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
+            gfx.DrawString(s, IIf(size.Width > 6 * Pixel_Box, Me.Font1B, Me.Font1), PdfSharp.Drawing.XBrushes.Black, rect, PdfSharp.Drawing.XStringFormats.Center)
             gfx.Restore()
         End If
         gfx.DrawRectangle(Pen2, x, y, 8 * Pixel_Box, Pixel_Box)

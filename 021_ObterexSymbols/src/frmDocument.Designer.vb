@@ -38,18 +38,18 @@ Partial Class frmDocument
         Me.LblDescrizione.Text = "Descrizione gara"
         Me.TxtDescrizione.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.TxtDescrizione.Location = New System.Drawing.Point(120, 8)
-        Me.TxtDescrizione.Size = New System.Drawing.Size(250, 20)
+        Me.TxtDescrizione.Size = New System.Drawing.Size(190, 20)
         Me.LblTipoLista.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.LblTipoLista.Location = New System.Drawing.Point(380, 11)
+        Me.LblTipoLista.Location = New System.Drawing.Point(320, 11)
         Me.LblTipoLista.Size = New System.Drawing.Size(70, 17)
         Me.LblTipoLista.Text = "Tipo lista"
         Me.CmbTipoLista.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.CmbTipoLista.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.CmbTipoLista.Location = New System.Drawing.Point(452, 8)
+        Me.CmbTipoLista.Location = New System.Drawing.Point(392, 8)
         Me.CmbTipoLista.Size = New System.Drawing.Size(120, 21)
         Me.tabDocumento.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.tabDocumento.Location = New System.Drawing.Point(8, 36)
-        Me.tabDocumento.Size = New System.Drawing.Size(564, 300)
+        Me.tabDocumento.Size = New System.Drawing.Size(504, 244)
         Me.tabPunti.Text = "Punti"
         Me.tabDocumento.Controls.Add(Me.tabPunti)
         Me.lstPunti.Dock = System.Windows.Forms.DockStyle.Fill
@@ -66,15 +66,15 @@ Partial Class frmDocument
         Me.lstCategorie.IntegralHeight = False
         Me.tabCategorie.Controls.Add(Me.lstCategorie)
         Me.cmdArrivo.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
-        Me.cmdArrivo.Location = New System.Drawing.Point(8, 344)
+        Me.cmdArrivo.Location = New System.Drawing.Point(8, 288)
         Me.cmdArrivo.Size = New System.Drawing.Size(100, 25)
         Me.cmdArrivo.Text = "Arrivo..."
         Me.cmdSpeciali.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
-        Me.cmdSpeciali.Location = New System.Drawing.Point(114, 344)
+        Me.cmdSpeciali.Location = New System.Drawing.Point(114, 288)
         Me.cmdSpeciali.Size = New System.Drawing.Size(140, 25)
         Me.cmdSpeciali.Text = "Istruzioni speciali..."
         Me.cmdLocali.Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left, System.Windows.Forms.AnchorStyles)
-        Me.cmdLocali.Location = New System.Drawing.Point(260, 344)
+        Me.cmdLocali.Location = New System.Drawing.Point(260, 288)
         Me.cmdLocali.Size = New System.Drawing.Size(120, 25)
         Me.cmdLocali.Text = "Simboli locali..."
         Me.Controls.Add(Me.LblDescrizione)
@@ -85,7 +85,7 @@ Partial Class frmDocument
         Me.Controls.Add(Me.cmdArrivo)
         Me.Controls.Add(Me.cmdSpeciali)
         Me.Controls.Add(Me.cmdLocali)
-        Me.ClientSize = New System.Drawing.Size(580, 377)
+        Me.ClientSize = New System.Drawing.Size(520, 321)
         Me.Name = "frmDocument"
         Me.ResumeLayout(False)
     End Sub

@@ -6,7 +6,7 @@ Imports Obterex.Engine.Enums
 ''' MDI document of frmMain: one description file (.ld3) with its points, courses and categories.
 ''' Double click edits an item, Canc deletes it; the File menu saves and prints it.
 ''' </summary>
-Friend Class frmDocument
+Public Class frmDocument
 
     Public File As New FileSymbols
     Public FileModificato As Boolean = False

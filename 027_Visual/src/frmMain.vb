@@ -324,8 +324,14 @@ L0:
         End If
 
     End Sub
+    ''' <summary>
+    ''' Closes the settings file as File › Nuovo does (asking to save changes) and forgets its path,
+    ''' so that Save asks for a new one. Cancel keeps the file open.
+    ''' </summary>
     Public Sub mnuFileClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileClose.Click
-        MsgBox("Aggiunge il codice per 'mnuFileClose_Click'.")
+        Dim aperto As FileVisual = File
+        mnuFileNew_Click(mnuFileNew, New System.EventArgs())
+        If File IsNot aperto Then StrPercorsoFile = ""
     End Sub
     Public Sub mnuFileOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileOpen.Click
         dlgCommonDialogOpen.FileName = ""
@@ -464,8 +470,8 @@ L0:
         txtWebServer.Text = File.Http
 
         ' NumericUpDown.Value throws when given a value outside Minimum..Maximum, so the stored
-        ' value is clamped to 1..60 first. For example, the -1 written when a sponsor is added is
-        ' shown as 1. The ValueChanged handler then writes 1 back into File.Aggiornamento.
+        ' value is clamped to 1..60 first. The ValueChanged handler then writes the clamped value
+        ' back into File.Aggiornamento.
         If File.Aggiornamento < udFrequenzaAggiornamento.Minimum Then
             udFrequenzaAggiornamento.Value = udFrequenzaAggiornamento.Minimum
         ElseIf File.Aggiornamento > udFrequenzaAggiornamento.Maximum Then
@@ -654,7 +660,7 @@ L0:
         ListSponsor.SelectedItem = sp
         ImageSponsor.Image = Nothing
         File.Sponsors.Add(sp)
-        File.Aggiornamento = -1
+        File.FileModificato = True
     End Sub
 
     Private Sub cmdRimuoviSponsor_Click(sender As Object, e As EventArgs) Handles cmdRimuoviSponsor.Click
