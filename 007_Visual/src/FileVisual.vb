@@ -522,7 +522,9 @@ Public Class FileVisual
     ''' </summary>
     Public Sub New()
         _NomeGara = ""
-        _ColoreSfondo = -2147483633
+        ' The button face and text colours as OLE colours: the system colours on Windows, their
+        ' RGB values under Mono (whose FromOle knows no system colours).
+        _ColoreSfondo = ColorTranslator.ToOle(SystemColors.Control)
         _Font = "System Tahoma"
         _Size = 16
         _DescrizioneSize = 22
@@ -531,7 +533,7 @@ Public Class FileVisual
         _InvertiTitoli = False
         _Bold = False
         _Corsivo = False
-        _Colore = -2147483630
+        _Colore = ColorTranslator.ToOle(SystemColors.ControlText)
         _Logo = ""
         _SequenzaTutti = True
         _OgniCiclo = True

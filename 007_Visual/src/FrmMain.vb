@@ -11,7 +11,7 @@ Partial Friend Class frmMain
     ''' Public, so code outside this form can replace the object and this form will then work on the
     ''' replacement.
     ''' </summary>
-    Public File As FileVisual
+    Public File As New FileVisual
     ''' <summary>
     ''' Shared, so all instances of frmMain use one bitmap, and assigning it from any instance
     ''' changes it for the rest.

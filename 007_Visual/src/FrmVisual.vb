@@ -125,8 +125,8 @@ Friend Class FrmVisual
 
         Try
             MyEngine.Instance.ApriProgetto(OggThisFolder)
-            ' Multi-day projects need one extra step. GiornoGara opens a single day, while
-            ' MultiDay and CumulativoCrono compute the points across days.
+            ' Multi-day projects need one extra step. Gara opens a single day, while
+            ' MultidaysPunti and MultidaysTempo compute the points across days.
             If MyEngine.Instance.Progetto.Tipo = Engine.Enums.TypeProgetto.MultiDays Then
                 Select Case File.ModVisual
                     Case Engine.Enums.ModalitaVisual.Gara

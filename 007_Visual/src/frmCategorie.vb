@@ -58,8 +58,8 @@ Public Class frmCategorie
             System.IO.File.Copy(StrPercorso, temp, True)
             MyEngine.Instance.ApriProgetto(temp)
 
-            ' Only race projects are prepared. Gara mode opens the chosen day, and the two video
-            ' modes compute the scores.
+            ' Only multi-day projects are prepared. Gara mode opens the chosen day, and the two
+            ' overall modes compute the scores.
             If (MyEngine.Instance.Progetto.Tipo = Enums.TypeProgetto.MultiDays) Then
                 Select Case File.ModVisual
                     Case ModalitaVisual.Gara

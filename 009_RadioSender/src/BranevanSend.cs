@@ -124,7 +124,7 @@ namespace RadioSender
             int tipoPunto = 2;
             if (kind == "F") {
                 numeroPunto = 999;
-                tipoPunto = 44;
+                tipoPunto = 4;
             } else if (kind == "S") {
                 numeroPunto = 21;
                 tipoPunto = 3;

@@ -159,7 +159,16 @@ namespace RadioSender
                     // Ports come from the serial port names; WMI is used only to add a caption
                     // when a DeviceID matches, else the bare name is listed.
                     List<string> portnames = System.IO.Ports.SerialPort.GetPortNames().ToList();
-                    List<System.Management.ManagementBaseObject> ports = searcher.Get().Cast<System.Management.ManagementBaseObject>().ToList();
+                    List<System.Management.ManagementBaseObject> ports;
+                    // Where there is no WMI (Mono) no caption is found and the bare names are listed.
+                    try
+                    {
+                        ports = searcher.Get().Cast<System.Management.ManagementBaseObject>().ToList();
+                    }
+                    catch (NotImplementedException)
+                    {
+                        ports = new List<System.Management.ManagementBaseObject>();
+                    }
 
                     foreach (string portname in portnames)
                     {
@@ -180,9 +189,9 @@ namespace RadioSender
 
                 foreach (string portname in devicesNameCOM)
                 {
-                    // Only entries containing "COM" are offered, and a box never gets the same
-                    // entry twice.
-                    if (portname.IndexOf("COM") >= 0)
+                    // Only entries containing "COM" (on Linux, device paths) are offered, and a box
+                    // never gets the same entry twice.
+                    if (portname.IndexOf("COM") >= 0 || portname.StartsWith("/dev/"))
                     {
                         foreach (System.Windows.Forms.ComboBox c in ComList)
                         {

@@ -25,6 +25,7 @@ namespace RadioSender
             };
             eab.Headers.Add(AddressHeader.CreateAddressHeader("SI_Verification", name, apiklass));
             client.Endpoint.Address = eab.ToEndpointAddress();
+            client.Endpoint.Behaviors.Add(new AddressHeadersOnMono());
         }
 
         /// <summary>

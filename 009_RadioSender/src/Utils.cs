@@ -166,9 +166,10 @@ namespace RadioSender
             }
             finally
             {
-                // The buffer is allocated by the API and has to be freed by it, even when
-                // enumeration fails.
-                NetApiBufferFree(SERVER_INFO_100_STRUCTURE);
+                // The buffer is allocated by the API and has to be freed by it; a call that failed,
+                // or found no Netapi32 at all, left none.
+                if (SERVER_INFO_100_STRUCTURE != IntPtr.Zero)
+                    NetApiBufferFree(SERVER_INFO_100_STRUCTURE);
             }
             return tmpList;
         }

@@ -17,7 +17,7 @@ Public Class FrmCambiaTempoPunto
         Dim sfasa As TimeSpan
         Dim punto As Integer, conta As Integer
 
-        nCodice = Utils.Instance.ConvertTo(txtPunto.Text, -1)
+        nCodice = Evnovo.Utils.Instance.ConvertTo(txtPunto.Text, -1)
         If nCodice < 0 Then
             MessageBox.Show(LM.T("Selezionare un codice valido."), "", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub

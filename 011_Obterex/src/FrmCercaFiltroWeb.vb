@@ -219,7 +219,7 @@ Public Class FrmCercaFiltroWeb
     ''' competitor.
     ''' </summary>
     Private Function CheckCallero(at As DatiAtletaWeb) As Boolean
-        Dim _callero As Integer = Utils.Instance.ConvertTo(txtCallero.Text, -1)
+        Dim _callero As Integer = Evnovo.Utils.Instance.ConvertTo(txtCallero.Text, -1)
         If _callero < 0 Then
             Return False
         End If

@@ -63,15 +63,15 @@ Inherits System.Windows.Forms.Form
             ' The fallbacks make an empty or unreadable field count as an inverted range (Min
             ' becomes Integer.MaxValue, Max becomes Integer.MinValue), so this message can appear
             ' before the specific Min/Max checks below.
-            If Utils.Instance.ConvertTo(Me.TxtPettoraleMin.Text, Integer.MaxValue) > Utils.Instance.ConvertTo(Me.TxtPettoraleMax.Text, Integer.MinValue) Then
+            If Evnovo.Utils.Instance.ConvertTo(Me.TxtPettoraleMin.Text, Integer.MaxValue) > Evnovo.Utils.Instance.ConvertTo(Me.TxtPettoraleMax.Text, Integer.MinValue) Then
                 VB.MsgBox(LM.T("Controllare i dati pettorale."), MsgBoxStyle.Information, "Obterex")
                 Exit Sub
             End If
-            If String.IsNullOrEmpty(Me.TxtPettoraleMin.Text) OrElse Not Utils.Instance.IsValidNumber(Me.TxtPettoraleMin.Text) Then
+            If String.IsNullOrEmpty(Me.TxtPettoraleMin.Text) OrElse Not Evnovo.Utils.Instance.IsValidNumber(Me.TxtPettoraleMin.Text) Then
                 VB.MsgBox(LM.T("Inserire codice pettorale valido (Min)."), MsgBoxStyle.Information, "Obterex")
                 Exit Sub
             End If
-            If String.IsNullOrEmpty(Me.TxtPettoraleMax.Text) OrElse Not Utils.Instance.IsValidNumber(Me.TxtPettoraleMax.Text) Then
+            If String.IsNullOrEmpty(Me.TxtPettoraleMax.Text) OrElse Not Evnovo.Utils.Instance.IsValidNumber(Me.TxtPettoraleMax.Text) Then
                 VB.MsgBox(LM.T("Inserire codice pettorale valido (Max)."), MsgBoxStyle.Information, "Obterex")
                 Exit Sub
             End If
@@ -154,8 +154,8 @@ Inherits System.Windows.Forms.Form
         If Me.OptPettorale.Checked Then
             ' The fallback 0 is not used in practice, since CmdStampa_Click has already rejected
             ' empty or invalid bibs. Both bounds are inclusive.
-            Min = utils.Instance.ConvertTo(Me.TxtPettoraleMin.Text, 0)
-            Max = utils.Instance.ConvertTo(Me.TxtPettoraleMax.Text, 0)
+            Min = Evnovo.Utils.Instance.ConvertTo(Me.TxtPettoraleMin.Text, 0)
+            Max = Evnovo.Utils.Instance.ConvertTo(Me.TxtPettoraleMax.Text, 0)
         End If
 
         If Me.optCategoria.Checked Then

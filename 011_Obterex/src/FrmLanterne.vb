@@ -55,15 +55,15 @@ Friend Class FrmLanterne
 
         'Controllo che siano stati inseriti dei dati attendibili
 
-        If Not Utils.Instance.IsValidNumber(TxtVecchio.Text) Or Not Utils.Instance.IsValidNumber(TxtNuovo.Text) Or (OptTutti.Checked = False And OptPercorso.Checked = False) Then
+        If Not Evnovo.Utils.Instance.IsValidNumber(TxtVecchio.Text) Or Not Evnovo.Utils.Instance.IsValidNumber(TxtNuovo.Text) Or (OptTutti.Checked = False And OptPercorso.Checked = False) Then
             MsgBox(LM.T("Controllare i dati inseriti."), MsgBoxStyle.Exclamation, "Obterex")
             Exit Sub
         End If
 
 		If OptTutti.Checked = True Then
 			
-			VecchioCod = Utils.Instance.ConvertTo(TxtVecchio.Text, -1)
-			NuovoCod = Utils.Instance.ConvertTo(TxtNuovo.Text, -1)
+			VecchioCod = Evnovo.Utils.Instance.ConvertTo(TxtVecchio.Text, -1)
+			NuovoCod = Evnovo.Utils.Instance.ConvertTo(TxtNuovo.Text, -1)
 			For Each q In Gara.Percorsi.Values
 				If q.NumeroPunti > 0 Then
                     For J = 0 To q.NumeroPunti - 1
@@ -123,7 +123,7 @@ Friend Class FrmLanterne
             sStaz = LstLanterne.Items(J)
 			' Items loaded at startup may not be strings; anything that does not convert falls
 			' back to -1 and is skipped below.
-			NumCod = Utils.Instance.ConvertTo(sStaz, -1)
+			NumCod = Evnovo.Utils.Instance.ConvertTo(sStaz, -1)
 			If NumCod >= 0 Then Gara.StazioniNonFunzionanti.Add(NumCod)
 			
         Next
@@ -147,15 +147,15 @@ Friend Class FrmLanterne
 	Private Sub TxtLanterna_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtLanterna.TextChanged
 		' Replaces non-numeric input with 0; the resulting "0" passes the check, so this handler
 		' does not loop.
-		If Utils.Instance.IsValidNumber(TxtLanterna.Text) = False Then TxtLanterna.Text = 0
+		If Evnovo.Utils.Instance.IsValidNumber(TxtLanterna.Text) = False Then TxtLanterna.Text = 0
 	End Sub
 	
 	Private Sub TxtNuovo_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtNuovo.TextChanged
-		If Utils.Instance.IsValidNumber(TxtNuovo.Text) = False Then TxtNuovo.Text = 0
+		If Evnovo.Utils.Instance.IsValidNumber(TxtNuovo.Text) = False Then TxtNuovo.Text = 0
 	End Sub
 	
 	Private Sub TxtVecchio_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtVecchio.TextChanged
-		If Utils.Instance.IsValidNumber(TxtVecchio.Text) = False Then TxtVecchio.Text = 0
+		If Evnovo.Utils.Instance.IsValidNumber(TxtVecchio.Text) = False Then TxtVecchio.Text = 0
     End Sub
 
     Private Sub Frm_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested

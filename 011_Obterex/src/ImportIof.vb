@@ -53,7 +53,7 @@ Public Class ImportIof
             If String.IsNullOrEmpty(aInsert) Then Return False
             ' Text that does not convert gives -1, so the prompt repeats; an empty entry or Cancel
             ' ends without importing.
-            aNumero = Utils.Instance.ConvertTo(aInsert, -1)
+            aNumero = Evnovo.Utils.Instance.ConvertTo(aInsert, -1)
             If aNumero < 0 Then MessageBox.Show(LM.T("Numero non valido."), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) Else Exit Do
         Loop
 
@@ -240,13 +240,13 @@ Public Class ImportIof
         ' An empty nationality defaults to ITA, as does the club country below.
         If String.IsNullOrEmpty(aAth.Nazione) Then aAth.Nazione = "ITA"
         ' A bib or card number that does not convert becomes 0.
-        aAth.Pettorale = Utils.Instance.ConvertTo(person.Bib, 0)
+        aAth.Pettorale = Evnovo.Utils.Instance.ConvertTo(person.Bib, 0)
         aAth.WRE = person.IofId
-        aAth.CalleRo = Utils.Instance.ConvertTo(person.ControlCard, 0)
+        aAth.CalleRo = Evnovo.Utils.Instance.ConvertTo(person.ControlCard, 0)
         aAth.Tessera = person.Id
         aAth.Situazione = GetResultStatus(person.Status)
         aAth.Societa = person.Organisation.Name
-        aAth.CodiceSocieta = Utils.Instance.ConvertTo(person.Organisation.Id, 0)
+        aAth.CodiceSocieta = Evnovo.Utils.Instance.ConvertTo(person.Organisation.Id, 0)
         aAth.NazioneSocieta = person.Organisation.Country
         If String.IsNullOrEmpty(aAth.NazioneSocieta) Then aAth.NazioneSocieta = "ITA"
         ' Start and finish are stored as offsets from the race start time, e.g. an athlete

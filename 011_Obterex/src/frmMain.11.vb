@@ -178,7 +178,7 @@ L0:
 
             ' Text that is not a number converts to 0 and falls into the range check, so the user
             ' is asked again.
-            part = Utils.Instance.ConvertTo(text, 0)
+            part = Evnovo.Utils.Instance.ConvertTo(text, 0)
 
             If part <= 0 Or part > 10 Then
                 MessageBox.Show(LM.T("Inserire un numero valido (1-10)"), "", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -229,7 +229,7 @@ L0:
                 ' category.
                 If String.IsNullOrEmpty(text) Then Exit Sub
 
-                part = Utils.Instance.ConvertTo(text, 0)
+                part = Evnovo.Utils.Instance.ConvertTo(text, 0)
 
                 If (part <= 0 Or part > 10) Then
                     MessageBox.Show(LM.T("Inserire un numero valido (1-10)"), "", MessageBoxButtons.OK, MessageBoxIcon.Warning)

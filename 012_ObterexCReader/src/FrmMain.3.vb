@@ -85,6 +85,8 @@ Partial Friend Class FrmMain
     ''' are set for the state with no file open.
     ''' </summary>
     Private Sub FrmMain_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ' The notes print to PDF (ExpPDF); PDFsharp finds no fonts here by itself.
+        Obterex.Prints.PdfFontResolver.Install()
         Obterex.Langs.LangConfig.Instance.Load()
         If Obterex.Langs.LangConfig.Instance.Update() Then Obterex.Langs.LangConfig.Instance.Save()
         CaricaDizionario()

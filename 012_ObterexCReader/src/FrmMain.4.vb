@@ -263,7 +263,7 @@ Partial Friend Class FrmMain
 			If versione = TypeVersione.Free Or ok = True Then
 			End If
 			
-			' The web server menu stays visible only for ObterexReader5.
+			' The web server menu stays visible only for the Ultimate edition.
 			If versione <> TypeVersione.Ultimate Then mnuWebServer.Visible = False
 			
 			If versione = TypeVersione.Ultimate OrElse versione = TypeVersione.Professional Then
@@ -278,7 +278,7 @@ Partial Friend Class FrmMain
 			ModuloExtreme = MyEngine.Instance.Opzioni.Extra.Contains(CType(281979, Integer))
 			
 		Catch ex As Exception
-			' Limits fall back to Nessuna before the exception leaves, so a failed key check never
+			' Limits fall back to Free before the exception leaves, so a failed key check never
 			' keeps an earlier licence level.
 			SetLimit(TypeVersione.Free)
 			Throw ex

@@ -250,14 +250,14 @@ Partial Friend Class FrmMain
             Select Case sit
                 Case SituazioneType.SituazioneCLA
                     situazione = LM.T("Situazione: CL - Classificato")
-                    AddLog(situazione, RGB(14, 127, 0))
+                    AddLog(situazione, Color.FromArgb(14, 127, 0))
                 Case SituazioneType.SituazioneERR
                     situazione = LM.T("Situazione: PE - Punzonatura Errata")
-                    AddLog(situazione & GetStringaErrore(tempi), RGB(0, 106, 255))
+                    AddLog(situazione & GetStringaErrore(tempi), Color.FromArgb(0, 106, 255))
 
                 Case SituazioneType.SituazioneMAN
                     situazione = LM.T("Situazione: PM - Punzonatura Mancante")
-                    AddLog(situazione & GetStringaErrore(tempi), RGB(0, 106, 255))
+                    AddLog(situazione & GetStringaErrore(tempi), Color.FromArgb(0, 106, 255))
             End Select
             ' The monitor window is opened on the first result if the settings ask for it. It is
             ' created before SetScarico, which is skipped when Monitor is Nothing.
@@ -701,8 +701,11 @@ Partial Friend Class FrmMain
         Return tempo
     End Function
 
+    ''' <summary>
+    ''' color is an ARGB value; 0 (the default) and the other values without alpha are drawn opaque.
+    ''' </summary>
     Private Sub AddLog(msg As String, Optional color As Integer = 0, Optional newLine As Boolean = True, Optional usatab As Boolean = False)
-        Dim c As Color = System.Drawing.Color.FromArgb(color)
+        Dim c As Color = System.Drawing.Color.FromArgb(255, System.Drawing.Color.FromArgb(color))
         AddLog(msg, c, newLine, usatab)
     End Sub
 

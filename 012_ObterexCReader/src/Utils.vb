@@ -50,8 +50,6 @@ Module Module1
         ' Registered before Application.Run so unhandled exceptions on the UI thread reach the
         ' dialog below; removed once the main form's loop ends.
         AddHandler Application.ThreadException, AddressOf UIThreadException
-        ' The notes print to PDF (ExpPDF); PDFsharp finds no fonts here by itself.
-        Obterex.Prints.PdfFontResolver.Install()
         Application.Run(FrmMain)
         RemoveHandler Application.ThreadException, AddressOf UIThreadException
     End Sub

@@ -101,8 +101,8 @@ Public Class frmNote
             Dim pdf As String = Path.ChangeExtension(Me.File, "pdf")
             Dim exp As New ExpPDF
             If exp.ExpPDFNote(pdf, l) Then
+                Process.Start(pdf)
             End If
-            Process.Start(pdf)
         Catch ex As Exception
             Evnovo.Windows.MsgBoxEx.ShowException(ex.Message, "", ex, MessageBoxButtons.OK, Evnovo.Windows.ExtendedMessageBoxIcon.Error)
         End Try

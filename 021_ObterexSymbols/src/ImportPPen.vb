@@ -73,9 +73,9 @@ Public Class ImportPPen
                         Case Impex.PPenDescription.PPControlDescriptionColumn.ColumnF
                             nPunto.ImgF = GetIdImmagine(iFig.Icon)
                             ' Size text picks the dimension type by the first separator found, in
-                            ' the order x, / and |. For example, "6x4" gives an Ellisse with Dim1
-                            ' "6" and Dim2 "4", "5/2" gives a CerchioLineaRif, and "3|5" gives a
-                            ' DoppioCerchio. Parts after the second are ignored, so "2x3x4" keeps
+                            ' the order x, / and |. For example, "6x4" gives a Dimensione with Dim1
+                            ' "6" and Dim2 "4", "5/2" gives an AltezzaPendio, and "3|5" gives a
+                            ' AltezzaDueOggetti. Parts after the second are ignored, so "2x3x4" keeps
                             ' only "2" and "3".
                             Dim s = iFig.Size
                             If Not String.IsNullOrEmpty(s) Then
@@ -132,7 +132,7 @@ Public Class ImportPPen
                             nPunto.ImgA = 10010
                         End If
                         If String.IsNullOrEmpty(nPunto.Name) Then nPunto.Name = "FINISH"
-                    ' Crossing point, map exchange and map issue all become Traguardo. Only map
+                    ' Crossing point, map exchange and map issue all become Special. Only map
                     ' exchange gets an ImgA symbol, so after import the three differ only by that
                     ' and by their default names.
                     Case Impex.PPenPoint.PPControlPointType.CrossingPoint

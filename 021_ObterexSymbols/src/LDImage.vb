@@ -251,7 +251,7 @@ Public Class LDImage
             ' ID o punteggio
             Dim strg As String = id.ToString
             Dim fnt As Font = Me.FontNumberA
-            ' Score lists show the point value in a smaller italic font and Blank lists show a
+            ' Score lists show the point value in a smaller italic font and SequenzaLibera lists show a
             ' dash. In every case id still advances, so numbering continues.
             If (type = TypeLista.Score) Then
                 strg = String.Format("{0}Pt", punto.Score)

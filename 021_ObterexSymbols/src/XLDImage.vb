@@ -283,7 +283,7 @@ Public Class XLDImage
         If punto.Type = Engine.Enums.TypePunto.Normal Then
             Dim num As String = id.ToString
             Dim fontNumero As PdfSharp.Drawing.XFont = Me.FontNumberA
-            ' Score lists show the point value in a small italic font. Edmondson lists show a dash
+            ' Score lists show the point value in a small italic font. SequenzaLibera lists show a dash
             ' instead of the sequence number.
             If type = Engine.Enums.TypeLista.Score Then
                 num = String.Format("{0}Pt", punto.Score)
@@ -321,7 +321,7 @@ Public Class XLDImage
                     gfx.DrawString(str, Me.FontBox1, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5, y, Pixel_Box, Pixel_Box), PdfSharp.Drawing.XStringFormats.Center)
                 End If
             ' Dim1 goes in the top-left quarter of the cell and Dim2 in the bottom-right quarter.
-            ' Only FracLR adds the diagonal, from bottom-left to top-right.
+            ' Only AltezzaPendio adds the diagonal, from bottom-left to top-right.
             Case Engine.Enums.TypeDimensioni.AltezzaPendio, Engine.Enums.TypeDimensioni.AltezzaDueOggetti
                 If Not String.IsNullOrEmpty(punto.Dim1) Then
                     gfx.DrawString(punto.Dim1, Me.FontBox2, PdfSharp.Drawing.XBrushes.Black, New PdfSharp.Drawing.XRect(x + Pixel_Box * 5, y, Pixel_Box / 2, Pixel_Box / 2), PdfSharp.Drawing.XStringFormats.Center)

@@ -42,7 +42,7 @@ Public Class frmDocument
 
     Private Sub frmDocument_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If e.CloseReason <> CloseReason.UserClosing OrElse Not FileModificato Then Return
-        Select Case MessageBox.Show(LM.T("Il file '{0}' è stato modificato. Salvare le modifiche?", Text), LM.T("Chiudi"), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+        Select Case MessageBox.Show(LM.T("Il file '{0}' è stato modificato. Salvare le modifiche?", File.NomeFile), LM.T("Chiudi"), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
             Case DialogResult.Yes
                 frmMain.Instance.Salva(Me, False)
                 e.Cancel = FileModificato

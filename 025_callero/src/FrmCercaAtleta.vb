@@ -65,7 +65,7 @@ Public Class FrmCercaAtleta
     Private Sub CaricaPettorale()
 
         Dim atx As Dati.DatiAtleta = Nothing
-        Dim pett As Integer = Utils.Instance.ConvertTo(txtPettorale.Text, 0)
+        Dim pett As Integer = Evnovo.Utils.Instance.ConvertTo(txtPettorale.Text, 0)
         ' A bib of 0 means no lookup: fields are cleared and no athlete is selected.
         If pett = 0 Then
             txtCategoria.Text = ""

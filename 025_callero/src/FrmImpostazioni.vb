@@ -78,7 +78,7 @@ Partial Friend Class FrmImpostazioni
 
 		Dim Temp As New OpenFileDialog
 
-		Temp.Filter = LM.T("Gara Obterex (*.og3)|*.og3")
+		Temp.Filter = LM.T("Gara Obterex (*.og4)|*.og4")
 		Temp.ShowReadOnly = False
 
 		If Temp.ShowDialog() = DialogResult.OK Then

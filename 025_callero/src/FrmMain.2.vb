@@ -83,7 +83,7 @@ Partial Friend Class FrmMain
     End Sub
 
     'UPGRADE_WARNING: L'evento MnuStazioneSpegni_Click.Click può attivarsi senza intervento dell'utente quando un componente viene inizializzato. Fare clic qui per ulteriori informazioni: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
-    Public Sub MnuStazioneSpegni_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuStazioneSpegni.Click
+    Public Sub MnuStazioneSpegni_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuStazioneSpegni.Click, tbSpegniStazione.Click
         SiComm.SetSiS_OFF()
     End Sub
 
@@ -91,7 +91,7 @@ Partial Friend Class FrmMain
     ''' The dialog result is ignored; layout, images and the web server are applied again however
     ''' the dialog closes.
     ''' </summary>
-    Public Sub MnuVisualizzaImposta_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuVisualizzaImposta.Click
+    Public Sub MnuVisualizzaImposta_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MnuVisualizzaImposta.Click, ImpostazioniToolStripMenuItem.Click
         Dim frm As New FrmPersonalizza
         frm.ShowDialog()
 
@@ -553,7 +553,7 @@ Partial Friend Class FrmMain
         Try
             Dim sRoot As String = Funzioni.CheckWebServerAddress(Impostazioni.WebServer)
 
-            Dim dataURL As String = String.Format("{0}/gara.og3", sRoot)
+            Dim dataURL As String = String.Format("{0}/gara.og4", sRoot)
             Dim cln As New WebClient
 
             cln.DownloadFile(New Uri(dataURL), fileTemp)

@@ -20,7 +20,7 @@ Partial Friend Class FrmMain
     ''' with split and total times, the finish cell, the status line, the optional QR code and the
     ''' footer. All coordinates are millimetres.
     ''' </summary>
-    Public Sub StampaTempiA5Old(callero As Integer, tempi As DatiSITempi, situazione As SituazioneType, intPunti As Short, strPosizione As String)
+    Public Sub StampaTempiA5(callero As Integer, tempi As DatiSITempi, situazione As SituazioneType, intPunti As Short, strPosizione As String)
         Dim MancanoCP As Boolean
         Dim RigaStampa As Short
         Dim TotaleCP As Short

@@ -303,13 +303,13 @@ ErrTrap:
 
 #Region "SiComm"
 
-    Private Sub SiComm_Error(eventSender As Object, eventArgs As AxSI_Comm.__SiComm_ErrorEvent)
+    Private Sub SiComm_Error(eventSender As Object, eventArgs As AxSI_Comm.__SiComm_ErrorEvent) Handles SiComm.Error
         bSiError = True
         AddLog((eventArgs.description.ToString()), Color.Red.ToArgb())
         AddTrace(LM.T("Errore: ") & eventArgs.description.ToString())
     End Sub
 
-    Private Sub SiComm_ReceiveComplete(eventSender As Object, eventArgs As AxSI_Comm.__SiComm_ReceiveCompleteEvent)
+    Private Sub SiComm_ReceiveComplete(eventSender As Object, eventArgs As AxSI_Comm.__SiComm_ReceiveCompleteEvent) Handles SiComm.ReceiveComplete
         Dim s As String
 
         s = eventArgs.command
@@ -409,10 +409,10 @@ ErrTrap:
 
 #Region "Processi"
 
-    Private Sub TimerTime_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerTime_Tick(sender As Object, e As EventArgs) Handles TimerTime.Tick
         sbStatusBar.Items(6).Text = Date.Now.ToString("t")
     End Sub
-    Private Sub MnuRicaricaGara_Click(sender As Object, e As EventArgs)
+    Private Sub MnuRicaricaGara_Click(sender As Object, e As EventArgs) Handles MnuRicaricaGara.Click, tbRicarica.Click
         RicaricaFileGara()
     End Sub
     Private Sub RicaricaFileGara()
@@ -423,11 +423,11 @@ ErrTrap:
         End If
     End Sub
 
-    Private Sub MnuRistampa_Click(sender As Object, e As EventArgs)
+    Private Sub MnuRistampa_Click(sender As Object, e As EventArgs) Handles MnuRistampa.Click
         Ristampa(False)
     End Sub
 
-    Private Sub MnuRistampaOriginale_Click(sender As Object, e As EventArgs)
+    Private Sub MnuRistampaOriginale_Click(sender As Object, e As EventArgs) Handles MnuRistampaOriginale.Click
         Ristampa(True)
     End Sub
 
@@ -537,7 +537,7 @@ ErrTrap:
         Next
     End Sub
 
-    Private Sub ResetLogToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ResetLogToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ResetLogToolStripMenuItem.Click
         Dim r = MessageBox.Show(LM.T("Cancellare il messaggi di log?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If r = Windows.Forms.DialogResult.Yes Then Log.Text = ""
     End Sub
@@ -584,10 +584,10 @@ ErrTrap:
 
 #Region "Modifica"
 
-    Private Sub MnuModificaNumeroCalleRo_Click(sender As Object, e As EventArgs)
+    Private Sub MnuModificaNumeroCalleRo_Click(sender As Object, e As EventArgs) Handles MnuModificaNumeroCalleRo.Click, tbModicaCallero.Click
         ModificaDato(TypeModifica.CalleRo)
     End Sub
-    Private Sub MnuModificaCategoria_Click(sender As Object, e As EventArgs)
+    Private Sub MnuModificaCategoria_Click(sender As Object, e As EventArgs) Handles MnuModificaCategoria.Click, tbModificaCategoria.Click
         ModificaDato(TypeModifica.Categoria)
     End Sub
     Private Sub ModificaDato(tipo As TypeModifica)

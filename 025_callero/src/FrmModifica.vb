@@ -98,7 +98,7 @@ Public Class FrmModifica
     Private Sub CaricaPettorale()
 
         Dim attleta As Dati.DatiAtleta = Nothing
-        Dim Pettorale As Integer = Utils.Instance.ConvertTo(txtPettorale.Text, 0)
+        Dim Pettorale As Integer = Evnovo.Utils.Instance.ConvertTo(txtPettorale.Text, 0)
 
         ' A result of 0 from ConvertTo counts as no bib and clears the athlete.
         If Pettorale = 0 Then
@@ -135,7 +135,7 @@ Public Class FrmModifica
     Private Sub CaricaCard()
 
         Dim attleta As Dati.DatiAtleta = Nothing
-        Dim Code As Integer = Utils.Instance.ConvertTo(txtCardAttuale.Text, 0)
+        Dim Code As Integer = Evnovo.Utils.Instance.ConvertTo(txtCardAttuale.Text, 0)
 
         If Code = 0 Then
             txtCategoria.Text = ""
@@ -221,7 +221,7 @@ Public Class FrmModifica
 
             Case Enums.TypeModifica.CalleRo
 
-                Dim card As Integer = Utils.Instance.ConvertTo(txtNuovaCard.Text, 0)
+                Dim card As Integer = Evnovo.Utils.Instance.ConvertTo(txtNuovaCard.Text, 0)
 
                 If card = 0 Then
                     MessageBox.Show(LM.T("Verificare nuovo numero card."), "", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -15,7 +15,7 @@ Friend Class FrmPersonalizza
     ''' While the "Spegni stazione" message option is checked, the shutdown option cannot be
     ''' changed.
     ''' </summary>
-    Private Sub chkMessaggio_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) 
+    Private Sub chkMessaggio_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkMessaggio.CheckStateChanged
         If chkMessaggio.CheckState = CheckState.Checked Then
             chkSpegniInChiusura.Enabled = False
         Else

@@ -143,7 +143,7 @@ Partial Class FrmMain
         End Try
     End Sub
 
-    Private Sub MnuStampaClassificaAllenamento_Click(sender As Object, e As EventArgs)
+    Private Sub MnuStampaClassificaAllenamento_Click(sender As Object, e As EventArgs) Handles MnuStampaClassificaAllenamento.Click
         If MessageBox.Show(LM.T("Stampare classifica allenamento?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then
             Exit Sub
         End If
@@ -157,7 +157,7 @@ Partial Class FrmMain
         StampaClassificaMini()
     End Sub
 
-    Private Sub mnuRecuperoBackup_Click(sender As Object, e As EventArgs)
+    Private Sub mnuRecuperoBackup_Click(sender As Object, e As EventArgs) Handles mnuRecuperoBackup.Click
         Dim frm As New FrmRecuperoBackup
         frm.ShowDialog()
     End Sub
@@ -218,7 +218,7 @@ Partial Class FrmMain
         End If
     End Sub
 
-    Private Sub tbCom_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub tbCom_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tbCom.SelectedIndexChanged
         If FileGara Is Nothing Then
             Exit Sub
         End If
@@ -228,7 +228,7 @@ Partial Class FrmMain
         End If
     End Sub
 
-    Private Sub tbBaudRate_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub tbBaudRate_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tbBaudRate.SelectedIndexChanged
         If FileGara Is Nothing Then
             Exit Sub
         End If
@@ -259,7 +259,7 @@ Partial Class FrmMain
         AddLog(message, Color.Red.ToArgb, True, False)
     End Sub
 
-    Private Sub mnuWebServer_Click(sender As Object, e As EventArgs)
+    Private Sub mnuWebServer_Click(sender As Object, e As EventArgs) Handles mnuWebServer.Click
         Dim frm As New FrmWebServer(WebResults)
         frm.Show()
     End Sub
@@ -372,7 +372,7 @@ Partial Class FrmMain
         Return dati
     End Function
 
-    Private Sub mnuModificaPercorso_Click(sender As Object, e As EventArgs)
+    Private Sub mnuModificaPercorso_Click(sender As Object, e As EventArgs) Handles mnuModificaPercorso.Click
         Dim strCalleRo As String
         strCalleRo = InputBox(LM.T("Inserire codice si-card."), LM.T("Modifica percorso"))
         If String.IsNullOrEmpty(strCalleRo) Then
@@ -389,22 +389,22 @@ Partial Class FrmMain
         ModificaPercorso(atleta, Nothing)
     End Sub
 
-    Private Sub mnuDebugStressWebServer_Click(sender As Object, e As EventArgs)
+    Private Sub mnuDebugStressWebServer_Click(sender As Object, e As EventArgs) Handles mnuDebugStressWebServer.Click
         Dim frm As New frmTestWebServer(FileGara, WebResults)
         frm.Show()
     End Sub
 
-    Private Sub mnuUtilitaCopieFile_Click(sender As Object, e As EventArgs)
+    Private Sub mnuUtilitaCopieFile_Click(sender As Object, e As EventArgs) Handles mnuUtilitaCopieFile.Click
         Dim frm As New FrmCopiaFile(FileGara)
         frm.ShowDialog()
     End Sub
 
-    Private Sub TraduzioniToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TraduzioniToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TraduzioniToolStripMenuItem.Click
         Dim frm As New FrmUtilitaTraduzioni
         frm.ShowDialog()
     End Sub
 
-    Private Sub mnuOpzioniLanguage_Click(sender As Object, e As EventArgs)
+    Private Sub mnuOpzioniLanguage_Click(sender As Object, e As EventArgs) Handles mnuOpzioniLanguage.Click
         Dim prev As String = Obterex.Langs.LangConfig.Instance.CurrentConfiguration.Program
         Dim frm As New FrmLingua
         Dim ris As Integer = frm.ShowDialog
@@ -419,7 +419,7 @@ Partial Class FrmMain
         MessageBox.Show(LM.T("Chiudere e riaprire il programma per rendere effettive le modifiche."), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    Private Sub mnuEsportaCSV_Click(sender As Object, e As EventArgs)
+    Private Sub mnuEsportaCSV_Click(sender As Object, e As EventArgs) Handles mnuEsportaCSV.Click
         Dim sfd As New SaveFileDialog
         sfd.Filter = LM.T("File Sportident CSV (*.csv)|*.csv")
         If sfd.ShowDialog <> DialogResult.OK Then

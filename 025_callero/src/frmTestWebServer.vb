@@ -61,7 +61,7 @@ Public Class frmTestWebServer
     End Sub
 
     Private Sub AddLog(ByVal msg As String, Optional ByVal color As Integer = 0, Optional ByVal newline As Boolean = True, Optional ByVal usatab As Boolean = False)
-        Dim c As Color = Color.FromArgb(color)
+        Dim c As Color = Drawing.Color.FromArgb(color)
         AddLog(msg, c, newline, usatab)
     End Sub
 

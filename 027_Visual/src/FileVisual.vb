@@ -500,9 +500,9 @@ Public Class FileVisual
     ''' </summary>
     Public Sub New()
         _NomeGara = ""
-        ' As an Integer literal with the top bit set, this value is negative. Keep the field
-        ' Integer so it round-trips unchanged.
-        _ColoreSfondo = &H8000000F
+        ' The button face colour as an OLE colour: the system colour &H8000000F on Windows, its
+        ' RGB value under Mono (whose FromOle knows no system colours).
+        _ColoreSfondo = ColorTranslator.ToOle(SystemColors.Control)
         _Font = "System Tahoma"
         _Size = 16
         _DescrizioneSize = 22
@@ -511,9 +511,8 @@ Public Class FileVisual
         _InvertiTitoli = False
         _Bold = False
         _Corsivo = False
-        ' Same as the background colour: an Integer literal with the top bit set, so the value is
-        ' negative.
-        _Colore = &H80000012
+        ' The button text colour, the same way.
+        _Colore = ColorTranslator.ToOle(SystemColors.ControlText)
         _Logo = ""
         _SequenzaTutti = True
         _OgniCiclo = True

@@ -46,9 +46,8 @@ Partial Class FrmVisual
         Me.Griglia.AllowUserToDeleteRows = False
         Me.Griglia.AllowUserToResizeRows = False
         Me.Griglia.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
-        Me.Griglia.AutoSizeRowsMode = System.Windows.Forms.DataGridViewAutoSizeRowsMode.AllCells
         Me.Griglia.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.Griglia.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.Griglia.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
         Me.Griglia.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Griglia.EnableHeadersVisualStyles = False
         Me.Griglia.Name = "Griglia"

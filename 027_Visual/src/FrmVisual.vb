@@ -41,6 +41,9 @@ Friend Class FrmVisual
         lblDescrizione.Font = New Font(f.FontFamily, File.DescrizioneSize, f.Style)
         lblTitolo.Font = New Font(f.FontFamily, File.CategoriaSize, f.Style)
         Griglia.ColumnHeadersDefaultCellStyle.Font = New Font(f.FontFamily, File.TitoloSize, f.Style)
+        ' Rows and titles as high as their fonts (Mono's grid draws no text that doesn't fit).
+        Griglia.RowTemplate.Height = Griglia.Font.Height + 8
+        Griglia.ColumnHeadersHeight = Griglia.ColumnHeadersDefaultCellStyle.Font.Height + 8
         If File.InvertiTitoli Then
             For Each l As Label In {lblDescrizione, lblTitolo}
                 l.ForeColor = LblVisual.BackColor

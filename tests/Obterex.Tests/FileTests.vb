@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Windows.Forms
 Imports Obterex.Engine.Enums
 Imports Xunit
 

@@ -55,7 +55,7 @@ Public Class FormsBTests
                End Function
     End Function
 
-    Private Shared Function EntryList(file As String, ParamArray persone() As String()) As String
+    Private Shared Function EntryList(file As String, ParamArray persone As String()()) As String
         Dim sb As New Text.StringBuilder("<EntryList xmlns=""http://www.orienteering.org/datastandard/3.0"" iofVersion=""3.0"">")
         For Each p In persone
             sb.AppendFormat("<PersonEntry><Person sex=""{0}""><Id>{1}</Id><Name><Family>{2}</Family><Given>{3}</Given></Name></Person>" &

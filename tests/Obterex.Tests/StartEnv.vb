@@ -49,6 +49,7 @@ Friend Module StartEnv
         MyEngine.Instance.ApriOpzioni()
         main.Show()
         Application.DoEvents()
+        r.Verifica()
         Return main
     End Function
 
@@ -88,10 +89,16 @@ Friend Class Risponditore
     Private ReadOnly Gestore As Func(Of Form, Boolean)
     Public ReadOnly Messaggi As New List(Of String)
     Public Risposta As DialogResult = DialogResult.No
+    Private ReadOnly Errori As New List(Of Exception)
 
     Public Sub New(Optional gestore As Func(Of Form, Boolean) = Nothing)
         Me.Gestore = gestore
+        AddHandler Application.ThreadException, AddressOf Errore
         Timer.Start()
+    End Sub
+
+    Private Sub Errore(sender As Object, e As Threading.ThreadExceptionEventArgs)
+        Errori.Add(e.Exception)
     End Sub
 
     Private Sub Timer_Tick(sender As Object, e As EventArgs) Handles Timer.Tick
@@ -107,7 +114,16 @@ Friend Class Risponditore
         Next
     End Sub
 
+    Public Sub Verifica()
+        If Errori.Count > 0 Then Throw New AggregateException(Errori)
+    End Sub
+
+    ''' <summary>
+    ''' Fails the test with the exceptions that reached the program's UI thread.
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         Timer.Dispose()
+        RemoveHandler Application.ThreadException, AddressOf Errore
+        If Errori.Count > 0 Then Throw New AggregateException(Errori)
     End Sub
 End Class

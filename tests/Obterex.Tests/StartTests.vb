@@ -9,10 +9,10 @@ Imports Xunit
 Public Class StartTests
 
     ''' <summary>
-    ''' Waits up to a minute for a window whose title matches, as xdotool finds it.
+    ''' Waits up to half a minute for a window whose title matches, as xdotool finds it.
     ''' </summary>
     Private Shared Function Finestra(titolo As String) As String
-        Dim limite = DateTime.Now.AddMinutes(1)
+        Dim limite = DateTime.Now.AddSeconds(30)
         While DateTime.Now < limite
             Dim psi As New ProcessStartInfo("xdotool", String.Format("search --name ""{0}""", titolo)) With {
                 .UseShellExecute = False, .RedirectStandardOutput = True}
@@ -26,13 +26,16 @@ Public Class StartTests
         Return Nothing
     End Function
 
-    Private Shared Sub Invio(id As String)
+    ''' <summary>
+    ''' Presses the focused button of the window (its first: Accetto, OK) with the space bar.
+    ''' </summary>
+    Private Shared Sub Premi(id As String)
         Process.Start("xdotool", "windowfocus --sync " & id).WaitForExit()
-        Process.Start("xdotool", "key --window " & id & " Return").WaitForExit()
+        Process.Start("xdotool", "key --window " & id & " space").WaitForExit()
     End Sub
 
     <Fact>
-    Public Sub IlProgrammaChiedeLaLicenzaEApreLaFinestraPrincipale()
+    Public Sub IlProgrammaChiedeLicenzaEPrivacyEApreLaFinestraPrincipale()
         Dim dir = Path.Combine(Root, "programma")
         Dim psi As New ProcessStartInfo("mono", """" & GetType(frmMain).Assembly.Location & """") With {.UseShellExecute = False}
         psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(dir, "config")
@@ -40,23 +43,46 @@ Public Class StartTests
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
         Using p = Process.Start(psi)
             Try
-                Dim licenza = Finestra("Licenza d'uso")
-                Assert.NotNull(licenza)
-                Invio(licenza)
-                ' The refusing licence leaves the free tier and its notice.
-                Dim avviso = Finestra("AVVISO")
-                Assert.NotNull(avviso)
-                Invio(avviso)
+                ' Licence, privacy (Italian is the first start's language), then the notice of
+                ' the free tier that the refusing licence check leaves.
+                For Each titolo In {"Licenza d'uso", "Privacy Policy", "AVVISO"}
+                    Dim id = Finestra(titolo)
+                    Assert.True(id IsNot Nothing, titolo)
+                    Premi(id)
+                Next
                 Assert.NotNull(Finestra("Obterex - Gestione Gare"))
                 Assert.False(p.HasExited)
             Finally
                 If Not p.HasExited Then p.Kill()
             End Try
         End Using
-        ' The accepted licence is remembered in the saved options.
+        ' Both acceptances are remembered in the saved options.
         Dim opzioni = Directory.GetFiles(dir, "*Opzioni34.xml", SearchOption.AllDirectories)
         Assert.Single(opzioni)
-        Assert.Contains("<VisualizzaLicenza33>False</VisualizzaLicenza33>", IO.File.ReadAllText(opzioni(0)), StringComparison.OrdinalIgnoreCase)
+        Dim testo = IO.File.ReadAllText(opzioni(0))
+        Assert.Contains("<VisualizzaLicenza33>False</VisualizzaLicenza33>", testo)
+        Assert.Contains("<VisualizzaPrivacy>False</VisualizzaPrivacy>", testo)
+    End Sub
+
+    <Fact>
+    Public Sub RifiutareLaLicenzaChiudeIlProgramma()
+        Dim dir = Path.Combine(Root, "rifiuto")
+        Dim psi As New ProcessStartInfo("mono", """" & GetType(frmMain).Assembly.Location & """") With {.UseShellExecute = False}
+        psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(dir, "config")
+        psi.EnvironmentVariables("HOME") = dir
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        Using p = Process.Start(psi)
+            Try
+                Dim id = Finestra("Licenza d'uso")
+                Assert.NotNull(id)
+                ' Tab moves to Non Accetto.
+                Process.Start("xdotool", "windowfocus --sync " & id).WaitForExit()
+                Process.Start("xdotool", "key --window " & id & " Tab space").WaitForExit()
+                Assert.True(p.WaitForExit(30000))
+            Finally
+                If Not p.HasExited Then p.Kill()
+            End Try
+        End Using
     End Sub
 
     <Fact>

@@ -135,6 +135,18 @@ namespace RadioSender.Properties {
         
         [global::System.Configuration.UserScopedSettingAttribute()]
         [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
+        [global::System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8091/roc")]
+        public string ROC_URL {
+            get {
+                return ((string)(this["ROC_URL"]));
+            }
+            set {
+                this["ROC_URL"] = value;
+            }
+        }
+        
+        [global::System.Configuration.UserScopedSettingAttribute()]
+        [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
         [global::System.Configuration.DefaultSettingValueAttribute("")]
         public string ROC_EVENT_ID {
             get {
