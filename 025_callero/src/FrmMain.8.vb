@@ -192,7 +192,7 @@ Partial Friend Class FrmMain
     ''' </summary>
     Private Sub ApriFileXML(ByRef StrPercorsoFile As String)
         Try
-            If IsLockFile(StrPercorsoFile) AndAlso New frmMessaggioLock().ShowDialog() <> DialogResult.OK Then Exit Sub
+            If StrPercorsoFile <> CurrentFile AndAlso IsLockFile(StrPercorsoFile) AndAlso New frmMessaggioLock().ShowDialog() <> DialogResult.OK Then Exit Sub
             RemoveLock(CurrentFile)
             If MyEngine.Instance.ProgettoAperto Then MyEngine.Instance.ChiudiProgetto()
             FileGara = New FileCallero()
@@ -225,7 +225,7 @@ Partial Friend Class FrmMain
 
     ''' <summary>
     ''' Saves the file after a reading; when that fails, a copy goes to the backup folder and the
-    ''' save is tried once more. With the CSV export on, the readings are written there too.
+    ''' save is tried once more. With the CSV export on, the readings are written to its file too.
     ''' </summary>
     Private Sub AggiungiNodoXML(ByRef StrPercorsoFile As String, tempi As DatiSITempi)
         Try
@@ -235,7 +235,13 @@ Partial Friend Class FrmMain
             Threading.Thread.Sleep(500)
             SalvaFileXML(StrPercorsoFile)
         End Try
-        If Impostazioni.ExportCSV Then ExportCSV.Instance.ExportFile(Impostazioni.FileCSV, FileGara, Gara)
+        If Not Impostazioni.ExportCSV Then Exit Sub
+        Try
+            ExportCSV.Instance.ExportFile(Impostazioni.FileCSV, FileGara, Gara)
+        Catch ex As Exception
+            AddLog(LM.T("Errore esportazione file CSV file."), Color.Red.ToArgb, True, False)
+            AddLog(ex.Message, Color.Red.ToArgb, True, False)
+        End Try
     End Sub
 
     Private Sub SalvaFileXML(ByRef StrPercorsoFile As String)
@@ -272,8 +278,8 @@ Partial Friend Class FrmMain
     ''' </summary>
     Public Sub AbilitaMenu()
         Dim aperto As Boolean = bytStato >= 1, connesso As Boolean = bytStato = 2
-        Dim gara As Boolean = aperto AndAlso FileGara.UsaFileObterex
-        sbStatusBar.Items(0).Text = LM.T({"Nessuna Configurazione Selezionata.", "Configurazione Selezionata.", "Connessione Aperta."}(Math.Min(CInt(bytStato), 2)))
+        Dim conGara As Boolean = aperto AndAlso FileGara.UsaFileObterex
+        sbStatusBar.Items(0).Text = LM.T({"Nessuna Configurazione Selezionata.", "Configurazione Selezionata.", "Connessione Aperta."}(bytStato))
         sbStatusBar.Items(3).Text = If(connesso, FileGara.Port, "")
         sbStatusBar.Items(4).Text = If(connesso, SportIdent.strBautRate, "")
         MnuFileNuovo.Enabled = Not connesso
@@ -286,8 +292,8 @@ Partial Friend Class FrmMain
         MnuStazioneChiudi.Enabled = connesso
         MnuStazioneSpegni.Enabled = connesso
         MnuStazioneReset.Enabled = connesso
-        MnuGara.Enabled = gara
-        mnuModificaPercorso.Enabled = Me.Gara IsNot Nothing AndAlso Me.Gara.MultiPercorso
+        MnuGara.Enabled = conGara
+        mnuModificaPercorso.Enabled = Gara IsNot Nothing AndAlso Gara.MultiPercorso
         mnuStampa.Enabled = aperto
         mnuRecuperoBackup.Enabled = Not connesso
         For Each b As ToolStripItem In {tbConfig, tbCom, tbBaudRate, tbConnetti}
@@ -296,7 +302,7 @@ Partial Friend Class FrmMain
         tbDisconnetti.Enabled = connesso
         tbSpegniStazione.Enabled = connesso
         For Each b As ToolStripItem In {tbRicarica, tbModicaCallero, tbModificaCategoria}
-            b.Enabled = connesso AndAlso gara
+            b.Enabled = connesso AndAlso conGara
         Next
         cmdReset.Visible = connesso AndAlso Impostazioni.MostraReset
     End Sub

@@ -44,9 +44,9 @@ Friend Module CalleroEnv
 
     ''' <summary>
     ''' A race saved as .og4: course A (31-32-33), category M21 on it, start 10:00; Rossi (bib 101)
-    ''' with card 123456.
+    ''' with card 123456; a trial card of M21 when given.
     ''' </summary>
-    Friend Function NuovaGara() As String
+    Friend Function NuovaGara(Optional prova As Integer = 0) As String
         Dim file = Path.Combine(Root, Guid.NewGuid().ToString("N") & ".og4")
         Dim max = MyEngine.Instance.MaxAtleti
         MyEngine.Instance.MaxAtleti = 10
@@ -62,6 +62,7 @@ Friend Module CalleroEnv
         per.SequenzaPunti(2) = 33
         g.AddPercorso(per)
         g.AddCategoria(New DatiCategoria With {.Nome = "M21", .Percorso = "A"})
+        If prova <> 0 Then g.CategorieProva(prova) = "M21"
         g.AddAtleta(New DatiAtleta With {.Cognome = "Rossi", .Nome = "Anna", .Pettorale = 101, .CalleRo = 123456, .Categoria = "M21", .Situazione = TypeSituazione.PAR})
         MyEngine.Instance.SalvaProgetto()
         MyEngine.Instance.ChiudiProgetto()

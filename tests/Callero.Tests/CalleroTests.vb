@@ -58,6 +58,29 @@ Public Class CalleroTests
     End Sub
 
     <Fact>
+    Public Sub TrialCardAsksForTheRunnerAndEntersHim()
+        RunUi(Sub()
+                  Dim f = Principale()
+                  Stazione("no=777777 start=10:00:00 finish=10:20:00 punches=31@10:05:00,32@10:10:00,33@10:15:00")
+                  Apri(f, NuovoFile(NuovaGara(777777)))
+                  Using r As New Risponditore(Function(d)
+                                                  If Not TypeOf d Is FrmNuovaIscrizione Then Return False
+                                                  d.Controls("txtCognome").Text = "Verdi"
+                                                  DirectCast(d.Controls("cmdOk"), Button).PerformClick()
+                                                  Return True
+                                              End Function)
+                      f.MnuStazioneConnetti.PerformClick()
+                      Assert.True(Attendi(Function() f.Log.Text.Contains("Verdi"), 30), f.Log.Text)
+                  End Using
+                  f.MnuStazioneChiudi.PerformClick()
+                  Dim t = f.FileGara.Dati.Last()
+                  Assert.Equal("Verdi", t.Extra.Cognome)
+                  Assert.Equal("M21", t.Extra.Categoria)
+                  Assert.Equal("CLA", t.Stato)
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub FileNewConfigureSaveAndOpen()
         RunUi(Sub()
                   Dim f = Principale()

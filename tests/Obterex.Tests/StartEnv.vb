@@ -39,17 +39,21 @@ Friend Module StartEnv
     End Sub
 
     ''' <summary>
-    ''' The main window as Module1.Main opens it: languages, dictionaries, frmMain, options; then
-    ''' shown, so its Load runs the licence check.
+    ''' The main window as Module1.Main makes it (languages, dictionaries, frmMain, options) in the
+    ''' state its Load leaves when no file is named: the licence checked, the menus enabled. Load
+    ''' itself would take the test host's command line for a race file.
     ''' </summary>
     Friend Function ApriFinestra(r As Risponditore) As frmMain
         Langs.LangConfig.Instance.Load()
         CaricaDizionari()
         Dim main As New frmMain
         MyEngine.Instance.ApriOpzioni()
-        main.Show()
-        Application.DoEvents()
-        r.Verifica()
+        ' A window handle, so that Close runs the window's closing (which saves the options).
+        main.CreateControl()
+        frmMain.Instance = main
+        main.CambiaStato()
+        CaricaChiave()
+        main.AbilitazioniMenu()
         Return main
     End Function
 
