@@ -187,6 +187,8 @@ Module Module1
         ' Registered before any form appears, so exceptions from the splash and startup dialogs
         ' reach UIThreadException.
         AddHandler Application.ThreadException, AddressOf UIThreadException
+        ' PDFsharp finds no system font under Mono by itself: the prints need this resolver.
+        Prints.PdfFontResolver.Install()
 
 
         frmSplash.Show()

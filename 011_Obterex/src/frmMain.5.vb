@@ -36,8 +36,6 @@ Partial Friend Class frmMain
 
     Private Sub frmMain_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
 
-        ' PDFsharp finds no system font under Mono by itself; the prints need the resolver first.
-        Prints.PdfFontResolver.Install()
         LM.Translate(Me, ToolTip1)
         LM.Translate(Me.MainMenu1)
 

@@ -87,7 +87,7 @@ namespace Obterex.TV {
 
 				if ( MyAtleta == null )
 					return "";
-				return string.Format( "{0} {1}", Utils.Instance.FirstCharToUpper( MyAtleta.Nome ), MyAtleta.Cognome.ToUpperInvariant() );
+				return string.Format( "{0} {1}", Evnovo.Utils.Instance.FirstCharToUpper( MyAtleta.Nome ), MyAtleta.Cognome.ToUpperInvariant() );
 			}
 		}
 
@@ -136,7 +136,7 @@ namespace Obterex.TV {
 
 				// Standings mode shows the stored grid position and never a live rank; "-" when
 				// none is stored.
-				if ( NameMode == NameMode.Classifica ) {
+				if ( NameMode == NameMode.Grid ) {
 					if ( MyAtleta.MyData.TryGetValue( "GridPosition", out object po ) )
 						return string.Format( "{0}", po );
 					else
@@ -183,7 +183,7 @@ namespace Obterex.TV {
 					return "";
 
 				// Standings mode shows the start time instead of a running time.
-				if ( NameMode == NameMode.Classifica )
+				if ( NameMode == NameMode.Grid )
 					return Obterex.Engine.Utils.Instance.TsToString( MyAtleta.TempoPartenza );
 
 				// The 100 ms refresh reads this getter. A change of status or sub judice is
@@ -256,7 +256,7 @@ namespace Obterex.TV {
 		/// </summary>
 		public Brush TimeBrush {
 			get {
-				if ( NameMode == NameMode.Classifica )
+				if ( NameMode == NameMode.Grid )
 					return Brushes.Transparent;
 
 				if ( NameMode == NameMode.Point )
@@ -321,7 +321,7 @@ namespace Obterex.TV {
 				if ( staffetta == null )
 					return "";
 
-				if ( NameMode == NameMode.Classifica )
+				if ( NameMode == NameMode.Grid )
 					return "";
 
 				// Driven by the relay team's status, not the competitor's own.

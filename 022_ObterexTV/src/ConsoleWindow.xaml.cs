@@ -608,7 +608,7 @@ namespace Obterex.TV
             TVEngine.Instance.Dispatcher.Invoke(new Action(() =>
             {
 
-                if (AutoShowMode == AutoShowMode.Finishers)
+                if (AutoShowMode == AutoShowMode.Finish)
                 {
                     MainWindow.ShowScreen(TVFunction.AthleteFinish, toShow);
                 }
@@ -640,7 +640,7 @@ namespace Obterex.TV
                     }
                     break;
                 case Obterex.Net.NetUpdateType.FinishLine:
-                    if (this.AutoShowMode == AutoShowMode.Finishers)
+                    if (this.AutoShowMode == AutoShowMode.Finish)
                     {
                         UpdateAutoAtleta(atleta, 0, AutoShowTime);
                     }

@@ -31,6 +31,7 @@ namespace Obterex.TV
             DataContext = this;
             // The time slider covers zero to five minutes.
             ViewTime.SetMinMax(new TimeSpan(0, 0, 0), new TimeSpan(0, 5, 0));
+            cmbFunction.ItemsSource = Enum.GetValues(typeof(TVFunction));
             cmbCategoria.ItemsSource = MyEngine.Instance.Gara.Categorie.Values;
             // Both combo boxes list the same category values, so either can pick any category of
             // the race.
@@ -64,9 +65,9 @@ namespace Obterex.TV
             // for any other a double click does nothing.
             switch (Frame.Function)
             {
-                case TVFunction.ArrivoAtleta:
-                case TVFunction.ArrivoNumeri:
-                case TVFunction.InstantTime:
+                case TVFunction.AthleteFinish:
+                case TVFunction.AthleteFinish2:
+                case TVFunction.AthleteSplit:
                     {
                         // Skip athletes already in the frame so each appears once.
                         if (!Frame.Atleti.Contains(atleta))

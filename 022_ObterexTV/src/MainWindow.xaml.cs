@@ -155,7 +155,7 @@ namespace Obterex.TV
         {
             // A live console opens the socket as well as the event. A replay console opens only
             // the event.
-            if (TVEngine.Instance.Configuration.Mode == TVMode.Live)
+            if (TVEngine.Instance.Configuration.Mode == ApplicationMode.Live)
             {
                 ShowConsole();
             }

@@ -1,4 +1,5 @@
 using Obterex.Engine.Dati;
+using Obterex.TV.Controls;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -543,6 +544,7 @@ namespace Obterex.TV
 
                 Timing timing = AddTiming(X_TIMING, Y_TIMING);
                 timing.GridMain.Opacity = 0;
+                newCanvas.Children.Add(timing);
                 timing.ExecEffect(TVEffect.LogoInOut);
             }
             else

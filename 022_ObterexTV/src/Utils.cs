@@ -25,7 +25,7 @@ namespace Obterex.TV
             // regional settings are.
             switch (TVEngine.Instance.Configuration.TimeFormat)
             {
-                case TimeFormat.HH_MM_SS:
+                case TimeFormat.MM_SS_D:
                     // Hours are folded into minutes and the last field is tenths, truncated rather
                     // than rounded. For 1 h 2 min 3.456 s the result is "62:03.4". Days are not
                     // included because ts.Hours only runs from 0 to 23.

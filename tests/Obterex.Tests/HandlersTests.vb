@@ -15,16 +15,12 @@ Public Class HandlersTests
     ''' A race with a file, so that closing the entries screen saves it (automatic saving).
     ''' </summary>
     Private Shared Function GaraConFile() As DatiGara
-        Dim g = NuovaGara(TypeStatoGara.AtletiInseriti)
+        Dim g = FormsAComune.NuovaGara(TypeStatoGara.AtletiInseriti)
         MyEngine.Instance.Progetto.FileCorrente = Path.Combine(StartEnv.Root, Guid.NewGuid().ToString("N") & ".og4")
         Percorso(g, "A")
         Categoria(g, "M21", "A")
         Return g
     End Function
-
-    Private Shared Sub Voce(f As Form, nome As String)
-        f.MainMenuStrip.Items.Find(nome, True)(0).PerformClick()
-    End Sub
 
     Private Shared Sub Seleziona(f As frmAtleti, a As DatiAtleta)
         Dim lista = CType(f.GridAtleti.DataSource, IList)
@@ -147,7 +143,7 @@ Public Class HandlersTests
                     End Sub,
                     Su(Of frmAtleti)(Sub(f)
                                          Seleziona(f, rossi)
-                                         Voce(f, "ApriToolStripMenuItem")
+                                         f.ApriToolStripMenuItem.PerformClick()
                                      End Sub),
                     Su(Of frmModificaAtleti)(Sub(f)
                                                  Scrivi(f, "TxtNome", "Giulia")
@@ -210,12 +206,12 @@ Public Class HandlersTests
                         Scegli(main, main.MnuIscrizioni)
                     End Sub,
                     Su(Of frmAtleti)(Sub(f)
-                                         For Each nome In {"PettoraliToolStripMenuItem", "PercorsiToolStripMenuItem", "TempoPartenzaToolStripMenuItem",
-                                                           "CategorieToolStripMenuItem", "AtletiStessaSocietàToolStripMenuItem", "AtletiGiàIscrittiToolStripMenuItem",
-                                                           "PrimoPuntoToolStripMenuItem", "mnuTessereMancanti", "SpaziLiberiToolStripMenuItem",
-                                                           "CategoriaToolStripMenuItem", "SocietàToolStripMenuItem"}
-                                             Voce(f, nome)
-                                             trovati(nome) = Filtrati(f)
+                                         For Each voce In {f.PettoraliToolStripMenuItem, f.PercorsiToolStripMenuItem, f.TempoPartenzaToolStripMenuItem,
+                                                           f.CategorieToolStripMenuItem, f.AtletiStessaSocietàToolStripMenuItem, f.AtletiGiàIscrittiToolStripMenuItem,
+                                                           f.PrimoPuntoToolStripMenuItem, f.mnuTessereMancanti, f.SpaziLiberiToolStripMenuItem,
+                                                           f.CategoriaToolStripMenuItem, f.SocietàToolStripMenuItem}
+                                             voce.PerformClick()
+                                             trovati(voce.Name) = Filtrati(f)
                                              Clic(f, "cmdFiltro")
                                              tornaAllElenco = tornaAllElenco AndAlso f.GridAtleti.Visible AndAlso Not f.cmdFiltro.Visible
                                          Next
@@ -226,6 +222,8 @@ Public Class HandlersTests
                                                Clic(f, "CmdOk")
                                            End Sub),
                     Su(Of FrmSelezionaSocieta)(Sub(f)
+                                                   Dim elenco = Ctl(Of ComboBox)(f, "cmbElenco")
+                                                   elenco.SelectedItem = elenco.Items.Cast(Of ElencoNazione).First(Function(n) n.Codice = "ITA")
                                                    Dim lst = Ctl(Of ListBox)(f, "listSocieta")
                                                    lst.SelectedItem = lst.Items.Cast(Of ElencoSocieta).First(Function(s) s.Codice = 7)
                                                    Clic(f, "cmdOk")
@@ -250,8 +248,8 @@ Public Class HandlersTests
         Dim cognome As String = Nothing
         ConFinestra(Sub(main, r)
                         g = GaraConFile()
-                        Elenchi.Instance.Atleti("TST") = New Dictionary(Of String, ElencoAtleta) From {
-                            {"TB1", New ElencoAtleta With {.Tessera = "TB1", .Cognome = "Blu", .Nome = "Marco", .CalleRo = 987654, .CodiceSocieta = 4321, .Data = New Date(1990, 5, 1)}}}
+                        If Not Elenchi.Instance.Atleti.ContainsKey("ITA") Then Elenchi.Instance.Atleti("ITA") = New Dictionary(Of String, ElencoAtleta)
+                        Elenchi.Instance.Atleti("ITA")("TB1") = New ElencoAtleta With {.Tessera = "TB1", .Cognome = "Blu", .Nome = "Marco", .CalleRo = 987654, .CodiceSocieta = 4321, .Data = New Date(1990, 5, 1)}
                         Scegli(main, main.MnuIscrizioni)
                     End Sub,
                     Su(Of frmAtleti)(Sub(f) Clic(f, "cmdAggiungi")),
@@ -261,7 +259,6 @@ Public Class HandlersTests
                                                  card.Focus()
                                                  Ctl(Of TextBox)(f, "TxtNome").Focus()
                                                  cognome = Ctl(Of TextBox)(f, "txtCognome").Text
-                                                 Ctl(Of ComboBox)(f, "cmbNazioneSocieta").Text = "TST"
                                                  Scrivi(f, "TxtSocieta", "Orient Blu")
                                                  Clic(f, "cmdAggiungiSocieta")
                                                  Ctl(Of ComboBox)(f, "CmbCategoria").SelectedIndex = 0
@@ -271,7 +268,7 @@ Public Class HandlersTests
         Dim a = g.Atleti.Values.Single()
         Assert.Equal("TB1", a.Tessera)
         Assert.Equal(987654, a.CalleRo)
-        Assert.Equal("Orient Blu", New Elenchi().GetSocieta("TST")(4321).Nome)
+        Assert.Equal("Orient Blu", New Elenchi().GetSocieta("ITA")(4321).Nome)
     End Sub
 
     <Fact>

@@ -39,17 +39,19 @@ Friend Module StartEnv
     End Sub
 
     ''' <summary>
-    ''' The main window as Module1.Main makes it (languages, dictionaries, frmMain, options) in the
+    ''' The main window as Module1.Main makes it (fonts, languages, dictionaries, frmMain, options) in the
     ''' state its Load leaves when no file is named: the licence checked, the menus enabled. Load
     ''' itself would take the test host's command line for a race file.
     ''' </summary>
     Friend Function ApriFinestra(r As Risponditore) As frmMain
+        MyEngine.Instance.ChiudiProgetto()
+        Prints.PdfFontResolver.Install()
         Langs.LangConfig.Instance.Load()
         CaricaDizionari()
         Dim main As New frmMain
         MyEngine.Instance.ApriOpzioni()
         ' A window handle, so that Close runs the window's closing (which saves the options).
-        main.CreateControl()
+        Dim handle = main.Handle
         frmMain.Instance = main
         main.CambiaStato()
         CaricaChiave()
@@ -113,14 +115,17 @@ Friend Class Risponditore
             If testo IsNot Nothing Then
                 Messaggi.Add(CStr(testo.GetValue(f)))
                 f.DialogResult = Risposta
-                f.Close()
+            Else
+                ' Any other window (an error box, say) fails the test with what it says.
+                Errori.Add(New Exception(f.GetType().Name & ": " & Testi(f)))
             End If
+            f.Close()
         Next
     End Sub
 
-    Public Sub Verifica()
-        If Errori.Count > 0 Then Throw New AggregateException(Errori)
-    End Sub
+    Private Shared Function Testi(c As Control) As String
+        Return c.Text & " " & String.Join(" ", c.Controls.Cast(Of Control).Select(AddressOf Testi))
+    End Function
 
     ''' <summary>
     ''' Fails the test with the exceptions that reached the program's UI thread.

@@ -92,7 +92,6 @@ namespace Obterex.TV.Helpers
             switch (frame.Function)
             {
                 case TVFunction.Grid:
-                    break;
                 case TVFunction.Result:
                     {
                         args = new object[5];
@@ -103,7 +102,9 @@ namespace Obterex.TV.Helpers
                             return;
                         }
 
-                        List<DatiAtleta> atleti = TVEngine.Instance.Gara.GetPosizioni(categoria, frame.RaceTime);
+                        List<DatiAtleta> atleti = frame.Function == TVFunction.Grid
+                            ? TVEngine.Instance.Gara.GetAtletiCategoria(categoria)
+                            : TVEngine.Instance.Gara.GetPosizioni(categoria, frame.RaceTime);
 
                         // From is 1-based, and a page holds 10 positions: From = 11 gives indexes
                         // 10 to 19.
@@ -137,16 +138,17 @@ namespace Obterex.TV.Helpers
                     }
                     break;
                 case TVFunction.AthleteSplit:
+                    // The split is taken at the frame's radio point, first pass.
+                    args = new object[] { new List<DatiAtleta>(frame.Atleti), frame.Point, 0 };
                     break;
                 case TVFunction.AthleteGrid:
+                case TVFunction.AthleteName:
                     {
                         args = new object[1];
                         List<DatiAtleta> res = new List<DatiAtleta>();
                         res.AddRange(frame.Atleti);
                         args[0] = res;
                     }
-                    break;
-                case TVFunction.AthleteName:
                     break;
                 case TVFunction.Intro:
                     break;
