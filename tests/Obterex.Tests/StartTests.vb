@@ -34,14 +34,23 @@ Public Class StartTests
         Process.Start("xdotool", "key --window " & id & " space").WaitForExit()
     End Sub
 
-    <Fact>
-    Public Sub IlProgrammaChiedeLicenzaEPrivacyEApreLaFinestraPrincipale()
-        Dim dir = Path.Combine(Root, "programma")
-        Dim psi As New ProcessStartInfo("mono", """" & GetType(frmMain).Assembly.Location & """") With {.UseShellExecute = False}
+    ''' <summary>
+    ''' Starts the program (its own copy beside the tests, not xunit's shadow copy) with its data
+    ''' in a folder of its own.
+    ''' </summary>
+    Private Shared Function Avvia(dir As String) As Process
+        Dim exe = New Uri(GetType(frmMain).Assembly.CodeBase).LocalPath
+        Dim psi As New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False}
         psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(dir, "config")
         psi.EnvironmentVariables("HOME") = dir
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        Using p = Process.Start(psi)
+        Return Process.Start(psi)
+    End Function
+
+    <Fact>
+    Public Sub IlProgrammaChiedeLicenzaEPrivacyEApreLaFinestraPrincipale()
+        Dim dir = Path.Combine(Root, "programma")
+        Using p = Avvia(dir)
             Try
                 ' Licence, privacy (Italian is the first start's language), then the notice of
                 ' the free tier that the refusing licence check leaves.
@@ -66,12 +75,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub RifiutareLaLicenzaChiudeIlProgramma()
-        Dim dir = Path.Combine(Root, "rifiuto")
-        Dim psi As New ProcessStartInfo("mono", """" & GetType(frmMain).Assembly.Location & """") With {.UseShellExecute = False}
-        psi.EnvironmentVariables("XDG_CONFIG_HOME") = Path.Combine(dir, "config")
-        psi.EnvironmentVariables("HOME") = dir
-        psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        Using p = Process.Start(psi)
+        Using p = Avvia(Path.Combine(Root, "rifiuto"))
             Try
                 Dim id = Finestra("Licenza d'uso")
                 Assert.NotNull(id)
