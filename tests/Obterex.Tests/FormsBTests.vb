@@ -55,6 +55,13 @@ Public Class FormsBTests
                End Function
     End Function
 
+    ''' <summary>
+    ''' The race stays unsaved: no automatic save (and its Save As window) after each import.
+    ''' </summary>
+    Private Shared Sub Manuale()
+        MyEngine.Instance.Opzioni.SalvataggioAutomatico = False
+    End Sub
+
     Private Shared Function EntryList(file As String, ParamArray persone As String()()) As String
         Dim sb As New Text.StringBuilder("<EntryList xmlns=""http://www.orienteering.org/datastandard/3.0"" iofVersion=""3.0"">")
         For Each p In persone
@@ -71,6 +78,7 @@ Public Class FormsBTests
         Dim g As DatiGara = Nothing
         Dim file = EntryList(Path.Combine(StartEnv.Root, "entries.xml"), {"F", "T100", "Bianchi", "Lia", "123456", "W21"}, {"M", "T200", "Neri", "Ugo", "654321", "M21"})
         ConFinestra(Sub(main, r)
+                        Manuale()
                         g = FormsAComune.NuovaGara(TypeStatoGara.CategorieInserite)
                         Percorso(g, "A")
                         Categoria(g, "M21", "A")
@@ -102,6 +110,7 @@ Public Class FormsBTests
         Dim scelta = file
         Dim passo = 0
         ConFinestra(Sub(main, r)
+                        Manuale()
                         g = FormsAComune.NuovaGara(TypeStatoGara.CategorieInserite)
                         Percorso(g, "A")
                         Categoria(g, "M21", "A")
@@ -112,8 +121,8 @@ Public Class FormsBTests
                         Next
                     End Sub,
                     Ogni(Of FrmIscrizioniIOF)(Sub(f)
-                                                  ' Second run: earlier imports cleared first, and
-                                                  ' a class the race lacks is not made.
+                                                  ' No run makes a class the race lacks; the second
+                                                  ' clears the earlier import first.
                                                   f.chkCancella.Checked = (passo = 2)
                                                   f.chkCreaCategorie.Checked = False
                                                   Clic(f, "cmdImporta")
@@ -143,6 +152,7 @@ Public Class FormsBTests
         IO.File.WriteAllText(errore, "<document><error><message>Password errata</message></error></document>")
         Dim scelta = file
         ConFinestra(Sub(main, r)
+                        Manuale()
                         g = FormsAComune.NuovaGara(TypeStatoGara.CategorieInserite)
                         Percorso(g, "A")
                         Categoria(g, "M21", "A")
@@ -179,6 +189,7 @@ Public Class FormsBTests
         IO.File.WriteAllText(rotto, "non un foglio")
         Dim scelta = file
         ConFinestra(Sub(main, r)
+                        Manuale()
                         g = FormsAComune.NuovaGara(TypeStatoGara.CategorieInserite)
                         Percorso(g, "A")
                         Categoria(g, "M21", "A")
@@ -217,6 +228,7 @@ Public Class FormsBTests
         Dim g As DatiGara = Nothing
         Dim file = Path.Combine(StartEnv.Root, "esportazione.xls")
         ConFinestra(Sub(main, r)
+                        Manuale()
                         g = FormsAComune.NuovaGara(TypeStatoGara.Griglie)
                         Percorso(g, "A")
                         Categoria(g, "M21", "A")
@@ -261,6 +273,7 @@ Public Class FormsBTests
         Dim cartella = Path.Combine(StartEnv.Root, "iscrizioni-app")
         Dim vuota = True
         ConFinestra(Sub(main, r)
+                        Manuale()
                         g = FormsAComune.NuovaGara(TypeStatoGara.CategorieInserite)
                         Percorso(g, "A")
                         Categoria(g, "M21", "A")

@@ -118,6 +118,14 @@ Public Class StartTests
                       Assert.False(main.NuovaIscrizione("T101", "Nome", "Cognome101", 0, "", "ITA", "", False, "ITA", "", "", Nothing))
                       Assert.Equal(100, MyEngine.Instance.Gara.Atleti.Count)
                       Assert.Contains(r.Messaggi, Function(m) m.Contains("Impossibile inserire ulteriori concorrenti"))
+
+                      MyEngine.Instance.Gara.StatoGara = TypeStatoGara.AtletiInseriti
+                      main.AbilitazioniMenu()
+                      Assert.True(main.MnuStampeSocieta.Enabled)
+                      Assert.False(main.MnuStampeClassifiche.Enabled)
+                      ' The sub-results need the Ultimate tier: refused, their window never opens.
+                      main.MnuElenchiSottoclassifiche.PerformClick()
+                      Assert.Contains(r.Messaggi, Function(m) m.Contains("Ultimate"))
                       main.Close()
                   End Using
               End Sub)
