@@ -155,7 +155,7 @@ Public Class FileImport
         If importazione <> TypeImportaPercorsi.SoloPercorsi Then Gara.Categorie.Clear()
     End Sub
 
-    Private Sub Percorso(nome As String, lunghezza As Integer, dislivello As Integer, punti As IEnumerable(Of Integer))
+    Private Function Percorso(nome As String, lunghezza As Integer, dislivello As Integer, punti As IEnumerable(Of Integer)) As DatiPercorso
         Dim p = If(Gara.GetPercorso(nome), New DatiPercorso With {.Nome = nome})
         p.Lunghezza = lunghezza.ToString
         p.Dislivello = dislivello.ToString
@@ -165,7 +165,8 @@ Public Class FileImport
             p.NumeroPunti += 1
         Next
         Gara.AddPercorso(p)
-    End Sub
+        Return p
+    End Function
 
     Private Sub Categoria(nome As String, percorso As String)
         Dim cat = If(Gara.GetCategoria(nome), New DatiCategoria With {.Nome = nome})
@@ -211,6 +212,69 @@ Public Class FileImport
         Next
     End Sub
 
+    ''' <summary>
+    ''' Courses (their controls: the points of normal type) and categories from an Obterex Symbols
+    ''' description file, read by the engine's FileSymbols.
+    ''' </summary>
+    Public Sub ImportaSymbols3(file As String, importazione As TypeImportaPercorsi, creazione As TypeCreazionePercorsi)
+        Dim fs As New FileSymbols
+        fs.ApriFile(file)
+        Cancella(importazione, creazione)
+        For Each c In fs.Courses
+            Dim p = Percorso(c.Name, 0, 0, c.GetPoints(fs.Points).Where(Function(x) x.Type = TypePunto.Normal).Select(Function(x) Evnovo.Utils.Instance.ConvertTo(x.Code, 0)))
+            p.Lunghezza = c.Lenght
+            p.Dislivello = c.Climb
+        Next
+        If importazione = TypeImportaPercorsi.SoloPercorsi Then Return
+        For Each cl In fs.Classes
+            Categoria(cl.Name, cl.Course)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A Symbols 2.x file goes the same way: FileSymbols reads it, or says its version is not one it
+    ''' reads.
+    ''' </summary>
+    Public Sub ImportaSymbols2(file As String, importazione As TypeImportaPercorsi, creazione As TypeCreazionePercorsi)
+        ImportaSymbols3(file, importazione, creazione)
+    End Sub
+
+    ''' <summary>
+    ''' Courses and categories from an OCAD 8 course text export, a category a line:
+    ''' category;course;length (km);climb;start;leg;control;...;leg;finish (the codes alternate with
+    ''' the leg lengths). Lines of another form are passed over.
+    ''' </summary>
+    Public Sub ImportaOcad(file As String, importazione As TypeImportaPercorsi, creazione As TypeCreazionePercorsi)
+        ImportaOcad8(file, importazione, creazione, False)
+    End Sub
+
+    ''' <summary>
+    ''' As ImportaOcad for relays and one-man relays: each line is a variation (a course) of its
+    ''' category, which keeps them all as its courses. sovrascrivi repeats creazione = Sovrascrivi.
+    ''' </summary>
+    Public Sub ImportaOcadStaffette(file As String, importazione As TypeImportaPercorsi, creazione As TypeCreazionePercorsi, sovrascrivi As Boolean)
+        ImportaOcad8(file, importazione, creazione, True)
+    End Sub
+
+    Private Sub ImportaOcad8(file As String, importazione As TypeImportaPercorsi, creazione As TypeCreazionePercorsi, varianti As Boolean)
+        Dim righe = IO.File.ReadAllLines(file).Select(Function(r) r.Split(";"c).Select(Function(x) x.Trim).ToList()).ToList()
+        Cancella(importazione, creazione)
+        For Each c In righe
+            Dim km As Double
+            If c.Count < 6 OrElse c(1) = "" OrElse Not Double.TryParse(c(2).Replace(",", "."), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, km) Then Continue For
+            Dim codici = c.Skip(4).Where(Function(x, i) i Mod 2 = 0).ToList()
+            If codici.Last() = "" Then codici.RemoveAt(codici.Count - 1)
+            Percorso(c(1), CInt(km * 1000), Evnovo.Utils.Instance.ConvertTo(c(3), 0), codici.Skip(1).Take(codici.Count - 2).Select(Function(x) Evnovo.Utils.Instance.ConvertTo(x, 0)))
+            If importazione = TypeImportaPercorsi.SoloPercorsi OrElse c(0) = "" Then Continue For
+            If Not varianti Then
+                Categoria(c(0), c(1))
+                Continue For
+            End If
+            Dim cat = If(Gara.GetCategoria(c(0)), New DatiCategoria With {.Nome = c(0), .Percorso = c(1)})
+            If Not cat.Percorsi.Contains(c(1)) Then cat.Percorsi.Add(c(1))
+            Gara.AddCategoria(cat)
+        Next
+    End Sub
 
 #End Region
 

@@ -54,7 +54,7 @@ Public Class FrmImportaANTManuale
 			' checks are passed only here.
 			If (cmbVersion.SelectedIndex = 2) Then			'v10
 				For Each nomeFile As String In ofd.FileNames
-					ImportANT.Instance.LoadFile410(nomeFile, ListaErrori, nErrori, chkImportaTempi.Checked, chkDoppiaRisposta.Checked, chkControllaTempo.Checked, -1)
+					Impex.ImportANT.Instance.LoadFile410(nomeFile, ListaErrori, nErrori, chkImportaTempi.Checked, chkDoppiaRisposta.Checked, chkControllaTempo.Checked, -1)
 				Next
 			Else
 				For Each nomeFile As String In ofd.FileNames
@@ -62,7 +62,7 @@ Public Class FrmImportaANTManuale
 					If (TypeFile = Obterex.Engine.Enums.ANTImportMode.Auto) Then
 						' If detection fails it returns Auto, which is logged as unrecognized
 						' below.
-						TypeFile = ImportANT.Instance.GetFileType(nomeFile)
+						TypeFile = Impex.ImportANT.Instance.GetFileType(nomeFile)
 					End If
 					Select Case TypeFile
 						Case Obterex.Engine.Enums.ANTImportMode.Auto
@@ -72,7 +72,7 @@ Public Class FrmImportaANTManuale
 						Case Obterex.Engine.Enums.ANTImportMode.PS, Obterex.Engine.Enums.ANTImportMode.SS, Obterex.Engine.Enums.ANTImportMode.FS
 							ListaErrori.Add(New Dati.DatiErrore(Engine.Enums.TypeErrore.Errore, LM.T("Importazione {0} file '{1}' non supportata", TypeFile.ToString(), IO.Path.GetFileName(nomeFile))))
 						Case Else
-							ImportANT.Instance.LoadFile(nomeFile, ListaErrori, nErrori, TypeFile, Gara.ANT.ImportVersion, Gara.ANT.ImportTimeCP, -1)
+							Impex.ImportANT.Instance.LoadFile(nomeFile, ListaErrori, nErrori, TypeFile, Gara.ANT.ImportVersion, Gara.ANT.ImportTimeCP, -1)
 					End Select
 				Next
 			End If

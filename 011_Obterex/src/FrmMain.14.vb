@@ -388,11 +388,13 @@ Partial Friend Class frmMain
                 ' The ANT loader is chosen by the automatic import version stored on
                 ' MyEngine.Instance.Gara. Only ANT_4_10 uses LoadServer410, and every other
                 ' version uses the normal mode.
+                Dim ant As DatiErrore
                 If MyEngine.Instance.Gara.ANT.ImportAutoVersion = ANTVersion.v410 Then
-                    Err = ImportANT.Instance.LoadServer410(data)
+                    ant = Impex.ImportANT.Instance.LoadServer410(CType(data, ANTData).Rows)
                 Else
-                    Err = ImportANT.Instance.LoadServer(data, ANTImportMode.Auto)
+                    ant = Impex.ImportANT.Instance.LoadServer(CType(data, ANTData).Rows, ANTImportMode.Auto)
                 End If
+                Err = New ErroreImport(ant.Tipo, ant.Messaggio, Nothing)
             Case WebCallbackType.AlgeTime
                 Err = FileImport.Instance.ImportaAlgeFinalTime(data)
             Case WebCallbackType.ChangeCard

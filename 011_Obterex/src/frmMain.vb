@@ -24,6 +24,8 @@ Partial Friend Class frmMain
 
     Private components As System.ComponentModel.IContainer
     Private TEST_TEMPI As Boolean
+    ''' <summary>The temp file that races opened from the web server are downloaded into.</summary>
+    Private ServerFile As String
 
     <System.Diagnostics.DebuggerNonUserCode()>
     Public Sub New()
