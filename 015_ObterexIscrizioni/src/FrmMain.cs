@@ -397,7 +397,7 @@ namespace Obterex.Iscrizioni
                         {
                             if (at.CodiceSocieta == soc.Codice)
                             {
-                                at.Societa = soc.Nome;
+                                //x
                                 break;
                             }
                         }

@@ -14,7 +14,7 @@ Public Class FileTests
         Dim descrizione = "Gara di prova"
         Dim scelta As String = Nothing
         RunUi(Sub()
-                  Using r As New Risponditore(Function(f) NuovaGara(f, descrizione) OrElse SceltaFile(f, scelta))
+                  Using r As New Risponditore(Function(f) InfoGara(f, descrizione) OrElse SceltaFile(f, scelta))
                       Dim main = ApriFinestra(r)
 
                       main.mnuFileNew_Click(Nothing, EventArgs.Empty)
@@ -58,7 +58,7 @@ Public Class FileTests
     Public Sub UnaGaraOg3SiApreComeCopiaOg4()
         Dim og3 = Path.Combine(Root, "vecchia.og3")
         RunUi(Sub()
-                  Using r As New Risponditore(Function(f) NuovaGara(f, "Vecchia") OrElse SceltaFile(f, og3))
+                  Using r As New Risponditore(Function(f) InfoGara(f, "Vecchia") OrElse SceltaFile(f, og3))
                       Dim main = ApriFinestra(r)
                       main.mnuFileNew_Click(Nothing, EventArgs.Empty)
                       main.SalvaFile(og3)

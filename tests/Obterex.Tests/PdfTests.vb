@@ -46,7 +46,7 @@ Public Class PdfTests
 
     Private Shared Sub ConGara(azione As Action(Of frmMain, DatiCategoria))
         RunUi(Sub()
-                  Using r As New Risponditore(Function(f) NuovaGara(f, "Gara PDF"))
+                  Using r As New Risponditore(Function(f) InfoGara(f, "Gara PDF"))
                       Dim main = ApriFinestra(r)
                       azione(main, NuovaGaraConCategoria(main))
                       main.Close()

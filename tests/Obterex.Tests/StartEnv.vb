@@ -40,8 +40,8 @@ Friend Module StartEnv
 
     ''' <summary>
     ''' The main window as Module1.Main makes it (fonts, languages, dictionaries, frmMain, options) in the
-    ''' state its Load leaves when no file is named: the licence checked, the menus enabled. Load
-    ''' itself would take the test host's command line for a race file.
+    ''' state its Load leaves when no file is named: version, state-change refresh, licence checked,
+    ''' menus enabled. Load itself would take the test host's command line for a race file.
     ''' </summary>
     Friend Function ApriFinestra(r As Risponditore) As frmMain
         MyEngine.Instance.ChiudiProgetto()
@@ -52,7 +52,9 @@ Friend Module StartEnv
         MyEngine.Instance.ApriOpzioni()
         ' A window handle, so that Close runs the window's closing (which saves the options).
         Dim handle = main.Handle
+        StrVersione = Evnovo.Utils.Instance.GetVersion(main.GetType().Assembly)
         frmMain.Instance = main
+        r.Segui(main)
         main.CambiaStato()
         CaricaChiave()
         main.AbilitazioniMenu()
@@ -62,7 +64,7 @@ Friend Module StartEnv
     ''' <summary>
     ''' Fills in the race information of File → Nuovo and confirms it.
     ''' </summary>
-    Friend Function NuovaGara(f As Form, descrizione As String) As Boolean
+    Friend Function InfoGara(f As Form, descrizione As String) As Boolean
         Dim frm = TryCast(f, FrmModificaGara)
         If frm Is Nothing Then Return False
         frm.TxtDescrizione.Text = descrizione
@@ -103,6 +105,16 @@ Friend Class Risponditore
         Timer.Start()
     End Sub
 
+    Private CambioStato As Engine.Dati.DatiGara.StatoHandler
+
+    ''' <summary>
+    ''' As Load does, the window follows the race's state changes until this answerer ends.
+    ''' </summary>
+    Friend Sub Segui(main As frmMain)
+        CambioStato = Sub(stato) If Not main.IsDisposed Then main.CambiaStato()
+        AddHandler MyEngine.Instance.CambioStatoEvent, CambioStato
+    End Sub
+
     Private Sub Errore(sender As Object, e As Threading.ThreadExceptionEventArgs)
         Errori.Add(e.Exception)
     End Sub
@@ -133,6 +145,7 @@ Friend Class Risponditore
     Public Sub Dispose() Implements IDisposable.Dispose
         Timer.Dispose()
         RemoveHandler Application.ThreadException, AddressOf Errore
+        If CambioStato IsNot Nothing Then RemoveHandler MyEngine.Instance.CambioStatoEvent, CambioStato
         If Errori.Count > 0 Then Throw New AggregateException(Errori)
     End Sub
 End Class

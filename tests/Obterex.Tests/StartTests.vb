@@ -92,7 +92,7 @@ Public Class StartTests
     <Fact>
     Public Sub FasciaGratuitaMenuPerStatoERifiutoDelCentounesimoAtleta()
         RunUi(Sub()
-                  Using r As New Risponditore(Function(f) NuovaGara(f, "Limite"))
+                  Using r As New Risponditore(Function(f) InfoGara(f, "Limite"))
                       Dim main = ApriFinestra(r)
                       Assert.Contains(r.Messaggi, Function(m) m.Contains("100 Atleti"))
                       Assert.Equal(TypeVersione.Free, TipoVersione)

@@ -12,7 +12,7 @@ Public Class XlsTests
 
     Private Shared Sub ConGara(azione As Action(Of frmMain))
         RunUi(Sub()
-                  Using r As New Risponditore(Function(f) NuovaGara(f, "Gara XLS"))
+                  Using r As New Risponditore(Function(f) InfoGara(f, "Gara XLS"))
                       Dim main = ApriFinestra(r)
                       main.mnuFileNew_Click(Nothing, EventArgs.Empty)
                       azione(main)
