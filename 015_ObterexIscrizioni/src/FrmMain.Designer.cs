@@ -236,7 +236,7 @@ namespace Obterex.Iscrizioni
             this.cmdCard.Name = "cmdCard";
             this.cmdCard.Size = new System.Drawing.Size(40, 40);
             this.cmdCard.TabIndex = 6;
-            this.toolTip1.SetToolTip(this.cmdCard, "Salva");
+            this.toolTip1.SetToolTip(this.cmdCard, "Lettura CalleRo");
             this.cmdCard.UseVisualStyleBackColor = true;
             this.cmdCard.Click += new System.EventHandler(this.cmdCard_Click);
             // 

@@ -397,7 +397,7 @@ namespace Obterex.Iscrizioni
                         {
                             if (at.CodiceSocieta == soc.Codice)
                             {
-                                //x
+                                at.Societa = soc.Nome;
                                 break;
                             }
                         }

@@ -157,6 +157,31 @@ namespace Iscrizioni.Tests
             });
         }
 
+        /// <summary>Info opens the about box, with the engine version and the licence line.</summary>
+        [Fact]
+        public void InfoOpensTheAboutBox()
+        {
+            TestEnv.RunUi(() =>
+            {
+                string race = TestEnv.NewRace();
+                string about = null;
+                var main = new FrmMain();
+                using (new Responder(f =>
+                {
+                    if (f is FrmConfig) TestEnv.Configure(f, race, TestEnv.Root);
+                    else if (f is FrmAbout) { about = f.Controls["lblVersione"].Text + " | " + f.Controls["lblLicenza"].Text; f.Close(); }
+                    else return false;
+                    return true;
+                }))
+                {
+                    main.Show();
+                    TestEnv.Click(main, "cmdInfo");
+                    main.Close();
+                }
+                Assert.Matches(@"\(Engine 4\.0\.0\) \| Licenza: ", about);
+            });
+        }
+
         /// <summary>
         /// A save that fails (the output folder is a file) is reported and keeps the entries
         /// pending; once the folder is right a save writes them, and the backup holds every saved
