@@ -106,20 +106,17 @@ Partial Public Class ExpPDF
     End Function
 
     ''' <summary>
-    ''' Clubs with entries; in cutter order the list is dealt so that, three envelopes a page, the
-    ''' cut stacks laid one on the other come out in order.
+    ''' Clubs with entries; in cutter order the list is dealt so that, three envelopes a page with
+    ''' only the last page short, the cut stacks laid one on the other come out in order: the
+    ''' envelope printed i-th sits in slot i Mod 3 of page i \ 3, and a slot that the last page
+    ''' leaves empty is missing from its stack.
     ''' </summary>
-    Private Function GetSocietaIscritte(g As DatiGara, ordineTaglierina As Boolean) As List(Of DatiSocieta)
+    Friend Shared Function GetSocietaIscritte(g As DatiGara, ordineTaglierina As Boolean) As List(Of DatiSocieta)
         Dim societa = g.GetSocietaIscritte()
         If Not ordineTaglierina Then Return societa
         Dim pagine = (societa.Count + 2) \ 3
-        Dim ordinate As New List(Of DatiSocieta)
-        For p = 0 To pagine - 1
-            For s = 0 To 2
-                If s * pagine + p < societa.Count Then ordinate.Add(societa(s * pagine + p))
-            Next
-        Next
-        Return ordinate
+        Dim ultima = societa.Count - 3 * (pagine - 1)
+        Return Enumerable.Range(0, societa.Count).Select(Function(i) societa((i Mod 3) * pagine - Math.Max(0, i Mod 3 - ultima) + i \ 3)).ToList()
     End Function
 
 #End Region

@@ -208,11 +208,7 @@ Public Class ExpPDF2
         Dim doc As New clsPDFCreator
         If Not Inizia(doc, file, LMP.T("Buste"), False) Then Return False
         Dim cartella = Path.Combine(MyEngine.Instance.CartellaDati, "Loghi")
-        Dim societa = Gara.GetSocietaIscritte()
-        If ordineTaglierina Then
-            Dim pagine = (societa.Count + 2) \ 3
-            societa = Enumerable.Range(0, pagine * 3).Select(Function(i) (i Mod 3) * pagine + i \ 3).Where(Function(i) i < societa.Count).Select(Function(i) societa(i)).ToList
-        End If
+        Dim societa = ExpPDF.GetSocietaIscritte(Gara, ordineTaglierina)
         Dim n = 0
         For Each soc In societa
             If n = 3 Then

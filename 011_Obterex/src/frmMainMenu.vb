@@ -76,20 +76,9 @@ Partial Friend Class frmMain
     Private Sub LiveCenterPunch(args As PunchArgs)
         Dim p As PunchData = args.Punch
 
-        ' Each of the three start punch types goes through the generic callback with its own
-        ' callback type. Radio and finish times are converted to text with TsToString. Any other
-        ' control type is ignored.
+        ' A start punch goes through the generic callback as a card start. Radio and finish
+        ' times are converted to text with TsToString. Any other control type is ignored.
         Select Case p.ControlType
-            Case PunchControlType.Start
-                Dim s As New StartData
-                s.Card = p.Card
-                s.Tempo = p.Time
-                ServerGenericCallback(WebCallbackType.CardStart, s)
-            Case PunchControlType.Start
-                Dim s As New StartData
-                s.Card = p.Card
-                s.Tempo = p.Time
-                ServerGenericCallback(WebCallbackType.CardStart, s)
             Case PunchControlType.Start
                 Dim s As New StartData
                 s.Card = p.Card

@@ -9,11 +9,13 @@ Imports Obterex.Engine.Enums
 Friend Module FormsAComune
 
     ''' <summary>
-    ''' A new single race held by the engine, in the given state.
+    ''' A new single race held by the engine, in the given state, with a file of its own (where
+    ''' automatic saving writes it).
     ''' </summary>
     Friend Function NuovaGara(stato As TypeStatoGara, Optional tipo As TypeGara = TypeGara.Normale) As DatiGara
         Dim p As New DatiProgetto(TypeProgetto.SingleDay)
         MyEngine.Instance.NuovoProgetto(p)
+        p.FileCorrente = IO.Path.Combine(StartEnv.Root, Guid.NewGuid().ToString("N") & ".og4")
         p.Gara = p.CreaNuovaGara()
         p.Gara.DescrizioneGara = "Prova"
         p.Gara.TipoGara = tipo

@@ -16,7 +16,6 @@ Public Class HandlersTests
     ''' </summary>
     Private Shared Function GaraConFile() As DatiGara
         Dim g = FormsAComune.NuovaGara(TypeStatoGara.AtletiInseriti)
-        MyEngine.Instance.Progetto.FileCorrente = Path.Combine(StartEnv.Root, Guid.NewGuid().ToString("N") & ".og4")
         Percorso(g, "A")
         Categoria(g, "M21", "A")
         Return g
@@ -107,6 +106,44 @@ Public Class HandlersTests
         Assert.Equal(decimi, opz.StampaDecimi)
         Assert.False(opz.EnableWebServer)
         Assert.Equal(porta, opz.WebServerPort)
+    End Sub
+
+    ''' <summary>
+    ''' Options → Lingua lists the installed languages with their flags; the one chosen is saved in
+    ''' the language configuration, with the note that it takes effect at the next start.
+    ''' </summary>
+    <Fact>
+    Public Sub Lingua_SceltaSalvataNellaConfigurazione()
+        Dim config = Langs.LangConfig.Instance
+        Dim salvata As New Langs.LangFile
+        Dim autore As String = Nothing
+        Dim messaggi As New List(Of String)
+        ConFinestra(Sub(main, r)
+                        config.Update()
+                        config.CurrentConfiguration.Langs.Add(New Langs.LangData With {.Type = "program", .Code = "GB", .Desc = "English", .File = "", .Version = "1.0.0.0", .Author = "Smith"})
+                        config.CurrentConfiguration.PrintLangs.Add(New Langs.LangData With {.Type = "print", .Code = "GB", .Desc = "English", .File = "", .Version = "1.0.0.0", .Author = ""})
+                        Try
+                            Scegli(main, main.mnuOpzioniLingua)
+                            salvata.CaricaFile(config.ConfigurationFile)
+                            messaggi.AddRange(r.Messaggi)
+                        Finally
+                            File.Delete(config.ConfigurationFile)
+                            config.Load()
+                            CaricaDizionari()
+                        End Try
+                    End Sub,
+                    Su(Of FrmLingua)(Sub(f)
+                                         For Each nome In {"cmbProgram", "cmbStampe"}
+                                             Dim cmb = Ctl(Of Evnovo.Windows.ImagedComboBox)(f, nome)
+                                             cmb.SelectedItem = cmb.Items.Cast(Of Evnovo.Windows.ComboBoxItem).First(Function(i) CType(i.Value, Langs.LangData).Code = "GB")
+                                         Next
+                                         autore = Ctl(Of Label)(f, "lblAuthorProgram").Text
+                                         Clic(f, "cmdOk")
+                                     End Sub))
+        Assert.Contains("Smith", autore)
+        Assert.Equal("GB", salvata.Program)
+        Assert.Equal("GB", salvata.Print)
+        Assert.Contains(messaggi, Function(m) m.Contains("riaprire il programma"))
     End Sub
 
     <Fact>
@@ -269,6 +306,35 @@ Public Class HandlersTests
         Assert.Equal("TB1", a.Tessera)
         Assert.Equal(987654, a.CalleRo)
         Assert.Equal("Orient Blu", New Elenchi().GetSocieta("ITA")(4321).Nome)
+    End Sub
+
+    ''' <summary>
+    ''' Once the grids are made, the athlete form shows the start time in its time field; a time
+    ''' typed there, to the tenth, is the athlete's start time when saved.
+    ''' </summary>
+    <Fact>
+    Public Sub SchedaAtleta_OraDiPartenzaScrittaSalvata()
+        Dim rossi As DatiAtleta = Nothing
+        Dim mostrata As String = Nothing
+        ConFinestra(Sub(main, r)
+                        Dim g = GaraConFile()
+                        g.StatoGara = TypeStatoGara.Griglie
+                        rossi = Atleta(g, "Rossi", "M21")
+                        rossi.TempoPartenza = New TimeSpan(10, 0, 0)
+                        Scegli(main, main.MnuIscrizioni)
+                    End Sub,
+                    Su(Of frmAtleti)(Sub(f)
+                                         Seleziona(f, rossi)
+                                         Clic(f, "cmdApri")
+                                     End Sub),
+                    Su(Of frmModificaAtleti)(Sub(f)
+                                                 Dim campo = Ctl(Of Evnovo.Windows.TimePicker)(f, "TempoPartenzaDecimi").Controls(0)
+                                                 mostrata = campo.Text
+                                                 campo.Text = "10:31:15.4"
+                                                 Clic(f, "CmdSalva")
+                                             End Sub))
+        Assert.Equal("10:00:00.0", mostrata)
+        Assert.Equal(New TimeSpan(0, 10, 31, 15, 400), rossi.TempoPartenza)
     End Sub
 
     <Fact>

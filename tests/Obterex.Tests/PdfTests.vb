@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Text.RegularExpressions
 Imports Obterex.Engine.Dati
 Imports Obterex.Engine.Enums
 Imports UglyToad.PdfPig
@@ -116,13 +117,14 @@ Public Class PdfTests
                     Next
                     Assert.True(ExpPDF.Instance.ExpPDFBusteSocieta(file, False, False, True))
                 End Sub)
-        ' Three envelopes a page: cut in three and stacked, page 1 then page 2 give 1, 2, 3, 4.
-        Dim pagine = PdfTests.Pagine(file)
-        Assert.Equal(2, pagine.Count)
-        Assert.Contains("0001", pagine(0))
-        Assert.Contains("0003", pagine(0))
-        Assert.Contains("0002", pagine(1))
-        Assert.Contains("0004", pagine(1))
+        ' Three envelopes a page, top to bottom: cut in three, the top stack (page 1 on page 2),
+        ' then the middle and the bottom ones give 1, 2, 3, 4.
+        Dim codici As List(Of List(Of String))
+        Using d = PdfDocument.Open(file)
+            codici = d.GetPages().Select(Function(p) p.GetWords().Select(Function(w) w.Text).Where(Function(w) Regex.IsMatch(w, "^\d{4}$")).ToList()).ToList()
+        End Using
+        Assert.Equal({3, 1}, codici.Select(Function(p) p.Count))
+        Assert.Equal({"0001", "0002", "0003", "0004"}, Enumerable.Range(0, 3).SelectMany(Function(s) codici.Where(Function(p) s < p.Count).Select(Function(p) p(s))))
     End Sub
 
     <Fact>

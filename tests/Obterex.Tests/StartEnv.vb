@@ -49,6 +49,11 @@ Friend Module StartEnv
         Langs.LangConfig.Instance.Load()
         CaricaDizionari()
         Dim main As New frmMain
+        ' Each test starts from a new installation's options, whatever an earlier one saved.
+        Dim predefinite As New Xml.XmlDocument
+        predefinite.LoadXml(New Engine.Dati.DatiOpzioni().ToXml())
+        MyEngine.Instance.Opzioni.FromXml(predefinite.DocumentElement)
+        MyEngine.Instance.SalvaOpzioni()
         MyEngine.Instance.ApriOpzioni()
         ' A window handle, so that Close runs the window's closing (which saves the options).
         Dim handle = main.Handle

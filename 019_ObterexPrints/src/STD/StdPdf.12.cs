@@ -413,7 +413,7 @@ namespace Obterex.Prints.STD
 
       y += 0.3;
 
-      gfx.DrawString(TruncateString(atleta.Nome, 4), FontTermica10, XBrushes.Black, (1.5), (y));
+      gfx.DrawString(TruncateString(atleta.GetNome(), 4), FontTermica10, XBrushes.Black, (1.5), (y));
 
       gfx.DrawString(atleta.Nazione ?? "", FontTermica10, XBrushes.Black, (5.5), (y));
       gfx.DrawString(TruncateString(atleta.Societa, 5.5), FontTermica10, XBrushes.Black, (6.5), (y));
