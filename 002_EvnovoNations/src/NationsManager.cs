@@ -144,6 +144,8 @@ namespace Evnovo.Nations
             try
             {
                 XmlDocument doc = new XmlDocument();
+                // External DTDs and entities named in the user file are not fetched.
+                doc.XmlResolver = null;
                 doc.Load(pathFlagsXml);
                 foreach (XmlNode curNode in doc.SelectNodes("ns/n"))
                 {

@@ -16,7 +16,7 @@ namespace Obterex.Unistall
 				delete = (args[0] != "-m");
 			}
 
-			if (delete && MessageBox.Show("Cancellare tutti file di configurazione? Delete all configuration files?", "Unistall",MessageBoxButtons.YesNo,MessageBoxIcon.Question)==DialogResult.No) 	
+			if (!delete || MessageBox.Show("Cancellare tutti file di configurazione? Delete all configuration files?", "Unistall",MessageBoxButtons.YesNo,MessageBoxIcon.Question)==DialogResult.No) 	
 			{
 					return;
 			}

@@ -230,7 +230,7 @@ Public Class FrmCercaFiltro
 
         If chkCLA.Checked And at.Situazione = TypeSituazione.CLA Then Return True
         If chkNPA.Checked And at.Situazione = TypeSituazione.NPA Then Return True
-        If chkPAR.Checked And at.Situazione = TypeSituazione.GAR Then Return True
+        If chkPAR.Checked And at.Situazione = TypeSituazione.PAR Then Return True
         If chkRIT.Checked And at.Situazione = TypeSituazione.RIT Then Return True
         If chkSQU.Checked And at.Situazione = TypeSituazione.SQU Then Return True
         If chkMAN.Checked And at.Situazione = TypeSituazione.MAN Then Return True

@@ -192,6 +192,17 @@ Partial Public Class frmAtleti
         RefreshGrid()
     End Sub
 
+    ''' <summary>
+    ''' Adds the entry that AggiungiVacante makes for the chosen category.
+    ''' </summary>
+    Private Sub cmdVacante_Click(sender As Object, e As EventArgs) Handles cmdVacante.Click
+        Dim at As DatiAtleta = AggiungiVacante()
+        If at Is Nothing Then Return
+        AtletiList.Add(at)
+        SalvaAtleti()
+        RefreshGrid()
+    End Sub
+
     Private Sub Elimina_Click(sender As Object, e As EventArgs) Handles EliminaToolStripMenuItem.Click, cmdCancella.Click
         Dim sel As Object() = SelectedGrid.SelectedDataRows
         If AtletaSelezionato() Is Nothing Then Return
@@ -279,6 +290,8 @@ Partial Public Class frmAtleti
                 err = Segna(filtrati, LM.T("Pettorali"), Nothing, Function(a, b) a.Pettorale <> 0 AndAlso a.Pettorale = b.Pettorale)
             Case TipoControllo.Percorsi
                 err = Segna(filtrati, LM.T("Percorsi e Categorie"), AddressOf PercorsoErrato)
+            Case TipoControllo.CalleRoDoppie
+                err = Segna(filtrati, LM.T("Si-Card doppie"), Nothing, Function(a, b) a.CalleRo <> 0 AndAlso a.CalleRo = b.CalleRo)
             Case TipoControllo.TempoPartenza
                 err = Segna(filtrati, LM.T("Tempo partenza"), Function(a) a.TempoPartenza = TimeSpan.Zero AndAlso Not PartenzaLibera(a))
             Case TipoControllo.CategoriaNonValida
@@ -372,6 +385,11 @@ Partial Public Class frmAtleti
 
     Private Sub PercorsiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PercorsiToolStripMenuItem.Click
         Controllo(TipoControllo.Percorsi)
+        AbilitaFiltri()
+    End Sub
+
+    Private Sub mnuControlloCalleRo_Click(sender As Object, e As EventArgs) Handles mnuControlloCalleRo.Click
+        Controllo(TipoControllo.CalleRoDoppie)
         AbilitaFiltri()
     End Sub
 

@@ -46,7 +46,7 @@ Friend Module Costanti
     End Function
 
     ''' <summary>
-    ''' Completa and Demo both get 10 readings and no Pro flags. A value matching no case leaves all
+    ''' Test and Free both get 10 readings and no Pro flags. A value matching no case leaves all
     ''' flags and MaxLetture unchanged.
     ''' </summary>
     Friend Sub SetLimit(versione As TypeVersione)

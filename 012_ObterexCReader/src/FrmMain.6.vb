@@ -227,7 +227,7 @@ Partial Friend Class FrmMain
                 ElseIf tempi.Stato = "MAN" Then
                     y.Situazione = TypeSituazione.MAN
                 Else
-                    ' Any result other than CLA, ERR or MAN is stored as FIN.
+                    ' Any result other than CLA, ERR or MAN is stored as -1, a state outside the engine's list.
                     y.Situazione = CType(-1, TypeSituazione)
                 End If
                 y.TempoTotale = tempi.TempoFinale

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Diagnostics;
 using System.Globalization;
 using System.IO;
-using System.Reflection;
 using System.Text;
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
@@ -557,11 +556,6 @@ namespace Obterex.Engine
             return Evnovo.Utils.Instance.ConvertTo(text, defaultvalue);
         }
 
-        public string FirstCharToUpper(string value)
-        {
-            return Evnovo.Utils.Instance.FirstCharToUpper(value);
-        }
-
         public string GetWindowsVersion()
         {
             return Evnovo.Utils.Instance.GetWindowsVersion();
@@ -570,11 +564,6 @@ namespace Obterex.Engine
         public string GetWindowsBuild()
         {
             return Evnovo.Utils.Instance.GetWindowsBuild();
-        }
-
-        public void SaveResourceFile(Assembly assembly, string source, string filename)
-        {
-            Evnovo.Utils.Instance.SaveResourceFile(assembly, source, filename);
         }
 
         private static string CreaCartella(string dir)

@@ -75,7 +75,7 @@ namespace Obterex.Impex
         {
             writer.WriteStartElement("ClassResult");
             WriteNode(writer, "ClassShortName", categoria.Nome);
-            // The Assente value is passed through to GetAtletiCategoria unchanged; how it filters
+            // The DIS value is passed through to GetAtletiCategoria unchanged; how it filters
             // the athletes depends on that method.
             var atleti = gara.GetAtletiCategoria(categoria, Obterex.Engine.Enums.TypeSituazione.DIS);
             // The export writes athletes in the order GetPosizioni returns, so ResultPosition and
@@ -265,10 +265,10 @@ namespace Obterex.Impex
                     return "DidNotStart";
                 case Obterex.Engine.Enums.TypeSituazione.ERR:
                     return "MisPunch";
-                // RitiratoFineCorsa is reported as MisPunch, the same as RitiratoMisPunch.
+                // MAN is reported as MisPunch, the same as ERR.
                 case Obterex.Engine.Enums.TypeSituazione.MAN:
                     return "MisPunch";
-                // RitiratoMisMP is reported as DidNotFinish, not MisPunch.
+                // RIT is reported as DidNotFinish, not MisPunch.
                 case Obterex.Engine.Enums.TypeSituazione.RIT:
                     return "DidNotFinish";
                 case Obterex.Engine.Enums.TypeSituazione.SQU:

@@ -403,8 +403,8 @@ namespace Obterex.Impex
                 }
 
                 // The knockout time mode is passed to WriteResult through MyData["KnockoutTime"].
-                // Standard stores 0, which makes WriteResult write zero start/finish times.
-                // Ripescate stores 1, written as Time 1. TempoTotale stores the real seconds.
+                // No stores 0, which makes WriteResult write zero start/finish times.
+                // Time01 stores 1, written as Time 1. LastTime stores the real seconds.
                 switch (dati.ExportTimeModeXml)
                 {
                     case TypeKnockoutExportTime.No:

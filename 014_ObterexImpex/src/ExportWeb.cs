@@ -357,7 +357,7 @@ namespace Obterex.Impex
                             tempoAlert = realTempo;
                         }
                         else {
-                            // No warning or alert is raised for manual status or for a competitor
+                            // No warning or alert is raised for a non-starter (NPA) or for a competitor
                             // who is already finished.
                             bool est = true;
                             if ( sit == TypeSituazione.NPA )

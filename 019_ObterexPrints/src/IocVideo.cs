@@ -697,7 +697,7 @@ namespace Obterex.Prints
 
 
                         // A team with fewer athletes than the category's Frazionisti is shown as
-                        // INC. Forcing NonPartito keeps it on the non-OK branch, so no position or
+                        // INC. Forcing NPA keeps it on the non-OK branch, so no position or
                         // time is drawn for it.
                         if (staff.NumeroAtleti < categoria.Frazionisti)
                         {
@@ -1324,7 +1324,7 @@ namespace Obterex.Prints
 
         /// <summary>
         /// Shows only hours and minutes of day, for example 10:05. Seconds are dropped. In
-        /// SuTempoBastone mode the race's TempoPartenzaSportIdent is added first.
+        /// Assoluto mode the race's TempoPartenzaSportIdent is added first.
         /// </summary>
         private string FormatStartTime(DatiGara gara, TimeSpan ts)
         {
@@ -1403,7 +1403,7 @@ namespace Obterex.Prints
 
         /// <summary>
         /// Counts every race in the project, not only those linked to garamain, that is at least
-        /// Chiusa and has ClassificaMD set. It then subtracts the discard count. Example: 5 such
+        /// GaraChiusa and has ClassificaMD set. It then subtracts the discard count. Example: 5 such
         /// races and GareScarto 1 give 4, so an athlete needs 4 classified races. The result can be
         /// zero or negative when discards exceed counted races, and then every athlete passes.
         /// </summary>

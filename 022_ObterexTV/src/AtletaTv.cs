@@ -106,8 +106,8 @@ namespace Obterex.TV {
 
 		/// <summary>
 		/// In replay the status follows the replay clock, not the stored result. Before the start
-		/// it is Attesa, before the finish InGara, and NT always stays NT. Example: clock 0:10:00
-		/// and start 0:12:00 give Attesa.
+		/// it is PAR, before the finish GAR, and NPA always stays NPA. Example: clock 0:10:00
+		/// and start 0:12:00 give PAR.
 		/// </summary>
 		public TypeSituazione Situazione {
 			get {

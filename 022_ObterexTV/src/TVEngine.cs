@@ -116,9 +116,9 @@ namespace Obterex.TV {
 		}
 
 		/// <summary>
-		/// Ping and Pong mark the link connected, and Pang is ignored. Apri reopens the race and
-		/// raises UpdateData with a null competitor. Competitor fields change on the calling
-		/// thread; only the event is marshalled.
+		/// Ping and PingResponse mark the link connected, and RegisterOk is ignored. UpdateAll
+		/// reopens the race and raises UpdateData with a null competitor. Competitor fields change
+		/// on the calling thread; only the event is marshalled.
 		/// </summary>
 		private void SocketCallback( System.Net.EndPoint client, string message ) {
 			DatiUpdate update = new DatiUpdate( message );
@@ -214,8 +214,8 @@ namespace Obterex.TV {
 			if ( Socket == null )
 				return;
 			try {
-				// Set before sending; only a Ping or Pong reply sets Connected. If sending throws,
-				// the error is logged and the status stays Testing.
+				// Set before sending; only a Ping or PingResponse reply sets Connected. If sending
+				// throws, the error is logged and the status stays Testing.
 				PingStatus = PingStatus.Testing;
 				Socket.SendPing();
 			} catch ( Exception e ) {

@@ -205,17 +205,17 @@ namespace Obterex.UanStation
 		        }
 		        int station = GetStationNumber(buffer[i + 3], buffer[i + 4]);
 		        int card = GetCardNumber(buffer[i + 6], buffer[i + 7], buffer[i + 8]);
-		        string time = GetTime(buffer[i + 10], buffer[i + 11], buffer[i + 12]);
+		        string time = GetTime(buffer[i + 9], buffer[i + 10], buffer[i + 11], buffer[i + 12]);
 		        i += 20;
 		        SendServer(station, card, time);
         	}
         }
 
-        string GetTime(byte th, byte tl, byte tss)
+        string GetTime(byte td, byte th, byte tl, byte tss)
         {
-            // Two bytes give seconds since midnight or noon. For example, 0x8C 0xA0 = 36000 s,
-            // which becomes "10.00.00.x".
-            int sec = (th << 8) + tl;
+            // Two bytes give seconds since midnight or noon, bit 0 of td telling which (1 = noon).
+            // For example, 0x8C 0xA0 = 36000 s, which becomes "10.00.00.x", or "22.00.00.x" after noon.
+            int sec = (th << 8) + tl + (td & 1) * 43200;
             int hour = (int)Math.Floor((double)sec / 3600);
             sec -= hour * 3600;
             int min = (int)Math.Floor((double)sec / 60);

@@ -659,8 +659,8 @@ Partial Friend Class FrmMain
             'IMPORTANTE elaborare gli errori!!!
             For Each Atleta As Obterex.Engine.Dati.DatiAtleta In Me.Gara.Atleti.Values
                 If Atleta.CalleRo = tempo.Callero Then
-                    ' Stato CLA maps to Scarico, ERR to Errore and MAN to Manuale. Any other value
-                    ' marks the athlete as AtletaSconosciuto.
+                    ' Stato CLA, ERR and MAN become the athlete's state. Any other value gives -1, a
+                    ' state outside the engine's list.
                     If Atleta.Situazione = Enums.TypeSituazione.PAR OrElse Atleta.Situazione = Enums.TypeSituazione.GAR Then
                         If tempo.Stato = "CLA" Then
                             Atleta.Situazione = Enums.TypeSituazione.CLA

@@ -86,15 +86,6 @@ namespace ExcelLibrary.SpreadSheet
 
         public int FirstRowIndex { get { return Rows.Count == 0 ? 0 : Min(Rows.Keys); } }
         public int LastRowIndex { get { return Rows.Count == 0 ? -1 : Max(Rows.Keys); } }
-        public int FirstColIndex
-        {
-            get
-            {
-                int first = int.MaxValue;
-                foreach (Row r in Rows.Values) if (r.Cells.Count > 0) first = Math.Min(first, r.FirstColIndex);
-                return first == int.MaxValue ? 0 : first;
-            }
-        }
         public int LastColIndex
         {
             get
@@ -160,7 +151,6 @@ namespace ExcelLibrary.SpreadSheet
     {
         internal readonly Dictionary<int, Cell> Cells = new Dictionary<int, Cell>();
 
-        public int FirstColIndex { get { return Cells.Count == 0 ? 0 : CellCollection.Min(Cells.Keys); } }
         public int LastColIndex { get { return Cells.Count == 0 ? -1 : CellCollection.Max(Cells.Keys); } }
 
         /// <summary>The cell in this column; an empty cell (Value null) where there is none.</summary>

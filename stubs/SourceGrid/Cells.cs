@@ -82,7 +82,7 @@ namespace SourceGrid.Cells
                 g.DrawImage(Image, content.X, content.Y + (content.Height - h) / 2, w, h);
                 content.X += w + 2; content.Width -= w + 2;
             }
-            var flags = TextFormatFlags.VerticalCenter | TextFormatFlags.NoPrefix | (view.WordWrap ? TextFormatFlags.WordBreak : TextFormatFlags.EndEllipsis)
+            var flags = TextFormatFlags.VerticalCenter | TextFormatFlags.NoPrefix | TextFormatFlags.EndEllipsis
                 | (IsHeader ? TextFormatFlags.HorizontalCenter : TextFormatFlags.Left);
             string text = this is CheckBox c ? c.Caption : IsCheckBox(row) ? null : DisplayText(row);
             TextRenderer.DrawText(g, text, view.Font ?? gridFont, content, fore, flags);
@@ -151,7 +151,6 @@ namespace SourceGrid.Cells.Views
         public Color BackColor { get; set; } = SystemColors.Window;
         public Color ForeColor { get; set; } = SystemColors.WindowText;
         public Font Font { get; set; }
-        public bool WordWrap { get; set; }
     }
 }
 

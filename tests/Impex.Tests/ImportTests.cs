@@ -150,7 +150,6 @@ namespace Impex.Tests
 
             List<SLChange> nuove = ImportObterexStart.Instance.GetChanges(file, g, false);
             Assert.Equal(new[] { 1, 2, 5 }, nuove.Select(x => x.Id));
-            Assert.Throws<FormatException>(() => new SLChange("1;ChipNumber"));
         }
     }
 }

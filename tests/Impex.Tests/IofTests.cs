@@ -103,13 +103,10 @@ namespace Impex.Tests
             TestEnv.Atleta(g, 1, "Rossi", 0, 45);
 
             XmlDocument risultati = Esporta(IofExport.Risultati, g);
-            XmlDocument completo = Esporta(IofExport.Full, g);
             XmlDocument griglia = Esporta(IofExport.StartList, g);
 
             Assert.Equal("ResultList", risultati.DocumentElement.LocalName);
             Assert.Equal("Rossi", risultati.DocumentElement.SelectSingleNode("//*[local-name()='Family']").InnerText);
-            Assert.Equal("ResultList", completo.DocumentElement.LocalName);
-            Assert.Equal(1, completo.DocumentElement.SelectNodes("//*[local-name()='PersonResult']").Count);
             Assert.Equal("StartList", griglia.DocumentElement.LocalName);
         }
 

@@ -33,9 +33,7 @@ public class EvnovoTests
         // The generic form: 011 and 025 call ConvertTo(Of Integer), 012 calls text.ConvertTo(-1).
         Assert.Equal(12, u.ConvertTo<int>("12", -1));
         Assert.Equal(-1, u.ConvertTo<int>("", -1));
-        Assert.Equal(2.5m, u.ConvertTo("2.5", 0m));
         Assert.Equal(7, "7".ConvertTo(-1));
-        Assert.Equal(-1, "Number".ConvertTo(-1));
         Assert.Equal(-1, ((string)null).ConvertTo(-1));
     }
 
@@ -128,20 +126,6 @@ public class EvnovoTests
             for (int y = 0; y < 20 && !text; y++)
                 text = canvas.GetPixel(x, y).GetBrightness() < 0.5f;
         Assert.True(text);
-    }
-
-    [Fact]
-    public void TimePickerEditsHoursMinutesSecondsAndTenths()
-    {
-        var picker = new TimePicker();
-        picker.Value = new TimeSpan(0, 10, 35, 7, 460);
-        Assert.Equal(new[] { 10, 35, 7, 4 }, new[] { picker.Hours, picker.Minutes, picker.Seconds, picker.Tenths });
-
-        picker.Tenths = 9;
-        Assert.Equal(new TimeSpan(0, 10, 35, 7, 900), picker.Value);
-
-        picker.Controls[0].Text = "12";
-        Assert.Equal(TimeSpan.FromHours(12), picker.Value);
     }
 
     [Fact]

@@ -214,6 +214,23 @@ Public Class HandlersTests
     End Sub
 
     <Fact>
+    Public Sub Concorrenti_Vacante_NellaCategoriaScelta()
+        Dim g As DatiGara = Nothing
+        ConFinestra(Sub(main, r)
+                        g = GaraConFile()
+                        Scegli(main, main.MnuIscrizioni)
+                    End Sub,
+                    Su(Of frmAtleti)(Sub(f) Clic(f, "cmdVacante")),
+                    Su(Of FrmSelCategorie)(Sub(f)
+                                               Ctl(Of ComboBox)(f, "CmbCategoria").SelectedIndex = 0
+                                               Clic(f, "CmdOk")
+                                           End Sub))
+        Dim a = g.Atleti.Values.Single()
+        Assert.Equal("M21", a.Categoria)
+        Assert.Equal(LM.T("Senza Società"), a.Societa)
+    End Sub
+
+    <Fact>
     Public Sub Concorrenti_ControlliEFiltri_MostranoGliAtletiCheLiToccano()
         Dim trovati As New Dictionary(Of String, String)
         Dim tornaAllElenco As Boolean = True
@@ -228,14 +245,15 @@ Public Class HandlersTests
                         g.GetCategoria("M21").Intervallo = 2
                         Categoria(g, "W21", "B")
                         Categoria(g, "M35", "Z")
-                        Dim dati = {"Rossi|M21|1|7|10:00|T1", "Bianchi|M21|1|7|10:02|T2", "Verdi|W21|3|8|10:00|", "Neri|M35|4|9|0:00|T4",
-                                    "Gialli|XX|5|10|10:30|T5", "Bianco|W21|6|11|10:40|T2", "{Libero}|M21|0|0|10:10|"}
+                        Dim dati = {"Rossi|M21|1|7|10:00|T1|0", "Bianchi|M21|1|7|10:02|T2|0", "Verdi|W21|3|8|10:00||555", "Neri|M35|4|9|0:00|T4|0",
+                                    "Gialli|XX|5|10|10:30|T5|555", "Bianco|W21|6|11|10:40|T2|0", "{Libero}|M21|0|0|10:10||0"}
                         For Each d In dati
                             Dim v = d.Split("|"c)
                             Dim at = Atleta(g, v(0), v(1), CInt(v(3)))
                             at.Pettorale = CInt(v(2))
                             at.TempoPartenza = TimeSpan.Parse(v(4))
                             at.Tessera = v(5)
+                            at.CalleRo = CInt(v(6))
                             at.Vacante = v(0) = "{Libero}"
                         Next
                         If Not Elenchi.Instance.Societa.ContainsKey("ITA") Then Elenchi.Instance.Societa("ITA") = New Dictionary(Of Integer, ElencoSocieta)
@@ -243,7 +261,7 @@ Public Class HandlersTests
                         Scegli(main, main.MnuIscrizioni)
                     End Sub,
                     Su(Of frmAtleti)(Sub(f)
-                                         For Each voce In {f.PettoraliToolStripMenuItem, f.PercorsiToolStripMenuItem, f.TempoPartenzaToolStripMenuItem,
+                                         For Each voce In {f.PettoraliToolStripMenuItem, f.PercorsiToolStripMenuItem, f.TempoPartenzaToolStripMenuItem, f.mnuControlloCalleRo,
                                                            f.CategorieToolStripMenuItem, f.AtletiStessaSocietàToolStripMenuItem, f.AtletiGiàIscrittiToolStripMenuItem,
                                                            f.PrimoPuntoToolStripMenuItem, f.mnuTessereMancanti, f.SpaziLiberiToolStripMenuItem,
                                                            f.CategoriaToolStripMenuItem, f.SocietàToolStripMenuItem}
@@ -270,7 +288,8 @@ Public Class HandlersTests
         Assert.Equal("Neri", trovati("TempoPartenzaToolStripMenuItem"))
         Assert.Equal("Gialli", trovati("CategorieToolStripMenuItem"))
         Assert.Equal("Bianchi,Rossi", trovati("AtletiStessaSocietàToolStripMenuItem"))
-        Assert.Equal("Bianchi,Bianco", trovati("AtletiGiàIscrittiToolStripMenuItem"))
+        Assert.Equal("Gialli,Verdi", trovati("mnuControlloCalleRo"))
+        Assert.Equal("Bianchi,Bianco,Gialli,Verdi", trovati("AtletiGiàIscrittiToolStripMenuItem"))
         Assert.Equal("Rossi,Verdi", trovati("PrimoPuntoToolStripMenuItem"))
         Assert.Equal("Verdi", trovati("mnuTessereMancanti"))
         Assert.Equal("{Libero}", trovati("SpaziLiberiToolStripMenuItem"))

@@ -11,11 +11,11 @@ using Xunit;
 public class SportidentTests
 {
 	// Autosend punch record after a 0xFF wake-up byte: station, card 3-01-00 (300256),
-	// 0x8CA0 s = 10:00:00 and 0x80/256 s = .5.
-	static byte[] Frame(int station)
+	// 0x8CA0 s = 10:00:00 (22:00:00 with the afternoon bit of td) and 0x80/256 s = .5.
+	static byte[] Frame(int station, int td)
 	{
 		var b = new byte[256];
-		new byte[] { 0xff, 0x02, 0xd3, 0x0d, (byte)(station >> 8), (byte)station, 0x00, 0x03, 0x01, 0x00, 0x00, 0x8c, 0xa0, 0x80 }.CopyTo(b, 0);
+		new byte[] { 0xff, 0x02, 0xd3, 0x0d, (byte)(station >> 8), (byte)station, 0x00, 0x03, 0x01, 0x00, (byte)td, 0x8c, 0xa0, 0x80 }.CopyTo(b, 0);
 		return b;
 	}
 
@@ -26,8 +26,9 @@ public class SportidentTests
 	[InlineData("", 1, false, "/clear.html?card=300256&time=10.00.00.5")]
 	[InlineData("", 11, false, "/check.html?card=300256&time=10.00.00.5")]
 	[InlineData("", 31, true, "/finish.html?card=300256&time=10.00.00.5")]
+	[InlineData("", 31, false, "/radiotime.html?card=300256&time=22.00.00.5&point=31", 1)]
 	[InlineData("/t?c=%card%&t=%time%&p=%point%", 31, false, "/t?c=300256&t=10.00.00.5&p=31")]
-	public void PunchFrameIsSentToServer(string template, int station, bool finish, string expected)
+	public void PunchFrameIsSentToServer(string template, int station, bool finish, string expected, int td = 0)
 	{
 		var listener = new TcpListener(IPAddress.Loopback, 0);
 		listener.Start();
@@ -35,7 +36,7 @@ public class SportidentTests
 		{
 			var server = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port + template;
 			var si = new Sportident("COM1", server, finish, 38400);
-			typeof(Sportident).GetMethod("ParseAutoSend", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(si, new object[] { Frame(station) });
+			typeof(Sportident).GetMethod("ParseAutoSend", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(si, new object[] { Frame(station, td) });
 			Assert.True(listener.Server.Poll(10000000, SelectMode.SelectRead), "no request reached the server");
 			using (var client = listener.AcceptTcpClient())
 			{

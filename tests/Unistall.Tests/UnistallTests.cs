@@ -2,12 +2,13 @@ using System;
 using System.Diagnostics;
 using System.IO;
 using System.Linq;
+using System.Threading;
 using Xunit;
 
 public class UnistallTests
 {
-	[Fact]
-	public void QuietRunDeletesConfigurationFolders()
+	/// <summary>Runs the uninstaller on a temp home holding Evnovo's four user folders; the folders left.</summary>
+	static string[] Run(string args, Action whileRunning)
 	{
 		string home = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName());
 		string evnovo = Path.Combine(home, ".config", "Evnovo");
@@ -16,16 +17,50 @@ public class UnistallTests
 		try
 		{
 			string exe = Path.Combine(Path.GetDirectoryName(new Uri(typeof(UnistallTests).Assembly.CodeBase).LocalPath), "Obterex.Unistall.exe");
-			var psi = new ProcessStartInfo("mono", "\"" + exe + "\" -m") { UseShellExecute = false };
+			var psi = new ProcessStartInfo("mono", "\"" + exe + "\" " + args) { UseShellExecute = false };
 			psi.EnvironmentVariables["HOME"] = home;
 			psi.EnvironmentVariables["XDG_CONFIG_HOME"] = Path.Combine(home, ".config");
 			using (var p = Process.Start(psi))
-				Assert.True(p.WaitForExit(30000));
-			Assert.Equal(new[] { "TV" }, Directory.GetDirectories(evnovo).Select(Path.GetFileName));
+			{
+				whileRunning();
+				bool ended = p.WaitForExit(30000);
+				if (!ended) p.Kill();
+				Assert.True(ended, "still running");
+			}
+			return Directory.GetDirectories(evnovo).Select(Path.GetFileName).OrderBy(d => d).ToArray();
 		}
 		finally
 		{
 			Directory.Delete(home, true);
+		}
+	}
+
+	/// <summary>Yes to the question (its default button, with xdotool on the Xvfb display) deletes all but TV.</summary>
+	[Fact]
+	public void ConfirmedRunDeletesConfigurationFolders()
+	{
+		Assert.Equal(new[] { "TV" }, Run("", () =>
+		{
+			for (int i = 0; i < 60 && Xdotool("search --name ^Unistall$") != 0; i++)
+				Thread.Sleep(500);
+			Thread.Sleep(1000);
+			Xdotool("search --name ^Unistall$ key --window %1 Return");
+		}));
+	}
+
+	[Fact]
+	public void QuietRunKeepsConfigurationFolders()
+	{
+		Assert.Equal(new[] { "Crono", "Obterex", "Reader", "TV" }, Run("-m", () => { }));
+	}
+
+	static int Xdotool(string args)
+	{
+		using (var p = Process.Start(new ProcessStartInfo("xdotool", args) { UseShellExecute = false, RedirectStandardOutput = true }))
+		{
+			p.StandardOutput.ReadToEnd();
+			p.WaitForExit();
+			return p.ExitCode;
 		}
 	}
 }

@@ -9,7 +9,6 @@ namespace Evnovo.Xml
     {
         public static string GetAttr(this XmlNode node, string name) { return XmlLib.GetAttr(node, name); }
         public static string GetAttr(this XmlNode node, string name, string def) { return XmlLib.GetAttr(node, name, def); }
-        public static bool GetAttr(this XmlNode node, string name, bool def) { return XmlLib.GetAttr(node, name, def); }
         public static int GetAttr(this XmlNode node, string name, int def) { return XmlLib.GetAttr(node, name, def); }
         public static double GetAttr(this XmlNode node, string name, double def) { return XmlLib.GetAttr(node, name, def); }
     }

@@ -4,7 +4,7 @@ using Obterex.Engine.Enums;
 namespace Obterex.Engine.Compare
 {
 	/// <summary>
-	/// Trail ranking for athletes: status, trail score in Trail and Sprint modes, then trail time.
+	/// Trail ranking for athletes: status, trail score in PreO and Sprint modes, then trail time.
 	/// </summary>
 	public class OrdinaClassificaTrail : OrdinaClassifica
 	{

@@ -101,9 +101,9 @@ namespace Obterex.Engine.Dati
 
             punti = Utils.Instance.ElaboraSequenza(punti, percorso, tipogara, mancanti);
 
-            // The per-punch state from the extra check is used only for Individuale, Staffetta and
+            // The per-punch state from the extra check is used only for Normale, Staffetta and
             // SequenzaLibera. Any other race type clears the flag, so each punch falls back to Ok
-            // or Errore from its Corretto value.
+            // or Invalid from its Corretto value.
             if (analisiExtra)
             {
                 if (tipogara == TypeGara.Normale || tipogara == TypeGara.Staffetta) punti = Utils.Instance.VerificaSequenzaExtra(punti, percorso);

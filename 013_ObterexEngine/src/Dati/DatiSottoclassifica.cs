@@ -269,7 +269,7 @@ namespace Obterex.Engine.Dati
 			}
 			if ((Filtri & TypeFiltroSC.Sesso) == TypeFiltroSC.Sesso)
 			{
-				// With both Maschio and Femmina set no athlete passes; with neither, only sex X
+				// With both Maschio and Femmina set no athlete passes; with neither, only sex U
 				// passes.
 				if (Maschio && atleta.Sesso != TypeSesso.M)
 				{

@@ -452,7 +452,7 @@ namespace Obterex.Prints.STD
             }
             int numGare = 0;
             List<DatiGaraHeader> datiGaraHeaderList = new List<DatiGaraHeader>();
-            // Day columns are races at least LISTATO (by enum order) and flagged ClassificaMD, in
+            // Day columns are races at least GaraChiusa (by enum order) and flagged ClassificaMD, in
             // project order. The same list sizes the header and indexes each school's partials,
             // which keeps the columns aligned.
             foreach (DatiGaraHeader gara in MyEngine.Instance.Progetto.Gare)

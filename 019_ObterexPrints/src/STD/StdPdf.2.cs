@@ -620,7 +620,7 @@ namespace Obterex.Prints.STD
             StampaDataHeader(gfx, 8, y, true, f);
             gfx.DrawString(LMP.T("Società"), f, XBrushes.Black, 9.5, y);
             gfx.DrawString(LMP.T("Naz"), f, XBrushes.Black, 13.9, y);
-            // The penalty and points columns exist only in DistanzaIndicativa and Combinazione.
+            // The penalty and points columns exist only in PreO and Sprint.
             // This condition must match the one in StampaAtletaClassificaTrail.
             if (mode == TrailMode.PreO || mode == TrailMode.Sprint)
             {
@@ -686,7 +686,7 @@ namespace Obterex.Prints.STD
             }
             else
             {
-                // In any mode other than Combinazione, the raw TempoTrail value is printed with no
+                // In any mode other than Sprint, the raw TempoTrail value is printed with no
                 // conversion.
                 DrawTextRight(gfx, Font, 18.4, y, atleta.TempoTrail.ToString());
             }

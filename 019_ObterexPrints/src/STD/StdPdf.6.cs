@@ -308,7 +308,7 @@ namespace Obterex.Prints.STD
             if (stampaPartenza)
             {
                 string tempoString;
-                // With TempoGara, the race's TempoPartenza is added to the athlete's own
+                // With Assoluto, the race's TempoPartenza is added to the athlete's own
                 // TempoPartenza before formatting.
                 if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
                     tempoString = LMP.T("Part: {0}", Utils.Instance.TsToString(atleta.TempoPartenza + Gara.TempoPartenza));

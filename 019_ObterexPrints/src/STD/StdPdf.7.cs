@@ -133,7 +133,7 @@ namespace Obterex.Prints.STD
 
         /// <summary>
         /// Prints one block per start minute. Rows follow the configured grid order and are
-        /// filtered by start area (partenza &gt; 0) and, in indFrazion2 races, by first leg.
+        /// filtered by start area (partenza &gt; 0) and, in Staffetta races, by first leg.
         /// </summary>
         private void EsportaGrigliaPDFMinuti(PdfDocument document, string intestazione, DateTime dataStampa,
             bool minutiMancanti, bool stampaSoloPrimiFrazionisti, int partenza)
@@ -179,7 +179,7 @@ namespace Obterex.Prints.STD
                     continue;
                 }
 
-                // Later legs are dropped only for the indFrazion2 race type; other types ignore
+                // Later legs are dropped only for the Staffetta race type; other types ignore
                 // stampaSoloPrimiFrazionisti.
                 if (stampaSoloPrimiFrazionisti && Gara.TipoGara == TypeGara.Staffetta)
                 {
@@ -471,7 +471,7 @@ namespace Obterex.Prints.STD
 
 
 
-            // In anticipated mode the race start is added to the time. For example, 0:12 with a
+            // In Assoluto mode the race start is added to the time. For example, 0:12 with a
             // race start of 10:00 prints 10:12.
             if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto)
             {

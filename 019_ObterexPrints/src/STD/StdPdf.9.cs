@@ -72,7 +72,7 @@ namespace Obterex.Prints.STD
 
         private bool MostraPunti()
         {
-            // Sci scoring never shows points. For any other scoring, points show when the race is
+            // Nessuno scoring never shows points. For any other scoring, points show when the race is
             // closed or when StampaPunteggiGaraChiusa is off.
             if (Gara.TipoPunteggio == PunteggiType.Nessuno)
                 return false;
@@ -356,7 +356,7 @@ namespace Obterex.Prints.STD
             List<DatiGaraHeader> gareHeader = new List<DatiGaraHeader>();
             foreach (DatiGaraHeader g in MyEngine.Instance.Progetto.Gare)
             {
-                // This relies on the declaration order of TypeStatoGara. Appoggio and every later
+                // This relies on the declaration order of TypeStatoGara. Griglie and every later
                 // state become columns.
                 if (g.StatoGara >= TypeStatoGara.Griglie)
                     gareHeader.Add(g);
@@ -433,7 +433,7 @@ namespace Obterex.Prints.STD
                                 }
                                 else
                                 {
-                                    // With GaraTotale the stage's own start time is added to the
+                                    // With Assoluto the stage's own start time is added to the
                                     // athlete's offset. Otherwise the offset is printed alone.
                                     string tpgara = MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Assoluto ? Utils.Instance.TsToString(tsPartenza + hd.Partenza) : Utils.Instance.TsToString(tsPartenza);
                                     gfx.DrawString(tpgara, FontSmall, XBrushes.Black, x, ylocale);

@@ -417,7 +417,7 @@ namespace Obterex.Prints.STD
 
                 foreach (DatiGaraHeader gara in MyEngine.Instance.Progetto.Gare)
                 {
-                    // Only races at least Completato and flagged for this standing count. idx is
+                    // Only races at least GaraChiusa and flagged for this standing count. idx is
                     // their number and sets how many point columns the header draws.
                     if (gara.StatoGara >= TypeStatoGara.GaraChiusa && gara.ClassificaMD == true)
                     {
@@ -580,7 +580,7 @@ namespace Obterex.Prints.STD
             if (podio)
                 return LMP.T("PODIO");
 
-            // Every state up to and including Completato prints as provisional. Only later states
+            // Every state up to and including Partenza prints as provisional. Only later states
             // print as definitive.
             if (this.Gara.StatoGara <= TypeStatoGara.Partenza)
                 return LMP.T("CLASSIFICA PROVVISORIA");
@@ -609,7 +609,7 @@ namespace Obterex.Prints.STD
             if (podio)
                 return ""; //Niente statistiche sul podio
 
-            // From Ufficializzata on, no finish count is printed.
+            // From GaraChiusa on, no finish count is printed.
             if (this.Gara.StatoGara >= TypeStatoGara.GaraChiusa)
                 return ""; //Ufficializzata
 
@@ -756,7 +756,7 @@ namespace Obterex.Prints.STD
         private void StampaAtletaClassifica(XGraphics gfx, ref double y, DatiAtleta atleta, bool stampaPercorso, bool mostraPunti)
         {
             string posizione = "";
-            // A rank shows only for Arrivato with a non-zero position. Everyone else gets "-". A
+            // A rank shows only for CLA with a non-zero position. Everyone else gets "-". A
             // trailing "*" marks sub judice either way.
             if (atleta.Situazione == TypeSituazione.CLA && atleta.Posizione != 0)
             {

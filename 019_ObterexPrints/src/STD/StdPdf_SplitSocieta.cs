@@ -24,7 +24,7 @@ namespace Obterex.Prints.STD
             ref PdfPage page,
             DateTime dataStampa)
         {
-            // The points column appears only for SPLIT_SOCIETY races.
+            // The points column appears only for Score races.
             bool stampascore = Gara.TipoGara == TypeGara.Score;
             // gfx is null on the first call, so this also creates the first page; 4.8 is the room
             // kept for the club line, the column header and a runner.

@@ -490,7 +490,7 @@ namespace Obterex.Reader.Forms
         #region Piccole Funzioni
         /// <summary>
         /// Read cards that match no athlete are reported as unknown. Only unread athletes in
-        /// Normale or NoPartenza become NoPartenza, and athletes already in NoPartenza are counted
+        /// PAR or NPA become NPA, and athletes already in NPA are counted
         /// again.
         /// </summary>
         private void SalvaNP()
@@ -551,7 +551,7 @@ namespace Obterex.Reader.Forms
         }
 
         /// <summary>
-        /// Only read athletes in Normale, NoPartenza or InGara are set to InGara.
+        /// Only read athletes in PAR, NPA or GAR are set to GAR.
         /// </summary>
         private void SalvaGA()
         {
