@@ -1486,16 +1486,6 @@ Public Class StampaSplit
   End Sub
 
   ''' <summary>
-  ''' The card's battery date (as the station gives it, e.g. 2024-03-01); a date that can't be read
-  ''' gives MinValue, which CheckBatteryDate takes as no date.
-  ''' </summary>
-  Private Function ConvertBatteryDate(data As String) As DateTime
-    Dim d As DateTime
-    If DateTime.TryParse(data, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, d) Then Return d
-    Return DateTime.MinValue
-  End Function
-
-  ''' <summary>
   ''' A battery date in year 2000 or earlier counts as no date and prints nothing. Older than 4
   ''' years prints the 4-year advice, otherwise older than 3 years prints the 3-year advice. For
   ''' example, a battery dated 3.5 years ago gets the 3-year line.

@@ -421,6 +421,17 @@ namespace Obterex.Engine
             return data ?? "";
         }
 
+        /// <summary>
+        /// The card's battery date (as the station gives it, e.g. 2024-03-01); a date that can't be
+        /// read gives MinValue, which the callers take as no date.
+        /// </summary>
+        public static DateTime ConvertBatteryDate(string data)
+        {
+            DateTime d;
+            if (DateTime.TryParse(data, CultureInfo.InvariantCulture, DateTimeStyles.None, out d)) return d;
+            return DateTime.MinValue;
+        }
+
         public bool IsMVP(int card)
         {
             TypeMVP mvp;
