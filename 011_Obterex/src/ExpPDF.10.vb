@@ -23,7 +23,7 @@ Partial Public Class ExpPDF
         Dim intI As Integer, dblIncTot As Double, chrData As String
         Dim sngYTemp As Single, sngY0 As Single
         Dim tempoPartenza As Boolean = (MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluto)
-        Dim intestazione As String = GetPartenzaIntestazione()
+        Dim intestazione As String = Prints.STD.StdPdf.Instance.GetPartenzaIntestazione()
         With clPDF
 
             ' Starts a new page when less than 1.2 is left above the margin, so the club name and
@@ -97,14 +97,14 @@ Partial Public Class ExpPDF
                 .DrawText(5.1, sngY, PDF.TroncaStringa(clPDF, at.GetNome(), 4.5), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
 
                 If Gara.IsMain Then
-                    .DrawText(9.6, sngY, GetGareIscritto(at), "Fnt1", 7, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                    .DrawText(9.6, sngY, Prints.STD.StdPdf.Instance.GetGareIscritto(at), "Fnt1", 7, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 Else
                     If Not listaIscritti Then
                         Dim categoria = Gara.GetCategoria(at.Categoria)
                         If categoria IsNot Nothing AndAlso categoria.PartenzaLibera Then
                             .DrawText(9.6, sngY, LMP.T("Libera"), "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                         Else
-                            .DrawText(9.6, sngY, GetTempoPartenza(at, tempoPartenza, False), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                            .DrawText(9.6, sngY, Prints.STD.StdPdf.Instance.GetTempoPartenza(at, tempoPartenza, False), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                         End If
                     End If
                 End If
@@ -182,7 +182,7 @@ Partial Public Class ExpPDF
 
                 .DrawText(11.1, sngY, LMP.T("TOTALE:"), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 .DrawText(14.8, sngY, String.Format("{0:f2}", dblIncTot), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)
-                .DrawText(18, sngY, GetIscritti(atletiSoc, False), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                .DrawText(18, sngY, Prints.STD.StdPdf.Instance.GetIscritti(atletiSoc, False), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                 sngY = sngY - 0.4
 
                 If BlnCreaGrigliaPDF Then PDF.CreaGrigliaGriglieSocieta(clPDF, sngY, sngY0)
@@ -200,7 +200,7 @@ Partial Public Class ExpPDF
                 If stampaQuote Then
                     .DrawText(11.1, sngY, LMP.T("TOTALE:"), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                     .DrawText(14.8, sngY, String.Format("{0:f2}", dblIncTot), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight, 0)
-                    .DrawText(18, sngY, GetIscritti(atletiSoc, False), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                    .DrawText(18, sngY, Prints.STD.StdPdf.Instance.GetIscritti(atletiSoc, False), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                     sngY = sngY - 0.4
                 End If
 
@@ -292,7 +292,7 @@ Partial Public Class ExpPDF
             ' The category header is drawn before a free-start category forces listaiscritti to
             ' True. The header therefore uses the value passed in, while the rows print "--:--:--"
             ' instead of a start time. The change is local because the parameter is ByVal.
-            PDF.AggiungiIntestazioneCategoria(clPDF, sngY, categoria.Nome, GetPartenzaIntestazione(categoria, listaiscritti), "", "", Not stampaGareMD, GetIscritti(categoria, stampaVacanti))
+            PDF.AggiungiIntestazioneCategoria(clPDF, sngY, categoria.Nome, GetPartenzaIntestazione(categoria, listaiscritti), "", "", Not stampaGareMD, Prints.STD.StdPdf.Instance.GetIscritti(Gara.GetAtletiCategoria(categoria), stampaVacanti))
             If categoria.PartenzaLibera Then listaiscritti = True
             strCategoria = categoria.Nome
 
@@ -335,13 +335,13 @@ Partial Public Class ExpPDF
                 ' for the main race. Otherwise it shows the start time or the placeholder.
                 If stampaGareMD Then
                     If Gara.IsMain Then
-                        .DrawText(18, sngY, GetGareIscritto(at), "Fnt1", 7, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                        .DrawText(18, sngY, Prints.STD.StdPdf.Instance.GetGareIscritto(at), "Fnt1", 7, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                     End If
                 Else
                     If listaiscritti Then
                         .DrawText(18, sngY, "--:--:--", "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                     Else
-                        .DrawText(18, sngY, GetTempoPartenza(at, tempoPartenza, stampaTempoGriglia), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
+                        .DrawText(18, sngY, Prints.STD.StdPdf.Instance.GetTempoPartenza(at, tempoPartenza, stampaTempoGriglia), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                     End If
                 End If
 
@@ -416,7 +416,7 @@ Partial Public Class ExpPDF
                 .BeginPage()
                 PDF.AggiungiNumeroPagina(clPDF)
 
-                PDF.AggiungiIntestazione(clPDF, IIf(String.IsNullOrEmpty(intestazione), GetTestoClassifica(stampaPodio), intestazione), Gara, dataStampa)
+                PDF.AggiungiIntestazione(clPDF, IIf(String.IsNullOrEmpty(intestazione), Prints.STD.StdPdf.Instance.GetTestoClassifica(stampaPodio), intestazione), Gara, dataStampa)
                 sngY = 25.6
                 sngY0 = 25.2
             End If
@@ -503,7 +503,7 @@ Partial Public Class ExpPDF
                     .BeginPage()
                     PDF.AggiungiNumeroPagina(clPDF)
 
-                    PDF.AggiungiIntestazione(clPDF, IIf(String.IsNullOrEmpty(intestazione), GetTestoClassifica(stampaPodio), intestazione), Gara, dataStampa)
+                    PDF.AggiungiIntestazione(clPDF, IIf(String.IsNullOrEmpty(intestazione), Prints.STD.StdPdf.Instance.GetTestoClassifica(stampaPodio), intestazione), Gara, dataStampa)
                     sngY = 25.6
                     sngY0 = 25.6
                 End If

@@ -6,82 +6,6 @@ Partial Public Class ExpPDF
 
 #Region "Testi e filtri comuni"
 
-    Private Function GetTestoClassifica(Optional podio As Boolean = False) As String
-        If podio Then Return LMP.T("PODIO")
-        If Gara.StatoGara <= TypeStatoGara.Partenza Then Return LMP.T("CLASSIFICA PROVVISORIA")
-        Return LMP.T("CLASSIFICA DEFINITIVA")
-    End Function
-
-    ''' <summary>
-    ''' "ARRIVATI a/b" of a category (vacant places left out), with "*SJ" when an athlete is sub
-    ''' judice; nothing for a podium or once the race is closed.
-    ''' </summary>
-    Private Function GetStatisticheClassifica(categoria As ICategoria, podio As Boolean) As String
-        If podio OrElse Gara.StatoGara >= TypeStatoGara.GaraChiusa Then Return ""
-        Dim arrivati = 0, totale = 0, sj = False
-        For Each atl In If(TypeOf categoria Is DatiCategoriaAccorpata, Gara.GetAtletiCategoria(CType(categoria, DatiCategoriaAccorpata)), Gara.GetAtletiCategoria(CType(categoria, DatiCategoria)))
-            If atl.Vacante Then Continue For
-            If atl.SubJudice Then sj = True
-            Select Case atl.Situazione
-                Case TypeSituazione.CLA, TypeSituazione.SQU, TypeSituazione.FTM, TypeSituazione.RIT, TypeSituazione.ERR, TypeSituazione.MAN
-                    arrivati += 1 : totale += 1
-                Case TypeSituazione.NPA, TypeSituazione.DIS
-                    totale += 1
-            End Select
-        Next
-        Return String.Format("{3} {0}/{1}{2}", arrivati, totale, IIf(sj, "   *SJ", ""), LMP.T("ARRIVATI"))
-    End Function
-
-    ''' <summary>
-    ''' A category merged with others prints on its own only when its merged category says so.
-    ''' </summary>
-    Private Function IsEnableStampaGriglie(cat As DatiCategoria) As Boolean
-        For Each ca In Gara.Accorpate
-            If ca.Categorie.Contains(cat.Nome) Then Return ca.StampaGriglieSingole
-        Next
-        Return True
-    End Function
-
-    Private Function IsEnableStampaClassifica(cat As DatiCategoria) As Boolean
-        For Each ca In Gara.Accorpate
-            If ca.Categorie.Contains(cat.Nome) Then Return ca.StampaClassificheSingole
-        Next
-        Return True
-    End Function
-
-    ''' <summary>
-    ''' "Iscritti: n" (and "+ Liberi: m" with vacant places printed), when Opzioni.StampaTotIscritti.
-    ''' </summary>
-    Private Function GetIscritti(atleti As List(Of DatiAtleta), stampaVacanti As Boolean) As String
-        If Not MyEngine.Instance.Opzioni.StampaTotIscritti Then Return ""
-        Dim vacanti = atleti.Where(Function(a) a.Vacante).Count
-        Dim testo = LMP.T("Iscritti") & String.Format(": {0}", atleti.Count - vacanti)
-        If vacanti > 0 AndAlso stampaVacanti Then testo &= " + " & LMP.T("Liberi") & String.Format(": {0}", vacanti)
-        Return testo
-    End Function
-
-    Private Function GetIscritti(categoria As ICategoria, stampaVacanti As Boolean) As String
-        If TypeOf categoria Is DatiCategoriaAccorpata Then Return GetIscritti(Gara.GetAtletiCategoria(CType(categoria, DatiCategoriaAccorpata)), stampaVacanti)
-        Return GetIscritti(Gara.GetAtletiCategoria(CType(categoria, DatiCategoria)), stampaVacanti)
-    End Function
-
-    ''' <summary>
-    ''' Start (or grid) time of the athlete; with assoluto the race start is added.
-    ''' </summary>
-    Private Function GetTempoPartenza(atleta As DatiAtleta, assoluto As Boolean, tempoGriglia As Boolean) As String
-        Dim t = IIf(tempoGriglia, atleta.TempoPartenzaGriglia, atleta.TempoPartenza)
-        If assoluto Then t += Gara.TempoPartenza
-        Return Engine.Utils.Instance.TsToString(t)
-    End Function
-
-    ''' <summary>
-    ''' "Prima Partenza: hh:mm:ss" when the start is printed in the header (TypeStampaPartenza.Intestazione).
-    ''' </summary>
-    Private Function GetPartenzaIntestazione() As String
-        If MyEngine.Instance.Opzioni.ModStampaPartenza <> TypeStampaPartenza.Intestazione Then Return ""
-        Return String.Format("{0}: {1}", LMP.T("Prima Partenza"), Engine.Utils.Instance.TsToString(Gara.TempoPartenza))
-    End Function
-
     ''' <summary>
     ''' The start note of a category header: none for an entry list, "Partenza Libera" for a
     ''' free-start category, else as GetPartenzaIntestazione.
@@ -89,20 +13,7 @@ Partial Public Class ExpPDF
     Private Function GetPartenzaIntestazione(categoria As DatiCategoria, listaIscritti As Boolean) As String
         If listaIscritti Then Return ""
         If categoria.PartenzaLibera Then Return LMP.T("Partenza Libera")
-        Return GetPartenzaIntestazione()
-    End Function
-
-    ''' <summary>
-    ''' The 1-based places in the project of the races the athlete entered, e.g. "1-3".
-    ''' </summary>
-    Private Function GetGareIscritto(atleta As DatiAtleta) As String
-        Dim gare As New List(Of String)
-        Dim n = 1
-        For Each gh In MyEngine.Instance.Progetto.Gare
-            If atleta.Iscrizioni.Contains(gh.IdGara) Then gare.Add(n.ToString)
-            n += 1
-        Next
-        Return String.Join("-", gare)
+        Return Prints.STD.StdPdf.Instance.GetPartenzaIntestazione()
     End Function
 
     ''' <summary>
@@ -223,7 +134,7 @@ Partial Public Class ExpPDF
         Dim atleti = Gara.GetPosizioni(categoria, Helpers.Instance.MostraPunti)
         Dim zeroPunti = SenzaPosizioni(categoria, atleti, categoria.Ludico)
         Dim mostraPunti = Helpers.Instance.MostraPunti
-        StampaBlocco(doc, GetTestoClassifica(stampaPodio), dataStampa, y, cambioPagina,
+        StampaBlocco(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(stampaPodio), dataStampa, y, cambioPagina,
             Sub(yy) IntestazioneCategoria(doc, yy, categoria, True), Continua(categoria.Nome),
             Sub(yy)
                 PDF.TestateColonne(doc, yy, {1.5, 2.4}, "Pos.", "Nome")
@@ -262,7 +173,7 @@ Partial Public Class ExpPDF
         SenzaPosizioni(categoria, atleti, False)
         Dim modo = Gara.TrailMode
         Dim penalita = (modo = TrailMode.PreO OrElse modo = TrailMode.Sprint)
-        StampaBlocco(doc, GetTestoClassifica(stampaPodio), dataStampa, y, cambioPagina,
+        StampaBlocco(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(stampaPodio), dataStampa, y, cambioPagina,
             Sub(yy) IntestazioneCategoria(doc, yy, categoria, False), Continua(categoria.Nome),
             Sub(yy)
                 PDF.TestateColonne(doc, yy, {1.5, 2.4, 9.5, 13.9}, "Pos.", "Nome", "Società", "Naz")
@@ -300,7 +211,7 @@ Partial Public Class ExpPDF
         Dim atleti = Gara.GetPosizioniPursuit(categoria)
         SenzaPosizioni(categoria, atleti, False)
         Dim decimi = MyEngine.Instance.Opzioni.StampaDecimi
-        StampaBlocco(doc, GetTestoClassifica(stampaPodio), dataStampa, y, cambioPagina,
+        StampaBlocco(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(stampaPodio), dataStampa, y, cambioPagina,
             Sub(yy) IntestazioneCategoria(doc, yy, categoria, False), Continua(categoria.Nome),
             Sub(yy) PDF.TestateColonne(doc, yy, {1.5, 2.4, 8.5, 12.9, 14.2, 16.2, 18.2}, "Pos.", "Nome", "Società", "Naz", "Qualif.", "Finale", "Totale"),
             Podio(atleti, stampaPodio),

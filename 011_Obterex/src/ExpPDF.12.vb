@@ -42,7 +42,7 @@ Partial Public Class ExpPDF
     ''' </summary>
     Private Sub CreaGrigliaPDFCategoriaAccorpata(doc As clsPDFCreator, categoria As DatiCategoriaAccorpata, ByRef y As Single, ByRef cambioPagina As Boolean, dataStampa As Date, stampaVacanti As Boolean)
         Dim assoluto = MyEngine.Instance.Opzioni.ModStampaPartenza = TypeStampaPartenza.Assoluto
-        Dim iscritti = GetIscritti(categoria, stampaVacanti)
+        Dim iscritti = Prints.STD.StdPdf.Instance.GetIscritti(categoria, stampaVacanti)
         StampaBlocco(doc, LMP.T("GRIGLIA DI PARTENZA"), dataStampa, y, cambioPagina,
             Sub(yy) PDF.AggiungiIntestazioneCategoria(doc, yy, categoria.Nome, iscritti:=iscritti), Continua(categoria.Nome),
             Sub(yy) PDF.IntestazioneGrigliaCategorie(doc, yy),
@@ -54,7 +54,7 @@ Partial Public Class ExpPDF
                 PDF.StampaData(doc, atl, 9.7, yy, False, "Fnt1", 10)
                 Scrivi(doc, 11.1, yy, PDF.TroncaStringa(doc, Trim(atl.Societa), 5.7))
                 PDF.StampaNazione(doc, atl, 17.3, yy)
-                Scrivi(doc, 18, yy, GetTempoPartenza(atl, assoluto, False))
+                Scrivi(doc, 18, yy, Prints.STD.StdPdf.Instance.GetTempoPartenza(atl, assoluto, False))
                 Return yy - 0.4
             End Function)
     End Sub

@@ -23,7 +23,7 @@ Partial Public Class ExpPDF
     Private Function StampaPercorsi(file As String, percorsi As List(Of DatiPercorso), unaPerPagina As Boolean, soloPodio As Boolean) As Boolean
         Dim doc As New clsPDFCreator
         Dim data = Now
-        Dim titolo = GetTestoClassifica(soloPodio)
+        Dim titolo = Prints.STD.StdPdf.Instance.GetTestoClassifica(soloPodio)
         If Not PDF.InizializzaPDF(doc, file, LMP.T("Classifica")) Then Return False
         PDF.SetFontsImmagini(doc)
         If MyEngine.Instance.Opzioni.StampaBandiera Then PDF.SetImmaginiNazioni(doc, Gara.Atleti.Values.ToArray)
@@ -102,7 +102,7 @@ Partial Public Class ExpPDF
                     ScriviDestra(doc, 4.2, yy, IIf(atl.CalleRo > 0, atl.CalleRo.ToString, ""))
                     PDF.TracciaRiga(doc, 4.6, yy - 0.05, 10.8, 0.01)
                     PDF.TracciaRiga(doc, 11.1, yy - 0.05, 17.6, 0.01)
-                    Scrivi(doc, 18, yy, GetTempoPartenza(atl, assoluto, False))
+                    Scrivi(doc, 18, yy, Prints.STD.StdPdf.Instance.GetTempoPartenza(atl, assoluto, False))
                     Return yy - 0.6
                 End Function)
         Next

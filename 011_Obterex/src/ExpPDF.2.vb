@@ -69,7 +69,7 @@ Partial Public Class ExpPDF
                 For Each categoria In Gara.Categorie.Values
 
                     ' Categories not enabled for grid printing are skipped but still advance n.
-                    If IsEnableStampaGriglie(categoria) = False Then
+                    If Prints.STD.StdPdf.Instance.IsEnableStampaGriglie(categoria) = False Then
                         n += 1
                         Continue For
                     End If
@@ -292,7 +292,7 @@ Partial Public Class ExpPDF
                 PDF.AggiungiNumeroPagina(doc)
 
                 'aggiungiamo l'intestazione
-                PDF.AggiungiIntestazione(doc, GetTestoClassifica(False), Gara, data)
+                PDF.AggiungiIntestazione(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, data)
 
                 Dim y As Single = 25.6
                 Dim entro = False
@@ -315,13 +315,13 @@ Partial Public Class ExpPDF
                             Continue For
                         End If
 
-                        If IsEnableStampaClassifica(categoriaCorrente) = False Then Continue For
+                        If Prints.STD.StdPdf.Instance.IsEnableStampaClassifica(categoriaCorrente) = False Then Continue For
 
                         If soloModificate AndAlso Not categoriaCorrente.Modificata Then Continue For
 
                         If MyEngine.Instance.Opzioni.StampaClassificaLudico = False AndAlso categoriaCorrente.Ludico Then Continue For
 
-                        Dim statistiche = GetStatisticheClassifica(categoriaCorrente, False)
+                        Dim statistiche = Prints.STD.StdPdf.Instance.GetStatisticheClassifica(categoriaCorrente, False)
                         CreaPDFClassificaCategoria(doc, posizioni, categoriaCorrente, statistiche, y, entro, data, False, Helpers.Instance.MostraPunti, "")
 
                         If unaCategoriaPerPagina = True And y <> 25.6 And n < Gara.Categorie.Count Then
@@ -332,7 +332,7 @@ Partial Public Class ExpPDF
                             PDF.AggiungiNumeroPagina(doc)
 
                             'aggiungiamo l'intestazione
-                            PDF.AggiungiIntestazione(doc, GetTestoClassifica(False), Gara, data)
+                            PDF.AggiungiIntestazione(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, data)
                             y = 25.6
                         End If
 
@@ -344,7 +344,7 @@ Partial Public Class ExpPDF
                 Else
                     If categoria IsNot Nothing Then
                         Dim posizioni = Gara.GetPosizioni(categoria, Helpers.Instance.MostraPunti)
-                        Dim statistiche = GetStatisticheClassifica(categoria, False)
+                        Dim statistiche = Prints.STD.StdPdf.Instance.GetStatisticheClassifica(categoria, False)
                         CreaPDFClassificaCategoria(doc, posizioni, categoria, statistiche, y, entro, data, False, Helpers.Instance.MostraPunti, "")
                     End If
                 End If
@@ -395,7 +395,7 @@ Partial Public Class ExpPDF
                 PDF.AggiungiNumeroPagina(doc)
 
                 'aggiungiamo l'intestazione
-                PDF.AggiungiIntestazione(doc, GetTestoClassifica(False), Gara, data)
+                PDF.AggiungiIntestazione(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, data)
 
                 Dim y As Single = 25.6
                 Dim entro = False
@@ -421,7 +421,7 @@ Partial Public Class ExpPDF
                             PDF.AggiungiNumeroPagina(doc)
 
                             'aggiungiamo l'intestazione
-                            PDF.AggiungiIntestazione(doc, GetTestoClassifica(False), Gara, data)
+                            PDF.AggiungiIntestazione(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, data)
                             y = 25.6
                         End If
 
@@ -470,7 +470,7 @@ Partial Public Class ExpPDF
             PDF.AggiungiNumeroPagina(doc)
 
             'aggiungiamo l'intestazione
-            PDF.AggiungiIntestazione(doc, GetTestoClassifica(False), Gara, data)
+            PDF.AggiungiIntestazione(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, data)
 
             Dim y As Single = 25.6
             Dim entro = False
@@ -489,7 +489,7 @@ Partial Public Class ExpPDF
                         PDF.AggiungiNumeroPagina(doc)
 
                         'aggiungiamo l'intestazione
-                        PDF.AggiungiIntestazione(doc, GetTestoClassifica(False), Gara, data)
+                        PDF.AggiungiIntestazione(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, data)
                         y = 25.6
                     End If
 
@@ -536,7 +536,7 @@ Partial Public Class ExpPDF
             PDF.AggiungiNumeroPagina(doc)
 
             'aggiungiamo l'intestazione
-            PDF.AggiungiIntestazione(doc, GetTestoClassifica(False), Gara, data)
+            PDF.AggiungiIntestazione(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, data)
 
             Dim y As Single = 25.6
             Dim entro As Boolean = False
@@ -556,7 +556,7 @@ Partial Public Class ExpPDF
                     PDF.AggiungiNumeroPagina(doc)
 
                     'aggiungiamo l'intestazione
-                    PDF.AggiungiIntestazione(doc, GetTestoClassifica(False), Gara, data)
+                    PDF.AggiungiIntestazione(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, data)
                     y = 25.6
                 End If
             Next
@@ -600,7 +600,7 @@ Partial Public Class ExpPDF
             PDF.AggiungiNumeroPagina(doc)
 
             'aggiungiamo l'intestazione
-            PDF.AggiungiIntestazione(doc, GetTestoClassifica(False), Gara, data)
+            PDF.AggiungiIntestazione(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, data)
 
             Dim y As Single = 25.6
             Dim entro = False
@@ -618,7 +618,7 @@ Partial Public Class ExpPDF
                         PDF.AggiungiNumeroPagina(doc)
 
                         'aggiungiamo l'intestazione
-                        PDF.AggiungiIntestazione(doc, GetTestoClassifica(False), Gara, data)
+                        PDF.AggiungiIntestazione(doc, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, data)
                         y = 25.6
                     End If
                     categoria.Modificata = False

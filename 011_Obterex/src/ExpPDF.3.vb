@@ -539,7 +539,7 @@ Partial Public Class ExpPDF
                         .EndPage()
                         .BeginPage()
                         AggiungiNumeroPagina(pdf)
-                        AggiungiIntestazione(pdf, Me.GetTestoClassifica(False), Gara, dtstampa)
+                        AggiungiIntestazione(pdf, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, dtstampa)
                         YPos = 25.6
                     End If
 
@@ -668,7 +668,7 @@ Partial Public Class ExpPDF
                         .EndPage()
                         .BeginPage()
                         AggiungiNumeroPagina(pdf)
-                        TestoClassifica = Me.GetTestoClassifica(False)
+                        TestoClassifica = Prints.STD.StdPdf.Instance.GetTestoClassifica(False)
                         AggiungiIntestazione(pdf, TestoClassifica, Me.Gara, dtstampa)
                         YPos = 25.6
                     End If

@@ -236,7 +236,7 @@ Partial Public Class ExpPDF
             End If
             .BeginPage()
             Call Obterex.PDF.AggiungiNumeroPagina(pdf)
-            testoClassifica = GetTestoClassifica(False)
+            testoClassifica = Prints.STD.StdPdf.Instance.GetTestoClassifica(False)
             Obterex.PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
 
             Dim ypos As Single = Obterex.PDF.GetInizioY
@@ -260,14 +260,14 @@ Partial Public Class ExpPDF
                     If Not _categoria.StampaClassifica Then
                         Continue For
                     End If
-                    Dim statistiche As String = GetStatisticheClassifica(_categoria, False)
+                    Dim statistiche As String = Prints.STD.StdPdf.Instance.GetStatisticheClassifica(_categoria, False)
                     CreaPDFClassificaCategoria(pdf, posizioni, _categoria, statistiche, ypos, nIntestazione, startTime, False, Helpers.Instance.MostraPunti(), "")
 
                     If unaCategoriaPerPagina And ypos <> Obterex.PDF.GetInizioY And n < Gara.Accorpate.Count Then
                         .EndPage()
                         .BeginPage()
                         Obterex.PDF.AggiungiNumeroPagina(pdf)
-                        testoClassifica = GetTestoClassifica(False)
+                        testoClassifica = Prints.STD.StdPdf.Instance.GetTestoClassifica(False)
                         Obterex.PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
                         ypos = Obterex.PDF.GetInizioY
                     End If
@@ -275,7 +275,7 @@ Partial Public Class ExpPDF
             Else
                 If Not categoria Is Nothing Then
                     Dim posizioni As List(Of DatiAtleta) = Gara.GetPosizioni(categoria, Helpers.Instance.MostraPunti())
-                    Dim statistiche As String = GetStatisticheClassifica(categoria, False)
+                    Dim statistiche As String = Prints.STD.StdPdf.Instance.GetStatisticheClassifica(categoria, False)
                     CreaPDFClassificaCategoria(pdf, posizioni, categoria, statistiche, ypos, nIntestazione, startTime, False, Helpers.Instance.MostraPunti(), "")
                 End If
             End If
@@ -310,7 +310,7 @@ Partial Public Class ExpPDF
 
             .BeginPage()
             Call Obterex.PDF.AggiungiNumeroPagina(pdf)
-            testoClassifica = GetTestoClassifica(False)
+            testoClassifica = Prints.STD.StdPdf.Instance.GetTestoClassifica(False)
             Obterex.PDF.AggiungiIntestazione(pdf, testoClassifica, Gara, startTime)
 
             Dim ypos As Single = Obterex.PDF.GetInizioY

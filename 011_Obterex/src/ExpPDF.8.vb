@@ -51,7 +51,7 @@ Partial Public Class ExpPDF
 
             AggiungiNumeroPagina(clsPDF)
 
-            AggiungiIntestazione(clsPDF, GetTestoClassifica(False), Gara, DtOra)
+            AggiungiIntestazione(clsPDF, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, DtOra)
 
             Dim defX = 25.6
 
@@ -236,7 +236,7 @@ Partial Public Class ExpPDF
 
             AggiungiNumeroPagina(clsPDF)
 
-            AggiungiIntestazione(clsPDF, GetTestoClassifica(False), Gara, DtOra)
+            AggiungiIntestazione(clsPDF, Prints.STD.StdPdf.Instance.GetTestoClassifica(False), Gara, DtOra)
 
             Dim defX = 25.6
 

@@ -60,6 +60,7 @@ Partial Public Class frmAtleti
         GridAtleti.Controller.AddController(New ValueChangedEvent(GridAtleti))
         NascondiColonne()
         mnuDuplicaMD.Visible = Gara.IsMain
+        mnuMultidays.Visible = MyEngine.Instance.Progetto.IsMultidays AndAlso Not Gara.IsMain
         If W > 0 Then
             SetBounds(X, Y, W, H)
             If MaxEnable Then WindowState = FormWindowState.Maximized
@@ -272,6 +273,14 @@ Partial Public Class frmAtleti
         AbilitaFiltri()
     End Sub
 
+    ''' <summary>
+    ''' Entries whose card is an MVP card.
+    ''' </summary>
+    Private Sub MVPToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MVPToolStripMenuItem.Click
+        MostraFiltro(AtletiList.Where(Function(a) Obterex.Engine.Utils.Instance.IsMVP(a.CalleRo)))
+        AbilitaFiltri()
+    End Sub
+
     Private Sub SpaziLiberiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SpaziLiberiToolStripMenuItem.Click
         MostraFiltro(AtletiList.Where(Function(a) a.Vacante))
         lblAggiungiSpaziLiberi.Visible = AtletiFiltroList.Count = 0
@@ -284,6 +293,15 @@ Partial Public Class frmAtleti
 
     Private Sub Controllo(ByVal tipo As TipoControllo)
         Dim filtrati As New List(Of Integer)
+        Dim err As DatiErrore = Verifica(tipo, filtrati)
+        If err IsNot Nothing Then MostraControllo(filtrati, err)
+    End Sub
+
+    ''' <summary>
+    ''' Runs one check, adding the places in AtletiList of the entries it finds; Nothing for a value
+    ''' that names no check.
+    ''' </summary>
+    Private Function Verifica(ByVal tipo As TipoControllo, ByVal filtrati As List(Of Integer)) As DatiErrore
         Dim err As DatiErrore
         Select Case tipo
             Case TipoControllo.Pettorale
@@ -309,13 +327,17 @@ Partial Public Class frmAtleti
                 err = Segna(filtrati, LM.T("Omonimi"), Nothing, Function(a, b) String.Equals(a.GetNome, b.GetNome, StringComparison.InvariantCultureIgnoreCase))
             Case TipoControllo.SprintRelay
                 err = Segna(filtrati, LM.T("Controllo frazione femminile"), Function(a) a.Frazione = Frazione AndAlso a.Sesso <> Enums.TypeSesso.F)
+            Case TipoControllo.LimitiCategoria
+                err = Segna(filtrati, LM.T("Limiti Categoria"), AddressOf FuoriLimitiCategoria)
+            Case TipoControllo.MaxIscrizioni
+                err = Segna(filtrati, LM.T("Max Iscrizioni"), AddressOf OltreMaxIscrizioni)
             Case TipoControllo.Certificati
                 err = ControlloCertificati(filtrati)
             Case Else
-                Return
+                Return Nothing
         End Select
-        MostraControllo(filtrati, err)
-    End Sub
+        Return err
+    End Function
 
     ''' <summary>
     ''' Adds the places in AtletiList of the entries (vacant slots aside) that fail the test on
@@ -343,7 +365,7 @@ Partial Public Class frmAtleti
     ''' Shows the entries found (if any) in the filtered grid, then the summary.
     ''' </summary>
     Private Sub MostraControllo(ByVal filtrati As List(Of Integer), ByVal err As DatiErrore)
-        If filtrati.Count > 0 Then MostraFiltro(filtrati.Select(Function(i) AtletiList(i)))
+        If filtrati.Count > 0 Then MostraFiltro(filtrati.Distinct().OrderBy(Function(i) i).Select(Function(i) AtletiList(i)))
         MessageBox.Show(err.Messaggio, LM.T("Controlli"), MessageBoxButtons.OK, If(err.Tipo = Enums.TypeErrore.Info, MessageBoxIcon.Information, MessageBoxIcon.Exclamation))
     End Sub
 
@@ -354,6 +376,28 @@ Partial Public Class frmAtleti
         Dim cat As DatiCategoria = Gara.GetCategoria(a.Categoria)
         If cat Is Nothing OrElse Gara.GetPercorso(a) Is Nothing Then Return True
         Return Gara.MultiPercorso AndAlso Not cat.Percorsi.Contains(a.Percorso)
+    End Function
+
+    ''' <summary>
+    ''' The limits of the category that the athlete form warns of: competitive athletes only,
+    ''' women only, and the age range (years from the birth year, as the form counts them).
+    ''' </summary>
+    Private Function FuoriLimitiCategoria(ByVal a As DatiAtleta) As Boolean
+        Dim cat As DatiCategoria = Gara.GetCategoria(a.Categoria)
+        If cat Is Nothing Then Return False
+        Dim eta As Integer = DateTime.Now.Year - a.Data.Year
+        Return (cat.Agonista AndAlso Not a.Agonista) OrElse (cat.Sesso = "F" AndAlso a.Sesso <> Enums.TypeSesso.F) OrElse
+            eta < cat.EtaMin OrElse eta > cat.EtaMax
+    End Function
+
+    ''' <summary>
+    ''' The entry's category, or its course, holds more entries than its MaxIscrizioni (0: no limit).
+    ''' </summary>
+    Private Function OltreMaxIscrizioni(ByVal a As DatiAtleta) As Boolean
+        Dim cat As DatiCategoria = Gara.GetCategoria(a.Categoria)
+        Dim per As DatiPercorso = Gara.GetPercorso(a)
+        Return (cat IsNot Nothing AndAlso cat.MaxIscrizioni > 0 AndAlso Gara.GetCountAtleti(cat, Nothing) > cat.MaxIscrizioni) OrElse
+            (per IsNot Nothing AndAlso per.MaxIscrizioni > 0 AndAlso Gara.GetCountAtleti(per) > per.MaxIscrizioni)
     End Function
 
     Private Function PartenzaLibera(ByVal a As DatiAtleta) As Boolean
@@ -418,6 +462,32 @@ Partial Public Class frmAtleti
         AbilitaFiltri()
     End Sub
 
+    Private Sub LimitiCategoriaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LimitiCategoriaToolStripMenuItem.Click
+        Controllo(TipoControllo.LimitiCategoria)
+        AbilitaFiltri()
+    End Sub
+
+    Private Sub MaxIscrizioniToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MaxIscrizioniToolStripMenuItem.Click
+        Controllo(TipoControllo.MaxIscrizioni)
+        AbilitaFiltri()
+    End Sub
+
+    ''' <summary>
+    ''' The checks from Pettorale to MaxIscrizioni at once (the sprint relay check needs a leg, the
+    ''' certificates one the online database): the entries any of them finds, and one line each.
+    ''' </summary>
+    Private Sub ControllaTuttoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ControllaTuttoToolStripMenuItem.Click
+        Dim filtrati As New List(Of Integer)
+        Dim esiti As New List(Of DatiErrore)
+        For i As Integer = TipoControllo.Pettorale To TipoControllo.MaxIscrizioni
+            Dim err As DatiErrore = Verifica(CType(i, TipoControllo), filtrati)
+            If err IsNot Nothing Then esiti.Add(err)
+        Next
+        Dim tipo = If(esiti.Any(Function(x) x.Tipo <> Enums.TypeErrore.Info), Enums.TypeErrore.Errore, Enums.TypeErrore.Info)
+        MostraControllo(filtrati, New DatiErrore(tipo, String.Join(vbCrLf, esiti.Select(Function(x) x.Messaggio))))
+        AbilitaFiltri()
+    End Sub
+
     ''' <summary>
     ''' Entries without a membership number.
     ''' </summary>
@@ -425,6 +495,35 @@ Partial Public Class frmAtleti
         Dim filtrati As New List(Of Integer)
         MostraControllo(filtrati, Segna(filtrati, LM.T("Tessere Mancanti"), Function(a) String.IsNullOrEmpty(a.Tessera)))
         AbilitaFiltri()
+    End Sub
+
+#End Region
+
+#Region "Multidays"
+
+    ''' <summary>
+    ''' Moves single entries of this stage into the main race as the stage import does: each becomes
+    ''' (or joins) a main-race athlete entered in this stage, and stays here as its stage record.
+    ''' </summary>
+    Private Sub SpostaInGaraPrincipale(ByVal atleti As IEnumerable(Of DatiAtleta))
+        Dim tappa As DatiGara = Gara
+        SalvaAtleti()
+        MDUtils.Instance.SpostaAtleti(MyEngine.Instance.Progetto.GaraMain, tappa, Nothing, atleti.Where(Function(a) Not a.AtletaMD).ToList())
+        MyEngine.Instance.Progetto.Gara = tappa
+        MyEngine.Instance.Progetto.SalvaGaraMain = True
+        AtletiList.Clear()
+        AtletiList.AddRange(tappa.Atleti.Values)
+        Originali = New List(Of DatiAtleta)(AtletiList)
+        RefreshGrid()
+    End Sub
+
+    Private Sub mnuMDSpostaAtleta_Click(sender As Object, e As EventArgs) Handles mnuMDSpostaAtleta.Click
+        If AtletaSelezionato() Is Nothing Then Return
+        SpostaInGaraPrincipale(SelectedGrid.SelectedDataRows.Cast(Of DatiAtleta)())
+    End Sub
+
+    Private Sub mnuSpostaTutti_Click(sender As Object, e As EventArgs) Handles mnuSpostaTutti.Click
+        SpostaInGaraPrincipale(AtletiList)
     End Sub
 
 #End Region

@@ -149,11 +149,14 @@ namespace Obterex.Engine
 			}
 			return true;
 		}
-		private void SpostaAtleti(DatiMultiGara garamain, DatiGara gara, List<DatiErrore> errori)
+		/// <summary>
+		/// Moves the entries of a stage (all of them, or those given) into the main race.
+		/// </summary>
+		public void SpostaAtleti(DatiMultiGara garamain, DatiGara gara, List<DatiErrore> errori, IEnumerable<DatiAtleta> atleti = null)
 		{
 			List<DatiAtleta> atletiGara = new List<DatiAtleta>();
 			// Works on a copy, because entries are removed from gara.Atleti inside the loop.
-			atletiGara.AddRange(gara.Atleti.Values);
+			atletiGara.AddRange(atleti ?? gara.Atleti.Values);
 			DatiProgetto app = MyEngine.Instance.Progetto;
 			foreach (DatiAtleta atl in atletiGara)
 			{

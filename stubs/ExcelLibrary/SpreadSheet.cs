@@ -1,6 +1,6 @@
 // Stand-in for ExcelLibrary.SpreadSheet (Workbook, Worksheet, CellCollection, Row, Cell; ExcelLibrary
 // is not served): an in-memory sheet model that the program fills and reads; Save writes a real .xls
-// file through NPOI's HSSF writer.
+// file through NPOI's HSSF writer (or the .xlsx one that the caller hands in).
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -19,17 +19,22 @@ namespace ExcelLibrary.SpreadSheet
 
         public void Save(string file)
         {
-            HSSFWorkbook book = new HSSFWorkbook();
+            Save(file, new HSSFWorkbook());
+        }
+
+        /// <summary>Writes the sheets into book, an NPOI workbook of the file's kind (HSSF .xls, XSSF .xlsx), and saves it.</summary>
+        public void Save(string file, IWorkbook book)
+        {
             Dictionary<string, ICellStyle> styles = new Dictionary<string, ICellStyle>();
             foreach (Worksheet ws in Worksheets)
             {
                 ISheet sheet = book.CreateSheet(WorkbookUtil.CreateSafeSheetName(ws.Name));
                 foreach (Pair<Pair<int, int>, Cell> pair in ws.Cells)
                 {
-                    IRow row = sheet.GetRow(pair.Left.Left) ?? sheet.CreateRow(pair.Left.Left);
-                    ICell cell = row.CreateCell(pair.Left.Right);
                     object value = pair.Right.Value;
                     if (value == null) continue;
+                    IRow row = sheet.GetRow(pair.Left.Left) ?? sheet.CreateRow(pair.Left.Left);
+                    ICell cell = row.CreateCell(pair.Left.Right);
                     if (value is string) cell.SetCellValue((string)value);
                     else if (value is bool) cell.SetCellValue((bool)value);
                     else if (value is DateTime) cell.SetCellValue((DateTime)value);

@@ -383,4 +383,89 @@ Public Class HandlersTests
         Assert.Equal({False, True, False, False, True}, stati.ToArray())
     End Sub
 
+    ''' <summary>
+    ''' Limiti Categoria: entries outside their category's age range, sex or competitive limit;
+    ''' Max Iscrizioni: entries of a category over its maximum; Controlla Tutto: what any check
+    ''' finds, in one summary; the MVP filter: entries with an MVP card (none is known).
+    ''' </summary>
+    <Fact>
+    Public Sub Concorrenti_LimitiMaxIscrizioniControllaTuttoEMVP()
+        Dim trovati As New Dictionary(Of String, String)
+        Dim messaggi As Integer
+        ConFinestra(Sub(main, r)
+                        Dim g = GaraConFile()
+                        Percorso(g, "B")
+                        Dim m21 = g.GetCategoria("M21")
+                        m21.EtaMin = 21 : m21.EtaMax = 34 : m21.MaxIscrizioni = 2
+                        Categoria(g, "W21", "B").Sesso = "F"
+                        Dim n = 0
+                        For Each d In {"Rossi|M21|40|U", "Bianchi|M21|26|U", "Verdi|M21|26|U", "Neri|W21|26|F", "Gialli|W21|26|M"}
+                            Dim v = d.Split("|"c)
+                            Dim at = Atleta(g, v(0), v(1), 20 + n)
+                            at.Data = New Date(Date.Now.Year - CInt(v(2)), 5, 1)
+                            at.Sesso = [Enum].Parse(GetType(TypeSesso), v(3))
+                            at.TempoPartenza = TimeSpan.FromMinutes(600 + 10 * n)
+                            n += 1
+                        Next
+                        Dim prima = r.Messaggi.Count
+                        Scegli(main, main.MnuIscrizioni)
+                        messaggi = r.Messaggi.Count - prima
+                    End Sub,
+                    Su(Of frmAtleti)(Sub(f)
+                                         For Each voce In {f.LimitiCategoriaToolStripMenuItem, f.MaxIscrizioniToolStripMenuItem, f.MVPToolStripMenuItem, f.ControllaTuttoToolStripMenuItem}
+                                             voce.PerformClick()
+                                             trovati(voce.Name) = Filtrati(f)
+                                             Clic(f, "cmdFiltro")
+                                         Next
+                                     End Sub))
+        Assert.Equal("Gialli,Rossi", trovati("LimitiCategoriaToolStripMenuItem"))
+        Assert.Equal("Bianchi,Rossi,Verdi", trovati("MaxIscrizioniToolStripMenuItem"))
+        Assert.Equal("", trovati("MVPToolStripMenuItem"))
+        Assert.Equal("Bianchi,Gialli,Rossi,Verdi", trovati("ControllaTuttoToolStripMenuItem"))
+        ' One box for each of the three checks, the summary included.
+        Assert.Equal(3, messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' In a stage of a multi-day event, Multidays moves the selected single entry, then all the
+    ''' others, into the main race: each is a main-race athlete entered in the stage, and a stage
+    ''' record here; the stage stays the race worked on.
+    ''' </summary>
+    <Fact>
+    Public Sub Concorrenti_MultidaysSpostaNellaGaraPrincipale()
+        Dim p As DatiProgetto = Nothing
+        Dim tappa As DatiGara = Nothing
+        Dim rossi As DatiAtleta = Nothing
+        Dim dopoUno As String = Nothing
+        ConFinestra(Sub(main, r)
+                        p = New DatiProgetto(TypeProgetto.MultiDays)
+                        MyEngine.Instance.NuovoProgetto(p)
+                        p.FileCorrente = Path.Combine(StartEnv.Root, Guid.NewGuid().ToString("N") & ".og4")
+                        p.GaraMain = p.CreaGaraMain()
+                        p.Gara = p.GaraMain
+                        Percorso(p.GaraMain, "A")
+                        Categoria(p.GaraMain, "M21", "A")
+                        Dim h = p.CreaNuovaGaraHeader()
+                        p.Gare.Add(h)
+                        tappa = p.CreaNuovaGara(h)
+                        p.CopiaDatiGara(tappa, p.GaraMain)
+                        p.Gara = tappa
+                        tappa.StatoGara = TypeStatoGara.AtletiInseriti
+                        rossi = Atleta(tappa, "Rossi", "M21")
+                        Atleta(tappa, "Bianchi", "M21")
+                        Scegli(main, main.MnuIscrizioni)
+                    End Sub,
+                    Su(Of frmAtleti)(Sub(f)
+                                         Seleziona(f, rossi)
+                                         f.mnuMDSpostaAtleta.PerformClick()
+                                         dopoUno = String.Join(",", p.GaraMain.Atleti.Values.Select(Function(a) a.Cognome))
+                                         f.mnuSpostaTutti.PerformClick()
+                                     End Sub))
+        Assert.Equal("Rossi", dopoUno)
+        Assert.Equal({"Bianchi", "Rossi"}, p.GaraMain.Atleti.Values.Select(Function(a) a.Cognome).OrderBy(Function(c) c).ToArray())
+        Assert.All(p.GaraMain.Atleti.Values, Sub(a) Assert.Contains(tappa.IdGara, a.Iscrizioni))
+        Assert.All(tappa.Atleti.Values, Sub(a) Assert.True(a.AtletaMD))
+        Assert.Same(tappa, MyEngine.Instance.Gara)
+    End Sub
+
 End Class

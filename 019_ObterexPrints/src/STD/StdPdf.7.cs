@@ -716,7 +716,7 @@ namespace Obterex.Prints.STD
         /// Returns the header text only in effective-start mode. Otherwise it returns an empty
         /// string, which the caller skips.
         /// </summary>
-        private string GetPartenzaIntestazione()
+        public string GetPartenzaIntestazione()
         {
             if (MyEngine.Instance.Opzioni.ModStampaPartenza == TypeStampaPartenza.Intestazione)
             {

@@ -27,7 +27,7 @@ namespace Obterex.Prints.STD
         /// moves for every race, entered or not, so the numbers follow project order. No entries
         /// gives an empty string.
         /// </summary>
-        string GetGareIscritto(DatiAtleta atleta)
+        public string GetGareIscritto(DatiAtleta atleta)
         {
             string str = "";
             int gcnt = 1;
@@ -47,7 +47,7 @@ namespace Obterex.Prints.STD
         /// offset 00:12:00 and race start 10:00:00 print as 10:12:00. tempoGriglia picks the grid
         /// time instead of the start time.
         /// </summary>
-        string GetTempoPartenza(DatiAtleta atleta, bool assoluto, bool tempoGriglia)
+        public string GetTempoPartenza(DatiAtleta atleta, bool assoluto, bool tempoGriglia)
         {
             if (assoluto)
             {
@@ -65,7 +65,7 @@ namespace Obterex.Prints.STD
         /// Returns an empty string when the totals option is off. Vacant entries are shown as a
         /// separate "Liberi" count only when they are printed and at least one exists.
         /// </summary>
-        string GetIscritti(List<DatiAtleta> atleti, bool stampaVacanti)
+        public string GetIscritti(List<DatiAtleta> atleti, bool stampaVacanti)
         {
             if (!MyEngine.Instance.Opzioni.StampaTotIscritti) return "";
 
@@ -119,7 +119,7 @@ namespace Obterex.Prints.STD
         /// <summary>
         ///  Ritorna se è abilitata la stampa della griglia per la categoria
         /// </summary>
-        bool IsEnableStampaGriglie(DatiCategoria cat)
+        public bool IsEnableStampaGriglie(DatiCategoria cat)
         {
             // Without merged categories every category prints its own grid. Otherwise the first
             // merged category that contains this name decides.
@@ -368,7 +368,7 @@ namespace Obterex.Prints.STD
             y += 0.8;
         }
 
-        string GetIscritti(DatiCategoriaAccorpata categoria, bool stampaVacanti)
+        public string GetIscritti(DatiCategoriaAccorpata categoria, bool stampaVacanti)
         {
             if (!MyEngine.Instance.Opzioni.StampaTotIscritti) return "";
 

@@ -575,7 +575,7 @@ namespace Obterex.Prints.STD
         #endregion //Stampa PDF
 
         #region Utilita di stampa comuni ad altre funzioni
-        private string GetTestoClassifica(bool podio = false)
+        public string GetTestoClassifica(bool podio = false)
         {
             if (podio)
                 return LMP.T("PODIO");
@@ -588,7 +588,7 @@ namespace Obterex.Prints.STD
             return LMP.T("CLASSIFICA DEFINITIVA");
         }
 
-        private bool IsEnableStampaClassifica(DatiCategoria cat)
+        public bool IsEnableStampaClassifica(DatiCategoria cat)
         {
             // With no merged categories, every category prints on its own.
             if (this.Gara.Accorpate.Count <= 0)
@@ -604,7 +604,7 @@ namespace Obterex.Prints.STD
             return true;//Non è stata trovata alcuna strana accorpazione, stampa anche la singola categoria
         }
 
-        private string GetStatisticheClassifica(DatiCategoria categoria, bool podio)
+        public string GetStatisticheClassifica(DatiCategoria categoria, bool podio)
         {
             if (podio)
                 return ""; //Niente statistiche sul podio
@@ -618,7 +618,7 @@ namespace Obterex.Prints.STD
             return this.GetStatisticheClassifica(atleti);
         }
 
-        private string GetStatisticheClassifica(DatiCategoriaAccorpata accorpata, bool podio)
+        public string GetStatisticheClassifica(DatiCategoriaAccorpata accorpata, bool podio)
         {
             if (podio)
                 return ""; //Niente statistiche sul podio
