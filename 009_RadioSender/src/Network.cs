@@ -41,8 +41,9 @@ namespace RadioSender
                 string risposta;
                 using (var res = req.GetResponse())
                     risposta = new StreamReader(res.GetResponseStream()).ReadToEnd();
-                // The server answers "Ok", as the heading of a small page, or what is wrong.
-                if (Regex.Replace(risposta, "<[^>]*>", "").Trim() != "Ok")
+                // The server answers "Ok", as the heading of a small page, or what is wrong; for the
+                // finish of an athlete of the open race it adds ";name;club;nation;time".
+                if (Regex.Replace(risposta, "<[^>]*>", "").Trim().Split(';')[0] != "Ok")
                     throw new NotValidServerResponseException();
                 Passaggio inviato = Program.MainForm.passaggi.Find(x => x.Equals(new Passaggio(DateTime.Now, tempo, punto, tipo, card)));
                 if (inviato != null)

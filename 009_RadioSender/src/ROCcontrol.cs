@@ -29,7 +29,8 @@ namespace RadioSender
                 string testConnection = url + "?unitId=" + unit + "&lastId=0";
                 var testReq = WebRequest.Create(testConnection);
                 testReq.Timeout = 7000;
-                new StreamReader(testReq.GetResponse().GetResponseStream()).ReadToEnd();
+                using (var res = testReq.GetResponse())
+                    new StreamReader(res.GetResponseStream()).ReadToEnd();
 
                 Program.MainForm.Invoke(Program.MainForm.esitoCollegamentoDelegate, (object) new string[] { "newLine", "Collegamento riuscito al server ROC" });
                 // Starts at 0, so the first poll asks for every punch the server holds for this
@@ -90,7 +91,9 @@ namespace RadioSender
 
             var reqobj = WebRequest.Create(req);
             reqobj.Timeout = 7000;
-            string reqresp = new StreamReader(reqobj.GetResponse().GetResponseStream()).ReadToEnd();
+            string reqresp;
+            using (var res = reqobj.GetResponse())
+                reqresp = new StreamReader(res.GetResponseStream()).ReadToEnd();
 
             string[] reads = reqresp.Split(new string[] { "\r\n" }, System.StringSplitOptions.None);
             foreach (string read in reads)
@@ -128,7 +131,8 @@ namespace RadioSender
                 string testConnection = url + "?unitId=" + unit + "&lastId=0";
                 var testReq = WebRequest.Create(testConnection);
                 testReq.Timeout = 7000;
-                new StreamReader(testReq.GetResponse().GetResponseStream()).ReadToEnd();
+                using (var res = testReq.GetResponse())
+                    new StreamReader(res.GetResponseStream()).ReadToEnd();
 
                 Program.MainForm.Invoke(Program.MainForm.esitoCollegamentoDelegate, (object)new string[] { "newLine", "Collegamento riuscito al server ROC" });
             }

@@ -30,7 +30,7 @@ namespace Obterex.Unistall
 			try
 			{
 				// Recursive delete removes the folder's files and subfolders too.
-				Directory.Delete(Path.Combine(path, "Reader"), true);
+				Directory.Delete(Path.Combine(path, "Reader4"), true);
 			}
 			catch (Exception ex)
 			{
@@ -39,7 +39,7 @@ namespace Obterex.Unistall
 
 			try
 			{
-				Directory.Delete(Path.Combine(path, "Obterex"),true);
+				Directory.Delete(Path.Combine(path, "Obterex4"),true);
 			}
 			catch (Exception ex)
 			{
@@ -48,7 +48,7 @@ namespace Obterex.Unistall
 
 			try
 			{
-				Directory.Delete(Path.Combine(path, "Crono"), true);
+				Directory.Delete(Path.Combine(path, "Crono4"), true);
 			}
 			catch (Exception ex)
 			{

@@ -137,7 +137,7 @@ Partial Public Class ExpPDF
         Dim clPDF As New clsPDFCreator
         Dim sngY As Single = 0
         Dim pagina As Integer
-        Dim dataStampa As DateTime
+        Dim dataStampa As DateTime = DateTime.Now
         Dim intIscritti As Integer
 
         ' Every exit path after this must restore the default cursor.
@@ -189,7 +189,7 @@ Partial Public Class ExpPDF
         Dim clPDF As New clsPDFCreator
         Dim sngY As Single = 0
         Dim pagina As Integer
-        Dim dataStampa As DateTime
+        Dim dataStampa As DateTime = DateTime.Now
         Dim intIscritti As Integer
 
         Cursor.Current = Cursors.WaitCursor
@@ -374,7 +374,7 @@ Partial Public Class ExpPDF
 
         Dim clPDF As New clsPDFCreator
         Dim intAtleta As Integer, strSocieta As String, strNoleggi As String
-        Dim dataStampa As DateTime
+        Dim dataStampa As DateTime = DateTime.Now
 
         Cursor.Current = Cursors.WaitCursor
         RicevutaAtleta = True

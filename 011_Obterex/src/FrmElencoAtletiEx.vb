@@ -90,7 +90,7 @@ Friend Class FrmElencoAtletiEx
         Dim col As SourceGrid.ColumnInfo
 
         ' The first argument is the ElencoAtleta property the column binds to, so it must match
-        ' the property name exactly.
+        ' the property name (case aside).
         col = grid.Columns.Add("Tessera", Module1.LM.T("Tessera"), GetType(String))
         col.Width = 50
         col = grid.Columns.Add("Cognome", Module1.LM.T("Cognome"), GetType(String))

@@ -605,7 +605,7 @@ ErrParser:
         ' Kept in a field so the completion handler can read and delete the downloaded file.
         TempFile = System.IO.Path.GetTempFileName
 
-        ' The FISO handler passes IofExtension.xml, which turns on the extra fixed rows in
+        ' The FISO handler passes IofExtension.Fiso, which turns on the extra fixed rows in
         ' LoadFileIOF.
         AddHandler client.DownloadFileCompleted, AddressOf XmlDownloadFileCompletedFISO
         Dim url = "https://www.fiso.it/script/esportazioni/getOrganisationList/"
@@ -637,7 +637,7 @@ ErrParser:
         End If
 
         Try
-            LoadFileIOF(TempFile, CancellaDati, Impex.IofExtension.Standard)
+            LoadFileIOF(TempFile, CancellaDati, Impex.IofExtension.Fiso)
         Catch ex As Exception
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore importazione elenco società."), ex, MessageBoxButtons.OK, ExtendedMessageBoxIcon.Error)
         End Try
@@ -733,7 +733,7 @@ ErrParser:
             ' by a fixed row with code 0226, and the first with Id 476 or more by one with code
             ' 0490. Each is added once, tracked by addPBS and addCBS. If the first qualifying Id
             ' is already 476 or more, both rows follow that club, 0226 first.
-            If type = Impex.IofExtension.Standard Then
+            If type = Impex.IofExtension.Fiso Then
                 Dim num As Integer = Evnovo.Utils.Instance.ConvertTo(s.Id, 0)
 
                 If num >= 221 AndAlso addPBS Then

@@ -98,8 +98,8 @@ Public Class FrmImportaANTManuale
 
 
 		cmbTipoFile.Items.Add(LM.T("Automatico (In base al nome ANT)"))
-		cmbTipoFile.Items.Add(LM.T("TC (Temp-O file)"))
 		cmbTipoFile.Items.Add(LM.T("CP (Pre-O file)"))
+		cmbTipoFile.Items.Add(LM.T("TC (Temp-O file)"))
 
 
 		Select Case Gara.ANT.ImportMode
@@ -115,7 +115,7 @@ Public Class FrmImportaANTManuale
 
 		' Setting the version fires the SelectedIndexChanged handler, which can override the file
 		' type chosen above. The checkboxes are set afterwards, so their saved values win.
-		cmbVersion.SelectedIndex = CInt(Gara.ANT.ImportAutoVersion)
+		cmbVersion.SelectedIndex = CInt(Gara.ANT.ImportVersion)
 		chkImportaTempi.Checked = Gara.ANT.ImportTimeCP
 		chkDoppiaRisposta.Checked = Gara.ANT.ControlloPunzDoppia
 		chkControllaTempo.Checked = Gara.ANT.ControlloPunzTempo

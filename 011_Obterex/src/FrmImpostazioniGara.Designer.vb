@@ -23,6 +23,10 @@ Partial Class FrmImpostazioniGara
         Me.chkRichiediNomeScarico = New System.Windows.Forms.CheckBox()
         Me.chkRichiediNomeSoloNoleggio = New System.Windows.Forms.CheckBox()
         Me.chkScaricoSRR = New System.Windows.Forms.CheckBox()
+        Me.lblTipoTempoPartenza = New System.Windows.Forms.Label()
+        Me.cmbTipoTempoPartenza = New System.Windows.Forms.ComboBox()
+        Me.lblTipoTempoFine = New System.Windows.Forms.Label()
+        Me.cmbTipoTempoFine = New System.Windows.Forms.ComboBox()
         Me.grpGara = New System.Windows.Forms.GroupBox()
         Me.chkImportaDecimi = New System.Windows.Forms.CheckBox()
         Me.chkPursuit = New System.Windows.Forms.CheckBox()
@@ -43,10 +47,10 @@ Partial Class FrmImpostazioniGara
         '
         'grpScarico
         '
-        Me.grpScarico.Controls.AddRange(New System.Windows.Forms.Control() {Me.chkValidaLanterneMancanti, Me.chkControlloTempoFinish, Me.chkRichiediNomeScarico, Me.chkRichiediNomeSoloNoleggio, Me.chkScaricoSRR})
+        Me.grpScarico.Controls.AddRange(New System.Windows.Forms.Control() {Me.chkValidaLanterneMancanti, Me.chkControlloTempoFinish, Me.chkRichiediNomeScarico, Me.chkRichiediNomeSoloNoleggio, Me.chkScaricoSRR, Me.lblTipoTempoPartenza, Me.cmbTipoTempoPartenza, Me.lblTipoTempoFine, Me.cmbTipoTempoFine})
         Me.grpScarico.Location = New System.Drawing.Point(12, 12)
         Me.grpScarico.Name = "grpScarico"
-        Me.grpScarico.Size = New System.Drawing.Size(396, 140)
+        Me.grpScarico.Size = New System.Drawing.Size(396, 166)
         Me.grpScarico.TabIndex = 0
         Me.grpScarico.Text = "Scarico card"
         '
@@ -90,10 +94,40 @@ Partial Class FrmImpostazioniGara
         Me.chkScaricoSRR.TabIndex = 5
         Me.chkScaricoSRR.Text = "Crea scarico da punti radio (SRR - SIAC)"
         '
+        'lblTipoTempoPartenza
+        '
+        Me.lblTipoTempoPartenza.Location = New System.Drawing.Point(10, 137)
+        Me.lblTipoTempoPartenza.Name = "lblTipoTempoPartenza"
+        Me.lblTipoTempoPartenza.Size = New System.Drawing.Size(55, 17)
+        Me.lblTipoTempoPartenza.Text = "Partenza"
+        '
+        'cmbTipoTempoPartenza
+        '
+        Me.cmbTipoTempoPartenza.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbTipoTempoPartenza.Location = New System.Drawing.Point(68, 134)
+        Me.cmbTipoTempoPartenza.Name = "cmbTipoTempoPartenza"
+        Me.cmbTipoTempoPartenza.Size = New System.Drawing.Size(125, 21)
+        Me.cmbTipoTempoPartenza.TabIndex = 19
+        '
+        'lblTipoTempoFine
+        '
+        Me.lblTipoTempoFine.Location = New System.Drawing.Point(205, 137)
+        Me.lblTipoTempoFine.Name = "lblTipoTempoFine"
+        Me.lblTipoTempoFine.Size = New System.Drawing.Size(50, 17)
+        Me.lblTipoTempoFine.Text = "Arrivo"
+        '
+        'cmbTipoTempoFine
+        '
+        Me.cmbTipoTempoFine.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbTipoTempoFine.Location = New System.Drawing.Point(258, 134)
+        Me.cmbTipoTempoFine.Name = "cmbTipoTempoFine"
+        Me.cmbTipoTempoFine.Size = New System.Drawing.Size(128, 21)
+        Me.cmbTipoTempoFine.TabIndex = 20
+        '
         'grpGara
         '
         Me.grpGara.Controls.AddRange(New System.Windows.Forms.Control() {Me.chkImportaDecimi, Me.chkPursuit, Me.chkAbilitaFrazioni, Me.chkPettStaffettaXXXS, Me.chkSpostaCardStaffetta, Me.udSpostaCardFrazionisti})
-        Me.grpGara.Location = New System.Drawing.Point(12, 158)
+        Me.grpGara.Location = New System.Drawing.Point(12, 184)
         Me.grpGara.Name = "grpGara"
         Me.grpGara.Size = New System.Drawing.Size(396, 160)
         Me.grpGara.TabIndex = 6
@@ -151,7 +185,7 @@ Partial Class FrmImpostazioniGara
         'grpTrail
         '
         Me.grpTrail.Controls.AddRange(New System.Windows.Forms.Control() {Me.chkTrailSoloTempo, Me.chkTrailGSS, Me.chkTrailTempoLimiteStaffettaAtleta})
-        Me.grpTrail.Location = New System.Drawing.Point(12, 324)
+        Me.grpTrail.Location = New System.Drawing.Point(12, 350)
         Me.grpTrail.Name = "grpTrail"
         Me.grpTrail.Size = New System.Drawing.Size(396, 60)
         Me.grpTrail.TabIndex = 13
@@ -183,7 +217,7 @@ Partial Class FrmImpostazioniGara
         '
         'cmdOk
         '
-        Me.cmdOk.Location = New System.Drawing.Point(252, 390)
+        Me.cmdOk.Location = New System.Drawing.Point(252, 416)
         Me.cmdOk.Name = "cmdOk"
         Me.cmdOk.Size = New System.Drawing.Size(75, 25)
         Me.cmdOk.TabIndex = 17
@@ -192,7 +226,7 @@ Partial Class FrmImpostazioniGara
         'cmdAnnulla
         '
         Me.cmdAnnulla.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.cmdAnnulla.Location = New System.Drawing.Point(333, 390)
+        Me.cmdAnnulla.Location = New System.Drawing.Point(333, 416)
         Me.cmdAnnulla.Name = "cmdAnnulla"
         Me.cmdAnnulla.Size = New System.Drawing.Size(75, 25)
         Me.cmdAnnulla.TabIndex = 18
@@ -204,7 +238,7 @@ Partial Class FrmImpostazioniGara
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.cmdAnnulla
-        Me.ClientSize = New System.Drawing.Size(420, 420)
+        Me.ClientSize = New System.Drawing.Size(420, 446)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.grpScarico, Me.grpGara, Me.grpTrail, Me.cmdOk, Me.cmdAnnulla})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
@@ -225,6 +259,10 @@ Partial Class FrmImpostazioniGara
     Friend WithEvents chkRichiediNomeScarico As System.Windows.Forms.CheckBox
     Friend WithEvents chkRichiediNomeSoloNoleggio As System.Windows.Forms.CheckBox
     Friend WithEvents chkScaricoSRR As System.Windows.Forms.CheckBox
+    Friend WithEvents lblTipoTempoPartenza As System.Windows.Forms.Label
+    Friend WithEvents cmbTipoTempoPartenza As System.Windows.Forms.ComboBox
+    Friend WithEvents lblTipoTempoFine As System.Windows.Forms.Label
+    Friend WithEvents cmbTipoTempoFine As System.Windows.Forms.ComboBox
     Friend WithEvents grpGara As System.Windows.Forms.GroupBox
     Friend WithEvents chkImportaDecimi As System.Windows.Forms.CheckBox
     Friend WithEvents chkPursuit As System.Windows.Forms.CheckBox

@@ -1,4 +1,5 @@
 Imports Obterex.Engine.Dati
+Imports Obterex.Engine.Enums
 
 ''' <summary>
 ''' Settings of the open race that the card readout, the relays and Trail-O follow.
@@ -18,6 +19,14 @@ Public Class FrmImpostazioniGara
         chkRichiediNomeScarico.Checked = Gara.RichiediNomeScarico
         chkRichiediNomeSoloNoleggio.Checked = Gara.RichiediNomeSoloNoleggio
         chkScaricoSRR.Checked = Gara.ScaricoSRR
+        For Each tipo As TypePartenza In [Enum].GetValues(GetType(TypePartenza))
+            cmbTipoTempoPartenza.Items.Add(tipo)
+        Next
+        For Each tipo As TypeTempoFine In [Enum].GetValues(GetType(TypeTempoFine))
+            cmbTipoTempoFine.Items.Add(tipo)
+        Next
+        cmbTipoTempoPartenza.SelectedItem = Gara.TipoTempoPartenza
+        cmbTipoTempoFine.SelectedItem = Gara.TipoTempoFine
         chkImportaDecimi.Checked = Gara.ImportaDecimi
         chkPursuit.Checked = Gara.Pursuit
         chkAbilitaFrazioni.Checked = Gara.AbilitaFrazioni
@@ -35,6 +44,8 @@ Public Class FrmImpostazioniGara
         Gara.RichiediNomeScarico = chkRichiediNomeScarico.Checked
         Gara.RichiediNomeSoloNoleggio = chkRichiediNomeSoloNoleggio.Checked
         Gara.ScaricoSRR = chkScaricoSRR.Checked
+        Gara.TipoTempoPartenza = CType(cmbTipoTempoPartenza.SelectedItem, TypePartenza)
+        Gara.TipoTempoFine = CType(cmbTipoTempoFine.SelectedItem, TypeTempoFine)
         Gara.ImportaDecimi = chkImportaDecimi.Checked
         Gara.Pursuit = chkPursuit.Checked
         Gara.AbilitaFrazioni = chkAbilitaFrazioni.Checked

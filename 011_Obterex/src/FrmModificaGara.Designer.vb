@@ -28,10 +28,14 @@ Partial Class FrmModificaGara
         Me.Label5 = New System.Windows.Forms.Label()
         Me.cmbTipoGara = New System.Windows.Forms.ComboBox()
         Me.chkOneManRelay = New System.Windows.Forms.CheckBox()
+        Me.chkScoreTeam = New System.Windows.Forms.CheckBox()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.txtPartenza = New System.Windows.Forms.TextBox()
         Me.Label7 = New System.Windows.Forms.Label()
         Me.txtTempoMassimo = New System.Windows.Forms.TextBox()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.cmbTipoGriglia = New System.Windows.Forms.ComboBox()
+        Me.cmdPunzonatura = New System.Windows.Forms.Button()
         Me.cmdOk = New System.Windows.Forms.Button()
         Me.CmdAnnulla = New System.Windows.Forms.Button()
         Me.SuspendLayout()
@@ -116,6 +120,14 @@ Partial Class FrmModificaGara
         Me.chkOneManRelay.TabIndex = 5
         Me.chkOneManRelay.Text = "One man relay"
         '
+        'chkScoreTeam
+        '
+        Me.chkScoreTeam.Location = New System.Drawing.Point(276, 116)
+        Me.chkScoreTeam.Name = "chkScoreTeam"
+        Me.chkScoreTeam.Size = New System.Drawing.Size(92, 20)
+        Me.chkScoreTeam.TabIndex = 12
+        Me.chkScoreTeam.Text = "Score Team"
+        '
         'Label6
         '
         Me.Label6.Location = New System.Drawing.Point(12, 172)
@@ -144,21 +156,44 @@ Partial Class FrmModificaGara
         Me.txtTempoMassimo.Size = New System.Drawing.Size(80, 20)
         Me.txtTempoMassimo.TabIndex = 7
         '
+        'Label8
+        '
+        Me.Label8.Location = New System.Drawing.Point(12, 224)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(110, 17)
+        Me.Label8.Text = "Tipo Griglia"
+        '
+        'cmbTipoGriglia
+        '
+        Me.cmbTipoGriglia.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbTipoGriglia.Location = New System.Drawing.Point(128, 221)
+        Me.cmbTipoGriglia.Name = "cmbTipoGriglia"
+        Me.cmbTipoGriglia.Size = New System.Drawing.Size(140, 21)
+        Me.cmbTipoGriglia.TabIndex = 8
+        '
+        'cmdPunzonatura
+        '
+        Me.cmdPunzonatura.Location = New System.Drawing.Point(128, 248)
+        Me.cmdPunzonatura.Name = "cmdPunzonatura"
+        Me.cmdPunzonatura.Size = New System.Drawing.Size(140, 25)
+        Me.cmdPunzonatura.TabIndex = 9
+        Me.cmdPunzonatura.Text = "Punzonatura..."
+        '
         'cmdOk
         '
-        Me.cmdOk.Location = New System.Drawing.Point(212, 232)
+        Me.cmdOk.Location = New System.Drawing.Point(212, 288)
         Me.cmdOk.Name = "cmdOk"
         Me.cmdOk.Size = New System.Drawing.Size(75, 25)
-        Me.cmdOk.TabIndex = 8
+        Me.cmdOk.TabIndex = 10
         Me.cmdOk.Text = "Ok"
         '
         'CmdAnnulla
         '
         Me.CmdAnnulla.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.CmdAnnulla.Location = New System.Drawing.Point(293, 232)
+        Me.CmdAnnulla.Location = New System.Drawing.Point(293, 288)
         Me.CmdAnnulla.Name = "CmdAnnulla"
         Me.CmdAnnulla.Size = New System.Drawing.Size(75, 25)
-        Me.CmdAnnulla.TabIndex = 9
+        Me.CmdAnnulla.TabIndex = 11
         Me.CmdAnnulla.Text = "Annulla"
         '
         'FrmModificaGara
@@ -167,8 +202,8 @@ Partial Class FrmModificaGara
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.CmdAnnulla
-        Me.ClientSize = New System.Drawing.Size(380, 269)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.TxtDescrizione, Me.Label2, Me.txtSocieta, Me.Label3, Me.txtLuogo, Me.Label4, Me.txtDataGara, Me.Label5, Me.cmbTipoGara, Me.chkOneManRelay, Me.Label6, Me.txtPartenza, Me.Label7, Me.txtTempoMassimo, Me.cmdOk, Me.CmdAnnulla})
+        Me.ClientSize = New System.Drawing.Size(380, 325)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.TxtDescrizione, Me.Label2, Me.txtSocieta, Me.Label3, Me.txtLuogo, Me.Label4, Me.txtDataGara, Me.Label5, Me.cmbTipoGara, Me.chkOneManRelay, Me.chkScoreTeam, Me.Label6, Me.txtPartenza, Me.Label7, Me.txtTempoMassimo, Me.Label8, Me.cmbTipoGriglia, Me.cmdPunzonatura, Me.cmdOk, Me.CmdAnnulla})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -190,10 +225,14 @@ Partial Class FrmModificaGara
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents cmbTipoGara As System.Windows.Forms.ComboBox
     Friend WithEvents chkOneManRelay As System.Windows.Forms.CheckBox
+    Friend WithEvents chkScoreTeam As System.Windows.Forms.CheckBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents txtPartenza As System.Windows.Forms.TextBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents txtTempoMassimo As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cmbTipoGriglia As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdPunzonatura As System.Windows.Forms.Button
     Friend WithEvents cmdOk As System.Windows.Forms.Button
     Friend WithEvents CmdAnnulla As System.Windows.Forms.Button
 End Class

@@ -97,7 +97,7 @@ L0:     MsgBox(LM.T("Errore caricamento 'visual.exe'."), MsgBoxStyle.Exclamation
         }
         If objDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
         ' Yes, meaning delete existing courses and categories, maps to
-        ' TypeCreazionePercorsi.Normale, and No maps to Vacanti. The same mapping is repeated in
+        ' TypeCreazionePercorsi.Sovrascrivi, and No maps to CreaNuovo. The same mapping is repeated in
         ' every course import below.
         Dim res = MessageBox.Show(LM.T("Cancellare percorsi e categorie già presenti?"), LM.T("Importa Symbols"),
             MessageBoxButtons.YesNo, MessageBoxIcon.Question)
@@ -168,11 +168,10 @@ L0:     MsgBox(LM.T("Errore caricamento 'visual.exe'."), MsgBoxStyle.Exclamation
         Dim bCreaCategorie = (res1 = DialogResult.Yes)
         Dim errs As New List(Of DatiErrore)
         Try
-            ' CInt(True) is -1 in VB and CInt(False) is 0, so the Yes answers reach Import as the
-            ' enum values -1 and 0 rather than as the named members the other importers receive.
-            ' Answering Yes to both questions passes -1 for both arguments.
-            ImportOcad10.Instance.Import(objDialog.FileName, Gara, CType(CInt(res = DialogResult.Yes), TypeImportaPercorsi),
-                CType(CInt(bCreaCategorie), TypeCreazionePercorsi), errs)
+            ' The first answer chooses between clearing and adding, as in the other course imports;
+            ' the second whether categories are created beside the courses.
+            ImportOcad10.Instance.Import(objDialog.FileName, Gara, CType(IIf(bCreaCategorie, TypeImportaPercorsi.Tutto, TypeImportaPercorsi.SoloPercorsi), TypeImportaPercorsi),
+                CType(IIf(res = DialogResult.Yes, TypeCreazionePercorsi.Sovrascrivi, TypeCreazionePercorsi.CreaNuovo), TypeCreazionePercorsi), errs)
             ' The importer reports problems through errs rather than by throwing. A non-empty list
             ' shows the log instead of the success message.
             If errs.Count > 0 Then

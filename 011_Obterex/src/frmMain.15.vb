@@ -687,7 +687,7 @@ Partial Friend Class frmMain
     End Sub
 
     Private Sub mnuMDFisoIscrizioniXml_Click(sender As Object, e As EventArgs) Handles mnuMDFisoIscrizioniXml.Click
-        Dim frm As New FrmIscrizioniIOF(IofExtension.Standard)
+        Dim frm As New FrmIscrizioniIOF(IofExtension.Fiso)
         frm.ShowDialog()
     End Sub
 

@@ -628,7 +628,7 @@ namespace Obterex.Impex
             {
                 try
                 {
-                    var dt = DateTime.Parse(name.InnerText);
+                    var dt = DateTimeOffset.Parse(name.InnerText);
                     person.StartTime = new TimeSpan(0, dt.Hour, dt.Minute, dt.Second, dt.Millisecond);
                 }
                 catch { }
@@ -639,7 +639,7 @@ namespace Obterex.Impex
             {
                 try
                 {
-                    var dt = DateTime.Parse(name.InnerText);
+                    var dt = DateTimeOffset.Parse(name.InnerText);
                     person.FinishTime = new TimeSpan(0, dt.Hour, dt.Minute, dt.Second, dt.Millisecond);
                 }
                 catch { }
@@ -810,7 +810,7 @@ namespace Obterex.Impex
             {
                 try
                 {
-                    var dt = DateTime.Parse(name.InnerText);
+                    var dt = DateTimeOffset.Parse(name.InnerText);
                     person.StartTime = new TimeSpan(0, dt.Hour, dt.Minute, dt.Second, dt.Millisecond);
                 }
                 catch { }

@@ -28,7 +28,9 @@ Namespace Global.System.Windows.Forms
         End Property
 
         Public Overrides Sub InitializeEditingControl(rowIndex As Integer, initialFormattedValue As Object, dataGridViewCellStyle As DataGridViewCellStyle)
-            MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+            ' Mono's DataGridViewTextBoxCell sets its own TextBox as the grid's editing control, where
+            ' .NET's hosts the EditType one; what Mono's DataGridViewCell does here is only a check.
+            If Type.GetType("Mono.Runtime") Is Nothing Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
             Dim ctl = CType(DataGridView.EditingControl, NumericUpDownEditingControl)
             ctl.Value = Math.Max(ctl.Minimum, Math.Min(ctl.Maximum, CDec(Val(initialFormattedValue))))
         End Sub

@@ -59,8 +59,10 @@ namespace SI_Comm
         private bool Load()
         {
             data = StationFile.Open();
-            station = data?.Stations[0];
-            nextCard = nextPunch = stationIndex = 0;
+            // Port n is the file's station line n (from 1, wrapping round): one device a station line.
+            stationIndex = data == null ? 0 : Math.Max(CommPort - 1, 0) % data.Stations.Count;
+            station = data?.Stations[stationIndex];
+            nextCard = nextPunch = 0;
             asked = false;
             if (data != null)
                 return true;

@@ -122,7 +122,7 @@ namespace SourceGrid.Cells
         readonly string property;
         internal DataCell(DataGrid grid, string property) : base(null) { this.grid = grid; this.property = property; }
 
-        PropertyDescriptor Descriptor(object item) => item == null ? null : TypeDescriptor.GetProperties(item)[property];
+        PropertyDescriptor Descriptor(object item) => item == null ? null : TypeDescriptor.GetProperties(item).Find(property, true);
 
         internal override object GetValue(int row)
         {

@@ -10,6 +10,7 @@ using System.Text;
 using System.Threading;
 using System.Windows.Forms;
 using Obterex.Engine.Dati;
+using Obterex.Engine.Enums;
 using Obterex.Net;
 using RadioSender.SiSOAP3;
 using Reader.Tests;
@@ -19,7 +20,8 @@ namespace RadioSender.Tests
 {
     /// <summary>
     /// Each source's punches, connected through the main window, reach the punch list once and the
-    /// race web server (a local listener answering as 018's server does) as the page of their kind.
+    /// race web server (a local listener answering as 018's server does, or that server itself) as
+    /// the page of their kind.
     /// </summary>
     public class RadioSenderTests
     {
@@ -76,13 +78,13 @@ namespace RadioSender.Tests
         }
 
         /// <summary>The main window as Program.Main opens it, from the default settings, sending to web.</summary>
-        private static MainForm Open(Web web)
+        private static MainForm Open(int port)
         {
             Properties.Settings.Default.Reset();
             MainForm form = Program.MainForm = new MainForm();
             form.Show();
             UiTest.Field<ComboBox>(form, "cmbServer").Text = "127.0.0.1";
-            UiTest.Field<TextBox>(form, "txtPorta").Text = web.Port.ToString();
+            UiTest.Field<TextBox>(form, "txtPorta").Text = port.ToString();
             form.send_to_obterex.Checked = true;
             return form;
         }
@@ -108,7 +110,7 @@ namespace RadioSender.Tests
             {
                 using (var web = new Web())
                 {
-                    MainForm form = Open(web);
+                    MainForm form = Open(web.Port);
                     // A port as Windows names it: this machine may have none.
                     form.ComComboBoxesList[0].Items.Add("COM4");
                     form.ComComboBoxesList[0].SelectedItem = "COM4";
@@ -143,7 +145,7 @@ namespace RadioSender.Tests
                     roc.Add(6, 32, 301, t);
                     roc.Add(5, 31, 300, t);
                     roc.Add(5, 2, 302, t);
-                    MainForm form = Open(web);
+                    MainForm form = Open(web.Port);
                     Check(form, "chkRoc");
                     Type(form, "txtRocUrl", roc.Url);
                     Type(form, "txtRocEvento", "5");
@@ -157,6 +159,55 @@ namespace RadioSender.Tests
             });
         }
 
+        /// <summary>Polling goes on past several empty answers: a punch that comes later still arrives.</summary>
+        [Fact]
+        public void RocPollingGoesOnPastEmptyAnswers()
+        {
+            UiTest.RunUi(() =>
+            {
+                using (var web = new Web())
+                using (var roc = new ROC.RocServer(FreePort()))
+                {
+                    MainForm form = Open(web.Port);
+                    Check(form, "chkRoc");
+                    Type(form, "txtRocUrl", roc.Url);
+                    Type(form, "txtRocEvento", "5");
+                    form.connect_btn.PerformClick();
+                    Assert.True(UiTest.Wait(() => Log(form).Contains("Collegamento riuscito al server ROC")));
+                    Thread.Sleep(3000);
+                    roc.Add(5, 31, 300, DateTime.Today.AddHours(10));
+                    Assert.True(UiTest.Wait(() => form.passaggi.Count == 1 && web.Requests.Count == 1), Log(form));
+                    form.connect_btn.PerformClick();
+                    form.Close();
+                }
+            });
+        }
+
+        /// <summary>A finish of an athlete of the race open in 018's web server is sent once and marked sent.</summary>
+        [Fact]
+        public void AFinishOfARaceAthleteIsSentOnceToTheRaceWebServer()
+        {
+            TestEnv.Atleta(TestEnv.NuovaGara(), 700, TypeSituazione.GAR);
+            int port = FreePort(), arrivi = 0;
+            ORHttpServer.Start(port);
+            ORHttpServer.Server.OnFinish += (card, tempo) => Interlocked.Increment(ref arrivi);
+            try
+            {
+                UiTest.RunUi(() =>
+                {
+                    MainForm form = Open(port);
+                    Passaggio.HandlePassaggio("Prova", "10.40.00", 2, 4, 700);
+                    Assert.True(UiTest.Wait(() => form.passaggi[0].inviato), Log(form));
+                    form.Close();
+                    Assert.Equal(1, arrivi);
+                });
+            }
+            finally
+            {
+                ORHttpServer.Stop();
+            }
+        }
+
         /// <summary>018's SIRAP sender's frames: a control below 31 is a finish.</summary>
         [Fact]
         public void SirapFramesAreForwardedByTheirControl()
@@ -166,7 +217,7 @@ namespace RadioSender.Tests
                 using (var web = new Web())
                 {
                     int port = FreePort();
-                    MainForm form = Open(web);
+                    MainForm form = Open(web.Port);
                     Check(form, "chkSirap");
                     form.SIRAP_server_port.Text = port.ToString();
                     form.connect_btn.PerformClick();
@@ -207,7 +258,7 @@ namespace RadioSender.Tests
                     typeof(SiTosControl).GetMethod("CreateClient", BindingFlags.NonPublic | BindingFlags.Static).Invoke(null, new object[] { "chiave" });
                     var client = (StampsPortClient)typeof(SiTosControl).GetField("client", BindingFlags.NonPublic | BindingFlags.Static).GetValue(null);
                     client.Endpoint.Address = new EndpointAddressBuilder(client.Endpoint.Address) { Uri = new Uri(sitos.Url) }.ToEndpointAddress();
-                    MainForm form = Open(web);
+                    MainForm form = Open(web.Port);
                     Type(form, "txtTosApiKey", "chiave");
                     Type(form, "txtTosEvento", "9");
                     UiTest.Field<Button>(form, "btnTestTos").PerformClick();
@@ -237,7 +288,7 @@ namespace RadioSender.Tests
             {
                 using (var web = new Web())
                 {
-                    MainForm form = Open(web);
+                    MainForm form = Open(web.Port);
                     Check(form, "chkMp");
                     Type(form, "txtMpCartella", dir);
                     form.connect_btn.PerformClick();
@@ -260,7 +311,7 @@ namespace RadioSender.Tests
             {
                 using (var web = new Web { Fails = 1 })
                 {
-                    MainForm form = Open(web);
+                    MainForm form = Open(web.Port);
                     Passaggio.HandlePassaggio("Prova", "10.05.00", 31, 0, 600);
                     Assert.True(UiTest.Wait(() => web.Requests.Count == 2 && form.passaggi[0].inviato));
                     Properties.Settings.Default.TRY_AGAIN = false;

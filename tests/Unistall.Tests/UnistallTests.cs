@@ -12,7 +12,7 @@ public class UnistallTests
 	{
 		string home = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName());
 		string evnovo = Path.Combine(home, ".config", "Evnovo");
-		foreach (string d in new[] { "Reader", "Obterex", "Crono", "TV" })
+		foreach (string d in new[] { "Reader4", "Obterex4", "Crono4", "TV" })
 			File.WriteAllText(Path.Combine(Directory.CreateDirectory(Path.Combine(evnovo, d, "sub")).FullName, "a.xml"), "<a/>");
 		try
 		{
@@ -51,7 +51,7 @@ public class UnistallTests
 	[Fact]
 	public void QuietRunKeepsConfigurationFolders()
 	{
-		Assert.Equal(new[] { "Crono", "Obterex", "Reader", "TV" }, Run("-m", () => { }));
+		Assert.Equal(new[] { "Crono4", "Obterex4", "Reader4", "TV" }, Run("-m", () => { }));
 	}
 
 	static int Xdotool(string args)
