@@ -183,11 +183,10 @@ namespace SourceGrid.Cells.Editors
         public CellContext EditCellContext { get; private set; }
 
         /// <summary>The editor for a type: a check box for Boolean (drawn by the cell), a date
-        /// picker for DateTime, a time text box for TimeSpan, else a text box.</summary>
+        /// picker for DateTime, else a text box.</summary>
         internal static EditorBase Create(Type type)
         {
             if (type == typeof(DateTime)) return new DateTimePicker();
-            if (type == typeof(TimeSpan)) return new TimePicker();
             return new TextBox(type);
         }
 
@@ -326,11 +325,11 @@ namespace SourceGrid.Cells.Editors
         }
     }
 
-    /// <summary>A time of day or duration (TimeSpan) typed as hh:mm:ss.</summary>
+    /// <summary>A time of day (a DateTime whose date is not shown) typed as hh:mm:ss.</summary>
     public class TimePicker : TextBox
     {
-        public TimePicker() : base(typeof(TimeSpan)) { }
-        public override string ValueToDisplayString(object value) => value is TimeSpan t ? t.ToString(@"hh\:mm\:ss") : base.ValueToDisplayString(value);
+        public TimePicker() : base(typeof(DateTime)) { }
+        public override string ValueToDisplayString(object value) => value is DateTime t ? t.ToString("HH:mm:ss") : base.ValueToDisplayString(value);
     }
 
     /// <summary>Edits numbers with an up-down between minimum and maximum.</summary>
