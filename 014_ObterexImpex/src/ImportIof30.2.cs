@@ -844,7 +844,8 @@ namespace Obterex.Impex
         }
 
         /// <summary>
-        /// Expects hh:mm:ss. A part that does not convert becomes 1, so "x:05:00" gives 01:05:00.
+        /// Expects hh:mm:ss; what follows the seconds' two digits (a time-zone offset) is dropped.
+        /// A part that does not convert becomes 1, so "x:05:00" gives 01:05:00.
         /// Fewer than three parts returns zero.
         /// </summary>
         private TimeSpan ParseTime(string date)
@@ -854,7 +855,7 @@ namespace Obterex.Impex
                 var split = date.Split(':');
                 var h = Evnovo.Utils.Instance.ConvertTo(split[0], 1);
                 var m = Evnovo.Utils.Instance.ConvertTo(split[1], 1);
-                var s = Evnovo.Utils.Instance.ConvertTo(split[2], 1);
+                var s = Evnovo.Utils.Instance.ConvertTo(split[2].Substring(0, Math.Min(2, split[2].Length)), 1);
                 return new TimeSpan(h, m, s);
 
             }
