@@ -46,7 +46,10 @@ namespace Evnovo.IO
             {
                 // Every cell gets a delimiter except the last, and the row then ends with one
                 // NewLineMark.
-                AddCell(cells[i], i < cells.Length - 1);
+                if (i < cells.Length - 1)
+                    AddCell(cells[i], false);
+                else
+                    Writer.Write(ParseCell(cells[i]));
             }
             NewLine();
         }
