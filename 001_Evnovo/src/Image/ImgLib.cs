@@ -16,11 +16,14 @@ namespace Evnovo.Image
         /// <returns>The resource Image</returns>
         public static System.Drawing.Image GetResImage(Assembly assembly, string resname)
         {
-            // The stream is disposed when this method returns. GDI+ expects the source stream of
-            // an Image to stay open for the image's lifetime, so later use of the image may fail.
+            // The resource stream is disposed when this method returns. GDI+ expects the source stream of
+            // an Image to stay open for the image's lifetime, so the image is loaded from an in-memory copy.
             using (Stream Res = assembly.GetManifestResourceStream(resname))
             {
-                return System.Drawing.Image.FromStream(Res);
+                var ms = new MemoryStream();
+                Res.CopyTo(ms);
+                ms.Position = 0;
+                return System.Drawing.Image.FromStream(ms);
             }
         }
 
