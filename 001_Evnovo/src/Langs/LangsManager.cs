@@ -219,7 +219,7 @@ namespace Evnovo.Langs
 
         private void ScanFile(FileInfo fi)
         {
-            using (StreamReader sr = new StreamReader(fi.FullName, System.Text.Encoding.Unicode))
+            using (StreamReader sr = new StreamReader(fi.FullName, System.Text.Encoding.UTF8, true))
             {
                 while (true)
                 {
