@@ -145,7 +145,10 @@ namespace Evnovo.Net
 
             System.Threading.Thread.Sleep(waitTime);
 
-            return list;
+            lock (list)
+            {
+                return new List<string>(list);
+            }
         }
 
         /// <summary>
