@@ -156,6 +156,30 @@ public class EvnovoTests
     }
 
     [Fact]
+    public void OpenPortReceivesEachMessageOfAConnectionAndClosesItAfterThePeer()
+    {
+        var tcp = new TcpIp();
+        var got = new System.Collections.Concurrent.BlockingCollection<string>();
+        tcp.MessageEvent += (client, message) => got.Add(message);
+        Assert.True(tcp.OpenPort(24100, true, true));
+
+        using (var client = new Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp))
+        {
+            client.Connect(IPAddress.Loopback, tcp.Port);
+            client.Send(Encoding.UTF8.GetBytes("uno"));
+            Assert.True(got.TryTake(out string first, 5000));
+            client.Send(Encoding.UTF8.GetBytes("due"));
+            Assert.True(got.TryTake(out string second, 5000));
+            Assert.Equal(new[] { "uno", "due" }, new[] { first, second });
+
+            // Once this side is done, the server closes its socket too.
+            client.Shutdown(SocketShutdown.Send);
+            client.ReceiveTimeout = 5000;
+            Assert.Equal(0, client.Receive(new byte[1]));
+        }
+    }
+
+    [Fact]
     public void CryptDecryptsWhatItEncrypts()
     {
         string secret = Crypt.Encrypt("statistica d'uso", "k3y-8byt");

@@ -22,9 +22,6 @@ namespace Evnovo.Net
         /// <summary> Data holding. </summary>
         private int BufferSize = 1024;
 
-        /// <summary> Data holding. </summary>
-        private byte[] buffer = new byte[1024];
-
         public TcpIp() { }
 
         /// <summary> Returns all local ip addresses. </summary>
@@ -152,15 +149,20 @@ namespace Evnovo.Net
                 if (socket == null)
                     return;
 
-                var client = socket.EndAccept(ar);
-                // Each accepted client gets a single receive of up to BufferSize bytes, and
-                // ReadCallback does not post another.
-                client.BeginReceive(buffer,
-                                    0,
-                                    BufferSize,
-                                    SocketFlags.None,
-                                    new AsyncCallback(ReadCallback),
-                                    client);
+                try
+                {
+                    var client = socket.EndAccept(ar);
+                    // Each accepted client gets its own buffer of BufferSize bytes, and
+                    // ReadCallback keeps receiving until the peer closes.
+                    var data = new byte[BufferSize];
+                    client.BeginReceive(data,
+                                        0,
+                                        BufferSize,
+                                        SocketFlags.None,
+                                        new AsyncCallback(ReadCallback),
+                                        Tuple.Create(client, data));
+                }
+                catch { }
 
                 // Re-arm the accept so that later clients are also picked up; each accept only
                 // handles one connection.
@@ -171,23 +173,39 @@ namespace Evnovo.Net
 
         private void ReadCallback(IAsyncResult ar)
         {
+            Socket client = null;
             try
             {
-                var client = ar.AsyncState as Socket;
-                if (client == null)
+                var state = ar.AsyncState as Tuple<Socket, byte[]>;
+                if (state == null)
                     return;
+                client = state.Item1;
 
                 int bytesRead = client.EndReceive(ar);
-                // A zero read means the peer closed without sending, so no event is raised.
+                // A zero read means the peer closed, so the socket is closed and no event is raised.
                 if (bytesRead <= 0)
+                {
+                    client.Close();
                     return;
+                }
 
-                var message = Encoding.UTF8.GetString(buffer, 0, bytesRead);
+                var message = Encoding.UTF8.GetString(state.Item2, 0, bytesRead);
 
                 //Invoke message event.
                 RaiseMessageEvent(client.RemoteEndPoint, message);
+
+                client.BeginReceive(state.Item2,
+                                    0,
+                                    BufferSize,
+                                    SocketFlags.None,
+                                    new AsyncCallback(ReadCallback),
+                                    state);
             }
-            catch { }
+            catch
+            {
+                if (client != null)
+                    client.Close();
+            }
         }
 
         /// <summary>Invoke message event.</summary>
