@@ -160,5 +160,44 @@ namespace Evnovo.Windows
         {
             return this.ItemsBase.Contains(value);
         }
+
+        /// <summary>
+        /// Gets the number of items.
+        /// </summary>
+        public new int Count
+        {
+            get
+            {
+                return this.ItemsBase.Count;
+            }
+        }
+
+        /// <summary>
+        /// Returns an enumerator over the items.
+        /// </summary>
+        /// <returns>The enumerator.</returns>
+        public new IEnumerator GetEnumerator()
+        {
+            return this.ItemsBase.GetEnumerator();
+        }
+
+        /// <summary>
+        /// Removes all items.
+        /// </summary>
+        public new void Clear()
+        {
+            this.ItemsBase.Clear();
+            this.UpdateItems?.Invoke(this, null);
+        }
+
+        /// <summary>
+        /// Removes the item at index.
+        /// </summary>
+        /// <param name="index">The targeted index.</param>
+        public new void RemoveAt(int index)
+        {
+            this.ItemsBase.RemoveAt(index);
+            this.UpdateItems?.Invoke(this, null);
+        }
     }
 }
