@@ -759,37 +759,37 @@ namespace Evnovo.Windows
 
 						case MessageBoxButtons.AbortRetryIgnore:
 
-							btnTwo.Focus();
+							btnTwo.Select();
 
 							break;
 
 						case MessageBoxButtons.OK:
 
-							btnOne.Focus();
+							btnOne.Select();
 
 							break;
 
 						case MessageBoxButtons.OKCancel:
 
-							btnOne.Focus();
+							btnOne.Select();
 
 							break;
 
 						case MessageBoxButtons.RetryCancel:
 
-							btnOne.Focus();
+							btnOne.Select();
 				
 							break;
 
 						case MessageBoxButtons.YesNo:
 
-							btnOne.Focus();
+							btnOne.Select();
 
 							break;
 
 						case MessageBoxButtons.YesNoCancel:
 
-							btnTwo.Focus();
+							btnTwo.Select();
 
 							break;
 					}
@@ -802,34 +802,34 @@ namespace Evnovo.Windows
 
 						case MessageBoxButtons.AbortRetryIgnore:
 
-							btnOne.Focus();
+							btnOne.Select();
 							break;
 
 						case MessageBoxButtons.OK:
 
-							btnOne.Focus();
+							btnOne.Select();
 							break;
 
 						case MessageBoxButtons.OKCancel:
 
-							btnTwo.Focus();
+							btnTwo.Select();
 							break;
 
 						case MessageBoxButtons.RetryCancel:
 
-							btnTwo.Focus();
+							btnTwo.Select();
 
 							break;
 
 						case MessageBoxButtons.YesNo:
 
-							btnTwo.Focus();
+							btnTwo.Select();
 
 							break;
 
 						case MessageBoxButtons.YesNoCancel:
 
-							btnOne.Focus();
+							btnOne.Select();
 
 							break;
 					}
