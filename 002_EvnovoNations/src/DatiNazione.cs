@@ -142,7 +142,10 @@ namespace Evnovo.Nations
             {
                 if (RotondeAsm == null)
                 {
-                    RotondeAsm = Assembly.LoadFrom("Evnovo.Nations.Res.dll");
+                    RotondeAsm = Assembly.LoadFrom(
+                                        System.IO.Path.Combine(
+                                                    System.IO.Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location),
+                                                    "Evnovo.Nations.Res.dll"));
                 }
                 return ImgLib.GetResImage(RotondeAsm,
                             String.Format(FORMAT_NATION_FLAG_ROT, isoA2.ToLower()));
