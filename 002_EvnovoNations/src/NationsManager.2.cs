@@ -114,10 +114,11 @@ namespace Evnovo.Nations {
 
             try {
                 // The image is decoded from a stream that is disposed on return. GDI+ generally
-                // needs the source stream of an Image kept open, so drawing or saving this image
-                // later may fail.
-                using (FileStream fs = new FileStream(file, FileMode.Open, FileAccess.Read)) {
-                    return Image.FromStream(fs);
+                // needs the source stream of an Image kept open, so the decoded image is copied
+                // into a new bitmap that does not depend on the stream.
+                using (FileStream fs = new FileStream(file, FileMode.Open, FileAccess.Read))
+                using (Image tmp = Image.FromStream(fs)) {
+                    return new Bitmap(tmp);
                 }
             } catch { return null; }
         }
@@ -286,9 +287,7 @@ namespace Evnovo.Nations {
                 // The satellite assembly is loaded once and cached. If loading fails, BigAsm stays
                 // null and the load is attempted again on every call.
                 if (BigAsm == null) {
-                    // LoadFrom resolves a relative path against the current directory, not the
-                    // application folder.
-                    BigAsm = Assembly.LoadFrom("Evnovo.Nations.Big.dll");
+                    BigAsm = Assembly.LoadFrom(Path.Combine(Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location), "Evnovo.Nations.Big.dll"));
                 }
                 return ImgLib.GetResImage(BigAsm, string.Format(FORMAT_NATION_FLAG_BIG, isoA2.ToLower()));
             } catch { }
@@ -306,7 +305,7 @@ namespace Evnovo.Nations {
             // big assembly applies.
             try {
                 if (RotondeAsm == null) {
-                    RotondeAsm = Assembly.LoadFrom("Evnovo.Nations.Res.dll");
+                    RotondeAsm = Assembly.LoadFrom(Path.Combine(Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location), "Evnovo.Nations.Res.dll"));
                 }
                 return ImgLib.GetResImage(RotondeAsm, string.Format(FORMAT_NATION_FLAG_ROT, isoA2.ToLower()));
             } catch { }
