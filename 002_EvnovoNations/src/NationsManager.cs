@@ -114,7 +114,11 @@ namespace Evnovo.Nations
             {
                 using (FileStream str = new FileStream(file, FileMode.Open, FileAccess.Read))
                 {
-                    return Image.FromStream(str);
+                    // The image keeps reading from its stream, so it gets an in-memory copy that is never closed.
+                    MemoryStream mem = new MemoryStream();
+                    str.CopyTo(mem);
+                    mem.Position = 0;
+                    return Image.FromStream(mem);
                 }
             }
             catch
