@@ -207,6 +207,11 @@ namespace Obterex.Ts
         System.Windows.Forms.Timer TimerRead;
 
         /// <summary>
+        /// True durante la lettura automatica
+        /// </summary>
+        bool Reading;
+
+        /// <summary>
         /// Restituisce true se la porta è aperta
         /// </summary>
         public bool IsOpen
@@ -533,6 +538,10 @@ namespace Obterex.Ts
         /// <param name="e"></param>
         void OnTimerReadTick(object sender, EventArgs e)
         {
+            if (Reading)
+                return;
+
+            Reading = true;
             try
             {
                 var tag = ReadTag();
@@ -555,6 +564,10 @@ namespace Obterex.Ts
             catch (Exception ex)
             {
                 RaiseErrorRead(ex);
+            }
+            finally
+            {
+                Reading = false;
             }
         }
 
@@ -641,8 +654,15 @@ namespace Obterex.Ts
             }
 
             // se il buffer non contiene alcuni caratteri, attende che vengono letti
-            while (len + 4 > lenToRead)
+            DateTime startRead = DateTime.UtcNow;
+            while (len + 5 > lenToRead)
             {
+                if ((DateTime.UtcNow - startRead).TotalMilliseconds > TIME_OUT)
+                {
+                    Error = true;
+                    return;
+                }
+
                 // attende altri 20 ms
                 System.Threading.Thread.Sleep(20);
 
@@ -940,8 +960,7 @@ namespace Obterex.Ts
             ResetFlag(Commands.GetEEProm);
             SendCommand(Commands.GetEEProm, new byte[] { (byte)address, length });
             Wait(Commands.GetEEProm);
-            if (Error)
-                throw new GenericCnxException();
+            RaiseError();
         }
 
         /// <summary>
@@ -961,8 +980,7 @@ namespace Obterex.Ts
 
             SendCommand(Commands.SetEEProm, buffer);
             Wait(Commands.SetEEProm);
-            if (Error)
-                throw new GenericCnxException();
+            RaiseError();
         }
 
         /// <summary>
