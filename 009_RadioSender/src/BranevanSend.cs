@@ -76,7 +76,9 @@ namespace RadioSender
                                         // Set only after a successful read; if opening or reading
                                         // throws, the timestamp stays old and the file is retried
                                         // on its next change event.
-                                        lastChangeProcessed[path] = DateTime.Now;
+                                        lock (lockList) {
+                                            lastChangeProcessed[path] = DateTime.Now;
+                                        }
                                     }
                                     break;
                                 } catch {
