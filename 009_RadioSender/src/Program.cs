@@ -55,7 +55,7 @@ namespace RadioSender
         private static void CurrentDomain_UnhandledException(object sender, UnhandledExceptionEventArgs e)
         {
             ShowExceptionDetails(e.ExceptionObject as Exception);
-            System.Threading.Thread.CurrentThread.Suspend();
+            Environment.Exit(1);
         }
         private static void ShowExceptionDetails(Exception Ex)
         {
