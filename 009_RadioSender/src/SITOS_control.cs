@@ -10,6 +10,7 @@ namespace RadioSender
     static class SiTosControl
     {
         static private StampsPortClient client;
+        static private string clientApikey;
 
         /// <summary>
         /// Puts the api key into the endpoint address as an SI_Verification header, so it goes out
@@ -19,6 +20,7 @@ namespace RadioSender
         {
             String name = "http://schemas.xmlsoap.org/ws/2002/07/utility";
             client = new StampsPortClient();
+            clientApikey = apikey;
             var eab = new EndpointAddressBuilder(client.Endpoint.Address);
             Apikey apiklass = new Apikey { 
                 apikey = apikey
@@ -41,9 +43,8 @@ namespace RadioSender
                 long eventID = Int64.Parse((string)objectToReceive[1]);
                 string apikey = (string)objectToReceive[0];
 
-                // The client is made once and reused, so a later call with another api key still
-                // sends the first key.
-                if (client == null)
+                // The client is made once and reused, and made again when another api key is given.
+                if (client == null || clientApikey != apikey)
                     CreateClient(apikey);
                 SelectEventNameByIdResponse res = client.SelectEventNameById(new SelectEventNameByIdRequest
                 {
@@ -171,8 +172,8 @@ namespace RadioSender
         }
 
         /// <summary>
-        /// Only endpoint and invalid-operation errors are caught here; any other exception leaves
-        /// this method.
+        /// Endpoint, invalid-operation and timeout errors get their own message; any other exception
+        /// is reported as a generic error.
         /// </summary>
         internal static void TestSiTos(Object[] state)
         {
@@ -182,7 +183,7 @@ namespace RadioSender
                 string apikey = (string)objectToReceive[0];
                 long eventID = Int64.Parse((string)objectToReceive[1]);
 
-                if (client == null)
+                if (client == null || clientApikey != apikey)
                     CreateClient(apikey);
                 SelectEventNameByIdResponse res = client.SelectEventNameById(new SelectEventNameByIdRequest
                 {
@@ -205,6 +206,14 @@ namespace RadioSender
             catch (InvalidOperationException)
             {
                 Program.MainForm.Invoke(Program.MainForm.esitoCollegamentoDelegate, (object)new string[] { "newLine", "Errore: server Sportident irragiungibile: InvalidOperationException" });
+            }
+            catch (TimeoutException)
+            {
+                Program.MainForm.Invoke(Program.MainForm.esitoCollegamentoDelegate, (object)new string[] { "newLine", "Errore: server Sportident irragiungibile (timeout)" });
+            }
+            catch
+            {
+                Program.MainForm.Invoke(Program.MainForm.esitoCollegamentoDelegate, (object)new string[] { "newLine", "Errore generico server Sportident" });
             }
         }
 
