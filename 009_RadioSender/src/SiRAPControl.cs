@@ -35,11 +35,11 @@ namespace RadioSender
                 if (!permission.IsUnrestricted())
                     permission.Demand();
 
-                _server = new TcpListener(System.Net.IPAddress.Parse("0.0.0.0"), port);
+                TcpListener testServer = new TcpListener(System.Net.IPAddress.Parse("0.0.0.0"), port);
                 // Start then Stop only checks that the port can be bound, and frees it again for
                 // the real server.
-                _server.Start();
-                _server.Stop();
+                testServer.Start();
+                testServer.Stop();
 
                 Program.MainForm.Invoke(Program.MainForm.esitoCollegamentoDelegate, (object)new string[] { "newLine", "SIRAP ok" });
             }
@@ -133,20 +133,26 @@ namespace RadioSender
 
 
         /// <summary>
-        /// A single Receive is treated as one whole message, with fields at fixed offsets:
-        /// competitor id in bytes 1-20 (NUL-padded ASCII), passing number at 21, control code at
-        /// 22-23, time of day in ms at 24-27, identifier at 28-31 and timestamp at 32-35, all
-        /// little-endian on the usual Windows platform.
+        /// One message is 36 bytes, read whole even when it arrives in several parts, with fields
+        /// at fixed offsets: competitor id in bytes 1-20 (NUL-padded ASCII), passing number at 21,
+        /// control code at 22-23, time of day in ms at 24-27, identifier at 28-31 and timestamp at
+        /// 32-35, all little-endian on the usual Windows platform.
         /// </summary>
         private static void HandleMessage(Socket _sock)
         {
-            Byte[] buffer = new Byte[1024];
-            // Zero bytes means the peer closed the connection; closing here makes sock.Connected
-            // false and ends the client thread.
-            if (_sock.Receive(buffer) == 0)
+            Byte[] buffer = new Byte[36];
+            int letti = 0;
+            while (letti < buffer.Length)
             {
-                _sock.Close();
-                return;
+                // Zero bytes means the peer closed the connection; closing here makes sock.Connected
+                // false and ends the client thread.
+                int n = _sock.Receive(buffer, letti, buffer.Length - letti, SocketFlags.None);
+                if (n == 0)
+                {
+                    _sock.Close();
+                    return;
+                }
+                letti += n;
             }
 
             string competitorId = Encoding.ASCII.GetString(buffer.Skip(1).Take(20).ToArray()).Replace("\0", string.Empty).Trim();

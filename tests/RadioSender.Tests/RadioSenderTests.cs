@@ -239,6 +239,41 @@ namespace RadioSender.Tests
             });
         }
 
+        /// <summary>A frame that arrives in two parts is read whole.</summary>
+        [Fact]
+        public void SirapFrameInTwoPartsIsForwardedOnce()
+        {
+            UiTest.RunUi(() =>
+            {
+                using (var web = new Web())
+                {
+                    int port = FreePort();
+                    MainForm form = Open(web.Port);
+                    Check(form, "chkSirap");
+                    form.SIRAP_server_port.Text = port.ToString();
+                    form.connect_btn.PerformClick();
+                    Assert.True(UiTest.Wait(() => Log(form).Contains("Server SIRAP inizializzato")));
+                    byte[] frame = new byte[36];
+                    BitConverter.GetBytes((short)31).CopyTo(frame, 22);
+                    BitConverter.GetBytes(4567).CopyTo(frame, 24);
+                    BitConverter.GetBytes(3600000).CopyTo(frame, 32);
+                    using (var client = new TcpClient("127.0.0.1", port) { NoDelay = true })
+                    {
+                        Assert.True(UiTest.Wait(() => Log(form).Contains("SIRAP Connesso client")));
+                        client.GetStream().Write(frame, 0, 20);
+                        DateTime pausa = DateTime.Now.AddMilliseconds(500);
+                        UiTest.Wait(() => DateTime.Now > pausa);
+                        client.GetStream().Write(frame, 20, 16);
+                        Assert.True(UiTest.Wait(() => web.Requests.Count == 1));
+                    }
+                    Assert.True(UiTest.Wait(() => Log(form).Contains("si è disconnesso")));
+                    form.connect_btn.PerformClick();
+                    form.Close();
+                    Assert.Equal(new[] { "/radiotime.html?card=4567&time=10:00:00.000&point=31" }, web.Sorted);
+                }
+            });
+        }
+
         /// <summary>
         /// The service's error for an unknown event is shown; the stamps of the event, old and new,
         /// are forwarded with their milliseconds, a finish-mode stamp to finish.html.
