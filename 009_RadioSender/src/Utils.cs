@@ -139,7 +139,7 @@ namespace RadioSender
             int EntriesRead = 0;
             int HadMore = 0;
             int ResumeHandle = 0;
-            int offset;
+            long offset;
             int SERVER_INFO_100_STRUCTURE_SIZE;
 
             SERVER_INFO_100_STRUCTURE_SIZE = Marshal.SizeOf(typeof(_SERVER_INFO_100));
@@ -154,7 +154,7 @@ namespace RadioSender
                     for (int i = 0; i < HadMore; i++)
                     {
                         Console.WriteLine(i + "/" + HadMore);
-                        offset = (int)SERVER_INFO_100_STRUCTURE + (i * SERVER_INFO_100_STRUCTURE_SIZE);
+                        offset = SERVER_INFO_100_STRUCTURE.ToInt64() + ((long)i * SERVER_INFO_100_STRUCTURE_SIZE);
                         _SERVER_INFO_100 svrInfo100 = (_SERVER_INFO_100)Marshal.PtrToStructure(new IntPtr(offset), typeof(_SERVER_INFO_100));
                         tmpList.Add(svrInfo100.sv100_name);
                     }
