@@ -28,7 +28,7 @@ namespace Obterex.Engine.Compare
             {
                 // Per mettere dopo chi non ha iscrizioni o non ha mai punteggiato
                 if(!x.MyData.ContainsKey("PuntiGssTrail"))
-                    return 1;
+                    return y.MyData.ContainsKey("PuntiGssTrail") ? 1 : 0;
                 else
                     return -1;
             }
