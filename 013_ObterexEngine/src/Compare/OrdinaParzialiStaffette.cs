@@ -45,7 +45,7 @@ namespace Obterex.Engine.Compare
 
             // A team with no split for this leg ranks after one that has it.
             if (!x.Parziali.ContainsKey(frazione))
-                return 1;
+                return y.Parziali.ContainsKey(frazione) ? 1 : 0;
 
             DatiPosizioneStaffetta x1 = x.Parziali[frazione];
 
