@@ -30,12 +30,13 @@ namespace Obterex.Engine.Compare
 				return 0;
 
 			TimeSpan xp;
+			TimeSpan yp;
+			bool hasY = y.PuntiRadioRelative.TryGetValue(Point, out yp);
 			// An athlete without a time at this point sorts before one that has a time.
 			if (!x.PuntiRadioRelative.TryGetValue(Point, out xp))
-				return -1;
+				return hasY ? -1 : 0;
 
-			TimeSpan yp;
-			if (!y.PuntiRadioRelative.TryGetValue(Point, out yp))
+			if (!hasY)
 				return 1;
 
 			// Adding the start time turns relative times into times of day, so the order follows
