@@ -38,15 +38,17 @@ namespace Obterex.Engine.Compare
 				if (x.Nazione != y.Nazione)
 					return string.Compare(x.Nazione, y.Nazione);
 
-				// In SoloCodice mode equal codes fall through and return 1, never 0.
+				// Equal codes compare as equal in both modes.
 				if (x.Codice == y.Codice)
 					return 0;
 			}
 
 			if (x.Codice < y.Codice)
 				return -1;
-			else
+			else if (x.Codice > y.Codice)
 				return 1;
+			else
+				return 0;
 		}
 		#endregion
 	}
