@@ -36,7 +36,7 @@ namespace Obterex.Engine.Compare
 
 			// Athletes with no split at this index go last.
 			if (x.Splits.Count <= IdSplit)
-				return 1;
+				return y.Splits.Count <= IdSplit ? 0 : 1;
 
 			if (y.Splits.Count <= IdSplit)
 				return -1;
@@ -55,7 +55,7 @@ namespace Obterex.Engine.Compare
 			{
 				// Zero or negative times count as missing and go last.
 				if (x.Splits[IdSplit].TimeProgress.TotalSeconds <= 0)
-					return 1;
+					return y.Splits[IdSplit].TimeProgress.TotalSeconds <= 0 ? 0 : 1;
 
 				if (y.Splits[IdSplit].TimeProgress.TotalSeconds <= 0)
 					return -1;
@@ -65,7 +65,7 @@ namespace Obterex.Engine.Compare
 			else
 			{
 				if (x.Splits[IdSplit].TimeSplit.TotalSeconds <= 0)
-					return 1;
+					return y.Splits[IdSplit].TimeSplit.TotalSeconds <= 0 ? 0 : 1;
 
 				if (y.Splits[IdSplit].TimeSplit.TotalSeconds <= 0)
 					return -1;
