@@ -39,7 +39,7 @@ public class DatiAlertTime : DatiSalvaBase
 		XmlNode xmlNode = data.SelectSingleNode("alert");
 		if (xmlNode != null)
 		{
-			base.FromXml(data);
+			base.FromXml(xmlNode);
 			Tempi = GetListTime("times", xmlNode);
 			Codici = GetListInt("codes", xmlNode);
 		}
