@@ -1038,8 +1038,8 @@ namespace Obterex.Engine.Dati
                 PunteggioTrail -= PenalitaTrail;
                 PunteggioTrail -= PenalitaExtraTrail;
                 // Every error or penalty counts as 60 seconds: 2 wrong answers, 1 overtime penalty
-                // and 0 extra with 30 s of time give 210.
-                TempoAggregatoTrail = (erroriNonT + PenalitaTrail + PenalitaExtraTrail) * 60 + TempoTrail;
+                // and 0 extra give 180, and 30 s of time added at the end give 210.
+                TempoAggregatoTrail = (erroriNonT + PenalitaTrail + PenalitaExtraTrail) * 60;
             }
 
             //Sprint mode calculation
@@ -2207,9 +2207,8 @@ namespace Obterex.Engine.Dati
                         passaggio++;
                         if (passaggio == att.Passaggio)
                         {
-                            TimeSpan ts = TempoSplit[i];
-                            if(i > 0)
-                                ts -= TempoSplit[i-1];
+                            TimeSpan ts = TempoSplit[i + 1];
+                            ts -= TempoSplit[i];
 
                             if (ts < att.TempoMin && ts.TotalSeconds > 0)
                                 return true;
