@@ -122,6 +122,59 @@ namespace Engine.Tests
         }
 
         [Fact]
+        public void RaceFolderKeepsDeletedTeamsOutAndRefusesUnreadableAthletes()
+        {
+            DatiGara g = TestEnv.NuovaGara();
+            TestEnv.Atleta(g, "Rossi", 40);
+            g.AddStaffetta(new DatiStaffetta(g));
+            string dir = TestEnv.File(Guid.NewGuid().ToString("N"));
+            g.Salva(dir);
+            g.Staffette.Clear();
+            g.Salva(dir);
+
+            DatiGara letta = new DatiGara(g.IdGara);
+            letta.Apri(dir);
+            Assert.Empty(letta.Staffette);
+            Assert.Single(letta.Atleti);
+
+            File.WriteAllText(Path.Combine(dir, "Gara" + g.IdGara, "Atleti.xml"), "<atleti><atleta>");
+            Assert.ThrowsAny<XmlException>(() => new DatiGara(g.IdGara).Apri(dir));
+        }
+
+        [Fact]
+        public void MinimumLegIsTheLegBetweenTheTwoControls()
+        {
+            DatiGara g = TestEnv.NuovaGara();
+            DatiAtleta a = TestEnv.Atleta(g, "Rossi", 40);
+            a.TempoSplit[1] = TimeSpan.FromMinutes(5);
+            a.TempoSplit[2] = TimeSpan.FromMinutes(6);
+            DatiTrattaMinima tratta = new DatiTrattaMinima { Punto1 = 32, Punto2 = 33, TempoMin = TimeSpan.FromMinutes(2) };
+
+            string msg;
+            Assert.True(a.ControlloTempoMinimo(new List<DatiTrattaMinima> { tratta }, out msg));
+        }
+
+        [Fact]
+        public void PreOTimedAnswersCountOnceInTheAggregateTime()
+        {
+            DatiGara g = TestEnv.NuovaGara();
+            g.TrailMode = TrailMode.PreO;
+            DatiPercorso per = g.GetPercorso(g.GetCategoria("M21"));
+            per.PuntiTrail.Add(new DatiPuntoPercorsoTrail { Corretto = "A", ATempo = true });
+            per.PuntiTrail.Add(new DatiPuntoPercorsoTrail { Corretto = "B" });
+            DatiAtleta a = TestEnv.Atleta(g, "Rossi", 40);
+            a.AllineaPuntiTrail(g);
+            a.PuntiTrail[0].Risposta = "A";
+            a.PuntiTrail[0].Tempo = 300;
+            a.PuntiTrail[1].Risposta = "C";
+
+            a.CalcolaPuntiTrail(g);
+
+            Assert.Equal(30, a.TempoTrail);
+            Assert.Equal(90, a.TempoAggregatoTrail);
+        }
+
+        [Fact]
         public void MultiDayTotalIsTheSumOfTheStages()
         {
             MyEngine.Instance.NuovoProgetto(TestEnv.File("md.og4"), TypeProgetto.MultiDays);

@@ -942,10 +942,14 @@ namespace Obterex.Engine.Dati
 
         private void SalvaStaffette(string dir)
         {
-            // With no teams and no relay bibs the file is not written, so an old Staffette.xml
-            // stays on disk.
-            if (Staffette.Count <= 0 && PettoraliStaffetta.Count <= 0) return;
+            // With no teams and no relay bibs the file is not written, and an old Staffette.xml
+            // is removed from disk.
             string file = Path.Combine(dir, "Staffette.xml");
+            if (Staffette.Count <= 0 && PettoraliStaffetta.Count <= 0)
+            {
+                if (File.Exists(file)) File.Delete(file);
+                return;
+            }
             System.Xml.XmlWriter writer = GetWriter(file);
             writer.WriteStartDocument(true);
             writer.WriteStartElement("staffette");
@@ -1153,16 +1157,12 @@ namespace Obterex.Engine.Dati
         private void ApriFileAtleti(string dir)
         {
             string file = Path.Combine(dir, "Atleti.xml");
+            if (!File.Exists(file)) return;
 
+            // An unreadable file stops the opening, so a later save cannot overwrite it with no
+            // athletes.
             System.Xml.XmlDocument doc = new System.Xml.XmlDocument();
-            try
-            {
-                doc.Load(file);
-            }
-            catch
-            {
-                return;
-            }
+            doc.Load(file);
 
             foreach (System.Xml.XmlNode node in doc.SelectNodes("atleti/atleta"))
             {
@@ -3223,9 +3223,9 @@ namespace Obterex.Engine.Dati
             int catMin = tempoPartenza.Minutes; 
             // When a previous category on the same course already reserved minutes, the new one
             // starts after them; otherwise it starts at the course's own start offset.
-            if (percorso.MinAggiunti > 0)
+            if (percorso != null && percorso.MinAggiunti > 0)
                 catMin += percorso.MinAggiunti;
-            else
+            else if (percorso != null)
                 catMin += percorso.MinPartenza;
 
             int catOra = tempoPartenza.Hours;
@@ -3252,7 +3252,8 @@ namespace Obterex.Engine.Dati
             }
 
             //aggiungo un ulteriore intervallo, altimenti il prossimo partirebbe troppo vicino
-            percorso.MinAggiunti = (int)Math.Ceiling(maxpart.TotalMinutes + (intervallo / 60d)) - (int)Math.Floor(tempoPartenza.TotalMinutes);
+            if (percorso != null)
+                percorso.MinAggiunti = (int)Math.Ceiling(maxpart.TotalMinutes + (intervallo / 60d)) - (int)Math.Floor(tempoPartenza.TotalMinutes);
             
         }
 
@@ -3610,18 +3611,17 @@ namespace Obterex.Engine.Dati
 
             foreach (DatiAtleta atleta in atleti)
             {
-                // The athlete that opens a new minute is not added to atletiMinuto, so only the
-                // second and later starters of each minute are compared, and the last minute is
-                // never checked.
+                // Every athlete joins the list of its start minute, and each minute is checked
+                // when the next one opens; the last minute is checked after the loop.
                 if (minuto != atleta.TempoPartenza)
                 {
                     VerificaConflitti(minuto, atletiMinuto, errori);
                     minuto = atleta.TempoPartenza;
                     atletiMinuto.Clear();
                 }
-                else
-                    atletiMinuto.Add(atleta);
+                atletiMinuto.Add(atleta);
             }
+            VerificaConflitti(minuto, atletiMinuto, errori);
         }
 
         /// <summary>
@@ -4829,7 +4829,7 @@ namespace Obterex.Engine.Dati
 
             List<DatiAtleta> atleti = GetPosizioni(categoria, raceTime);
 
-            if (atleta.TempoArrivo < raceTime)
+            if (atleta.TempoArrivo > TimeSpan.Zero && atleta.TempoArrivo < raceTime)
                 return atleta.Posizione;
 
             TimeSpan tempoCorso = raceTime - atleta.TempoPartenza;
