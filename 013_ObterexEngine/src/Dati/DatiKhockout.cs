@@ -234,11 +234,11 @@ namespace Obterex.Engine.Dati
                         }
                         if (IscriviQFOthers)
                         {
-                            // The counter jumps to 100 so non-qualifier bibs start above 100. When
+                            // The counter is set so non-qualifier bibs follow the same
+                            // PettoraleBase + 100 + nc sequence as non-classified athletes. When
                             // IscriviQFOthers is false, cat stays null and AddAtleta skips the
                             // athlete.
-                            if (atletaQuarti < 100)
-                                atletaQuarti = 100;
+                            atletaQuarti = 99;
                             cat = CatQFOthers;
                             start = DTQFOthers;
                             nc++;
@@ -386,11 +386,9 @@ namespace Obterex.Engine.Dati
                                 lm.T("Verificare atleti '{0}' '{1}': tempo di qualificazione uguale",
                                 atPrecedente.GetNome(), atleta.GetNome() + " (NQ)")));
                         }
-                        // For a non-qualifier, the counter becomes 100 + nc, so its bib is
-                        // PettoraleBase + offset + 100 + nc. This can overlap bibs given by the
-                        // non-CLA branch, which uses PettoraleBase + 100 + nc with no offset.
-                        if (atletaQ < 100)
-                            atletaQ = 100 + nc;
+                        // For a non-qualifier, the counter is set so its bib is
+                        // PettoraleBase + 100 + nc, the same sequence as the non-CLA branch.
+                        atletaQ = 100 + nc - offsetPettorali;
                         if (IscriviQFOthers)
                         {
                             cat = CatQFOthers;
@@ -505,8 +503,7 @@ namespace Obterex.Engine.Dati
                                 lm.T("Verificare atleti '{0}' '{1}': tempo di qualificazione uguale",
                                 atPrecedente.GetNome(), atleta.GetNome() + " (NQ)")));
                         }
-                        if (atletaSF < 100)
-                            atletaSF = 100 + nc;
+                        atletaSF = 100 + nc - offsetPettorali;
                         if (IscriviSFOthers)
                         {
                             cat = CatSFOthers;
@@ -549,9 +546,9 @@ namespace Obterex.Engine.Dati
                 errori.Add(new DatiErrore(TypeErrore.Errore, lm.T("Categoria qualificazione mancante")));
                 return errori;
             }
-            // Unlike the other paths, no CancellaAtletiSemifinale call is made here. Existing
-            // entries in the SF categories stay and new ones are added on top.
+            // As in the other paths, the SF categories are cleared once they are set.
             CreazioneCategorieSF(gara, SelQF1);
+            CancellaAtletiSemifinale(gara);
             List<DatiAtleta> posizioni = garaSorgente.GetPosizioni(SelQF1, false);
             int atletaSF = 1;
             int nc = 0;
@@ -603,8 +600,7 @@ namespace Obterex.Engine.Dati
                     default:
                         if (IscriviSFOthers)
                         {
-                            if (atletaSF < 100)
-                                atletaSF = 100;
+                            atletaSF = 99;
                             cat = CatSFOthers;
                             start = DTSFOthers;
                             nc++;
@@ -695,8 +691,7 @@ namespace Obterex.Engine.Dati
                                 lm.T("Verificare atleti '{0}' '{1}': tempo di qualificazione uguale",
                                 atPrecedente.GetNome(), atleta.GetNome() + " (NQ)")));
                         }
-                        if (atletaF < 100)
-                            atletaF = 100 + nc;
+                        atletaF = 100 + nc - offsetPettorali;
                         if (IscriviFinalOthers)
                         {
                             cat = CatFinalOthers;
