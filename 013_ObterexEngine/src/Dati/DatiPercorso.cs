@@ -453,10 +453,10 @@ namespace Obterex.Engine.Dati
                 DatiPercorso percorso = gara.GetPercorso(f);
                 if (percorso != null)
                 {
-                    for (int i = 0; i < percorso.NumeroPunti; i++)
+                    for (int i = 0; i < percorso.NumeroPunti && NumeroPunti < MAX_PUNTI; i++)
                     {
-                        // Controls of the legs are appended in order; the total must stay within
-                        // MAX_PUNTI or the array index overflows.
+                        // Controls of the legs are appended in order; controls beyond MAX_PUNTI
+                        // are not added.
                         SequenzaPunti[NumeroPunti] = percorso.SequenzaPunti[i];
                         NumeroPunti++;
                     }
