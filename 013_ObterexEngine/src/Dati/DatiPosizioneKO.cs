@@ -19,8 +19,8 @@ namespace Obterex.Engine.Dati
         }
 
         /// <summary>
-        /// Athletes with no entry in posizioni sort before those with one; when both are missing, x
-        /// sorts first.
+        /// Athletes with no entry in posizioni sort before those with one; when both are missing, they
+        /// compare equal.
         /// </summary>
         public static int Compare(DatiAtleta x, DatiAtleta y, Dictionary<string, DatiPosizioneKO> posizioni, bool controllaQualificazione)
         {
@@ -41,7 +41,7 @@ namespace Obterex.Engine.Dati
                 DatiPosizioneKO posX;
                 if (!posizioni.TryGetValue(GetKey(x), out posX))
                 {
-                    return -1;
+                    return posizioni.ContainsKey(GetKey(y)) ? -1 : 0;
                 }
                 DatiPosizioneKO posY;
                 if (!posizioni.TryGetValue(GetKey(y), out posY))
