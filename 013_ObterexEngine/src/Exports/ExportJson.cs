@@ -410,6 +410,7 @@ namespace Obterex.Engine.Exports
         private void CopyFolder(DirectoryInfo di, string folder)
         {
             if (!di.Exists) return;
+            Directory.CreateDirectory(folder);
             foreach (var fi in di.GetFiles())
             {
                 try
