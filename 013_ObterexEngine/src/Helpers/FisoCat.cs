@@ -46,7 +46,7 @@ namespace Obterex.Engine.Helpers
             if(string.Compare(nome, NomeBreve, StringComparison.InvariantCultureIgnoreCase) == 0)
                 return true;
 
-            if (verificaAncheCompatibili)
+            if (!verificaAncheCompatibili)
                 return false;
 
             nome = nome.ToUpper(CultureInfo.InvariantCulture);

@@ -61,7 +61,7 @@ namespace Obterex.Engine.Managers
         {
             foreach (List<FisoCat> cats in GetCategoriaGare().Values)
                 foreach (FisoCat fc in cats)
-                    if (fc.VerficaCompatibilita(categoria.Nome, false)) return fc.NomeBreve;
+                    if (fc.VerficaCompatibilita(categoria.Nome, true)) return fc.NomeBreve;
             return categoria.NomeBreve;
         }
 
