@@ -54,7 +54,7 @@ namespace Obterex.Engine.Ui
 
         private void LstGareDoubleClick(object sender, EventArgs e)
         {
-            if (lstGare.SelectedIndex < 0) return;
+            if (lstGare.SelectedIndex < 0 || !cmdOk.Enabled) return;
             // The list index maps directly onto Gare because the items were added in the same
             // order.
             Gara = MyEngine.Instance.Progetto.Gare[lstGare.SelectedIndex];
