@@ -201,8 +201,8 @@ namespace Obterex.Impex
 
         private void WriteSplitTime(XmlWriter writer, DatiAtleta atleta, int code, int id, Obterex.Engine.Enums.TypeGara type, List<int> usati)
         {
-            // Course positions beyond the athlete's punch count get no Time element.
-            if (id >= atleta.NumeroPunti)
+            // In the positional race types, course positions beyond the athlete's punch count get no Time element.
+            if (id >= atleta.NumeroPunti && (type == Obterex.Engine.Enums.TypeGara.Normale || type == Obterex.Engine.Enums.TypeGara.Staffetta))
             {
                 return;
             }

@@ -215,5 +215,24 @@ namespace Impex.Tests
             Assert.Equal("OK", persone[0].SelectSingleNode("Result/CompetitorStatus/@value").Value);
             Assert.Equal("DidNotFinish", persone[1].SelectSingleNode("Result/CompetitorStatus/@value").Value);
         }
+
+        [Fact]
+        public void Iof203ScoreSplitsTakePunchesInAnyOrder()
+        {
+            DatiGara g = TestEnv.NuovaGara();
+            g.TipoGara = TypeGara.Score;
+            DatiAtleta a = TestEnv.Atleta(g, 1, "Rossi", 0, 45);
+            a.NumeroPunti = 2;
+            a.CodicePunto[0] = 33;
+            a.CodicePunto[1] = 31;
+            string file = TestEnv.File("iof203score.xml");
+
+            ExportIof203.Instance.ExportResults(file, g);
+            XmlDocument doc = new XmlDocument();
+            doc.Load(file);
+
+            XmlNodeList split = doc.SelectNodes("/ResultList/ClassResult/PersonResult/Result/SplitTime");
+            Assert.Equal(new[] { "0:02:00", "", "0:01:00" }, split.Cast<XmlNode>().Select(x => x.SelectSingleNode("Time")?.InnerText ?? ""));
+        }
     }
 }
