@@ -47,7 +47,7 @@ namespace Obterex.Impex {
             foreach (DatiAtleta da in gara.GetPosizioniSplit(categoria)) {
                 sw.Write("{0},", da.Nome.Replace(",", ""));
                 sw.Write("{0},", da.Cognome.Replace(",", ""));
-                sw.Write("{0},", da.Societa);
+                sw.Write("{0},", (da.Societa ?? "").Replace(",", ""));
                 // Only hours and minutes of the start time are written; seconds are dropped.
                 sw.Write("{0:D2}:{1:D2},", da.TempoPartenza.Hours, da.TempoPartenza.Minutes);
 
