@@ -407,7 +407,7 @@ namespace Obterex.Impex
                 return;
             DatiAtleta team = atleta.MyAtleta;
 
-            if ( at == null )
+            if ( team == null )
                 return;
 
             writer.Write( ",\"mdRaces\":[" );
@@ -433,7 +433,7 @@ namespace Obterex.Impex
             // The overall time and score appear only once the competitor is classified in at least
             // gareValide races.
             if ( at.GareClassificato >= gareValide ) {
-                writer.Write( ",\"mdTime\":{0}", at.TempoTotale.TotalSeconds );
+                writer.Write( string.Format( CultureInfo.InvariantCulture, ",\"mdTime\":{0}", at.TempoTotale.TotalSeconds ) );
                 writer.Write( string.Format( CultureInfo.InvariantCulture, ",\"mdScore\":{0}", at.Punti ) );
             }
         }
