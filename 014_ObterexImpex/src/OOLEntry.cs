@@ -52,7 +52,7 @@ namespace Obterex.Impex
             ClubId = GetNodeValue(node, "clubId", 0);
             WreId = GetNodeValue(node, "wreId");
             // -1 stands for no custom fee, because 0 is a real fee.
-            CustomEntryFee = GetNodeValue(node, "customEntryFee", -1);
+            CustomEntryFee = GetNodeValue(node, "customEntryFee", -1d);
             IsLocked = GetNodeValue(node, "isLocked", 0) == 1;
             ChipNumber = GetNodeValue(node, "chipNumber", 0);
             // Dates that are missing or malformed become DateTime's default value.
