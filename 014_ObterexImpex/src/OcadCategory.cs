@@ -49,7 +49,7 @@ namespace Obterex.Impex
 					name = value;
 					index = false;
 				} else {
-					switch (value.Substring (0, 1)) {
+					switch (value.Length > 0 ? value.Substring (0, 1) : "") {
 					case "c":
 						course = value.Substring (1);
 						break;
