@@ -186,6 +186,7 @@ namespace Obterex.Impex
 					// into nested variations. One element of that branch is measured.
 					while (obj_value != null) {
 						var branch = obj_value.branches [0];
+						obj_value = null;
 						foreach (var objs in branch.objects) {
 							if (objs is Element.Variation) {
 								obj_value = (Element.Variation)branch.objects [0];
@@ -220,7 +221,7 @@ namespace Obterex.Impex
 				if (counter == 0) { 
 					name = value; 
 				} else {
-					switch (value.Substring (0, 1)) {
+					switch (value.Length == 0 ? "" : value.Substring (0, 1)) {
 					case "C":
 						this.climb = int.Parse (value.Substring (1));
 						break;
@@ -328,7 +329,7 @@ namespace Obterex.Impex
 						break;
 					}
 				}
-				if (point == null) {
+				if (point == null || point.coordinates_byte == null) {
 					return;
 				}
 				var length = 0.0;
@@ -353,7 +354,7 @@ namespace Obterex.Impex
 					}
 				}
 				// Records the end of the last top-level marked route for lengthFromLastToFinish.
-				if (lastMarkedRouteCode.Equals (obj.value)) {
+				if (obj.value.Equals (lastMarkedRouteCode)) {
 					this.lastMarkedRouteLastCoords = lastCoordinates;
 					this.lastMarkedRouteLength = length;
 				}
@@ -388,17 +389,22 @@ namespace Obterex.Impex
         }
 		
 		/// <summary>
-		/// Distance in metres to the last finish: from the end of the last marked route if there is
-		/// one, otherwise from the last control with coordinates. Stays -1 if neither is found.
+		/// Distance in metres to the last finish: from the end of the last marked route if one comes
+		/// after the last control, otherwise from the last control with coordinates. Stays -1 if
+		/// neither is found.
 		/// </summary>
 		private void lengthFromLastToFinish() {
 			this.fromLastToFinish = -1;
 			int[] finishCoords = null;
 			int[] controlCoords = null;
+			var markedAfterControl = false;
 			var temp = new List<Element>(this.courseObjects);
 			// Scanning from the end finds the last finish and the last control first.
 			temp.Reverse();
 			foreach (var obj in temp) {
+				if (obj.type.Equals ("m")) {
+					markedAfterControl = true;
+				}
 				if (obj.type.Equals ("f")) { //è finish
 					var code = (string)obj.value;
 					foreach (var point in this.controlsInfo) {
@@ -433,7 +439,7 @@ namespace Obterex.Impex
 			if ((lastMarkedRouteLastCoords == null) && (controlCoords == null)) {
 				return;
 			}
-			if (lastMarkedRouteLastCoords != null) {
+			if (markedAfterControl && lastMarkedRouteLastCoords != null) {
 				double length = 0.0;
 				// The marked route's own length is added before the straight line to the finish.
 				length += lastMarkedRouteLength + Math.Sqrt(Math.Pow (finishCoords [0] - lastMarkedRouteLastCoords [0], 2) + Math.Pow (finishCoords [1] - lastMarkedRouteLastCoords [1], 2));

@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using System.Threading.Tasks;
 using Obterex.Engine.Dati;
 using Obterex.Engine.Enums;
 using Obterex.Impex;
@@ -50,6 +51,15 @@ namespace Impex.Tests
             Assert.Null(g.GetPercorso("W21"));
             Exception ex = Assert.Throws<Exception>(() => ImportOcad10.Instance.GetPercorsi(file));
             Assert.Contains("Riga 1", ex.Message);
+        }
+
+        [Fact]
+        public void OcadCourseWithEmptyBranchAndTrailingTabIsRead()
+        {
+            Task<OcadCourse> t = Task.Run(() => new OcadCourse("A\ts1\tl\tb\tp\tf1\t", 10000, new List<OcadControlPoint>()));
+
+            Assert.True(t.Wait(5000));
+            Assert.Equal(new[] { "s", "l", "f" }, t.Result.courseObjects.Select(x => x.type));
         }
 
         [Fact]
