@@ -51,6 +51,8 @@ namespace Obterex.Iscrizioni
                 if (res == DialogResult.Yes)
                 {
                     Salva();
+                    if (AtletiList.Count > 0)
+                        e.Cancel = true;
                 }
                 else if (res == DialogResult.Cancel)
                 {

@@ -184,8 +184,8 @@ namespace Iscrizioni.Tests
 
         /// <summary>
         /// A save that fails (the output folder is a file) is reported and keeps the entries
-        /// pending; once the folder is right a save writes them, and the backup holds every saved
-        /// entry but none still pending.
+        /// pending, also when it comes from closing; once the folder is right a save writes them,
+        /// and the backup holds every saved entry but none still pending.
         /// </summary>
         [Fact]
         public void FailedSaveKeepsEntriesPendingAndTheBackupHoldsOnlySavedOnes()
@@ -213,6 +213,11 @@ namespace Iscrizioni.Tests
                     Assert.Single(pending);
                     TestEnv.Click(main, "cmdBackup");
                     Assert.Equal(new[] { "Nessun atleta da salvare." }, r.Messages);
+                    // Closing with Yes and a save that fails again keeps the window and the entry.
+                    main.Close();
+                    Assert.Equal(2, errors.Count);
+                    Assert.False(main.IsDisposed);
+                    Assert.Single(pending);
 
                     output += "-dir";
                     main.Output = output;
