@@ -210,7 +210,7 @@ namespace Obterex.LearnJoy
         {
 
             byte battery;
-            if ((SJYK_GetStationButtor(out battery)) == 0)
+            if ((SJYK_GetStationButtor(out battery)) != 0)
             {
                 throw new LearnJoyException("Error during the Station Battery reading");
             }
@@ -428,11 +428,17 @@ namespace Obterex.LearnJoy
             {
                 // Stops the timer during the scan so a slow read cannot overlap the next tick.
                 Timer.Stop();
-                this.GetStationRecords(this.LastRecordCount + 1);
-                // Set to the count taken before the scan, so records that arrive during the scan
-                // are picked up on the next tick.
-                this.LastRecordCount = recordCount;
-                Timer.Start();
+                try
+                {
+                    this.GetStationRecords(this.LastRecordCount + 1);
+                }
+                finally
+                {
+                    // Set to the count taken before the scan, so records that arrive during the scan
+                    // are picked up on the next tick.
+                    this.LastRecordCount = recordCount;
+                    Timer.Start();
+                }
             }
         }
         #endregion
