@@ -42,13 +42,15 @@ namespace Obterex.LiveCenter
 
         public void Start()
         {
-            // IsConnected only becomes true after the headers arrive, so a second Start before
-            // that launches a second receive loop.
-            if (IsConnected)
+            // IsConnected only becomes true after the headers arrive, so a receive loop that is
+            // still running and not cancelled is also checked before launching another.
+            if (IsConnected || (_receiveTask != null && !_receiveTask.IsCompleted
+                && _cancellationTokenSource != null && !_cancellationTokenSource.IsCancellationRequested))
                 return;
 
-            _cancellationTokenSource = new CancellationTokenSource();
-            _receiveTask = Task.Run(async () => await ReceiveMessages(_cancellationTokenSource.Token));
+            var cts = new CancellationTokenSource();
+            _cancellationTokenSource = cts;
+            _receiveTask = Task.Run(async () => await ReceiveMessages(cts.Token));
         }
 
         public void Stop()
