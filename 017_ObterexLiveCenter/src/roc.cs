@@ -27,6 +27,7 @@ namespace Obterex.LiveCenter
         private bool IsRunning;
         private int LastId;
         private string Url = "";
+        private volatile Thread Worker;
 
 
         public ROC( int eventid, bool requestOldData, string url )
@@ -41,6 +42,7 @@ namespace Obterex.LiveCenter
         public void Start()
         {
             Thread t = new Thread(StartEx);
+            Worker = t;
             t.Start();
         }
 
@@ -58,7 +60,7 @@ namespace Obterex.LiveCenter
         private void StartEx()
         {
             this.IsRunning = true;
-            while (this.IsRunning)
+            while (this.IsRunning && Thread.CurrentThread == Worker)
             {
                 try
                 {
