@@ -32,8 +32,9 @@ namespace Obterex.Net{
         public void AddTime(DatiSITempi tempi){
             lock (Datas){
                 Datas.Add(tempi);
+                if (InProgess) return;
+                InProgess=true;
             }
-            if (InProgess) return;
             StartThead();
         }
         public void Restart(){
@@ -54,8 +55,10 @@ namespace Obterex.Net{
         private void SendTh(){
             DatiSITempi tempo;
             lock (Datas){
-                if (Datas.Count <= 0)
+                if (Datas.Count <= 0){
+                    InProgess=false;
                     return;
+                }
                 tempo=Datas[0];
             }
             InProgess=true;
@@ -117,7 +120,6 @@ namespace Obterex.Net{
         }
         private void Remove(string response){
             try{
-                InProgess=false;
                 lock (Datas){
                     if (Datas.Count > 0)
                         Datas.RemoveAt(0);
@@ -126,6 +128,8 @@ namespace Obterex.Net{
                         Message="";
                         StartThead();
                     }
+                    else
+                        InProgess=false;
                 }
             }
             catch{

@@ -1,4 +1,6 @@
 using System;
+using System.Collections.Generic;
+using System.Linq;
 using System.IO;
 using System.Net;
 using System.Threading;
@@ -104,6 +106,27 @@ namespace Net.Tests
             Assert.Contains("Ok;Rossi Mario;Club;", TestEnv.Get(Port, "finish.html?card=1001&time=10:43:00"));
             Assert.Contains(";00:43:00", TestEnv.Get(Port, "finish.html?card=1001&time=10:43:00"));
             Assert.Contains("Card not valid", TestEnv.Get(Port, "finish.html?card=x&time=10:43:00"));
+        }
+
+        [Fact]
+        public void CardReadsAddedBackToBackEachReachTheProgramOnce()
+        {
+            List<int> cards = new List<int>();
+            ORHttpServer.Server.CardIn += xml =>
+            {
+                XmlDocument doc = new XmlDocument();
+                doc.LoadXml(xml);
+                DatiSITempi letti = new DatiSITempi();
+                letti.FromXml(doc.DocumentElement);
+                lock (cards) cards.Add(letti.Callero);
+            };
+            CalleroResults results = new CalleroResults(Url, 3, false);
+            for (int card = 1001; card <= 1005; card++)
+                results.AddTime(new DatiSITempi { Callero = card, TempoArrivoSportIdent = new TimeSpan(10, 41, 30) });
+            for (int t = 0; t < 100 && results.Queue > 0; t++)
+                Thread.Sleep(100);
+            Thread.Sleep(500);
+            lock (cards) Assert.Equal(new[] { 1001, 1002, 1003, 1004, 1005 }, cards.OrderBy(c => c).ToArray());
         }
 
         [Fact]
