@@ -69,7 +69,7 @@ namespace Obterex.Net
                 if (client != null)
                 {
                     // Reads frames until Read returns null (short read, closed stream or error);
-                    // the client is not closed here.
+                    // the client is closed afterwards.
                     while (true)
                     {
                         var args = new PunchArgs();
@@ -78,6 +78,7 @@ namespace Obterex.Net
                             break;
                         if (OnPunch != null) OnPunch.Invoke(args);
                     }
+                    client.Close();
                 }
                 return;
             };
@@ -128,8 +129,8 @@ namespace Obterex.Net
         }
 
         /// <summary>
-        /// A single Read call must return all 36 bytes; a frame split over several TCP reads gives
-        /// null and ends that client's loop.
+        /// Reads until all 36 bytes have arrived; a stream that ends mid-frame gives null and ends
+        /// that client's loop.
         /// </summary>
         private PunchData Read(TcpClient client)
         {
@@ -139,9 +140,14 @@ namespace Obterex.Net
             try
             {
                 var buffer = new byte[36];
-                int n = stream.Read(buffer, 0, 36);
-                if (n < 36)
-                    return null;
+                int n = 0;
+                while (n < 36)
+                {
+                    int r = stream.Read(buffer, n, 36 - n);
+                    if (r <= 0)
+                        return null;
+                    n += r;
+                }
                 return Parse(buffer);
             }
             catch

@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Concurrent;
+using System.Net.Sockets;
 using System.Threading;
 using Obterex;
 using Obterex.Engine.Dati;
@@ -90,6 +91,32 @@ namespace Net.Tests
             {
                 sirap.Stop();
                 server.Stop();
+            }
+        }
+
+        [Fact]
+        public void SirapFrameArrivingInTwoPartsIsReceived()
+        {
+            int port = TestEnv.FreePort();
+            SirapServer server = new SirapServer(port, 2);
+            BlockingCollection<PunchData> punches = new BlockingCollection<PunchData>();
+            server.OnPunch += args => punches.Add(args.Punch);
+            server.Start();
+            Thread.Sleep(500);
+            byte[] frame = new byte[36];
+            BitConverter.GetBytes((short)31).CopyTo(frame, 22);
+            BitConverter.GetBytes(1001).CopyTo(frame, 24);
+            BitConverter.GetBytes(3600000).CopyTo(frame, 32);
+            using (TcpClient client = new TcpClient("127.0.0.1", port) { NoDelay = true })
+            {
+                client.GetStream().Write(frame, 0, 20);
+                Thread.Sleep(300);
+                client.GetStream().Write(frame, 20, 16);
+                PunchData punch = Take(punches);
+                server.Stop();
+                Assert.Equal(1001, punch.Card);
+                Assert.Equal(31, punch.Control);
+                Assert.Equal(new TimeSpan(10, 0, 0), punch.Time);
             }
         }
 
