@@ -1719,8 +1719,11 @@ namespace Obterex.Prints
                                     newPage = true;
                                 }
 
-                                gfx.DrawLine(p, 2, y - ROW_HEIGHT, 19, y - ROW_HEIGHT);
-                                gfx.DrawLine(p, 2, y - 0.2, 19, y - 0.2);
+                                if (!newPage)
+                                {
+                                    gfx.DrawLine(p, 2, y - ROW_HEIGHT, 19, y - ROW_HEIGHT);
+                                    gfx.DrawLine(p, 2, y - 0.2, 19, y - 0.2);
+                                }
 
                                 y += ROW_HEIGHT;
                             }
@@ -2312,6 +2315,7 @@ namespace Obterex.Prints
             XGraphics gfx = null;
 
             bool parziali = false;
+            int frazioneRichiesta = frazione;
             double y = 0;
             foreach (DatiCategoria cat in gara.Categorie.Values)
             {
@@ -2319,6 +2323,7 @@ namespace Obterex.Prints
                 {
                     newPage = true;
 
+                    frazione = frazioneRichiesta;
                     // Intermediate positions are printed only for full results and only when the
                     // engine option is on. Computing them updates the race data first.
                     if (frazione > 0)
@@ -2658,6 +2663,7 @@ namespace Obterex.Prints
         /// </summary>
         public void StampaClassificaRelayFrazioni(string filepdf, int frazione, DatiGara gara, List<string> categorie)
         {
+            int frazioneRichiesta = frazione;
             PdfDocument pdf = CreateDocument();
 
             DateTime now = DateTime.Now;
@@ -2674,6 +2680,7 @@ namespace Obterex.Prints
                 {
                     newPage = true;
 
+                    frazione = frazioneRichiesta;
                     // The limit is members × legs per athlete; larger requests are cut to it.
                     if (frazione > (cat.Frazionisti * cat.FrazioniAtleta))
                     {
