@@ -38,7 +38,7 @@ Public Class FoglioEtichette
     ''' it is lost on a round trip through XML.
     ''' </summary>
     Public Function ToXml() As String
-        Return String.Format("<et name=""{0}"" ms=""{1}"" ml=""{2}"" so=""{3}"" sv=""{4}"" al=""{5}"" la=""{6}"" no=""{7}"" nv=""{8}"" />", Nome, IntMargineSUP, IntMargineLAT, IntSpazioORI, IntSpazioVER, IntAltezza, IntLarghezza, IntNumeroORI, IntNumeroVER)
+        Return String.Format("<et name=""{0}"" ms=""{1}"" ml=""{2}"" so=""{3}"" sv=""{4}"" al=""{5}"" la=""{6}"" no=""{7}"" nv=""{8}"" />", System.Security.SecurityElement.Escape(Nome), IntMargineSUP, IntMargineLAT, IntSpazioORI, IntSpazioVER, IntAltezza, IntLarghezza, IntNumeroORI, IntNumeroVER)
     End Function
 
     Public Overrides Function ToString() As String

@@ -49,7 +49,7 @@ namespace Obterex.Prints.STD
         public string ToXml()
         {
             return string.Format("<et name=\"{0}\" ms=\"{1}\" ml=\"{2}\" so=\"{3}\" sv=\"{4}\" al=\"{5}\" la=\"{6}\" no=\"{7}\" nv=\"{8}\" />",
-                Nome,
+                System.Security.SecurityElement.Escape(Nome),
                 IntMargineSUP,
                 IntMargineLAT,
                 IntSpazioORI,
