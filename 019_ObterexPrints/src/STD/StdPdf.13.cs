@@ -229,7 +229,7 @@ namespace Obterex.Prints.STD
         {
             // A page is started whenever gfx is null, which is always the case for the first
             // category.
-            if (y - 1.20 < 3 || gfx == null)
+            if (y + 1.20 >= STOP_Y_AREA || gfx == null)
             {
                 CreatePage(document, "PODIO MULTIDAYS", dataStampa, out page, out gfx);
                 y = START_Y_AREA_PRINT;
