@@ -121,6 +121,88 @@ namespace Prints.Tests
             // The last runner's status, then the team's.
             Assert.Contains("BETA1 Anna ITA - OK Nord 21 --:--:-- Missing Punch Missing Punch Report", t);
         }
+
+        [Fact]
+        public void RelayResultAfterALegKeepsTheLegForEachClass()
+        {
+            DatiGara g = TestEnv.NuovaGara();
+            g.TipoGara = TypeGara.Staffetta;
+            g.AddCategoria(new DatiCategoria { Nome = "W21", Percorso = "A" });
+            int n = 0;
+            foreach (string nome in new[] { "M21", "W21" })
+            {
+                g.GetCategoria(nome).Frazionisti = ++n + 1;
+                DatiStaffetta s = new DatiStaffetta(g) { Nome = nome, Pettorale = n };
+                for (int i = 0; i <= n; i++)
+                {
+                    DatiAtleta a = TestEnv.Atleta(g, nome + i, n * 10 + i, 30 * i, 30);
+                    a.Categoria = nome;
+                    a.Frazione = i + 1;
+                    s.Atleti.Add(a.MyId);
+                }
+                g.AddStaffetta(s);
+            }
+            string file = TestEnv.File("staffette-frazione.pdf");
+
+            IOC.Instance.StampaClassificaRelay(file, 3, g, new List<string> { "M21", "W21" });
+
+            // M21 has two legs, so its page is cut to them; W21 keeps the three asked for.
+            string t = TestEnv.Testo(file);
+            Assert.Contains("(After 2 legs)", t);
+            Assert.Contains("(After 3 legs)", t);
+        }
+
+        [Fact]
+        public void StartOrderRowsOpenWithARelayLaunchAthlete()
+        {
+            DatiGara g = TestEnv.NuovaGara();
+            TestEnv.Atleta(g, "Rossi", 101, 12, 40).StaffettaLancio = true;
+            TestEnv.Atleta(g, "Verdi", 102, 14, 35);
+            string file = TestEnv.File("griglia-f1.pdf");
+
+            IOC.Instance.StampaOrdineGrigliaCategorieF1(file, g, new List<string> { "M21" }, StartListOrder.TempoPartenza, 3, false, false, false, false, false);
+
+            string t = TestEnv.Testo(file);
+            Assert.Contains("1- ROSSI ANNA", t);
+            Assert.Contains("2- VERDI ANNA", t);
+        }
+
+        [Fact]
+        public void CoursesAndFirstControlListsFitOnePageAndEmptyRacesStillPrint()
+        {
+            DatiGara g = TestEnv.NuovaGara();
+            foreach (string nome in new[] { "B", "C" })
+            {
+                DatiPercorso per = new DatiPercorso { Nome = nome, NumeroPunti = 1 };
+                per.SequenzaPunti[0] = 31;
+                g.AddPercorso(per);
+            }
+            string file = TestEnv.File("primo-punto.pdf");
+
+            Assert.True(StdPdf.Instance.StampaStatistichePrimoPunto(file));
+            using (var doc = UglyToad.PdfPig.PdfDocument.Open(file))
+                Assert.Equal(1, doc.NumberOfPages);
+
+            g.Categorie.Clear();
+            file = TestEnv.File("punti-vuota.pdf");
+            Assert.True(StdPdf.Instance.StampaPunti(file, false));
+        }
+
+        [Fact]
+        public void CategoryStatisticsPrintTheTotalWhenTheLastCategoryFillsThePage()
+        {
+            // 212 categories, or 64 relay categories with their course, fill four columns to the end.
+            foreach (int n in new[] { 212, 64 })
+            {
+                DatiGara g = TestEnv.NuovaGara();
+                if (n == 64) g.TipoGara = TypeGara.Staffetta;
+                for (int i = 1; i < n; i++)
+                    g.AddCategoria(new DatiCategoria { Nome = "C" + i, Percorso = "A" });
+                foreach (DatiCategoria c in g.Categorie.Values) c.Percorsi.Add("A");
+
+                Assert.True(StdPdf.Instance.StampaStatistichePercorsi(TestEnv.File("statistiche" + n + ".pdf")));
+            }
+        }
     
         [Fact]
         public void VideoResultFramesShowTenAthletesEach()

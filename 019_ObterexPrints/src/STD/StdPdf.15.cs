@@ -424,7 +424,7 @@ namespace Obterex.Prints.STD
 							{
 								CreatePage(document, "STATISTICHE PRIMO PUNTO", date, out page, out gfx);
 								y = START_Y_AREA_PRINT;
-								numCol = 0;
+								newPage = false;
 							}
 							else
 							{
@@ -529,6 +529,12 @@ namespace Obterex.Prints.STD
 					firstStamp = true;
 				}
 			}
+			if (cambioPagina)
+			{
+				CreatePage(document, "STATISTICHE CATEGORIE-PERCORSI", dataStampa, out page, out gfx);
+				y = START_Y_AREA_PRINT;
+				cambioPagina = false;
+			}
 			// Half a row of space separates the subtotal from the last row.
 			y += ROW_HEIGHT / 2;
 			gfx.DrawString(subTotaliSx.Nome, FontHeader10B, XBrushes.Black, 0.5 + offset, y);
@@ -585,6 +591,12 @@ namespace Obterex.Prints.STD
 					}
 					firstStamp = true;
 				}
+			}
+			if (cambioPagina)
+			{
+				CreatePage(document, "STATISTICHE CATEGORIE-PERCORSI", dataStampa, out page, out gfx);
+				y = START_Y_AREA_PRINT;
+				cambioPagina = false;
 			}
 			y += 0.3;
 			gfx.DrawString(subTotaliSx.Nome, FontHeader10B, XBrushes.Black, 0.5 + offset, y);
