@@ -292,7 +292,7 @@ namespace Obterex.Prints.STD
       bool classificaPunti)
         {
             string grado = grado1 ? "1° GRADO" : "2° GRADO";
-            if (y - 1.2 < 2.0)
+            if (y + 1.2 > 28.0)
             {
                 this.CreatePage(document, this.LMP.T(titolo), dataStampa, out page, out gfx, PdfSharp.PageOrientation.Portrait);
                 y = 3.1D;
@@ -352,7 +352,7 @@ namespace Obterex.Prints.STD
                     }
                     y += 0.4D;
                 }
-                if (y < 3.8000000000000003)
+                if (y > 28.0 - 3.8000000000000003)
                 {
                     cambioPagina = true;
                     this.CreatePage(document, this.LMP.T(titolo), dataStampa, out page, out gfx, PdfSharp.PageOrientation.Portrait);
@@ -444,7 +444,7 @@ namespace Obterex.Prints.STD
       string titolo)
         {
             string grado = grado1 ? "1° GRADO" : "2° GRADO";
-            if (y - 3.2 < 2.0)
+            if (y + 3.2 > 28.0)
             {
                 this.CreatePage(document, this.LMP.T(titolo), dataStampa, out page, out gfx, PdfSharp.PageOrientation.Portrait);
                 y = 3.1D;
@@ -501,7 +501,7 @@ namespace Obterex.Prints.STD
                 ++posizione;
                 // Rows here are 0.6 apart (0.1 + 0.5), with no athlete lines.
                 y += 0.5D;
-                if (y < 3.8000000000000003)
+                if (y > 28.0 - 3.8000000000000003)
                 {
                     cambioPagina = true;
                     this.CreatePage(document, this.LMP.T(titolo), dataStampa, out page, out gfx, PdfSharp.PageOrientation.Portrait);
