@@ -676,9 +676,9 @@ namespace Obterex.Prints.STD
                 // cast to long drops any fraction of a tick.
                 TimeSpan ts = new TimeSpan((long)(TimeSpan.TicksPerMillisecond * atleta.TempoTrail * 60 * 1000));
                 // Shows the time as total minutes and two-digit seconds. For example, a TempoTrail
-                // of 83.25 becomes 1h 23m 15s and prints as "83.15". Only Hours and Minutes go
-                // into the minute count.
-                string res = string.Format("{0}.{1:D2}", ((ts.Hours * 60) + ts.Minutes), ts.Seconds);
+                // of 83.25 becomes 1h 23m 15s and prints as "83.15". Days, Hours and Minutes all
+                // go into the minute count.
+                string res = string.Format("{0}.{1:D2}", (((ts.Days * 24 + ts.Hours) * 60) + ts.Minutes), ts.Seconds);
                 DrawTextRight(gfx, Font, 18.4, y, res);
                 // CompensazioneTrail is a fraction that is shown as a percentage. For example,
                 // 0.05 prints as "5%".
