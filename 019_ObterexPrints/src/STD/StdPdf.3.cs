@@ -483,7 +483,7 @@ namespace Obterex.Prints.STD
                 {
                     DrawTextRight(gfx, Font, 2.2, y, GetSituazione(ata.Situazione));
                 }
-                string strCognomeNome = TroncaStringa(gfx, Font, ata.GetNome(), 6.5);
+                string strCognomeNome = TroncaStringa(gfx, Font, ata.GetNome(), 5.0);
 
                 gfx.DrawString(strCognomeNome, Font, XBrushes.Black, 2.6, y);
                 StampaData(gfx, ata, 7.7, y, true);
