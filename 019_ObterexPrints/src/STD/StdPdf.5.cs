@@ -728,6 +728,20 @@ namespace Obterex.Prints.STD
                     }
                 }
             }
+            // With nothing to list no page exists yet, so one is created holding only the header.
+            if (gfx is null)
+            {
+                CreatePage(document, out page, out gfx, PageOrientation.Landscape);
+
+                posRighe.Clear();
+
+                posY = x1;
+                StampaPuntiPercorsoIntestazione(gfx, soloPercorsi, posY, ultimoAggiornamento);
+                posRighe.Add(posY);
+                posY += ROW_HEIGHT;
+                newPage = false;
+            }
+
             // Draws the last page's grid unless it was already drawn when that page filled up.
             if (!newPage)
                 CreaGrigliaPercorsi(gfx, 1.4, posY, soloPercorsi, posRighe);
