@@ -471,13 +471,13 @@ namespace Obterex.Prints.STD
                         if (gara.ClassificaMD == true)
                         {
                             // After six race columns the row wraps: x goes back to 10.8 and y
-                            // moves up 0.30. Columns sit at 10.8, 12.3, 13.8, 15.3, 16.8 and 18.3.
+                            // moves down 0.30. Columns sit at 10.8, 12.3, 13.8, 15.3, 16.8 and 18.3.
                             // With seven races the seventh value and the total are drawn 0.30
-                            // higher, and the next row starts only 0.10 below the original line.
+                            // lower, and the next row starts 0.70 below the original line.
                             if (gardaP >= 6)
                             {
                                 x = 10.8;
-                                y -= 0.30f;
+                                y += 0.30f;
                                 gardaP = 0;
                             }
 
