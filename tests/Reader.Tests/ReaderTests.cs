@@ -35,6 +35,26 @@ namespace Reader.Tests
             });
         }
 
+        /// <summary>An open that fails (no station answers) leaves a later open free to connect.</summary>
+        [Fact]
+        public void OpenAfterAFailedOpenConnects()
+        {
+            UiTest.RunUi(() =>
+            {
+                Environment.SetEnvironmentVariable("OBTEREX_STATION_FILE", null);
+                using (var frm = new FrmBackup())
+                {
+                    TestEnv.Connect(frm);
+                    RichTextBox log = UiTest.Field<RichTextBox>(frm, "txtLog");
+                    Assert.DoesNotContain("Stazione connessa", log.Text);
+                    TestEnv.Station("station no=31 mode=2 extended=1");
+                    TestEnv.Click(frm, "cmdApriConnessione");
+                    Assert.Contains("Stazione connessa", log.Text);
+                    frm.Close();
+                }
+            });
+        }
+
         /// <summary>
         /// Extended records (8 bytes, dated): a punch of another day is left out by the date
         /// filter; then the cards read are marked "in race" and the unread ones "not started".
