@@ -174,6 +174,7 @@ namespace Obterex.Reader.Forms {
 			// Inizializzo porta
 			object port = nPort;
 			object baud = CmbBaud.Text;
+			this.bSiError = false;
 			this.SiComm.Initialize(ref port, ref baud, SI_Comm.ms_Type.ms_no, "");
 			// The pause and message pump let an Error event from Initialize set bSiError before
 			// the port is opened.
