@@ -266,6 +266,7 @@ namespace Obterex.Reader.Forms
 
             object _banco = bPort;
             object _speed = this.CmbBaud.Text;
+            this.bSiError = false;
             this.SiComm.Initialize(ref _banco, ref _speed, SI_Comm.ms_Type.ms_no, "");
             // The wait and DoEvents let an Error event from Initialize set bSiError before it is
             // tested.
