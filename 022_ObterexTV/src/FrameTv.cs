@@ -371,7 +371,8 @@ namespace Obterex.TV
       {
          base.FromXml(data);
 
-         this.Atleti.Clear();
+         _Atleti = null;
+         AtletiId.Clear();
 
          // data is the ftv element, so the path matches what ToXml writes.
          foreach (XmlNode atleta in data.SelectNodes("ats/at"))
