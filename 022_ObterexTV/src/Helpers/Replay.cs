@@ -41,6 +41,8 @@ namespace Obterex.TV.Helpers
 
         List<FrameTv> Frames = new List<FrameTv>();
 
+        volatile System.Threading.Thread _ReplayThread;
+
         ObservableCollection<Log> Logs = new ObservableCollection<Log>();
 
         public Replay()
@@ -215,6 +217,7 @@ namespace Obterex.TV.Helpers
             });
             // Set before the thread starts, so its loop does not exit at once.
             ReplayInProgress = true;
+            _ReplayThread = t;
             t.Start();
         }
 
@@ -234,7 +237,7 @@ namespace Obterex.TV.Helpers
             }
 
             bool execFrame = true;
-            while (ReplayInProgress)
+            while (ReplayInProgress && _ReplayThread == System.Threading.Thread.CurrentThread)
             {
                 TimeSpan time = DateTime.UtcNow - StartTime;
                 if (execFrame)
