@@ -132,7 +132,7 @@ namespace Obterex.TV {
 					return;
 				case NetUpdateType.UpdateAll:
 					ApriGara();
-					UpdateData?.Invoke( null, update );
+					RaiseUpdateData( null, update );
 					break;
 			}
 			if ( Gara == null )
