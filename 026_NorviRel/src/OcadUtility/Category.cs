@@ -33,7 +33,7 @@ namespace NorviRel.OcadUtility {
 				if (i == 0) {
 					this.name = item;
 				}
-				else {
+				else if (item.Length > 0) {
 					switch (item.Substring(0, 1)) {
 						case "c":
 							this.course = item.Substring(1);
