@@ -103,9 +103,7 @@ namespace NorviRel.OcadUtility {
 				if (i == 0) {
 					this.code = item;
 				}
-				else {
-					// Empty fields make Substring(0, 1) throw, so every field after the name must
-					// have at least one character.
+				else if (item.Length > 0) {
 					switch (item.Substring(0, 1)) {
 						case "Y":
 							this.type = item.Substring(1);

@@ -63,6 +63,7 @@ namespace NorviRel.OcadUtility {
 					// variations, and only its first object adds to the length.
 					while (v != null) {
 						Element.Variation.Branch b = v.branches[0];
+						v = null;
 						foreach (var item in b.objects) {
 							if (item is Element.Variation) {
 								v = (Element.Variation)b.objects[0];
@@ -96,7 +97,7 @@ namespace NorviRel.OcadUtility {
 				if (i == 0) {
 					this.name = item;
 				}
-				else {
+				else if (item.Length > 0) {
 					switch (item.Substring(0, 1)) {
 						case "C":
 							this.climb = int.Parse(item.Substring(1));
@@ -229,7 +230,7 @@ namespace NorviRel.OcadUtility {
 					}
 				}
 				// Memorizza l'ultima coordinata del percorso marcato... pur che sia l'ultimo
-				if (this.lastMarkedRouteCode.Equals(obj.value)) {
+				if (this.lastMarkedRouteCode != null && this.lastMarkedRouteCode.Equals(obj.value)) {
 					this.lastMarkedRouteLastCoords = lastCoordinates;
 					this.lastMarkedRouteLength = length;
 				}
@@ -269,9 +270,12 @@ namespace NorviRel.OcadUtility {
 			this.fromLastToFinish = -1;
 			int[] finish = null;
 			int[] lastControlCoords = null;
+			bool markedAfterLastControl = false;
 			List<Element> objects_swap = new List<Element>(this.courseObjects);
 			objects_swap.Reverse();
 			foreach (Element element in objects_swap) {
+				if (element.type.Equals("m"))
+					markedAfterLastControl = true;
 				if (element.type.Equals("f")) {
 					string finish_code = (string)element.value;
 					foreach (ControlPoint cp in controlsInfo) {
@@ -297,12 +301,12 @@ namespace NorviRel.OcadUtility {
 						break;
 				}
 			}
-			// A marked route ending at the last marked point takes precedence over the last
-			// control, and its own length is included.
+			// A marked route after the last control, ending at the last marked point, takes
+			// precedence over that control, and its own length is included.
 			if (finish != null)
 				if (this.lastMarkedRouteLastCoords != null || lastControlCoords != null) {
 					// Tenta di calcolare la lunghezza dall'ultimo punto che ha marcato
-					if (this.lastMarkedRouteLastCoords != null) {
+					if (markedAfterLastControl && this.lastMarkedRouteLastCoords != null) {
 						double length = 0;
 						length += this.lastMarkedRouteLength + Math.Sqrt(
 										Math.Pow(finish[0] - this.lastMarkedRouteLastCoords[0], 2)
