@@ -500,7 +500,7 @@ namespace Obterex.Impex {
 				if (!strExt.Equals("") && strExt.Substring(0, 1).Equals("m")) {
 					String mstrParam = strExt.Substring(1);
 					String[] mstrParams = mstrParam.Split('.');
-					double mParam = Double.Parse(mstrParam);
+					double mParam = Double.Parse(mstrParam, CultureInfo.InvariantCulture);
 					this.mapScale = Int32.Parse(mstrParams[0]);
 					return;
 				}

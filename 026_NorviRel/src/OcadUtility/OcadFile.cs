@@ -815,7 +815,7 @@ namespace NorviRel.OcadUtility
                     string Pomoc3 = s.Substring(1);
 
                     string[] p = Pomoc3.Split('.');				// Doppelt gemoppelt, falsch programmiert. Solange Scale korrekt = "YY.00"
-                    double d = double.Parse(Pomoc3);
+                    double d = double.Parse(Pomoc3, CultureInfo.InvariantCulture);
                     // Only the integer part before '.' is kept. Example: "m15000.00" gives 15000.
                     this.mapScale = int.Parse(p[0]);
                     return;
