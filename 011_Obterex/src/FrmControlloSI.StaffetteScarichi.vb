@@ -243,11 +243,11 @@ Partial Friend Class FrmControlloSI
         Salva()
     End Sub
 
-    Private Sub cmdSalva_Click_1(sender As Object, e As EventArgs) Handles cmdSalva.Click
+    Private Sub cmdSalva_Click(sender As Object, e As EventArgs) Handles cmdSalva.Click
         Salva()
     End Sub
 
-    Private Sub CmdCerca_Click_1(sender As Object, e As EventArgs) Handles CmdCerca.Click
+    Private Sub CmdCerca_Click(sender As Object, e As EventArgs) Handles CmdCerca.Click
         Cerca()
     End Sub
 

@@ -152,7 +152,7 @@ Partial Friend Class FrmPunti
 
     End Sub
 
-    Private Sub FrmPuntiScore_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmPunti_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me, ToolTip1)
 
         Dim I As Short

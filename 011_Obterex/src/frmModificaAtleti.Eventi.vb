@@ -7,7 +7,7 @@ Imports Obterex.Symbols
 Partial Public Class frmModificaAtleti
 	Inherits System.Windows.Forms.Form
 
-	Private Sub frmAtleti_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+	Private Sub frmModificaAtleti_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		
 		LM.Translate(Me, ToolTip1)
 		' Loading stays True while the combos and fields are filled, so CaricaTessera and the

@@ -15,7 +15,7 @@ Partial Friend Class frmTempoArrivo
     ''' </summary>
     Private Const RossoScuro As Int32 = &HC0S
 
-    Private Sub frmTempiScore_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
+    Private Sub frmTempoArrivo_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
         LM.Translate(Me, ToolTip1)
         CaricaCheckLanterne()
         For Each cb As LanternaCheckbox In Me.ChkLanterna
