@@ -61,7 +61,7 @@ Partial Friend Class FrmControlloSI
             If Ordinamento = 0 Then
                 TempoParziale = at.TempoSplit(Ordinamento)
             Else
-                TempoParziale = CType((at.TempoSplit(Ordinamento) - at.TempoSplit(Ordinamento - 1)), TimeSpan)
+                TempoParziale = at.TempoSplit(Ordinamento) - at.TempoSplit(Ordinamento - 1)
             End If
 
             LVItem.SubItems.Add(Helpers.Instance.SoloTempoPositivo(TempoParziale))
@@ -127,10 +127,10 @@ Partial Friend Class FrmControlloSI
                 ' total time.
                 Case at.NumeroPunti - 1
                     If TxtTotale.Text <> "" Then
-                        TempoParziale = CType((at.TempoTotale - at.TempoSplit(Ordinamento)), TimeSpan)
+                        TempoParziale = at.TempoTotale - at.TempoSplit(Ordinamento)
                     End If
                 Case Else
-                    TempoParziale = CType((at.TempoSplit(Ordinamento) - at.TempoSplit(Ordinamento - 1)), TimeSpan)
+                    TempoParziale = at.TempoSplit(Ordinamento) - at.TempoSplit(Ordinamento - 1)
             End Select
 
             LVItem.SubItems.Add(Helpers.Instance.SoloTempoPositivo(TempoParziale))
@@ -186,10 +186,10 @@ Partial Friend Class FrmControlloSI
                     TempoParziale = at.TempoSplit(Ordinamento)
                 Case at.NumeroPunti - 1
                     If TxtTotale.Text <> "" Then
-                        TempoParziale = CType((at.TempoTotale - at.TempoSplit(Ordinamento)), TimeSpan)
+                        TempoParziale = at.TempoTotale - at.TempoSplit(Ordinamento)
                     End If
                 Case Else
-                    TempoParziale = CType((at.TempoSplit(Ordinamento) - at.TempoSplit(Ordinamento - 1)), TimeSpan)
+                    TempoParziale = at.TempoSplit(Ordinamento) - at.TempoSplit(Ordinamento - 1)
             End Select
 
             LVItem.SubItems.Add(Helpers.Instance.SoloTempoPositivo(TempoParziale))
