@@ -14,7 +14,6 @@ Partial Friend Class FrmPunti
     End Property
 	
     Private Sub ChkObbligatorio_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ChkObbligatorio.CheckStateChanged
-        Dim Index As Short = ChkObbligatorio.GetIndex(eventSender)
         BlnModifica = True
     End Sub
 

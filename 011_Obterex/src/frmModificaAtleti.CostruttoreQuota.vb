@@ -68,7 +68,6 @@ Partial Public Class frmModificaAtleti
     End Sub
 
     Private Sub ChkNoleggio_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles ChkNoleggio.CheckStateChanged
-        Dim index As Short = ChkNoleggio.GetIndex(CType(eventSender, CheckBox))
         ' Every checkbox in the rental array triggers a fee recalculation.
         CalcolaQuota()
     End Sub
