@@ -45,22 +45,22 @@ Partial Public Class frmModificaAtleti
     ''' <summary>
     ''' Runs the parameterless constructor first so the designer controls exist before their
     ''' visibility is set. Print, card and label buttons show for vacant entries or from race stage
-    ''' 5 on. The paid box shows for vacant entries or from stage 6 on.
+    ''' Griglie on. The paid box shows for vacant entries or from stage PreGaraChiuso on.
     ''' </summary>
     Public Sub New(ByVal at As Dati.DatiAtleta, Optional ByVal vacanti As Boolean = False, Optional ByVal isObterexExe As Boolean = True)
         MyClass.New()
         Atleta = at
         FormVacanti = vacanti
-        CmdStampa.Visible = FormVacanti Or Gara.StatoGara >= 5
-        cmdTermica.Visible = FormVacanti Or Gara.StatoGara >= 5
-        cmdStampaCartellino.Visible = FormVacanti Or Gara.StatoGara >= 5
+        CmdStampa.Visible = FormVacanti Or Gara.StatoGara >= Enums.TypeStatoGara.Griglie
+        cmdTermica.Visible = FormVacanti Or Gara.StatoGara >= Enums.TypeStatoGara.Griglie
+        cmdStampaCartellino.Visible = FormVacanti Or Gara.StatoGara >= Enums.TypeStatoGara.Griglie
         ' Control descriptions stay hidden in multi-course races, even when the other print
         ' buttons are shown.
-        cmdDescrizionePunti.Visible = (FormVacanti Or Gara.StatoGara >= 5) AndAlso Not Gara.MultiPercorso
-        cmdEtichetta.Visible = FormVacanti Or Gara.StatoGara >= 5
+        cmdDescrizionePunti.Visible = (FormVacanti Or Gara.StatoGara >= Enums.TypeStatoGara.Griglie) AndAlso Not Gara.MultiPercorso
+        cmdEtichetta.Visible = FormVacanti Or Gara.StatoGara >= Enums.TypeStatoGara.Griglie
         ' A vacant entry keeps its category, so the category list is locked.
         CmbCategoria.Enabled = Not FormVacanti
-        ChkPagato.Visible = FormVacanti Or Gara.StatoGara >= 6
+        ChkPagato.Visible = FormVacanti Or Gara.StatoGara >= Enums.TypeStatoGara.PreGaraChiuso
         ' The T and P options are only offered for normal entries, not vacant ones.
         chkT.Visible = Not FormVacanti
         chkP.Visible = Not FormVacanti
