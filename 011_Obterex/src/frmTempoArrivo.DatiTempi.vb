@@ -39,7 +39,7 @@ Partial Friend Class frmTempoArrivo
         End If
         LblTempo.Text = Engine.Utils.Instance.TsToString(Gara.TempoMassimo)
         ' The form works with a fixed set of 100 control boxes, filled by CaricaCheckLanterne.
-        For index As Int16 = 0 To 99
+        For index As Int16 = 0 To MAX_PUNTI - 1
             ChkLanterna(index).Checked = False
             ChkLanterna(index).Enabled = False
             ChkLanterna(index).Caption = "/"
@@ -125,7 +125,7 @@ Partial Friend Class frmTempoArrivo
         TxtTotale.Text = ""
         TxtPettorale.Text = ""
         CmbSituazione.Text = ""
-        For i As Int32 = 0 To 99
+        For i As Int32 = 0 To MAX_PUNTI - 1
             ChkLanterna(i).Enabled = False
             ChkLanterna(i).Caption = "/"
             ChkLanterna(i).Checked = False
@@ -182,7 +182,7 @@ Partial Friend Class frmTempoArrivo
                 cmdOkTutti1.Enabled = True
                 cmdOkTutti2.Enabled = True
                 ' This clears boxes left over from a previous, longer course.
-                For i = Pe.NumeroPunti To 99
+                For i = Pe.NumeroPunti To MAX_PUNTI - 1
                     ChkLanterna(i).Enabled = False
                     ChkLanterna(i).Checked = False
                     ChkLanterna(i).Caption = "/"
