@@ -21,15 +21,15 @@ Partial Class ExpXls
 
         Select Case key
 
-            Case LM.T("Pettorale") : Return 1
-            Case LM.T("Cognome") : Return 2
-            Case LM.T("Nome") : Return 3
-            Case LM.T("Nome Completo") : Return 4
-            Case LM.T("Data") : Return 5
-            Case LM.T("Anno") : Return 6
-            Case LM.T("Tessera") : Return 7
-            Case LM.T("Callero") : Return 8
-            Case LM.T("Nazione") : Return 9 ' ex Codice Callero
+            Case LM.T("Pettorale") : Return COL_PETTORALE
+            Case LM.T("Cognome") : Return COL_COGNOME
+            Case LM.T("Nome") : Return COL_NOME
+            Case LM.T("Nome Completo") : Return COL_NOME_COMPLETO
+            Case LM.T("Data") : Return COL_DATA
+            Case LM.T("Anno") : Return COL_ANNO
+            Case LM.T("Tessera") : Return COL_TESSERA
+            Case LM.T("Callero") : Return COL_CALLERO
+            Case LM.T("Nazione") : Return COL_NAZIONE ' ex Codice Callero
 
             Case LM.T("CodiceSocietà") : Return COL_CODICESOCIETA
             Case LM.T("NazioneSocietà") : Return COL_NAZIONESOCIETA

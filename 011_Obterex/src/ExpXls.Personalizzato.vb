@@ -147,15 +147,15 @@ Partial Public Class ExpXls
                 ' below convert it back to a number.
                 For Each colonna As String In cols
                     Select Case colonna
-                        Case 1
+                        Case COL_PETTORALE
                             foglio.Cells(idx, jdx) = New Cell(atleta.Pettorale)
-                        Case 2
+                        Case COL_COGNOME
                             foglio.Cells(idx, jdx) = New Cell(atleta.Cognome)
-                        Case 3
+                        Case COL_NOME
                             foglio.Cells(idx, jdx) = New Cell(atleta.Nome)
-                        Case 4
+                        Case COL_NOME_COMPLETO
                             foglio.Cells(idx, jdx) = New Cell(atleta.GetNome)
-                        Case 5
+                        Case COL_DATA
                             ' Birth dates in the current year are written as empty cells, in both
                             ' the date and the year column.
                             If atleta.Data.Year = adesso.Year Then
@@ -165,17 +165,17 @@ Partial Public Class ExpXls
                                 ' date separator.
                                 foglio.Cells(idx, jdx) = New Cell(atleta.Data, "DD\/MM\/YYYY")
                             End If
-                        Case 6
+                        Case COL_ANNO
                             If atleta.Data.Year = adesso.Year Then
                                 foglio.Cells(idx, jdx) = New Cell("")
                             Else
                                 foglio.Cells(idx, jdx) = New Cell(atleta.Data.Year)
                             End If
-                        Case 7
+                        Case COL_TESSERA
                             foglio.Cells(idx, jdx) = New Cell(atleta.Tessera)
-                        Case 8
+                        Case COL_CALLERO
                             foglio.Cells(idx, jdx) = New Cell(atleta.CalleRo)
-                        Case 9
+                        Case COL_NAZIONE
                             foglio.Cells(idx, jdx) = New Cell(atleta.Nazione)
                         Case COL_CODICESOCIETA
                             foglio.Cells(idx, jdx) = New Cell(atleta.CodiceSocieta)
