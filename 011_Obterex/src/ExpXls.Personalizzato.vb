@@ -386,17 +386,17 @@ Partial Public Class ExpXls
                     ' minus 1, so 3002 reads Progetto.Gare(1), the second race. Exact multiples
                     ' such as 2000 fall in no range.
                     If Gara.IsMain Then
-                        If colonna > 1000 AndAlso colonna < 2000 Then
+                        If colonna > COL_ISCRIZIONE_GARA AndAlso colonna < COL_SITUAZIONE_GARA Then
                             ' Indexes all races in the project, not only the counted days in
                             ' gareMain.
-                            Dim garaScarto As DatiGaraHeader = MyEngine.Instance.Progetto.Gare(colonna Mod 1000 - 1)
+                            Dim garaScarto As DatiGaraHeader = MyEngine.Instance.Progetto.Gare(colonna Mod COL_ISCRIZIONE_GARA - 1)
                             foglio.Cells(idx, jdx) = New Cell(IIf(atleta.Iscrizioni.Contains(garaScarto.IdGara), "X", ""))
                         End If
 
 
                         ' An empty cell means the athlete has no result stored for that day.
-                        If colonna > 2000 AndAlso colonna < 3000 Then
-                            Dim garaScarto As DatiGaraHeader = MyEngine.Instance.Progetto.Gare(colonna Mod 2000 - 1)
+                        If colonna > COL_SITUAZIONE_GARA AndAlso colonna < COL_TEMPOPARTENZA_GARA Then
+                            Dim garaScarto As DatiGaraHeader = MyEngine.Instance.Progetto.Gare(colonna Mod COL_SITUAZIONE_GARA - 1)
                             Dim po As DatiPosizione = Nothing
                             If atleta.Posizioni.TryGetValue(garaScarto.IdGara, po) Then
                                 foglio.Cells(idx, jdx) = New Cell(Helpers.Instance.GetSituazioneOrigare(po.Situazione))
@@ -407,8 +407,8 @@ Partial Public Class ExpXls
 
                         End If
 
-                        If colonna > 3000 AndAlso colonna < 4000 Then
-                            Dim garaScarto As DatiGaraHeader = MyEngine.Instance.Progetto.Gare(colonna Mod 3000 - 1)
+                        If colonna > COL_TEMPOPARTENZA_GARA AndAlso colonna < COL_TEMPOTOTALE_GARA Then
+                            Dim garaScarto As DatiGaraHeader = MyEngine.Instance.Progetto.Gare(colonna Mod COL_TEMPOPARTENZA_GARA - 1)
 
                             ' A start value below zero is written as the localized "Libera" text
                             ' instead of a time.
@@ -433,8 +433,8 @@ Partial Public Class ExpXls
 
                         End If
 
-                        If colonna > 4000 AndAlso colonna < 5000 Then
-                            Dim garaScarto As DatiGaraHeader = MyEngine.Instance.Progetto.Gare(colonna Mod 4000 - 1)
+                        If colonna > COL_TEMPOTOTALE_GARA AndAlso colonna < 5000 Then
+                            Dim garaScarto As DatiGaraHeader = MyEngine.Instance.Progetto.Gare(colonna Mod COL_TEMPOTOTALE_GARA - 1)
 
                             Dim po As DatiPosizione = Nothing
                             If atleta.Posizioni.TryGetValue(garaScarto.IdGara, po) Then
