@@ -156,9 +156,6 @@ Partial Public Class ExpPDF
 
             YPos = YPos - 0.4
 
-            Dim TotaleDigitatToDB As Boolean = False
-            Dim NumGironi As Short = 1
-            Dim PassaggioTitolo As Double = 0
 
             For Each soc In Gara.GetPosizioniSocieta
                 ' Breaks the page when fewer than 1.2 cm remain above the 2 cm bottom margin,
@@ -354,9 +351,6 @@ Partial Public Class ExpPDF
 
             YPos = YPos - 0.4
 
-            Dim TotaleDigitatToDB As Boolean = False
-            Dim NumGironi As Short = 1
-            Dim PassaggioTitolo As Double = 0
 
             Dim soc As DatiSocietaMD
             For Each soc In GaraMain.GetClassificaGeneraleSocieta
