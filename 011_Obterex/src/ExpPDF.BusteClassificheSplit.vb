@@ -510,7 +510,7 @@ Partial Public Class ExpPDF
 
             YPos = 25.6
 
-            Dim TotaleDigitatToDB As Boolean = False
+            Dim cambioPagina As Boolean = False
 
             If StampaTutte Then
                 Dim numCat As Integer = 0
@@ -525,7 +525,7 @@ Partial Public Class ExpPDF
                         Continue For
                     End If
 
-                    CreaPDFClassificaCategoriaPuntoRadio(pdf, TestoTitolo, temp, punto, cat, YPos, TotaleDigitatToDB, dtstampa)
+                    CreaPDFClassificaCategoriaPuntoRadio(pdf, TestoTitolo, temp, punto, cat, YPos, cambioPagina, dtstampa)
                     ' A new page is started only if this category actually moved YPos off the top
                     ' of the page and it is not the last category. The new header uses
                     ' GetTestoClassifica(False), not TestoTitolo.
@@ -546,7 +546,7 @@ Partial Public Class ExpPDF
                 ' printed even if the category has no rows.
                 If Not categoria Is Nothing Then
                     Dim temp = Gara.ClassificaPuntoRadio(categoria, punto.CodiceEx)
-                    CreaPDFClassificaCategoriaPuntoRadio(pdf, TestoTitolo, temp, punto, categoria, YPos, TotaleDigitatToDB, dtstampa)
+                    CreaPDFClassificaCategoriaPuntoRadio(pdf, TestoTitolo, temp, punto, categoria, YPos, cambioPagina, dtstampa)
                 End If
             End If
 
@@ -588,7 +588,7 @@ Partial Public Class ExpPDF
             AggiungiIntestazione(pdf, TestoTitolo, Me.Gara, dtstampa)
             YPos = 25.6
 
-            Dim TotaleDigitatToDB As Boolean = False
+            Dim cambioPagina As Boolean = False
 
             Dim classifica = dati.GetClassifica()
             ' The standing is labelled with the Q1 category, or with the final's category when
@@ -596,7 +596,7 @@ Partial Public Class ExpPDF
             Dim cat As DatiCategoria = dati.CatQ1
             If cat Is Nothing Then cat = dati.CatFinale
 
-            CreaPDFClassificaKnockout(pdf, TestoTitolo, classifica, cat, YPos, TotaleDigitatToDB, dtstampa)
+            CreaPDFClassificaKnockout(pdf, TestoTitolo, classifica, cat, YPos, cambioPagina, dtstampa)
 
             .EndPage()
             AggiungiFondoPagina(pdf)
@@ -616,7 +616,7 @@ Partial Public Class ExpPDF
         Dim dtstampa As DateTime
         Dim YPos As Single
 #Disable Warning IDE0059 ' Il valore assegnato al simbolo non viene utilizzato
-        Dim TotaleDigitatToDB As Boolean
+        Dim cambioPagina As Boolean
 #Enable Warning IDE0059 ' Il valore assegnato al simbolo non viene utilizzato
         Dim TestoTitolo, TestoClassifica As String
 
@@ -646,7 +646,7 @@ Partial Public Class ExpPDF
             AggiungiIntestazione(pdf, TestoTitolo, Me.Gara, dtstampa)
 
             YPos = 25.6
-            TotaleDigitatToDB = False
+            cambioPagina = False
 
             If tutte Then
                 Dim soc = Me.Gara.GetSocietaIscritte
@@ -655,7 +655,7 @@ Partial Public Class ExpPDF
                     numSoc = numSoc + 1
                     ' The overload that takes pdf draws one club and moves YPos by reference. The
                     ' page-break test below depends on that new YPos.
-                    ExpPDFSplitSocieta(pdf, TestoTitolo, s, YPos, TotaleDigitatToDB, dtstampa)
+                    ExpPDFSplitSocieta(pdf, TestoTitolo, s, YPos, cambioPagina, dtstampa)
                     ' One club per page is governed by the UnaCategoriaPerPagina option. A new
                     ' page is started only if the club printed something and is not the last one.
                     If MyEngine.Instance.Opzioni.UnaCategoriaPerPagina And Not YPos = 25.6 And numSoc < soc.Count Then
@@ -668,7 +668,7 @@ Partial Public Class ExpPDF
                     End If
                 Next
             Else
-                ExpPDFSplitSocieta(pdf, TestoTitolo, societa, YPos, TotaleDigitatToDB, dtstampa)
+                ExpPDFSplitSocieta(pdf, TestoTitolo, societa, YPos, cambioPagina, dtstampa)
             End If
 
             .EndPage()
