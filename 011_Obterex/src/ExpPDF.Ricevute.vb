@@ -27,17 +27,12 @@ Partial Public Class ExpPDF
         Dim atl As DatiAtleta
         Const hGrigliaSocieta As Single = 1.4
         Const xGrigliaSocieta As Single = 18.2
-        Dim intNumPunti As Integer, blnTempoImposto As Boolean
+        Dim intNumPunti As Integer
         Dim strNoleggi(4, 1) As String
-        Dim indPunto As Integer
-        Dim strTempo As String
         Dim blnSplitPiePag As Boolean
-        Dim sngY0 As Single, sngY2 As Single
-        Dim i As Integer
+        Dim sngY0 As Single
         Dim sngY1 As Single
-        Dim hAtleta As Single
         Dim blnCat1 As Boolean
-        Dim wGrigliaSocieta2 As Single
 
         blnSplitPiePag = False
         With clPDF
@@ -136,9 +131,7 @@ Partial Public Class ExpPDF
         End If
         Dim clPDF As New clsPDFCreator
         Dim sngY As Single = 0
-        Dim pagina As Integer
         Dim dataStampa As DateTime = DateTime.Now
-        Dim intIscritti As Integer
 
         ' Every exit path after this must restore the default cursor.
         Cursor.Current = Cursors.WaitCursor
@@ -188,9 +181,7 @@ Partial Public Class ExpPDF
         End If
         Dim clPDF As New clsPDFCreator
         Dim sngY As Single = 0
-        Dim pagina As Integer
         Dim dataStampa As DateTime = DateTime.Now
-        Dim intIscritti As Integer
 
         Cursor.Current = Cursors.WaitCursor
         StampaTutteRicevute = True
@@ -254,7 +245,6 @@ Partial Public Class ExpPDF
         Dim sngDeltaRicevuta As Single = 0
         Dim intIscritti As Integer
         Dim sngY As Single
-        Dim inselfBollo As Integer
         Dim strTesto() As String
         Dim dblY As Double
         Dim strLine As String
@@ -373,7 +363,7 @@ Partial Public Class ExpPDF
         End If
 
         Dim clPDF As New clsPDFCreator
-        Dim intAtleta As Integer, strSocieta As String, strNoleggi As String
+        Dim strNoleggi As String
         Dim dataStampa As DateTime = DateTime.Now
 
         Cursor.Current = Cursors.WaitCursor
