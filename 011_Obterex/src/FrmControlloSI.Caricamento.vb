@@ -13,7 +13,7 @@ Partial Friend Class FrmControlloSI
 
         Dim key As String
         Dim Value As String
-        Dim Cardsicard As String
+        Dim chiaveIcona As String
 
         Select Case gruppo
             Case FiltroGruppoSI.Societa
@@ -35,10 +35,10 @@ Partial Friend Class FrmControlloSI
                     If AtletiSocieta.Count > 0 Then
                         Tree.Nodes.Add(key, societa.ToString, Value, Value)
                         For Each atleta As DatiAtleta In AtletiSocieta
-                            Cardsicard = IconaAtleta(atleta)
+                            chiaveIcona = IconaAtleta(atleta)
                             ' Group keys start with "SC" and athlete keys with "AT", so this deep
                             ' search on the group key finds the group node just added.
-                            Tree.Nodes.Find(key, True)(0).Nodes.Add("AT" & atleta.MyId, atleta.GetNome, Cardsicard, Cardsicard)
+                            Tree.Nodes.Find(key, True)(0).Nodes.Add("AT" & atleta.MyId, atleta.GetNome, chiaveIcona, chiaveIcona)
                         Next
                     End If
                 Next
@@ -48,8 +48,8 @@ Partial Friend Class FrmControlloSI
                 ' In athlete grouping the athletes are root nodes with no group level.
                 For Each atleta As DatiAtleta In Gara.Atleti.Values
                     If ControlloSIAtleta(filtro, atleta) Then
-                        Cardsicard = IconaAtleta(atleta)
-                        Tree.Nodes.Add("AT" & atleta.MyId, atleta.GetNome, Cardsicard, Cardsicard)
+                        chiaveIcona = IconaAtleta(atleta)
+                        Tree.Nodes.Add("AT" & atleta.MyId, atleta.GetNome, chiaveIcona, chiaveIcona)
                     End If
                 Next
 
@@ -74,8 +74,8 @@ Partial Friend Class FrmControlloSI
                     If AtletiCategoria.Count > 0 Then
                         Tree.Nodes.Add(key, categoria.Nome, Value, Value)
                         For Each atleta As DatiAtleta In AtletiCategoria
-                            Cardsicard = IconaAtleta(atleta)
-                            Tree.Nodes.Find(key, True)(0).Nodes.Add("AT" & atleta.MyId, atleta.GetNome, Cardsicard, Cardsicard)
+                            chiaveIcona = IconaAtleta(atleta)
+                            Tree.Nodes.Find(key, True)(0).Nodes.Add("AT" & atleta.MyId, atleta.GetNome, chiaveIcona, chiaveIcona)
                         Next
                     End If
                 Next
