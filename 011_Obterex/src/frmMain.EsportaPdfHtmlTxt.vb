@@ -6,7 +6,7 @@ Imports Obterex.Engine.Enums
 Imports ExcelLibrary.SpreadSheet
 Imports Obterex.Reader
 Imports Obterex.Prints
-Imports DotNetZip
+Imports Ionic.Zip
 
 Imports Evnovo.Windows.Utils
 Imports Obterex.Formulas

@@ -9,7 +9,7 @@ Imports Obterex.Engine.Managers
 Imports Obterex.Exports
 Imports Evnovo.EventArgs
 Imports Obterex.Engine
-Imports QRCodeNet
+Imports Gma.QrCodeNet
 Imports Obterex.Engine.Dati.Serialization
 Imports Obterex.Prints
 Imports Obterex.Engine.Enums

@@ -3,7 +3,7 @@ Imports System.Math
 Imports System.Windows.Forms.Control
 Imports System.Windows.Forms.Keys
 Imports Evnovo.Nations
-Imports DotNetZip
+Imports Ionic.Zip
 Imports Obterex.Engine
 Imports Obterex.Engine.Dati
 Imports Obterex.Prints
