@@ -119,7 +119,7 @@ Partial Friend Class FrmEtichette
             Exit Sub
         End If
 
-        'PS#389 Verifica selezione Tipi etichetta
+        'Verifica selezione Tipi etichetta
         If Not OptPiccola.Checked And Not OptGrande.Checked Then
             MsgBox(LM.T("Selezionare il tipo di stampa etichetta."), MsgBoxStyle.Information, "Obterex")
             Exit Sub
