@@ -423,7 +423,7 @@ Friend Class FrmElencoAtletiEx
         Exit Sub
 
 ErrHandler:
-        MsgBox(Module1.LM.T("Errore importazione elenco atleti."), 16, Module1.LM.T("Errore N°{0}", 30))
+        MsgBox(Module1.LM.T("Errore importazione elenco atleti."), MsgBoxStyle.Critical, Module1.LM.T("Errore N°{0}", 30))
         System.Windows.Forms.Cursor.Current = Cursors.Default
         Me.CmdImportaOrigare.Enabled = True
         Exit Sub

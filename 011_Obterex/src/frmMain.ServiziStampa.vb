@@ -445,7 +445,7 @@ errGen:
         If showWait Then ResetWaitForm()
         ' Style 16 is MsgBoxStyle.Critical. Error number 45 is shared by all the PDF print
         ' routines in this region.
-        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), 16, LM.T("Errore N°{0}", 45))
+        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 45))
 
     End Sub
 
@@ -466,7 +466,7 @@ errGen:
 
         Exit Sub
 errGen:
-        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), 16, LM.T("Errore N°{0}", 45))
+        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 45))
 
     End Sub
 
@@ -504,7 +504,7 @@ errGen:
 
         Exit Sub
 errGen:
-        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), 16, LM.T("Errore N°{0}", 45))
+        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 45))
 
     End Sub
 
@@ -534,7 +534,7 @@ errGen:
 
         Exit Sub
 errGen:
-        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), 16, LM.T("Errore N°{0}", 45))
+        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 45))
 
         ' Reached only after an error, because the normal path exits earlier.
         Cursor.Current = Cursors.Default
@@ -556,7 +556,7 @@ errGen:
         Exit Sub
 
 errGen:
-        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), 16, LM.T("Errore N°{0}", 45))
+        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 45))
         Cursor.Current = Cursors.Default
 
     End Sub
@@ -572,7 +572,7 @@ errGen:
         Exit Sub
 
 errGen:
-        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), 16, LM.T("Errore N°{0}", 45))
+        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 45))
         Cursor.Current = Cursors.Default
 
     End Sub
@@ -595,7 +595,7 @@ errGen:
         Exit Sub
 
 errGen:
-        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), 16, LM.T("Errore N°{0}", 45))
+        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 45))
         Cursor.Current = Cursors.Default
 
     End Sub
@@ -613,7 +613,7 @@ errGen:
 
 errGen:
         ' Unlike the other print routines, this message title carries no error number.
-        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), 16, "Errore")
+        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), MsgBoxStyle.Critical, "Errore")
         Cursor.Current = Cursors.Default
 
     End Sub
@@ -630,7 +630,7 @@ errGen:
         Exit Sub
 
 errGen:
-        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), 16, LM.T("Errore N°{0}", 45))
+        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 45))
         Cursor.Current = Cursors.Default
 
     End Sub
@@ -666,7 +666,7 @@ errGen:
         Exit Sub
 
 errGen:
-        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), 16, LM.T("Errore N°{0}", 45))
+        MsgBox(LM.T("Impossibile creare il file di stampa pdf."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 45))
         Cursor.Current = Cursors.Default
 
     End Sub
