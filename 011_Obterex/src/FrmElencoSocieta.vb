@@ -266,7 +266,7 @@ Friend Class FrmElencoSocieta
             Exit Sub
         End If
 
-        risp = MsgBox(LM.T("Cancellare le società già inserite?"), CShort(MsgBoxStyle.YesNo + MsgBoxStyle.Question), LM.T("Importa Elenco Origare"))
+        risp = MsgBox(LM.T("Cancellare le società già inserite?"), MsgBoxStyle.YesNo + MsgBoxStyle.Question, LM.T("Importa Elenco Origare"))
 
         ' Keeps only the header row.
         If risp = vbYes Then Griglia.Redim(1, Griglia.ColumnsCount)
@@ -301,7 +301,7 @@ Friend Class FrmElencoSocieta
         Exit Sub
 
 errore:
-        MsgBox(LM.T("Errore importazione elenco società."), CShort(MsgBoxStyle.Critical), LM.T("Errore N°{0}", 32))
+        MsgBox(LM.T("Errore importazione elenco società."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 32))
         Cursor.Current = Cursors.Default
     End Sub
 
@@ -360,7 +360,7 @@ errore:
         If Griglia Is Nothing Then Exit Sub
 
         Dim i As Integer
-        If MsgBox(LM.T("Convertire i nomi in minuscolo (prima lettera maiuscola)?"), CInt(MsgBoxStyle.YesNo + MsgBoxStyle.Question), "Obterex") = vbYes Then
+        If MsgBox(LM.T("Convertire i nomi in minuscolo (prima lettera maiuscola)?"), MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Obterex") = vbYes Then
             For i = 1 To Griglia.RowsCount - 1
                 ' Each word gets an initial capital, so "ASD ROMA NORD" becomes "Asd Roma Nord".
                 ' Empty cells are skipped.
@@ -401,7 +401,7 @@ errore:
     Private Sub cmdMaiuscolo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdMaiuscolo.Click
         If Griglia Is Nothing Then Exit Sub
 
-        If MsgBox(LM.T("Convertire i nomi in maiuscolo?"), CInt(MsgBoxStyle.YesNo + MsgBoxStyle.Question), "Obterex") = vbYes Then
+        If MsgBox(LM.T("Convertire i nomi in maiuscolo?"), MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Obterex") = vbYes Then
             For i As Integer = 1 To Griglia.RowsCount - 1
                 Griglia(i, 1).Value = StrConv(Griglia(i, 1).Value, VbStrConv.Uppercase)
             Next
@@ -417,7 +417,7 @@ errore:
         ' OkCancel (1) plus AbortRetryIgnore (2) adds up to 3, the YesNoCancel style, so the box
         ' offers Yes, No and Cancel. Cancel stops the import, Yes clears the list and No appends
         ' to it.
-        Select Case MsgBox(LM.T("Cancellare l'elenco delle società già inserite?"), CInt(MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question), LM.T("Importa Elenco da Internet"))
+        Select Case MsgBox(LM.T("Cancellare l'elenco delle società già inserite?"), MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, LM.T("Importa Elenco da Internet"))
             Case MsgBoxResult.Yes
                 CancellaDati = True
             Case MsgBoxResult.No
@@ -444,7 +444,7 @@ errore:
         Dim ris As String = InputBox(LM.T("Inserire l'anno dell'elenco società che si vuole importare."), LM.T("Elenco Società da internet"), Date.Now.Year.ToString)
         If String.IsNullOrEmpty(ris) Then Exit Sub
 
-        Select Case MsgBox(LM.T("Cancellare l'elenco delle società già inserite?"), CInt(MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question), LM.T("Importa Elenco da Internet"))
+        Select Case MsgBox(LM.T("Cancellare l'elenco delle società già inserite?"), MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, LM.T("Importa Elenco da Internet"))
             Case MsgBoxResult.Yes
                 CancellaDati = True
             Case MsgBoxResult.No
@@ -588,7 +588,7 @@ errore:
         Dim del As Boolean = False
         ' Same combined style as the internet import (1 + 2 = 3, Yes/No/Cancel). No leaves del
         ' False, so the rows are appended to the current list.
-        Select Case MsgBox(LM.T("Cancellare l'elenco delle società già inserite?"), CInt(MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question), LM.T("Importa Elenco da Internet"))
+        Select Case MsgBox(LM.T("Cancellare l'elenco delle società già inserite?"), MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, LM.T("Importa Elenco da Internet"))
             Case MsgBoxResult.Yes
                 del = True
             Case MsgBoxResult.Cancel
