@@ -10,8 +10,7 @@ Public Class TimePickerEx
 
 
     Protected Overrides Function CreateControl() As Control
-        Dim t As Evnovo.Windows.TimePicker = New Evnovo.Windows.TimePicker
-        Return t
+        Return New Evnovo.Windows.TimePicker
     End Function
 
     Protected Overrides Sub OnChanged(e As EventArgs)
