@@ -121,7 +121,7 @@ Friend Class FrmPuntiExtended
         CaricaDati(DirectCast(Me.CmbPercorsi.SelectedItem, DatiPercorso))
         strSeparatore = SeparatoreTempo()
 
-        If Gara.StatoGara >= 7 Then cmdStartFinish.Enabled = False
+        If Gara.StatoGara >= TypeStatoGara.Partenza Then cmdStartFinish.Enabled = False
     End Sub
 
     Private Sub CaricaDati(percorso As DatiPercorso)

@@ -154,9 +154,9 @@ L0:
 
     Public Sub ForzaChiusura(situazione As TypeSituazione)
         For Each atl As DatiAtleta In Me.Gara.Atleti.Values
-            ' Only athletes still in state 0 or NP are overwritten. Anyone already holding another
+            ' Only athletes still in state PAR or NPA are overwritten. Anyone already holding another
             ' state keeps it, so calling this twice changes nothing more.
-            If atl.Situazione = 0 Or atl.Situazione = TypeSituazione.NPA Then atl.Situazione = situazione
+            If atl.Situazione = TypeSituazione.PAR Or atl.Situazione = TypeSituazione.NPA Then atl.Situazione = situazione
         Next
     End Sub
 
