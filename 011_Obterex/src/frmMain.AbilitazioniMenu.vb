@@ -51,26 +51,26 @@ Partial Class frmMain
                 ' The race label is shown only when the project has a GaraMain. It stays hidden
                 ' for a race with no GaraMain.
                 lblGara.Visible = MyEngine.Instance.Progetto.GaraMain IsNot Nothing
-                ' Only states 0 to 8 update the status text. Any other value leaves the previous
+                ' Only states FileNonAperto to GaraChiusa update the status text. Any other value leaves the previous
                 ' message in place.
                 Select Case Gara.StatoGara
-                    Case 0
+                    Case TypeStatoGara.FileNonAperto
                         sbStatusBar.Items(0).Text = LM.T("Nessuna gara aperta. Selezionare 'Nuovo' o 'Apri'.")
-                    Case 1
+                    Case TypeStatoGara.FileNuovo
                         sbStatusBar.Items(0).Text = LM.T("Inserire percorsi.")
-                    Case 2
+                    Case TypeStatoGara.PercorsiInseriti
                         sbStatusBar.Items(0).Text = LM.T("Inserire categorie.")
-                    Case 3
+                    Case TypeStatoGara.CategorieInserite
                         sbStatusBar.Items(0).Text = LM.T("Inserire iscrizioni atleti.")
-                    Case 4
+                    Case TypeStatoGara.AtletiInseriti
                         sbStatusBar.Items(0).Text = LM.T("Inserire ulteriori iscrizioni o creare le griglie.")
-                    Case 5
+                    Case TypeStatoGara.Griglie
                         sbStatusBar.Items(0).Text = LM.T("E' possibile modificare la griglia o chiudere il pre-gara.")
-                    Case 6
+                    Case TypeStatoGara.PreGaraChiuso
                         sbStatusBar.Items(0).Text = LM.T("Pre-gara chiuso. E' possibile modificare gli spazi vuoti o dare la partenza.")
-                    Case 7
+                    Case TypeStatoGara.Partenza
                         sbStatusBar.Items(0).Text = LM.T("Gara in corso.")
-                    Case 8
+                    Case TypeStatoGara.GaraChiusa
                         sbStatusBar.Items(0).Text = LM.T("Gara Chiusa.")
                 End Select
             End If

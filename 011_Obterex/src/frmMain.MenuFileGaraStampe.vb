@@ -203,8 +203,7 @@ Err_Renamed:
                 CreaGriglieSwitch()
             Case TypeStatoGara.Griglie
                 i = MsgBox(LM.T("Griglie già create, continuare?"), MsgBoxStyle.Question + MsgBoxStyle.YesNo, LM.T("Crea Griglie"))
-                ' 6 is MsgBoxResult.Yes.
-                If i = 6 Then CreaGriglieSwitch()
+                If i = MsgBoxResult.Yes Then CreaGriglieSwitch()
             Case Else
                 ' Case Else also catches any state not listed above, but the message is shown only
                 ' for states past E_GrigliaCreata.
@@ -246,7 +245,7 @@ Err_Renamed:
         Select Case Gara.TipoGriglia
             Case GrigliaType.Nessuna
                 i = MsgBox(LM.T("E' stata scelta la modalità 'manuale' il tempo di partenza per tutti sarà '0:00:00', Continuare?"), MsgBoxStyle.Question + MsgBoxStyle.YesNo, LM.T("Crea Griglie"))
-                If i = 6 Then Gara.CreaGriglieVuote()
+                If i = MsgBoxResult.Yes Then Gara.CreaGriglieVuote()
             Case GrigliaType.Lancio
                 Dim FrmGriScore As New FrmGriglieScore
                 FrmGriScore.ShowDialog()
