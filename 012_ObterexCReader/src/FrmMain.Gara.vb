@@ -13,7 +13,7 @@ Partial Friend Class FrmMain
         Try
 
             Dim Situazione As SituazioneType = Nothing
-            Dim Posizione As Short = CShort(0)
+            Dim Posizione As Short = 0
             Dim StrPosizione As String = ""
             Dim blnDisableWebSirap As Boolean = False
 

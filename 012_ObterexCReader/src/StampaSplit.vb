@@ -1828,8 +1828,7 @@ Public Class StampaSplit
 
     End If
 
-    Dim TempoFinale As TimeSpan = ArrivoFormatoGiusto - PartenzaAtleta
-    Return TempoFinale
+    Return ArrivoFormatoGiusto - PartenzaAtleta
 
   End Function
 

@@ -83,7 +83,7 @@ Detect_Error:
     '"0" se il numero non puo' essere scritto in zzzx
     ' '*********************************************************
     Function ConvTempo(ByVal LngNumero  As Integer) As String
-        Dim Result As String = CStr(0) 
+        Dim Result As String = "0" 
         
         ' Values of 65536 and above return the single character "0". Example: 3725 gives HB 14
         ' and LB 141, i.e. Chr(14) & Chr(141).

@@ -17,8 +17,6 @@ Partial Friend Class FrmMain
     Inherits System.Windows.Forms.Form
 
     Private Function GetFinalTimeSenzaGara(tempi As DatiSITempi) As TimeSpan
-        Dim time As TimeSpan
-        Dim time2 As TimeSpan
         Dim IntarrivoSI As TimeSpan
         Dim partenza As TimeSpan
 
@@ -42,8 +40,7 @@ Partial Friend Class FrmMain
                 IntarrivoSI = IntarrivoSI + New TimeSpan(12, 0, 0)
             End If
 
-            time2 = IntarrivoSI - partenza
-            Return time2
+            Return IntarrivoSI - partenza
         End If
     End Function
 
@@ -724,10 +721,8 @@ Partial Friend Class FrmMain
     ''' is tested, and the result is built without the days part.
     ''' </summary>
     Private Function GetFormato12(ByRef tempo As TimeSpan) As TimeSpan
-        Dim temp As TimeSpan
         If tempo.Hours >= 12 Then
-            temp = New TimeSpan(0, tempo.Hours - 12, tempo.Minutes, tempo.Seconds, tempo.Milliseconds)
-            Return temp
+            Return New TimeSpan(0, tempo.Hours - 12, tempo.Minutes, tempo.Seconds, tempo.Milliseconds)
         End If
 
         Return tempo

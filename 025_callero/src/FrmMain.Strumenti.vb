@@ -316,8 +316,7 @@ Partial Class FrmMain
     ''' For example, "D:\gare\evento.xml" gives "D:\gare\evento.xml.lock".
     ''' </summary>
     Private Function GetLockFile(strPercorso As String) As String
-        Dim lockFileName As String = String.Format("{0}.lock", strPercorso)
-        Return lockFileName
+        Return String.Format("{0}.lock", strPercorso)
     End Function
 
 

@@ -257,8 +257,7 @@ Module Stampa
         ' margin of 30, so printing starts at intStart + 30. Text wider than the field starts left
         ' of intStart.
         Dim intMargine As Short = Int((intLunghezza - printer.TextWidth(strTemp)) / 2)
-        Dim intStartPosition As Short = intStart + intMargine
-        Return intStartPosition
+        Return intStart + intMargine
     End Function
 
     Public Sub StampaRigaDestra(ByVal printer As Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6.Printer, ByVal testo As String, ByVal xStop As Short)
@@ -274,8 +273,7 @@ Module Stampa
 
     Function StartPositionSingle(ByVal printer As Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6.Printer, ByVal strTemp As String, ByVal intStart As Single, ByVal intLunghezza As Short) As Single
         Dim intMargine As Single = (intLunghezza - printer.TextWidth(strTemp)) / 2
-        Dim intStartPosition As Single = (intStart + intMargine)
-        Return intStartPosition
+        Return intStart + intMargine
     End Function
 
     Public Function TroncaStringa(ByVal printer As Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6.Printer, ByVal strTemp As String, ByVal intLunghezza As Short) As String
@@ -291,8 +289,7 @@ Module Stampa
             Loop
         End If
 
-        Dim strReturn As String = Left(strTemp, intLen)
-        Return strReturn
+        Return Left(strTemp, intLen)
     End Function
 
 End Module
