@@ -60,7 +60,7 @@ Partial Friend Class FrmImpostazioni
             FrmMain.FileGara.CalcolaTempi = False
             FrmMain.FileGara.UsaStampante = OptStampante.Checked
             FrmMain.FileGara.Stampante = cmbStampante.Text
-            FrmMain.FileGara.TipoPagina = CShort(9)
+            FrmMain.FileGara.TipoPagina = System.Drawing.Printing.PaperKind.A4
             FrmMain.FileGara.Giorno = udGiorno.Value
             FrmMain.blnFileModificato = True
             ' Marks a race as loaded. The load step reads the current race only when this is above
