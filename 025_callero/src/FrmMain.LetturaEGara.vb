@@ -95,7 +95,7 @@ Partial Friend Class FrmMain
         Dim frm As New FrmPersonalizza
         frm.ShowDialog()
 
-        Resize_Renamed()
+        Ridimensiona()
         CaricaImmaginiPersonalizzate()
 
         InizializzaWebServer()

@@ -63,19 +63,19 @@ Partial Friend Class FrmMain
         bytStato = 0
         AbilitaMenu()
         CambiaStato(StatoMessaggio.Nessuno)
-        Resize_Renamed()
+        Ridimensiona()
         LM.Translate(Me)
     End Sub
 
     Private Sub FrmMain_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        Resize_Renamed()
+        Ridimensiona()
     End Sub
 
     ''' <summary>
     ''' Gives the status image and the message their share of the window height (SpazioSemaforo,
     ''' SpazioMessaggio, in percent); the log takes the rest.
     ''' </summary>
-    Public Sub Resize_Renamed()
+    Public Sub Ridimensiona()
         If SCMain Is Nothing OrElse WindowState = FormWindowState.Minimized Then Exit Sub
         Dim h As Integer = SCMain.Height
         Try

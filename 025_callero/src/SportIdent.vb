@@ -44,15 +44,15 @@ ex:
     End Function
 
     Public Function ConvTempo(ByVal LngNumero As Integer) As String
-        Dim ByByte_Renamed As Byte
+        Dim ByteAlto As Byte
         Dim Byte1 As Byte
 
         ConvTempo = 0
         ' High byte first: 3725 gives Chr(14) & Chr(141). Values from 65536 up return "0".
         If LngNumero < 65536 Then
-            ByByte_Renamed = Int(LngNumero / 256)                            ' Byte di valore "alto"
+            ByteAlto = Int(LngNumero / 256)                            ' Byte di valore "alto"
             Byte1 = Int(((LngNumero / 256) - Int(LngNumero / 256)) * 256)  ' Byte di valore "basso"
-            ConvTempo = Chr(ByByte_Renamed) & Chr(Byte1)
+            ConvTempo = Chr(ByteAlto) & Chr(Byte1)
         End If
 
     End Function
