@@ -362,10 +362,10 @@ ErrHandler:
     Public Sub AbilitaMenu()
         Select Case Stato
             Case ReaderStato.FileNonAperto
-                sbStatusBar.Items(0).Text = LM.T("Nessuna Configurazione Selezionata.")
-                sbStatusBar.Items(3).Text = ""
-                sbStatusBar.Items(4).Text = ""
-                sbStatusBar.Items(1).Text = "     "
+                sbStatusBar.Items(SB_MESSAGE).Text = LM.T("Nessuna Configurazione Selezionata.")
+                sbStatusBar.Items(SB_PORT).Text = ""
+                sbStatusBar.Items(SB_BAUD_RATE).Text = ""
+                sbStatusBar.Items(SB_MISSING).Text = "     "
                 MnuStazione.Enabled = False
                 MnuFileNuovo.Enabled = True
                 MnuFileApri.Enabled = True
@@ -399,10 +399,10 @@ ErrHandler:
                 mnuUtilitaControlloPunzonature.Enabled = False
 
             Case ReaderStato.FileAperto
-                sbStatusBar.Items(0).Text = LM.T("Configurazione Selezionata.")
-                sbStatusBar.Items(3).Text = ""
-                sbStatusBar.Items(4).Text = ""
-                sbStatusBar.Items(1).Text = "     "
+                sbStatusBar.Items(SB_MESSAGE).Text = LM.T("Configurazione Selezionata.")
+                sbStatusBar.Items(SB_PORT).Text = ""
+                sbStatusBar.Items(SB_BAUD_RATE).Text = ""
+                sbStatusBar.Items(SB_MISSING).Text = "     "
 
 
                 MnuFileNuovo.Enabled = True
@@ -473,13 +473,13 @@ ErrHandler:
                 mnuUtilitaControlloPunzonature.Enabled = False
 
             Case ReaderStato.Connesso
-                sbStatusBar.Items(0).Text = LM.T("Connessione Aperta.")
+                sbStatusBar.Items(SB_MESSAGE).Text = LM.T("Connessione Aperta.")
                 If FileGara.Sistema = TypeSistemaReader.SportIdent Then
-                    sbStatusBar.Items(3).Text = CType(FileGara, Engine.Dati.FileCallero).Port
-                    sbStatusBar.Items(4).Text = SportIdent.strBautRate
+                    sbStatusBar.Items(SB_PORT).Text = CType(FileGara, Engine.Dati.FileCallero).Port
+                    sbStatusBar.Items(SB_BAUD_RATE).Text = SportIdent.strBautRate
                 Else
-                    sbStatusBar.Items(3).Text = ""
-                    sbStatusBar.Items(4).Text = ""
+                    sbStatusBar.Items(SB_PORT).Text = ""
+                    sbStatusBar.Items(SB_BAUD_RATE).Text = ""
                 End If
 
                 MnuFileNuovo.Enabled = False

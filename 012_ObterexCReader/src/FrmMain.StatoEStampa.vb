@@ -20,22 +20,22 @@ Partial Friend Class FrmMain
         Select Case msg
             Case StatoMessaggio.Nessuno
                 LblMsg.Text = ""
-                sbStatusBar.Items(2).Image = ListIcone.Images(3)
+                sbStatusBar.Items(SB_ICON_CTX).Image = ListIcone.Images(3)
             Case StatoMessaggio.Inserire
                 LblMsg.Text = LM.T("Inserire card...")
-                sbStatusBar.Items(2).Image = ListIcone.Images(0)
+                sbStatusBar.Items(SB_ICON_CTX).Image = ListIcone.Images(0)
             Case StatoMessaggio.Inserita
                 LblMsg.Text = LM.T("Card Inserita")
-                sbStatusBar.Items(2).Image = ListIcone.Images(1)
+                sbStatusBar.Items(SB_ICON_CTX).Image = ListIcone.Images(1)
             Case StatoMessaggio.Lettura
                 LblMsg.Text = LM.T("Lettura in corso...")
-                sbStatusBar.Items(2).Image = ListIcone.Images(1)
+                sbStatusBar.Items(SB_ICON_CTX).Image = ListIcone.Images(1)
             Case StatoMessaggio.Rimuovere
                 LblMsg.Text = LM.T("Rimuovere card...")
-                sbStatusBar.Items(2).Image = ListIcone.Images(0)
+                sbStatusBar.Items(SB_ICON_CTX).Image = ListIcone.Images(0)
             Case StatoMessaggio.Errore
                 LblMsg.Text = LM.T("Errore")
-                sbStatusBar.Items(2).Image = ListIcone.Images(2)
+                sbStatusBar.Items(SB_ICON_CTX).Image = ListIcone.Images(2)
         End Select
 
         If Monitor IsNot Nothing Then Monitor.SetStatoStazione(LblMsg.Text)
@@ -84,8 +84,8 @@ Partial Friend Class FrmMain
 
         ' Missing excludes free runners, which are shown apart. Example: Totali 100, InGara 30,
         ' Liberi 5 gives "Man: 25+5" and "Arrivati: 70/100".
-        sbStatusBar.Items(1).Text = LM.T("Man: {0}{1}", StatInGara - StatLiberi, strLiberi)
-        sbStatusBar.Items(1).ToolTipText = LM.T("Mancanti: {0}({1}) - Arrivati: {2}/{3} - Liberi: {4}", StatInGara - StatLiberi, strLiberi, StatTotali - StatInGara, StatTotali, StatLiberi)
+        sbStatusBar.Items(SB_MISSING).Text = LM.T("Man: {0}{1}", StatInGara - StatLiberi, strLiberi)
+        sbStatusBar.Items(SB_MISSING).ToolTipText = LM.T("Mancanti: {0}({1}) - Arrivati: {2}/{3} - Liberi: {4}", StatInGara - StatLiberi, strLiberi, StatTotali - StatInGara, StatTotali, StatLiberi)
     End Sub
 
     Public Function CaricaDatiStampante() As Boolean
@@ -300,7 +300,7 @@ Partial Friend Class FrmMain
 
     Private Sub TimerTime_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerTime.Tick
         ' "t" is the short time pattern of the current culture.
-        sbStatusBar.Items(6).Text = DateTime.Now.ToString("t")
+        sbStatusBar.Items(SB_TIME).Text = DateTime.Now.ToString("t")
     End Sub
 
     Private Sub MnuRicaricaGara_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuRicaricaGara.Click, tbRicarica.Click
