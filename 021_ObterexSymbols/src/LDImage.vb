@@ -16,8 +16,8 @@ Public Class LDImage
     ''' </summary>
     Private Sub New()
 
-        Me.Pen1 = New Pen(Color.Black, 3)
-        Me.Pen2 = New Pen(Color.Black, 6)
+        Me.Pen1 = New Pen(Color.Black, BORDER_MIN)
+        Me.Pen2 = New Pen(Color.Black, BORDER_MAX)
 
         Me.Font1 = New Font(FONT, 40)
         Me.Font1B = New Font(FONT, 25)
@@ -261,7 +261,7 @@ Public Class LDImage
 
             End If
             sz = g.MeasureString(strg, fnt)
-            g.DrawString(strg, fnt, Brushes.Black, (100 - sz.Width) / 2, y + (100 - sz.Height) / 2)
+            g.DrawString(strg, fnt, Brushes.Black, (PIXEL_BOX - sz.Width) / 2, y + (PIXEL_BOX - sz.Height) / 2)
             ' Only Normal rows consume a sequence number.
             id += 1
 
@@ -272,7 +272,7 @@ Public Class LDImage
 
         ' Id
         sz = g.MeasureString(punto.PrintCode, FontNumberB)
-        g.DrawString(punto.PrintCode, FontNumberB, Brushes.Black, 100 + (100 - sz.Width) / 2, y + (100 - sz.Height) / 2)
+        g.DrawString(punto.PrintCode, FontNumberB, Brushes.Black, PIXEL_BOX + (PIXEL_BOX - sz.Width) / 2, y + (PIXEL_BOX - sz.Height) / 2)
 
         ' Lati 
         Me.DisegnaImage(g, punto.ImgC, 200, y)
@@ -288,18 +288,18 @@ Public Class LDImage
 
             Case TypeDimensioni.Altezza
                 sz = g.MeasureString(punto.Dim1, Me.FontBox1)
-                g.DrawString(punto.Dim1, Me.FontBox1, Brushes.Black, 500 + (100 - sz.Width) / 2, y + (100 - sz.Height) / 2)
+                g.DrawString(punto.Dim1, Me.FontBox1, Brushes.Black, 500 + (PIXEL_BOX - sz.Width) / 2, y + (PIXEL_BOX - sz.Height) / 2)
 
             Case TypeDimensioni.Dimensione
                 Dim t As String = String.Format("{0}x{1}", punto.Dim1, punto.Dim2)
                 sz = g.MeasureString(t, Me.FontBox1)
-                g.DrawString(t, Me.FontBox1, Brushes.Black, 500 + (100 - sz.Width) / 2, y + (100 - sz.Height) / 2)
+                g.DrawString(t, Me.FontBox1, Brushes.Black, 500 + (PIXEL_BOX - sz.Width) / 2, y + (PIXEL_BOX - sz.Height) / 2)
 
             Case TypeDimensioni.AltezzaPendio, TypeDimensioni.AltezzaDueOggetti
                 ' Each value gets a box two thirds of the cell wide and half its height. The
                 ' second value is offset by one such box right and down.
-                Const w As Double = 100 / 1.5
-                Const h As Double = 100 / 2
+                Const w As Double = PIXEL_BOX / 1.5
+                Const h As Double = PIXEL_BOX / 2
                 sz = g.MeasureString(punto.Dim1, Me.FontBox2)
                 g.DrawString(punto.Dim1, Me.FontBox2, Brushes.Black, 500 + (w - sz.Width) / 2, y + (h - sz.Height) / 2)
                 sz = g.MeasureString(punto.Dim2, Me.FontBox2)
@@ -363,7 +363,7 @@ Public Class LDImage
             ' Only for these ImgA values is Dim1 written centred over the image.
             Case 10001, 10002, 10006 To 10010
                 Dim sz As SizeF = g.MeasureString(punto.Dim1, Font1)
-                g.DrawString(punto.Dim1, Me.Font1, Brushes.Black, (800 - sz.Width) / 2, y + (100 - sz.Height) / 2)
+                g.DrawString(punto.Dim1, Me.Font1, Brushes.Black, (800 - sz.Width) / 2, y + (PIXEL_BOX - sz.Height) / 2)
         End Select
 
         ' Cornice esterna
@@ -375,7 +375,7 @@ Public Class LDImage
         y += PIXEL_BOX
 
     End Sub
-    Private Sub DisegnaImage(g As Graphics, imageId As Integer, x As Integer, y As Integer, Optional w As Integer = 100, Optional h As Integer = 100)
+    Private Sub DisegnaImage(g As Graphics, imageId As Integer, x As Integer, y As Integer, Optional w As Integer = PIXEL_BOX, Optional h As Integer = PIXEL_BOX)
         ' Images are looked up as resources named "bmp" followed by the id. An id with no such
         ' resource leaves the cell empty.
         Dim im As Image = CType(My.Resources.ResourceManager.GetObject("bmp" & imageId.ToString), Image)
@@ -416,19 +416,19 @@ Public Class LDImage
                 strg = "-"
             End If
             sz = g.MeasureString(strg, fnt)
-            g.DrawString(strg, fnt, Brushes.Black, (100 - sz.Width) / 2, y + (100 - sz.Height) / 2)
+            g.DrawString(strg, fnt, Brushes.Black, (PIXEL_BOX - sz.Width) / 2, y + (PIXEL_BOX - sz.Height) / 2)
             id += 1
         Else
             ' Start rows show the label centred across the first two cells (x 0–200).
             sz = g.MeasureString("Partenza", Font1B)
-            g.DrawString("Partenza", Font1B, Brushes.Black, (200 - sz.Width) / 2, y + (100 - sz.Height) / 2)
+            g.DrawString("Partenza", Font1B, Brushes.Black, (200 - sz.Width) / 2, y + (PIXEL_BOX - sz.Height) / 2)
         End If
 
         ' Id
         sz = g.MeasureString(punto.PrintCode, FontNumberB)
-        g.DrawString(punto.PrintCode, FontNumberB, Brushes.Black, 100 + (100 - sz.Width) / 2, y + (100 - sz.Height) / 2)
+        g.DrawString(punto.PrintCode, FontNumberB, Brushes.Black, PIXEL_BOX + (PIXEL_BOX - sz.Width) / 2, y + (PIXEL_BOX - sz.Height) / 2)
         ' Lati 
-        Me.AggiungiTesto(g, punto.Text, 200, y, 600, 100)
+        Me.AggiungiTesto(g, punto.Text, 200, y, 600, PIXEL_BOX)
 
         ' Rettangoli box esterni
         g.DrawLine(Me.Pen2, 0, y, 0, y + PIXEL_BOX)
@@ -447,7 +447,7 @@ Public Class LDImage
     End Sub
     Private Sub DisegnaSpecialTxt(g As Graphics, punto As DatiPunto, ByRef y As Integer)
         Dim txt As String = Description.GetDescriptionSpecial(punto)
-        Me.AggiungiTesto(g, txt, 0, y, 800, 100)
+        Me.AggiungiTesto(g, txt, 0, y, 800, PIXEL_BOX)
 
         ' Cornice esterna
         g.DrawRectangle(Me.Pen2, 0, y, 800, PIXEL_BOX)
@@ -494,7 +494,7 @@ Public Class LDImage
     Private FontNumberB As Font
 
     ''' <summary>
-    ''' Many sizes below are written as 100 and 800 instead of using this constant, so changing it
+    ''' Many sizes below are written as multiples of it (200, 300, 500, 600, 800), so changing it
     ''' alone breaks the layout.
     ''' </summary>
     Private Const PIXEL_BOX As Integer = 100
