@@ -45,7 +45,7 @@ namespace Obterex.Engine.Compare
 					// Placing counts from index 1 to 39 are compared in turn; the first index
 					// where one has more places that entry first. Example: equal points, both have
 					// 2 wins, x has 3 second places and y has 1, so x ranks first.
-					for (int i = 1; i < 40; i++)
+					for (int i = 1; i < DatiPuntiArgeAlp.MAX_PIAZZAMENTI; i++)
 					{
 						int xp = x.GetPiazzamenti(i);
 						int yp = y.GetPiazzamenti(i);
@@ -66,7 +66,7 @@ namespace Obterex.Engine.Compare
 					else if (x.PuntiS > y.PuntiS)
 						return -1;
 
-					for (int i = 1; i < 40; i++)
+					for (int i = 1; i < DatiPuntiArgeAlp.MAX_PIAZZAMENTI; i++)
 					{
 						// Indexes up to 39 are read directly, so these arrays need at least 40
 						// entries.
@@ -87,7 +87,7 @@ namespace Obterex.Engine.Compare
 					else if (x.PuntiI > y.PuntiI)
 						return -1;
 
-					for (int i = 1; i < 40; i++)
+					for (int i = 1; i < DatiPuntiArgeAlp.MAX_PIAZZAMENTI; i++)
 					{
 						int xp = x.PiazzamentiI[i];
 						int yp = y.PiazzamentiI[i];

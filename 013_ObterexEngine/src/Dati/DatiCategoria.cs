@@ -242,7 +242,7 @@ namespace Obterex.Engine.Dati
         private void Init()
         {
             Classifica = true;
-            Punti = new int[60];
+            Punti = new int[Managers.Punteggi.MAX_PUNTEGGIO_FISSO];
             Percorsi = new List<string>();
             Intervallo = 1;
             ListaBase = "";

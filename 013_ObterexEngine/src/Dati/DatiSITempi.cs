@@ -26,7 +26,7 @@ namespace Obterex.Engine.Dati
                 // Capped at 128 because Initialize allocates CodicePunto and TempoSplit with 128
                 // slots. A value of 200 is stored as 128, so loops bounded by this count stay
                 // inside the arrays.
-                if (_NumeroPunzonature > 128) _NumeroPunzonature = 128;
+                if (_NumeroPunzonature > DatiAtleta.MAX_PUNTI) _NumeroPunzonature = DatiAtleta.MAX_PUNTI;
             }
         }
         /// <summary>
@@ -148,8 +148,8 @@ namespace Obterex.Engine.Dati
         public void Initialize()
         {
             // Both arrays are sized to the 128 limit enforced by the NumeroPunzonature setter.
-            CodicePunto = new int[128];
-            TempoSplit = new TimeSpan[128];
+            CodicePunto = new int[DatiAtleta.MAX_PUNTI];
+            TempoSplit = new TimeSpan[DatiAtleta.MAX_PUNTI];
             Categoria = "";
             Stato = "";
             TempoFinale = new TimeSpan(0, 0, 0);
