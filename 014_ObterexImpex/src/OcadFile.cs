@@ -183,11 +183,11 @@ namespace Obterex.Impex {
 			SubSubversion = b.ReadByte();
 			VersionComplete = Version + "." + Subversion + "." + SubSubversion;
 			if (Version == 12) {
-				FirstSymbolIndexBlock = (long)b.ReadUInt32();
-				ObjectIndexBlk = (long)b.ReadUInt32();
+				FirstSymbolIndexBlock = b.ReadUInt32();
+				ObjectIndexBlk = b.ReadUInt32();
 			} else {
-				FirstSymbolIndexBlock = (long)b.ReadInt32();
-				ObjectIndexBlk = (long)b.ReadInt32();
+				FirstSymbolIndexBlock = b.ReadInt32();
+				ObjectIndexBlk = b.ReadInt32();
 			}
 			if (Version == 12 || Version == 11 || Version == 2018) {
 
@@ -200,7 +200,7 @@ namespace Obterex.Impex {
 				b.ReadInt32();
 				/* Length of info, normally 0				*/
 				b.ReadInt32();
-				FirstStringIndexBlk = (long)b.ReadUInt32();
+				FirstStringIndexBlk = b.ReadUInt32();
 				/* File name (as in original map file) position in File	*/
 				b.ReadUInt32();
 				/* File name length; normally 0x080				*/
