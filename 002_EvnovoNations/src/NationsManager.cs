@@ -66,10 +66,10 @@ namespace Evnovo.Nations
         {
             return XmlLib.OpenResourceXml(System.Reflection.Assembly.GetExecutingAssembly(), resname);
         }
-        private List<DatiNazione> CaricaNazioni( string xpath, TipoBandiera tipo)
+        private List<DatiNazione> CaricaNazioni( string resname, TipoBandiera tipo)
         {
             List<DatiNazione> nazioni = new List<DatiNazione>();
-            XmlDocument doc = OpenResourceXml(xpath);
+            XmlDocument doc = OpenResourceXml(resname);
             // Controllo se il documento XML è caricato
             if (doc == null)
                 return nazioni;

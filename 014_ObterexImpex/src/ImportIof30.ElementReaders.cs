@@ -848,11 +848,11 @@ namespace Obterex.Impex
         /// A part that does not convert becomes 1, so "x:05:00" gives 01:05:00.
         /// Fewer than three parts returns zero.
         /// </summary>
-        private TimeSpan ParseTime(string date)
+        private TimeSpan ParseTime(string time)
         {
             try
             {
-                var split = date.Split(':');
+                var split = time.Split(':');
                 var h = Evnovo.Utils.Instance.ConvertTo(split[0], 1);
                 var m = Evnovo.Utils.Instance.ConvertTo(split[1], 1);
                 var s = Evnovo.Utils.Instance.ConvertTo(split[2].Substring(0, Math.Min(2, split[2].Length)), 1);
