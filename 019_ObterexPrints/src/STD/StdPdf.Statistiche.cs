@@ -22,7 +22,7 @@ namespace Obterex.Prints.STD
 				PdfDocument document = InizializzaPdf(strPercorsoFilePdf, "Statistiche");
 				XGraphics gfx = null;
 				PdfPage page = null;
-				double y = 28;
+				double y = STOP_Y_AREA;
 				bool newPage = true;
 				// Reset in finally, so the wait cursor is cleared on failure too.
 				Cursor.Current = Cursors.WaitCursor;
@@ -85,7 +85,7 @@ namespace Obterex.Prints.STD
 				PdfDocument document = InizializzaPdf(strPercorsoFilePdf, "Statistiche");
 				XGraphics gfx = null;
 				PdfPage page = null;
-				double y = 28;
+				double y = STOP_Y_AREA;
 				bool newPage = true;
 				int offset = 0;
 				Cursor.Current = Cursors.WaitCursor;
@@ -146,7 +146,7 @@ namespace Obterex.Prints.STD
 				PdfDocument document = InizializzaPdf(strPercorsoFilePdf, "Statistiche Staffette");
 				XGraphics gfx = null;
 				PdfPage page = null;
-				double y = 28;
+				double y = STOP_Y_AREA;
 				bool newPage = true;
 				Cursor.Current = Cursors.WaitCursor;
 				int tot = 0;
@@ -206,7 +206,7 @@ namespace Obterex.Prints.STD
 				PdfDocument document = InizializzaPdf(strPercorsoFilePdf, "Statistiche");
 				XGraphics gfx = null;
 				PdfPage page = null;
-				double y = 28;
+				double y = STOP_Y_AREA;
 				bool newPage = true;
 				List<Dictionary<string, StatCategoria>> standard;
 				// standard has one dictionary per race, in the same order as Progetto.Gare. With
@@ -293,7 +293,7 @@ namespace Obterex.Prints.STD
 				PdfDocument document = InizializzaPdf(strPercorsoFilePdf, "Statistiche");
 				XGraphics gfx = null;
 				PdfPage page = null;
-				double y = 28;
+				double y = STOP_Y_AREA;
 				bool newPage = true;
 				Dictionary<string, StatNazioni> statNazioni = new Dictionary<string, StatNazioni>();
 				int tot = 0;
@@ -393,7 +393,7 @@ namespace Obterex.Prints.STD
 				PdfDocument document = InizializzaPdf(strPercorsoFilePdf, "Statistiche");
 				XGraphics gfx = null;
 				PdfPage page = null;
-				double y = 28;
+				double y = STOP_Y_AREA;
 				bool newPage = true;
 
 				Dictionary<int, List<DatiPercorso>> firstPunctStat = new Dictionary<int, List<DatiPercorso>>();

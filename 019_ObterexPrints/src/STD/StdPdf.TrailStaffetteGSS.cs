@@ -32,7 +32,7 @@ namespace Obterex.Prints.STD
             {
                 DateTime now = DateTime.Now;
                 bool cambioPagina = false;
-                double y = 3.1D;
+                double y = START_Y_AREA_PRINT;
                 string intestazione = this.LMP.T("CLASSIFICA STAFFETTE");
                 PdfDocument document = this.InizializzaPdf(strPercorsoFilePdf, this.LMP.T("Staffette"));
                 if (document == null)
@@ -40,10 +40,10 @@ namespace Obterex.Prints.STD
                 PdfPage page;
                 XGraphics gfx;
                 this.CreatePage(document, intestazione, now, out page, out gfx, PdfSharp.PageOrientation.Portrait);
-                y = 3.1D;
-                // Content starts 0.4 below the 3.1 header line. Every page break in this file
-                // repeats the same 3.1 + 0.4 reset.
-                y += 0.4D;
+                y = START_Y_AREA_PRINT;
+                // Content starts ROW_HEIGHT (0.4) below START_Y_AREA_PRINT (3.1). Every page break
+                // in this file repeats the same reset.
+                y += ROW_HEIGHT;
                 cambioPagina = false;
                 if (tutte)
                 {
@@ -53,11 +53,11 @@ namespace Obterex.Prints.STD
                         this.ClassificaStaffetteCategoriaTrail(document, datiCategoria, ref y, ref cambioPagina, ref gfx, ref page, now, intestazione);
                         // With unaCategoriaPerPagina, a fresh page follows each category except
                         // the last, so no extra page is added after the final one.
-                        if (unaCategoriaPerPagina && y != 3.1D && indice != this.Gara.Categorie.Values.Count - 1)
+                        if (unaCategoriaPerPagina && y != START_Y_AREA_PRINT && indice != this.Gara.Categorie.Values.Count - 1)
                         {
                             this.CreatePage(document, intestazione, now, out page, out gfx, PdfSharp.PageOrientation.Portrait);
-                            y = 3.1D;
-                            y += 0.4D;
+                            y = START_Y_AREA_PRINT;
+                            y += ROW_HEIGHT;
                         }
                         ++indice;
                     }
@@ -94,13 +94,13 @@ namespace Obterex.Prints.STD
           DateTime dataStampa,
           string intestazione)
         {
-            // Needs 1.2 of space above the 28 limit for the title and headings. For example, at y
-            // 27.0 a new page starts first.
-            if (y + 1.2D > 28D)
+            // Needs 1.2 of space above the STOP_Y_AREA limit (28) for the title and headings. For
+            // example, at y 27.0 a new page starts first.
+            if (y + 1.2D > STOP_Y_AREA)
             {
                 this.CreatePage(document, this.LMP.T(intestazione), dataStampa, out page, out gfx, PdfSharp.PageOrientation.Portrait);
-                y = 3.1D;
-                y += 0.4D;
+                y = START_Y_AREA_PRINT;
+                y += ROW_HEIGHT;
             }
             // Cancellation text and reason are passed only for cancelled categories; others get
             // empty strings.
@@ -109,7 +109,7 @@ namespace Obterex.Prints.STD
             this.AggiungiIntestazioneCategoria(gfx, ref y, categoria.Nome, "", testoAnnullata, motivoAnnullata, true, "");
             y += 0.8D;
             this.IntestazioneClassificaCategorieStaffette(gfx, ref y, true);
-            y += 0.4D;
+            y += ROW_HEIGHT;
             // The leg count drives the layout. With one leg the position stays small on the team
             // line. With more legs it prints large, 0.6 lower, beside the member rows.
             int frazionisti = categoria.Frazionisti;
@@ -122,7 +122,7 @@ namespace Obterex.Prints.STD
                     gfx.DrawString(this.LMP.T("...Categoria:") + " " + categoria.Nome.Trim(), this.Font, XBrushes.Black, 2.0, y);
                     y += 0.8D;
                     this.IntestazioneClassificaCategorieStaffette(gfx, ref y, true);
-                    y += 0.4D;
+                    y += ROW_HEIGHT;
                     cambioPagina = false;
                 }
                 XPen pen = new XPen(XColors.Black, 0.025D);
@@ -166,7 +166,7 @@ namespace Obterex.Prints.STD
                     string statoGara = Obterex.Engine.Utils.Instance.GetDescrizioneStato(staffetta.Situazione);
                     gfx.DrawString(statoGara, this.FontSmall, XBrushes.Black, 17.8, y);
                 }
-                y += 0.4D;
+                y += ROW_HEIGHT;
                 int frazione = 0;
                 foreach (DatiAtleta atleta in staffetta.GetAtleti())
                 {
@@ -197,7 +197,7 @@ namespace Obterex.Prints.STD
                             string descrizioneStato = Obterex.Engine.Utils.Instance.GetDescrizioneStato(atleta.Situazione);
                             gfx.DrawString(descrizioneStato, this.Font, XBrushes.Black, 17.9, y);
                         }
-                        y += 0.4D;
+                        y += ROW_HEIGHT;
                     }
                 }
                 // Legs without an athlete still get a numbered empty row, so every team takes at
@@ -205,17 +205,17 @@ namespace Obterex.Prints.STD
                 for (int i = frazione + 1; i <= categoria.Frazionisti; ++i)
                 {
                     this.DrawTextRight(gfx, this.Font, 3.0, y, i.ToString());
-                    y += 0.4D;
+                    y += ROW_HEIGHT;
                 }
                 // Breaks when less than one team's leg rows remain. With 4 legs the break comes
                 // once y passes 28 - 1.6 = 26.4. cambioPagina makes the next team repeat the
                 // headings.
-                if (y > 28.0 - 0.4 * categoria.Frazionisti)
+                if (y > STOP_Y_AREA - ROW_HEIGHT * categoria.Frazionisti)
                 {
                     cambioPagina = true;
                     this.CreatePage(document, this.LMP.T(intestazione), dataStampa, out page, out gfx, PdfSharp.PageOrientation.Portrait);
-                    y = 3.1D;
-                    y += 0.4D;
+                    y = START_Y_AREA_PRINT;
+                    y += ROW_HEIGHT;
                 }
             }
             // Cleared so the next category does not open with this one's continuation header.
@@ -240,7 +240,7 @@ namespace Obterex.Prints.STD
             {
                 DateTime now = DateTime.Now;
                 bool cambioPagina = false;
-                double y = 3.1D;
+                double y = START_Y_AREA_PRINT;
                 // Kept untranslated; each use passes it through LMP.T.
                 string titolo = "CLASSIFICA TRAIL-O";
                 PdfDocument document = this.InizializzaPdf(strPercorsoFilePdf, this.LMP.T("Classifiche"));
@@ -249,19 +249,19 @@ namespace Obterex.Prints.STD
                 PdfPage page;
                 XGraphics gfx;
                 this.CreatePage(document, this.LMP.T(titolo), now, out page, out gfx, PdfSharp.PageOrientation.Portrait);
-                y = 3.1D;
-                y += 0.4D;
+                y = START_Y_AREA_PRINT;
+                y += ROW_HEIGHT;
                 cambioPagina = false;
                 if (grado1)
                 {
                     this.CreaGruppoTrailGss(document, true, ref y, ref cambioPagina, ref gfx, ref page, now, titolo, classificaPunti);
                     // Grade 2 gets its own page only when both grades are printed and
                     // unaCategoriaPerPagina is set.
-                    if (grado2 && unaCategoriaPerPagina && y != 3.1D)
+                    if (grado2 && unaCategoriaPerPagina && y != START_Y_AREA_PRINT)
                     {
                         this.CreatePage(document, this.LMP.T(titolo), now, out page, out gfx, PdfSharp.PageOrientation.Portrait);
-                        y = 3.1D;
-                        y += 0.4D;
+                        y = START_Y_AREA_PRINT;
+                        y += ROW_HEIGHT;
                     }
                 }
                 if (grado2)
@@ -292,16 +292,16 @@ namespace Obterex.Prints.STD
       bool classificaPunti)
         {
             string grado = grado1 ? "1° GRADO" : "2° GRADO";
-            if (y + 1.2 > 28.0)
+            if (y + 1.2 > STOP_Y_AREA)
             {
                 this.CreatePage(document, this.LMP.T(titolo), dataStampa, out page, out gfx, PdfSharp.PageOrientation.Portrait);
-                y = 3.1D;
-                y += 0.4D;
+                y = START_Y_AREA_PRINT;
+                y += ROW_HEIGHT;
             }
             gfx.DrawString(this.LMP.T("CLASSIFICA D'ISTITUTO") + " " + grado, this.FontIntestazioneUnicode, XBrushes.Black, 2.0, y);
             y += 0.8D;
             this.IntestazioneGrigliaCategorieTrailGSS(gfx, ref y, classificaPunti);
-            y += 0.4D;
+            y += ROW_HEIGHT;
             // The order and set of schools come from ClassificaTrialGSS. Posizione is printed as
             // stored, not recounted here.
             foreach (DatiSocieta datiSocieta in this.Gara.ClassificaTrialGSS(grado1, classificaPunti))
@@ -311,7 +311,7 @@ namespace Obterex.Prints.STD
                     gfx.DrawString(this.LMP.T("...CLASSIFICA D'ISTITUTO") + " " + grado, this.FontIntestazioneUnicode, XBrushes.Black, 2.0, y);
                     y += 0.8D;
                     this.IntestazioneGrigliaCategorieTrailGSS(gfx, ref y, classificaPunti);
-                    y += 0.4D;
+                    y += ROW_HEIGHT;
                     cambioPagina = false;
                 }
                 XPen pen = new XPen(XColors.Black, 0.025D);
@@ -350,14 +350,14 @@ namespace Obterex.Prints.STD
                         string puntiGss = atleta.MyData.ContainsKey("PuntiGssTrail") ? atleta.MyData["PuntiGssTrail"].ToString() : "0";
                         this.DrawTextRight(gfx, this.Font, 19.5, y, puntiGss);
                     }
-                    y += 0.4D;
+                    y += ROW_HEIGHT;
                 }
-                if (y > 28.0 - 3.8000000000000003)
+                if (y > STOP_Y_AREA - 3.8000000000000003)
                 {
                     cambioPagina = true;
                     this.CreatePage(document, this.LMP.T(titolo), dataStampa, out page, out gfx, PdfSharp.PageOrientation.Portrait);
-                    y = 3.1D;
-                    y += 0.4D;
+                    y = START_Y_AREA_PRINT;
+                    y += ROW_HEIGHT;
                 }
             }
             cambioPagina = false;
@@ -400,7 +400,7 @@ namespace Obterex.Prints.STD
             {
                 DateTime now = DateTime.Now;
                 bool cambioPagina = false;
-                double y = 3.1D;
+                double y = START_Y_AREA_PRINT;
                 string titolo = "CLASSIFICA TRAIL-O";
                 PdfDocument document = this.InizializzaPdf(strPercorsoFilePdf, this.LMP.T("Classifiche"));
                 if (document == null)
@@ -408,17 +408,17 @@ namespace Obterex.Prints.STD
                 PdfPage page;
                 XGraphics gfx;
                 this.CreatePage(document, this.LMP.T(titolo), now, out page, out gfx, PdfSharp.PageOrientation.Portrait);
-                y = 3.1D;
-                y += 0.4D;
+                y = START_Y_AREA_PRINT;
+                y += ROW_HEIGHT;
                 cambioPagina = false;
                 if (grado1)
                 {
                     this.CreaGruppoTrailGssMD(document, true, ref y, ref cambioPagina, ref gfx, ref page, now, titolo);
-                    if (grado2 && unaCategoriaPerPagina && y != 3.1D)
+                    if (grado2 && unaCategoriaPerPagina && y != START_Y_AREA_PRINT)
                     {
                         this.CreatePage(document, this.LMP.T(titolo), now, out page, out gfx, PdfSharp.PageOrientation.Portrait);
-                        y = 3.1D;
-                        y += 0.4D;
+                        y = START_Y_AREA_PRINT;
+                        y += ROW_HEIGHT;
                     }
                 }
                 if (grado2)
@@ -444,11 +444,11 @@ namespace Obterex.Prints.STD
       string titolo)
         {
             string grado = grado1 ? "1° GRADO" : "2° GRADO";
-            if (y + 3.2 > 28.0)
+            if (y + 3.2 > STOP_Y_AREA)
             {
                 this.CreatePage(document, this.LMP.T(titolo), dataStampa, out page, out gfx, PdfSharp.PageOrientation.Portrait);
-                y = 3.1D;
-                y += 0.4D;
+                y = START_Y_AREA_PRINT;
+                y += ROW_HEIGHT;
             }
             int numGare = 0;
             List<DatiGaraHeader> datiGaraHeaderList = new List<DatiGaraHeader>();
@@ -466,7 +466,7 @@ namespace Obterex.Prints.STD
             gfx.DrawString(this.LMP.T("CLASSIFICA D'ISTITUTO") + " " + grado, this.FontIntestazioneUnicode, XBrushes.Black, 2.0, y);
             y += 0.8D;
             this.IntestazioneTrailGSSMD(gfx, ref y, numGare);
-            y += 0.4D;
+            y += ROW_HEIGHT;
             // The position is counted here from 1 in the returned order, so equal totals still get
             // different numbers.
             int posizione = 1;
@@ -477,7 +477,7 @@ namespace Obterex.Prints.STD
                     gfx.DrawString(this.LMP.T("...CLASSIFICA D'ISTITUTO") + " " + grado, this.FontIntestazioneUnicode, XBrushes.Black, 2.0, y);
                     y += 0.8D;
                     this.IntestazioneTrailGSSMD(gfx, ref y, numGare);
-                    y += 0.4D;
+                    y += ROW_HEIGHT;
                     cambioPagina = false;
                 }
                 y += 0.1D;
@@ -501,12 +501,12 @@ namespace Obterex.Prints.STD
                 ++posizione;
                 // Rows here are 0.6 apart (0.1 + 0.5), with no athlete lines.
                 y += 0.5D;
-                if (y > 28.0 - 3.8000000000000003)
+                if (y > STOP_Y_AREA - 3.8000000000000003)
                 {
                     cambioPagina = true;
                     this.CreatePage(document, this.LMP.T(titolo), dataStampa, out page, out gfx, PdfSharp.PageOrientation.Portrait);
-                    y = 3.1D;
-                    y += 0.4D;
+                    y = START_Y_AREA_PRINT;
+                    y += ROW_HEIGHT;
                 }
             }
             cambioPagina = false;
