@@ -17,11 +17,11 @@ namespace NorviRel.OcadUtility
         private System.IO.BinaryReader b;
         private bool isOpen;
 
-        private const byte OCAD_9 = 8;
-        private const byte OCAD_10 = 9;
-        private const byte OCAD_11 = 10;
-        private const byte OCAD_12_8 = 11;
-        private const byte OCAD_12_9 = 12;
+        private const byte OCAD_8 = 8;
+        private const byte OCAD_9 = 9;
+        private const byte OCAD_10 = 10;
+        private const byte OCAD_11 = 11;
+        private const byte OCAD_12 = 12;
 
         //Header
         private byte FileType;
@@ -184,7 +184,7 @@ namespace NorviRel.OcadUtility
             //Header -> legge quello che serve
             this.ReadHeader();
             //Verifica la versione, il programma funziona solo con file versione 8, 9, 10, 11, 12
-            if (Version != OCAD_9 && Version != OCAD_10 && Version != OCAD_11 && Version != OCAD_12_8 && Version != OCAD_12_9)
+            if (Version != OCAD_8 && Version != OCAD_9 && Version != OCAD_10 && Version != OCAD_11 && Version != OCAD_12)
             {
                 this.Close();
                 throw new OcadFileException(OcadFileException.ErrorUnsupportedOcadVersion);
@@ -320,9 +320,9 @@ namespace NorviRel.OcadUtility
         /// </summary>
         private void ReadMapScale()
         {
-            // Version 9 keeps the scale as a double in the setup block, 24 bytes in. Other
+            // Version 8 keeps the scale as a double in the setup block, 24 bytes in. Other
             // versions store it as a text parameter of type 1039.
-            if (this.Version == OCAD_9)
+            if (this.Version == OCAD_8)
             {
                 b.BaseStream.Seek(this.SetupPos, SeekOrigin.Begin);
 
@@ -387,9 +387,9 @@ namespace NorviRel.OcadUtility
                     b.ReadInt32(); // Ymax
                     int objBlockPos = b.ReadInt32();   // Position of block with objects
 
-                    // Version 9 files use shorter serial number and block count fields and omit
+                    // Version 8 files use shorter serial number and block count fields and omit
                     // the status and memory fields below, so each field width depends on Version.
-                    if (this.Version != OCAD_9)
+                    if (this.Version != OCAD_8)
                     {
                         b.ReadInt32();                  // Serial number
                     }
@@ -399,7 +399,7 @@ namespace NorviRel.OcadUtility
                     }
 
 
-                    if (this.Version != OCAD_9)
+                    if (this.Version != OCAD_8)
                     {
                         b.ReadInt32();                  // Object block count
                     }
@@ -408,7 +408,7 @@ namespace NorviRel.OcadUtility
                         b.ReadInt16();                  // Object block count
                     }
 
-                    if (this.Version != OCAD_9)
+                    if (this.Version != OCAD_8)
                     {
                         b.ReadByte();  // Status: 0 = Normal, 1 = Open for Edit, 2 = Unused, 3 = Deleted,      not relevant, variant is lost
                         b.ReadByte();  // Scan: 0: schräg, kann auch unscharf sein (wohl gelegentlich nach 
@@ -431,7 +431,7 @@ namespace NorviRel.OcadUtility
                         // Seeking away leaves the index position lost, which is acceptable only
                         // because every path from here either returns or breaks.
                         b.BaseStream.Seek(objBlockPos, SeekOrigin.Begin);
-                        if (this.Version != OCAD_9)
+                        if (this.Version != OCAD_8)
                         {
                             b.ReadInt32(); // Block size	
                         }
@@ -444,7 +444,7 @@ namespace NorviRel.OcadUtility
 
                         int coordsCount;
 
-                        if (this.Version == OCAD_9)
+                        if (this.Version == OCAD_8)
                         {
                             b.ReadByte(); // Unused
                             coordsCount = b.ReadInt16();   // Coordinate Count
