@@ -27,7 +27,7 @@ namespace Obterex.Prints.STD
       double y = (posizione == 0) ? 0.0 : 14.85;
 
       if (imgSfondo != null && opzioni.stampaSfondo) // sfondo
-        gfx.DrawImage(imgSfondo, 0.0f, y, 21, altezza);
+        gfx.DrawImage(imgSfondo, 0.0f, y, A4_WIDTH_CM, altezza);
 
       // 4.2 + 6.3 = 10.5, the horizontal centre of the 21-wide page.
       double xCentro = 4.2 + 6.3;
