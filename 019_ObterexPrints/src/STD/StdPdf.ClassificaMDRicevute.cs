@@ -364,9 +364,9 @@ namespace Obterex.Prints.STD
                 int garaClassificato = 0;
                 // The stored count must be a boxed int, otherwise the cast throws. A missing key
                 // leaves 0, so the athlete gets "-" and no total unless no races are required.
-                if (atleta.MyData.TryGetValue("GareClassificatoTrailMD", out object numhhh))
+                if (atleta.MyData.TryGetValue("GareClassificatoTrailMD", out object numeroGare))
                 {
-                    garaClassificato = (int) numhhh;
+                    garaClassificato = (int) numeroGare;
                 }
 
                 if (isPrimo)
