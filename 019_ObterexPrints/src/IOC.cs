@@ -4313,7 +4313,7 @@ namespace Obterex.Prints
             {
                 // Tenths come from milliseconds: 890 ms gives ".8". They arrive as a string, so
                 // they are appended as they are.
-                decimi = string.Format(".{0:D1}", ((int)ts.Milliseconds / 100).ToString());
+                decimi = string.Format(".{0:D1}", (ts.Milliseconds / 100).ToString());
             }
 
             // Under one hour the hours are omitted: "45:07"; otherwise "1:02:03".
