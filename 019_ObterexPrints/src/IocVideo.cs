@@ -1455,11 +1455,9 @@ namespace Obterex.Prints
             if (max >= list.Count)
                 max = list.Count;
 
-            // Despite the names, cat_x is the nation's x position, naz_x is the right edge of the
-            // time and time_x is the category's x position.
-            var cat_x = 1210;
-            var naz_x = 1580;
-            var time_x = 1650;
+            var naz_x = 1210;
+            var time_x = 1580;
+            var cat_x = 1650;
 
             var newrow_y = starty;
 
@@ -1490,7 +1488,7 @@ namespace Obterex.Prints
                     text = atl.Nazione;
                     font = GetFont(text, this.TextFontPodiumD, this.TextFontPodiumD_CH);
                     size = g.MeasureString(text, font);
-                    g.DrawString(text, font, TextBrush, (float)cat_x, newrow_y + (80 / 2) - size.Height / 2);
+                    g.DrawString(text, font, TextBrush, naz_x, newrow_y + (80 / 2) - size.Height / 2);
 
                     // tempo
 
@@ -1503,7 +1501,7 @@ namespace Obterex.Prints
 
                     font = GetFont(text, this.TextFontPodiumD, this.TextFontPodiumD_CH);
                     size = g.MeasureString(text, font);
-                    g.DrawString(text, font, TextBrush, naz_x - size.Width, newrow_y + (80 / 2) - size.Height / 2);
+                    g.DrawString(text, font, TextBrush, time_x - size.Width, newrow_y + (80 / 2) - size.Height / 2);
 
                     // categoria
 
@@ -1516,7 +1514,7 @@ namespace Obterex.Prints
                             font = TextFontPodiumD_CH_R;
 
                     size = g.MeasureString(text, font);
-                    g.DrawString(text, font, TextBrush, time_x, newrow_y + (80 / 2) - size.Height / 2);
+                    g.DrawString(text, font, TextBrush, cat_x, newrow_y + (80 / 2) - size.Height / 2);
                 }
             }
 
