@@ -1480,7 +1480,7 @@ namespace Obterex.Prints
                     SizeF size = g.MeasureString(text, font);
 
                     g.SetClip(new Rectangle(X_POD_NAME, newrow_y, 814, (int)size.Height));
-                    g.DrawString(text, font, TextBrush, X_POD_NAME, newrow_y + (80 / 2) - size.Height / 2);
+                    g.DrawString(text, font, TextBrush, X_POD_NAME, newrow_y + (ROW_HEIGHT_PODIUM_D / 2) - size.Height / 2);
                     g.ResetClip();
 
                     // nazione
@@ -1488,7 +1488,7 @@ namespace Obterex.Prints
                     text = atl.Nazione;
                     font = GetFont(text, this.TextFontPodiumD, this.TextFontPodiumD_CH);
                     size = g.MeasureString(text, font);
-                    g.DrawString(text, font, TextBrush, naz_x, newrow_y + (80 / 2) - size.Height / 2);
+                    g.DrawString(text, font, TextBrush, naz_x, newrow_y + (ROW_HEIGHT_PODIUM_D / 2) - size.Height / 2);
 
                     // tempo
 
@@ -1501,7 +1501,7 @@ namespace Obterex.Prints
 
                     font = GetFont(text, this.TextFontPodiumD, this.TextFontPodiumD_CH);
                     size = g.MeasureString(text, font);
-                    g.DrawString(text, font, TextBrush, time_x - size.Width, newrow_y + (80 / 2) - size.Height / 2);
+                    g.DrawString(text, font, TextBrush, time_x - size.Width, newrow_y + (ROW_HEIGHT_PODIUM_D / 2) - size.Height / 2);
 
                     // categoria
 
@@ -1514,7 +1514,7 @@ namespace Obterex.Prints
                             font = TextFontPodiumD_CH_R;
 
                     size = g.MeasureString(text, font);
-                    g.DrawString(text, font, TextBrush, cat_x, newrow_y + (80 / 2) - size.Height / 2);
+                    g.DrawString(text, font, TextBrush, cat_x, newrow_y + (ROW_HEIGHT_PODIUM_D / 2) - size.Height / 2);
                 }
             }
 
@@ -1555,7 +1555,7 @@ namespace Obterex.Prints
 
                     
                     var tmpSize = g.MeasureString(atl.Posizione.ToString(), this.TextFontPodiumD);
-                    g.DrawString(atl.Posizione.ToString(), this.TextFontPodiumD, TextBrush, 50, newrow_y + (80 / 2) - tmpSize.Height / 2);
+                    g.DrawString(atl.Posizione.ToString(), this.TextFontPodiumD, TextBrush, 50, newrow_y + (ROW_HEIGHT_PODIUM_D / 2) - tmpSize.Height / 2);
                     
                     // nome
 
@@ -1565,7 +1565,7 @@ namespace Obterex.Prints
 
                     var font = GetFont(text, this.TextFontPodiumD, this.TextFontPodiumD_CH);
                     SizeF size = g.MeasureString(text, font);
-                    g.DrawString(text, font, TextBrush, X_POD_NAME, newrow_y + (80 / 2) - size.Height / 2);
+                    g.DrawString(text, font, TextBrush, X_POD_NAME, newrow_y + (ROW_HEIGHT_PODIUM_D / 2) - size.Height / 2);
                     
                     g.ResetClip();
 
@@ -1573,7 +1573,7 @@ namespace Obterex.Prints
 
                     text = atl.Nazione;
                     size = g.MeasureString(text, TextFontPodiumD);
-                    g.DrawString(text, TextFontPodiumD, TextBrush, naz_x, newrow_y + (80 / 2) - size.Height / 2);
+                    g.DrawString(text, TextFontPodiumD, TextBrush, naz_x, newrow_y + (ROW_HEIGHT_PODIUM_D / 2) - size.Height / 2);
 
                     // tempo
 
@@ -1588,7 +1588,7 @@ namespace Obterex.Prints
 
                     font = GetFont(text, this.TextFontPodiumD, this.TextFontPodiumD_CH);
                     size = g.MeasureString(text, font);
-                    g.DrawString(text, font, TextBrush, time_x - size.Width, newrow_y + (80 / 2) - size.Height / 2);
+                    g.DrawString(text, font, TextBrush, time_x - size.Width, newrow_y + (ROW_HEIGHT_PODIUM_D / 2) - size.Height / 2);
 
                     }
                 }
