@@ -777,16 +777,14 @@ namespace Obterex.Prints
 
                         // The 814 px clip ends names at x 1058, before the flag at 1068.
                         g.SetClip(new Rectangle(X_POD_NAME, row_y, 814, (int)size.Height));
-                        // ROW_HEIGHT_PODIUM_D, 80, is used here as half of the 160 px podium row
-                        // to centre the text.
-                        g.DrawString(text, TextFontPodium, TextBrush, X_POD_NAME, row_y + ROW_HEIGHT_PODIUM_D - size.Height / 2);
+                        g.DrawString(text, TextFontPodium, TextBrush, X_POD_NAME, row_y + (ROW_HEIGHT_PODIUM / 2) - size.Height / 2);
                         g.ResetClip();
 
                         // nazione
 
                         text = atl.Nazione;
                         size = g.MeasureString(text, TextFontPodium);
-                        g.DrawString(text, TextFontPodium, TextBrush, X_POD_NAZ, row_y + ROW_HEIGHT_PODIUM_D - size.Height / 2);
+                        g.DrawString(text, TextFontPodium, TextBrush, X_POD_NAZ, row_y + (ROW_HEIGHT_PODIUM / 2) - size.Height / 2);
 
                         // tempo
 
@@ -797,7 +795,7 @@ namespace Obterex.Prints
                             tempotxt = this.FormatFinalTime(atl.TempoTotale);
 
                             size = g.MeasureString(tempotxt, TextFontPodium);
-                            g.DrawString(tempotxt, TextFontPodium, TextBrush, X_POD_TIME - size.Width, row_y + ROW_HEIGHT_PODIUM_D - size.Height / 2);
+                            g.DrawString(tempotxt, TextFontPodium, TextBrush, X_POD_TIME - size.Width, row_y + (ROW_HEIGHT_PODIUM / 2) - size.Height / 2);
                         }
                     }
                 }
@@ -856,13 +854,13 @@ namespace Obterex.Prints
 
                         SizeF size = g.MeasureString(text, TextFontPodium);
 
-                        g.DrawString(text, TextFontPodium, TextBrush, X_POD_NAME, row_y + ROW_HEIGHT_PODIUM_D - size.Height / 2);
+                        g.DrawString(text, TextFontPodium, TextBrush, X_POD_NAME, row_y + (ROW_HEIGHT_PODIUM / 2) - size.Height / 2);
 
                         // nazione
 
                         text = atl.Nazione;
                         size = g.MeasureString(text, TextFontPodium);
-                        g.DrawString(text, TextFontPodium, TextBrush, X_POD_NAZ, row_y + ROW_HEIGHT_PODIUM_D - size.Height / 2);
+                        g.DrawString(text, TextFontPodium, TextBrush, X_POD_NAZ, row_y + (ROW_HEIGHT_PODIUM / 2) - size.Height / 2);
 
                         // tempo
 
@@ -873,7 +871,7 @@ namespace Obterex.Prints
                         tempotxt = this.FormatFinalTime(staff.TempoTotale);
 
                         size = g.MeasureString(tempotxt, TextFontPodium);
-                        g.DrawString(tempotxt, TextFontPodium, TextBrush, X_POD_TIME - size.Width, row_y + ROW_HEIGHT_PODIUM_D - size.Height / 2);
+                        g.DrawString(tempotxt, TextFontPodium, TextBrush, X_POD_TIME - size.Width, row_y + (ROW_HEIGHT_PODIUM / 2) - size.Height / 2);
                     }
                 }
             }
