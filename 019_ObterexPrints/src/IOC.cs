@@ -3365,7 +3365,7 @@ namespace Obterex.Prints
             // Footer line at 29.7 - 3.2 = 26.5 cm.
             gfx.DrawLine(p, LEFT_MARGIN, page.Height.Centimeter - CLA_REL_S_NAME, page.Width.Centimeter - RIGHT_MARGIN, page.Height.Centimeter - CLA_REL_S_NAME);
 
-            XRect rect = new XRect(centralX - 6, 27 - 0.4, 12, OFFSET_TIME_CLA_R);
+            XRect rect = new XRect(centralX - 6, F2_Y - 0.4, 12, OFFSET_TIME_CLA_R);
             // The invariant culture keeps English day and month abbreviations whatever the Windows
             // locale.
             gfx.DrawString("Report Created " + String.Format(CultureInfo.InvariantCulture, "{0:ddd dd MMM yyyy HH:mm}", now).ToUpperInvariant(), FontFooter07, XBrushes.Black, rect, XStringFormats.TopCenter);
@@ -3399,7 +3399,7 @@ namespace Obterex.Prints
                 file = file.Substring(0, idx);
             }
 
-            XRect rect = new XRect(LEFT_MARGIN, 27 - 0.4, 12, OFFSET_TIME_CLA_R);
+            XRect rect = new XRect(LEFT_MARGIN, F2_Y - 0.4, 12, OFFSET_TIME_CLA_R);
             foreach (XGraphics gfx in list)
             {
                 gfx.DrawString(file, FontFooter08, XBrushes.Black, rect, XStringFormats.TopLeft);
