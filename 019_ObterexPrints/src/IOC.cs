@@ -3599,9 +3599,9 @@ namespace Obterex.Prints
             if (multidays)
             {
 
-                gfx.DrawString("Event", FontHCol08, XBrushes.Black, GRIGLIA_EVENT_X, 5.2, XStringFormats.TopCenter);
+                gfx.DrawString("Event", FontHCol08, XBrushes.Black, GRIGLIA_EVENT_X, H3_Y_HEADER, XStringFormats.TopCenter);
                 gfx.DrawLine(p, GRIGLIA_EVENT_START, 5.7, GRIGLIA_EVENT_STOP, 5.7);
-                gfx.DrawLine(p, GRIGLIA_EVENT_START, 5.2, GRIGLIA_EVENT_START, 5.2 + 1);
+                gfx.DrawLine(p, GRIGLIA_EVENT_START, H3_Y_HEADER, GRIGLIA_EVENT_START, H3_Y_HEADER + 1);
 
                 double space = 0.8;
                 // The five event labels are fixed; the X marks in StampaGriglia are placed by race
@@ -3610,7 +3610,7 @@ namespace Obterex.Prints
                 for (int i = 0; i < eventi.Count; i++)
                 {
                     gfx.DrawString(eventi[i], FontHCol08, XBrushes.Black, GRIGLIA_EVENT_START + (space / 2) + (i * space), 5.8, XStringFormats.TopCenter);
-                    gfx.DrawLine(p, GRIGLIA_EVENT_START + (space * i), 5.7, GRIGLIA_EVENT_START + (space * i), 5.2 + 1);
+                    gfx.DrawLine(p, GRIGLIA_EVENT_START + (space * i), 5.7, GRIGLIA_EVENT_START + (space * i), H3_Y_HEADER + 1);
                 }
             }
         }
