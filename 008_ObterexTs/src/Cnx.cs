@@ -415,7 +415,7 @@ namespace Obterex.Ts
         /// Imposta il numero di stazine
         /// </summary>
         /// <param name="number"></param>
-        public void SetStationBuzzer(StationMode type, int number)
+        public void SetStationNumber(StationMode type, int number)
         {
             number = ConvertStationNumber(type, number);
             var datas = new byte[2];
@@ -592,13 +592,13 @@ namespace Obterex.Ts
 
             System.Threading.Thread.Sleep(100);
 
-            int madLen = 574;
-            byte[] datas = new byte[madLen];
+            int maxLen = 574;
+            byte[] datas = new byte[maxLen];
 
             int lenToRead = Port.BytesToRead;
             
-            if (lenToRead > madLen)
-                lenToRead = madLen;
+            if (lenToRead > maxLen)
+                lenToRead = maxLen;
 
             if (!Port.IsOpen)
                 return;
@@ -647,7 +647,7 @@ namespace Obterex.Ts
             int len = (datas[2] << 8) + (datas[3]);
 
             // la lunghezza dichiarata deve essere contenuta nel buffer (intestazione + dati + checksum)
-            if (len < 1 || len + 5 > madLen)
+            if (len < 1 || len + 5 > maxLen)
             {
                 Error = true;
                 return;
@@ -668,8 +668,8 @@ namespace Obterex.Ts
 
                 // Legge i caratteri che contiene
                 int l = Port.BytesToRead;
-                if (l > madLen - lenToRead)
-                    l = madLen - lenToRead;
+                if (l > maxLen - lenToRead)
+                    l = maxLen - lenToRead;
 
                 if (l > 0)
                 {
