@@ -358,12 +358,11 @@ namespace Obterex.Ts
         {
             Version = "";
             ResetFlag(Commands.Standby);
-            var cmd = Commands.Standby;
             var datas = new byte[1];
 
             datas[0] = (byte)(standby ? 0 : 1);
 
-            SendCommand(cmd, datas);
+            SendCommand(Commands.Standby, datas);
             Wait(Commands.Standby);
             RaiseError();
         }
