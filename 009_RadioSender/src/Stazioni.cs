@@ -103,13 +103,12 @@ namespace RadioSender
             {
                 if (sicomm.SiC_No == null) return;
 
-                string si = sicomm.SiC_No;
-                int SiDog = int.Parse(si);
+                int card = int.Parse(sicomm.SiC_No);
                 string Time = sicomm.SiC_TriggerPunchTime.Replace(":", ".");
                 // A dongle relays punches from many stations, so each punch takes its role from
                 // the punching station's number.
                 if (opmode == 11) opmode = ChooseOpModeFromNumber(numpunto);
-                Passaggio.HandlePassaggio("COM" + sicomm.CommPort, Time, numpunto, opmode, SiDog);
+                Passaggio.HandlePassaggio("COM" + sicomm.CommPort, Time, numpunto, opmode, card);
             }
         }
 
