@@ -17,11 +17,10 @@ namespace RadioSender
             try //connessione
             {
                 Program.MainForm.ROCConnectionActive = true;
-                Object[] objectToReceive = state;
-                string url = (string)objectToReceive[0];
-                long unit = Int64.Parse((string)objectToReceive[1]);
-                bool checkDate = (bool)objectToReceive[2];
-                string date = (string)objectToReceive[3];
+                string url = (string)state[0];
+                long unit = Int64.Parse((string)state[1]);
+                bool checkDate = (bool)state[2];
+                string date = (string)state[3];
 
                 // A first request with lastId=0 checks that the server answers before the loop
                 // starts, so an unreachable server is reported once instead of failing inside the
@@ -125,9 +124,8 @@ namespace RadioSender
         {
             try //connessione
             {
-                Object[] objectToReceive = state;
-                string url = (string)objectToReceive[0];
-                long unit = Int64.Parse((string)objectToReceive[1]);
+                string url = (string)state[0];
+                long unit = Int64.Parse((string)state[1]);
                 string testConnection = url + "?unitId=" + unit + "&lastId=0";
                 var testReq = WebRequest.Create(testConnection);
                 testReq.Timeout = 7000;

@@ -39,9 +39,8 @@ namespace RadioSender
             try //connessione
             {
                 Program.MainForm.SiTosConnectionActive = true;
-                Object[] objectToReceive = state;
-                long eventID = Int64.Parse((string)objectToReceive[1]);
-                string apikey = (string)objectToReceive[0];
+                long eventID = Int64.Parse((string)state[1]);
+                string apikey = (string)state[0];
 
                 // The client is made once and reused, and made again when another api key is given.
                 if (client == null || clientApikey != apikey)
@@ -179,9 +178,8 @@ namespace RadioSender
         {
             try //connessione
             {
-                Object[] objectToReceive = state;
-                string apikey = (string)objectToReceive[0];
-                long eventID = Int64.Parse((string)objectToReceive[1]);
+                string apikey = (string)state[0];
+                long eventID = Int64.Parse((string)state[1]);
 
                 if (client == null || clientApikey != apikey)
                     CreateClient(apikey);
