@@ -26,7 +26,7 @@ namespace RadioSender
         [DllImport("Netapi32", CharSet = CharSet.Auto, SetLastError = true)]
         [SuppressUnmanagedCodeSecurity]
         public static extern int NetServerEnum(
-            string ServerNane, // must be null(?)
+            string ServerName, // must be null(?)
             int dwLevel,
             ref IntPtr pBuf,
             int dwPrefMaxLen,
@@ -137,7 +137,7 @@ namespace RadioSender
             IntPtr SERVER_INFO_100_STRUCTURE = IntPtr.Zero;
             IntPtr PTRREAD = IntPtr.Zero;
             int EntriesRead = 0;
-            int HadMore = 0;
+            int TotalEntries = 0;
             int ResumeHandle = 0;
             long offset;
             int SERVER_INFO_100_STRUCTURE_SIZE;
@@ -145,15 +145,15 @@ namespace RadioSender
             SERVER_INFO_100_STRUCTURE_SIZE = Marshal.SizeOf(typeof(_SERVER_INFO_100));
             try
             {
-                retvalue = NetServerEnum(null, 100, ref SERVER_INFO_100_STRUCTURE, MAX_PREFERRED_LENGTH, out EntriesRead, out HadMore, SV_TYPE_WORKSTATION | SV_TYPE_SERVER, null, out ResumeHandle);
+                retvalue = NetServerEnum(null, 100, ref SERVER_INFO_100_STRUCTURE, MAX_PREFERRED_LENGTH, out EntriesRead, out TotalEntries, SV_TYPE_WORKSTATION | SV_TYPE_SERVER, null, out ResumeHandle);
 
                 if (retvalue == 0)
                 {
                     // Walks the returned array one record at a time, stepping by the struct size
                     // from the buffer start.
-                    for (int i = 0; i < HadMore; i++)
+                    for (int i = 0; i < TotalEntries; i++)
                     {
-                        Console.WriteLine(i + "/" + HadMore);
+                        Console.WriteLine(i + "/" + TotalEntries);
                         offset = SERVER_INFO_100_STRUCTURE.ToInt64() + ((long)i * SERVER_INFO_100_STRUCTURE_SIZE);
                         _SERVER_INFO_100 svrInfo100 = (_SERVER_INFO_100)Marshal.PtrToStructure(new IntPtr(offset), typeof(_SERVER_INFO_100));
                         tmpList.Add(svrInfo100.sv100_name);
