@@ -163,7 +163,7 @@ namespace RadioSender
             long timeStamp = BitConverter.ToInt32(buffer.Skip(32).Take(4).ToArray(), 0);
             // The timestamp counts hundredths of a second, hence the factor 10: 3600000 becomes
             // 36000000 ms, which is 10:00:00.000.
-            var time = new DateTime(TimeSpan.FromMilliseconds((double)timeStamp * 10).Ticks);
+            var time = new DateTime(TimeSpan.FromMilliseconds(timeStamp * 10).Ticks);
 
             string timeString = time.ToString("HH\\:mm\\:ss\\.fff");
 
