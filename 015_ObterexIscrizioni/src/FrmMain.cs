@@ -148,9 +148,9 @@ namespace Obterex.Iscrizioni
 
         void Instance_CambioStatoEvent(TypeStatoGara type)
         {
-            // Buttons are enabled only for state values above 3, so this depends on the numeric
+            // Buttons are enabled only for the states after CategorieInserite, so this depends on the
             // order of TypeStatoGara; reordering that enum changes which states allow entries.
-            EnableBar((int)type > 3);
+            EnableBar(type > TypeStatoGara.CategorieInserite);
         }
 
         void EnableBar(bool enable)
