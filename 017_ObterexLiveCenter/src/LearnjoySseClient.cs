@@ -37,7 +37,7 @@ namespace Obterex.LiveCenter
             _httpClient = new HttpClient();
             // A negative timeout means no limit, because the response stays open for as long as
             // the stream lasts.
-            _httpClient.Timeout = TimeSpan.FromMilliseconds(-1); // Infinite timeout per SSE
+            _httpClient.Timeout = Timeout.InfiniteTimeSpan; // Infinite timeout per SSE
         }
 
         public void Start()
