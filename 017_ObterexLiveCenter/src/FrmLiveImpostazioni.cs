@@ -56,13 +56,12 @@ namespace Obterex.LiveCenter
             int i = 0;
             foreach (DeviceInfo di in l)
             {
-                DeviceInfo ndi = di;
                 if (nameSelect == di.DeviceName)
                 {
                     selectas = i;
                 }
                 box.Items.Add(di);
-                dev.Add(i++, ndi);
+                dev.Add(i++, di);
             }
             // If the stored device name is not among the devices found, the first device is
             // selected. With no devices nothing is selected, and GetUsbNamePort then returns "".
