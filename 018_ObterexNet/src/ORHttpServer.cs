@@ -1355,7 +1355,7 @@ namespace Obterex.Net
 		private Int64 GetTimeStamp(DatiGara gara)
 		{
 			var dt = Server.LastUpdate;
-			Int64 val = (dt.Ticks - (new DateTime(1970, 1, 1)).Ticks);
+			Int64 val = (dt.Ticks - Ref1970.Ticks);
 			val = val / (TimeSpan.TicksPerSecond);
 			val = val * 1000;
 			if (gara != null)
@@ -1367,7 +1367,7 @@ namespace Obterex.Net
 
 		private Int64 GetTimeStamp(DateTime date)
 		{
-			Int64 val = (date.Ticks - (new DateTime(1970, 1, 1)).Ticks);
+			Int64 val = (date.Ticks - Ref1970.Ticks);
 			val = val / (TimeSpan.TicksPerSecond);
 			val = val * 1000;
 			return val;
