@@ -251,7 +251,7 @@ namespace Obterex.Net
                         // Version 2 sends time of day in hundredths of a second; a negative result
                         // wraps by one day, e.g. -500 becomes 8,639,500.
                         msec = (int)punch.Time.TotalMilliseconds;
-                        msec = (int)(msec / 10);
+                        msec = msec / 10;
                         if (msec < 0)
                             msec += 24 * 60 * 60 * 100;
                     }
@@ -260,7 +260,7 @@ namespace Obterex.Net
                         // Other versions send tenths of a second counted from the race start
                         // (PartenzaGara), wrapping negative values by a day (864,000 tenths).
                         msec = (int)(punch.Time.TotalMilliseconds - zeroTime.TotalMilliseconds);
-                        msec = (int)(msec / 100);
+                        msec = msec / 100;
                         if (msec < 0)
                             msec += 24 * 60 * 60 * 10;
                     }
