@@ -26,7 +26,7 @@ namespace SI_Comm
             IConnectionPoint point = null;
             Guid riid = new Guid(new byte[] { 0x35, 6, 0x41, 120, 0x9c, 0x20, 0x4b, 0x4c, 0xbc, 0x66, 0xf3, 0x99, 0xab, 90, 0xbd, 0x92 });
             this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out point);
-            this.m_ConnectionPoint = (IConnectionPoint) point;
+            this.m_ConnectionPoint = point;
             this.m_aEventSinkHelpers = new ArrayList();
         }
 
