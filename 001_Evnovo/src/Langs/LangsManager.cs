@@ -169,14 +169,14 @@ namespace Evnovo.Langs
 
         public void SaveMissingTexts(string percorsofile)
         {
-            using (StreamWriter sr = new StreamWriter(percorsofile, false, System.Text.Encoding.Unicode))
+            using (StreamWriter sw = new StreamWriter(percorsofile, false, System.Text.Encoding.Unicode))
             {
                 foreach (var e in MissingTexts)
                 {
                     // The exclusion list is applied only when saving, so excluded texts still
                     // build up in MissingTexts.
                     if (ExcludeMissingTexts.Contains(e)) continue;
-                    sr.WriteLine(e);
+                    sw.WriteLine(e);
                 }
             }
         }
