@@ -351,7 +351,7 @@ namespace Obterex.Reader.Forms
             this.Name = "FrmBackup";
             this.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen;
             this.Text = "Recupero Backup Stazioni";
-            this.Load += new System.EventHandler(this.Form1_Load);
+            this.Load += new System.EventHandler(this.FrmBackup_Load);
             this.FormClosing += new System.Windows.Forms.FormClosingEventHandler(this.FrmBackup_FormClosing);
             ((System.ComponentModel.ISupportInitialize)(this.SiComm)).EndInit();
             this.ResumeLayout(false);

@@ -35,7 +35,7 @@ namespace Obterex.Reader.Forms
             InitializeComponent();
         }
 
-        private void Form1_Load(object sender, EventArgs e)
+        private void FrmBackup_Load(object sender, EventArgs e)
         {
             LM.Translate(this);
             cmbComPort.Items.Clear();
@@ -595,7 +595,7 @@ namespace Obterex.Reader.Forms
 
             // The local variable hides the picker control, so the picker has to be reached through
             // this. Only the time of day is used. 00:00:00 is refused because the picker starts at
-            // midnight in Form1_Load.
+            // midnight in FrmBackup_Load.
             TimeSpan TempoPartenza = new TimeSpan(this.TempoPartenza.Value.Hour, this.TempoPartenza.Value.Minute, this.TempoPartenza.Value.Second);
             if (TempoPartenza.TotalSeconds == 0)
             {

@@ -36,7 +36,7 @@ namespace Obterex.Reader.Forms {
 			InitializeComponent();
 		}
 
-		private void Form1_Load( object sender, EventArgs e ) {
+		private void FrmCard_Load( object sender, EventArgs e ) {
 
 			MyEngine.Instance.LM.Translate( this );
 
@@ -54,7 +54,7 @@ namespace Obterex.Reader.Forms {
 			EnableControls(false);
 		}
 
-		private void FrmBackup_FormClosing( object sender, FormClosingEventArgs e ) {
+		private void FrmCard_FormClosing( object sender, FormClosingEventArgs e ) {
 			// The port is closed before OnClose subscribers run.
 			this.CloseConnection();
 			this.RaiseOnClose();
@@ -419,8 +419,8 @@ namespace Obterex.Reader.Forms {
 			this.Name = "FrmCard";
 			this.StartPosition = FormStartPosition.CenterScreen;
 			this.Text = "Lettura CalleRo";
-			this.Load += new EventHandler(this.Form1_Load);
-			this.FormClosing += new FormClosingEventHandler(this.FrmBackup_FormClosing);
+			this.Load += new EventHandler(this.FrmCard_Load);
+			this.FormClosing += new FormClosingEventHandler(this.FrmCard_FormClosing);
 			((ISupportInitialize)(this.SiComm)).EndInit();
 			this.ResumeLayout(false);
 			this.PerformLayout();

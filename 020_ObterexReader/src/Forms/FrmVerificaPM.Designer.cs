@@ -344,8 +344,8 @@ namespace Obterex.Reader.Forms
             this.Name = "FrmVerificaPM";
             this.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen;
             this.Text = "Verifica  PM";
-            this.Load += new System.EventHandler(this.Form1_Load);
-            this.FormClosing += new System.Windows.Forms.FormClosingEventHandler(this.FrmBackup_FormClosing);
+            this.Load += new System.EventHandler(this.FrmVerificaPM_Load);
+            this.FormClosing += new System.Windows.Forms.FormClosingEventHandler(this.FrmVerificaPM_FormClosing);
             ((System.ComponentModel.ISupportInitialize)(this.SiComm)).EndInit();
             ((System.ComponentModel.ISupportInitialize)(this.udSovrascriviNumero)).EndInit();
             this.ResumeLayout(false);

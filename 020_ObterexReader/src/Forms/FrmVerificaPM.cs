@@ -58,7 +58,7 @@ namespace Obterex.Reader.Forms
             }
         }
 
-        private void Form1_Load(Object sender, EventArgs e)
+        private void FrmVerificaPM_Load(Object sender, EventArgs e)
         {
             this.LM.Translate(this);
 
@@ -102,7 +102,7 @@ namespace Obterex.Reader.Forms
             this.CaricaPulsanti();
         }
 
-        private void FrmBackup_FormClosing(Object sender, FormClosingEventArgs e)
+        private void FrmVerificaPM_FormClosing(Object sender, FormClosingEventArgs e)
         {
             this.CloseConnection();
         }
