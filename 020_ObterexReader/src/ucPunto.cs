@@ -1,6 +1,7 @@
 using System.Drawing;
 using System.Windows.Forms;
 using Obterex.Engine;
+using Obterex.Reader.Forms;
 
 namespace Obterex.Reader
 {
@@ -14,12 +15,12 @@ namespace Obterex.Reader
             set
             {
                 _Codice = value;
-                // Only 10001 and 10002 get labels; every other code, negatives included, shows as
-                // plain digits. Codice still returns the raw number.
-                if (_Codice == 10001)
-                    cmdPunto.Text = "STA";
-                else if (_Codice == 10002)
-                    cmdPunto.Text = "FIN";
+                // Only the start and finish numbers get labels; every other code, negatives
+                // included, shows as plain digits. Codice still returns the raw number.
+                if (_Codice == FrmVerificaPM.NUMERO_START)
+                    cmdPunto.Text = FrmVerificaPM.NOME_START;
+                else if (_Codice == FrmVerificaPM.NUMERO_FINISH)
+                    cmdPunto.Text = FrmVerificaPM.NOME_FINISH;
                 else
                     cmdPunto.Text = string.Format("{0}", _Codice);
             }

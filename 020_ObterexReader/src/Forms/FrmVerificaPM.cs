@@ -971,8 +971,8 @@ namespace Obterex.Reader.Forms
                 }
             }
 
-            // Insertion stops at 128 punches, so the shift never writes an index above 127.
-            if (atleta.NumeroPunti >= 128)
+            // Insertion stops at MAX_PUNTI punches, so the shift never writes past the arrays.
+            if (atleta.NumeroPunti >= DatiAtleta.MAX_PUNTI)
             {
                 return;
             }
