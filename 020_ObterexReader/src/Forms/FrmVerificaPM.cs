@@ -563,7 +563,7 @@ namespace Obterex.Reader.Forms
             Int32 minute = (Int32)Math.Floor(seconds / 60D);
             seconds = seconds - (minute * 60);
 
-            return new DateTime(2000,1,1,(int)hour,(int)minute,(int)seconds);
+            return new DateTime(2000,1,1,hour,minute,seconds);
         }
 
         private int GetCardNumber(Byte s2,Byte s1,Byte s0)
@@ -1045,7 +1045,7 @@ namespace Obterex.Reader.Forms
                 dsi.MancaFinish = true;
                 dsi.MancaStart = true;
                 dsi.Callero = callero;
-                ((FileCallero)fileReader).Dati.Add(dsi);
+                fileReader.Dati.Add(dsi);
                 foreach (Punzonatura punz in punzs)
                 {
                     // Of several start punches the earliest is kept. Of several finish punches the
@@ -1087,7 +1087,7 @@ namespace Obterex.Reader.Forms
                     }
                 }
             }
-            ((FileCallero)fileReader).SalvaFile(save.FileName);
+            fileReader.SalvaFile(save.FileName);
         }
 
         private TimeSpan DateToTs(DateTime dt)
