@@ -216,9 +216,9 @@ namespace Obterex.Reader.Forms
             }
 
             object rPort = bPort;
-            object time_out = CmbBaud.Text;
+            object baud = CmbBaud.Text;
             bSiError = false;
-            SiComm.Initialize(ref rPort, ref time_out, SI_Comm.ms_Type.ms_no, "");
+            SiComm.Initialize(ref rPort, ref baud, SI_Comm.ms_Type.ms_no, "");
             // The pause and DoEvents let a failed Initialize raise the Error event and set
             // bSiError before the port is opened.
             Thread.Sleep(500);

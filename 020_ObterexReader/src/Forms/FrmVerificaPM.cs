@@ -264,10 +264,10 @@ namespace Obterex.Reader.Forms
                 return;
             }
 
-            object _banco = bPort;
-            object _speed = this.CmbBaud.Text;
+            object port = bPort;
+            object baud = this.CmbBaud.Text;
             this.bSiError = false;
-            this.SiComm.Initialize(ref _banco, ref _speed, SI_Comm.ms_Type.ms_no, "");
+            this.SiComm.Initialize(ref port, ref baud, SI_Comm.ms_Type.ms_no, "");
             // The wait and DoEvents let an Error event from Initialize set bSiError before it is
             // tested.
             Thread.Sleep(500);
