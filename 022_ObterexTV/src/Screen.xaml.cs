@@ -143,7 +143,7 @@ namespace Obterex.TV
             MyEngine.Instance.Gara.OrdinaTempiGriglia(atleti);
             for (int i = 0; i < atleti.Count; i++)
             {
-                ((Dictionary<string, object>)atleti[i].MyData)["GridPosition"] = i + 1;
+                atleti[i].MyData["GridPosition"] = i + 1;
             }
 
             int y = 275;

@@ -731,7 +731,7 @@ namespace Obterex.Reader.Forms
                 if (atleta.Situazione == TypeSituazione.MAN || (this.VerificaRIT && atleta.Situazione == TypeSituazione.RIT))
                 {
                     List<int> mancanti = new List<int>();
-                    ((Dictionary<string, object>)atleta.MyData)[FrmVerificaPM.KEYMAN] = mancanti;
+                    atleta.MyData[FrmVerificaPM.KEYMAN] = mancanti;
                     DatiPercorso percorso = gara.GetPercorso(atleta);
                     if (percorso != null)
                     {
@@ -854,7 +854,7 @@ namespace Obterex.Reader.Forms
         {
             foreach (DatiAtleta atleta in this.AtletiPM)
             {
-                List<int> mancanti = ((Dictionary<string, object>)atleta.MyData)[FrmVerificaPM.KEYMAN] as List<int>;
+                List<int> mancanti = atleta.MyData[FrmVerificaPM.KEYMAN] as List<int>;
                 // Only athletes still missing this station are handled. The removal below means a
                 // second read of the same station leaves them alone.
                 if (mancanti.Contains(this.StationNumber))
