@@ -47,14 +47,14 @@ namespace Obterex.TV
         }
 
         #region Schermata
-        public static void ShowScreen(TVFunction fuction, params object[] args)
+        public static void ShowScreen(TVFunction function, params object[] args)
         {
             // Apro la schermata se non era aperta
             if (Screen == null)
                 Main.OpenScreen();
 
             // Visualizzo!
-            Screen.ShowScreen(fuction, args);
+            Screen.ShowScreen(function, args);
         }
 
         // Apro la schermata
