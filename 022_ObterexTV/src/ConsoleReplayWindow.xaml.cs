@@ -98,7 +98,6 @@ namespace Obterex.TV
 
         void Load()
         {
-            var race = MyEngine.Instance.Gara;
         }
         void lstFrames_MouseDoubleClick(object sender,MouseButtonEventArgs e)
         {

@@ -169,7 +169,6 @@ namespace Obterex.TV
             if (ConsoleWindow != null)
                 return;
             
-            new System.Collections.Generic.List<Log>();
             // The event is opened before the socket and the console that use it.
             TVEngine.Instance.ApriGara();
 
@@ -190,7 +189,6 @@ namespace Obterex.TV
         {
             if (ConsoleReplay != null)
                 return;
-			new System.Collections.Generic.List<Log>();
 			TVEngine.Instance.ApriGara();
 			ConsoleReplay = new ConsoleReplayWindow();
 			ConsoleReplay.Closing += OnReplayConsoleClosing;
