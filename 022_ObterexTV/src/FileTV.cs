@@ -57,7 +57,7 @@ namespace Obterex.TV
         int _DelayAutoShow;
         int _AutoShowTime;
         int _AutoShowMax;
-        bool _TempoGara;
+        bool _MostraTempoGara;
         int _ClockX = 100;
         int _ClockY = 100;
         TimeFormat _TimeFormat;
@@ -465,13 +465,11 @@ namespace Obterex.TV
         {
             get
             {
-                return _TempoGara;
+                return _MostraTempoGara;
             }
             set
             {
-                _TempoGara = value;
-                // The notification uses the property name MostraTempoGara, not the name of the
-                // backing field _TempoGara.
+                _MostraTempoGara = value;
                 OnPropertyChanged("MostraTempoGara");
             }
         }
