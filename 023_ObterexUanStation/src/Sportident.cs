@@ -74,7 +74,7 @@ namespace Obterex.UanStation
 					Console.WriteLine("Port {0} is open", PortName);
 					// The polling thread is started before the handshake bytes are written, so
 					// replies are read by that thread.
-					var t = new Thread(StartPooling);
+					var t = new Thread(StartPolling);
                     t.Start();
 				} 
 				else 
@@ -101,7 +101,7 @@ namespace Obterex.UanStation
         /// Polls every 50 ms instead of relying on the DataReceived event. A closed port is retried
         /// every 10 s, and the loop gives up only after more than 10 failed opens that throw.
         /// </summary>
-        void StartPooling()
+        void StartPolling()
         {
             while(true)
             {
