@@ -244,14 +244,14 @@ namespace Obterex.Update
 			{
 				this.AddLog("", new object[0]);
 				this.AddLog("Aggiornamento completato", new object[0]);
-				string text = Path.Combine(Environment.CurrentDirectory, "aggiornamenti.txt");
-				if (File.Exists(text))
+				string fileAggiornamenti = Path.Combine(Environment.CurrentDirectory, "aggiornamenti.txt");
+				if (File.Exists(fileAggiornamenti))
 				{
 					if (MessageBox.Show(this.Traduci("Aggiornamento completato. Visualizzare il file con le modifiche?", new object[0]), "", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk) == DialogResult.Yes)
 					{
 						try
 						{
-							Process.Start(text);
+							Process.Start(fileAggiornamenti);
 						}
 						catch
 						{
@@ -278,10 +278,10 @@ namespace Obterex.Update
 				return;
 			}
 			this.Files.Clear();
-			double num;
-			string str;
-			string str2;
-			if (!this.CheckVersion(this.Version, this.Type, this.UpdateFile, out num, out str, out str2))
+			double dimensione;
+			string note;
+			string versione;
+			if (!this.CheckVersion(this.Version, this.Type, this.UpdateFile, out dimensione, out note, out versione))
 			{
 				if (this.CloseAfter)
 				{
@@ -297,12 +297,12 @@ namespace Obterex.Update
 			{
 				this.AddLog("Nuova versione '{0}' disponibile", new object[]
 				{
-					str2
+					versione
 				});
 				if (MessageBox.Show(this.Traduci("Nuova versione '{0}' disponibile, scaricare ({1} Mb)?", new object[]
 				{
-					str2,
-					num
+					versione,
+					dimensione
 				}), this.Traduci("Aggiornamento", new object[0]), MessageBoxButtons.YesNo) != DialogResult.Yes)
 				{
 					base.Close();
@@ -416,15 +416,15 @@ namespace Obterex.Update
 			{
 				return -1;
 			}
-			string[] array = oldversion.Split(new char[]
+			string[] oldParts = oldversion.Split(new char[]
 			{
 				'.'
 			});
-			string[] array2 = newversion.Split(new char[]
+			string[] newParts = newversion.Split(new char[]
 			{
 				'.'
 			});
-			if (array.Length < 4 || array2.Length < 4)
+			if (oldParts.Length < 4 || newParts.Length < 4)
 			{
 				return -1;
 			}
@@ -432,13 +432,13 @@ namespace Obterex.Update
 			{
 				for (int i = 0; i < 4; i++)
 				{
-					int num = Convert.ToInt32(array2[i]);
-					int num2 = Convert.ToInt32(array[i]);
-					if (num > num2)
+					int newPart = Convert.ToInt32(newParts[i]);
+					int oldPart = Convert.ToInt32(oldParts[i]);
+					if (newPart > oldPart)
 					{
 						return 1;
 					}
-					if (num < num2)
+					if (newPart < oldPart)
 					{
 						return -1;
 					}
@@ -467,12 +467,12 @@ namespace Obterex.Update
 			{
 				for (;;)
 				{
-					string text = streamReader.ReadLine();
-					if (string.IsNullOrEmpty(text))
+					string file = streamReader.ReadLine();
+					if (string.IsNullOrEmpty(file))
 					{
 						break;
 					}
-					DllRegServer dllRegServer = new DllRegServer(text);
+					DllRegServer dllRegServer = new DllRegServer(file);
 					try
 					{
 						dllRegServer.UnRegister();
@@ -485,14 +485,14 @@ namespace Obterex.Update
 						dllRegServer.Register();
 						this.AddLog("Registrato file '{0}'", new object[]
 						{
-							text
+							file
 						});
 					}
 					catch (Exception ex)
 					{
 						this.AddLog("Errore registrazione file '{0}'", new object[]
 						{
-							text
+							file
 						});
 						this.AddLog(ex.Message, new object[0]);
 					}
@@ -535,13 +535,13 @@ namespace Obterex.Update
 				}
 			}
 			Thread.Sleep(500);
-			foreach (string processName2 in this.AppNames)
+			foreach (string processName in this.AppNames)
 			{
-				foreach (Process process2 in Process.GetProcessesByName(processName2))
+				foreach (Process process in Process.GetProcessesByName(processName))
 				{
 					try
 					{
-						process2.Kill();
+						process.Kill();
 					}
 					catch
 					{
@@ -557,18 +557,18 @@ namespace Obterex.Update
 
 		private string Traduci(string text, params object[] args)
 		{
-			string text2;
-			if (!this.Traduzioni.TryGetValue(text, out text2))
+			string traduzione;
+			if (!this.Traduzioni.TryGetValue(text, out traduzione))
 			{
-				text2 = text;
+				traduzione = text;
 			}
 			try
 			{
-				return string.Format(text2, args);
+				return string.Format(traduzione, args);
 			}
 			catch
 			{
-				return text2;
+				return traduzione;
 			}
 		}
 
