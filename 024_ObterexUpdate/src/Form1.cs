@@ -68,12 +68,12 @@ namespace Obterex.Update
 			this.CloseAfter = close;
 			this.Beta = beta;
 			this.CaricaTraduzioni(lang);
-			this.cmdEsci.Text = this.Traduci("Esci", new object[0]);
+			this.cmdEsci.Text = this.Traduci("Esci");
 		}
 
 		private void Form1_Load(object sender, EventArgs e)
 		{
-			this.AddLog("Verificare aggiornamamento...", new object[0]);
+			this.AddLog("Verificare aggiornamamento...");
 			this.UpdateFile = Path.GetTempFileName();
 			string source = this.LoadSetupXml();
 			try
@@ -143,13 +143,13 @@ namespace Obterex.Update
 		{
 			if (e.Error != null)
 			{
-				this.AddLog(string.Format("{0}", e.Error.Message), new object[0]);
+				this.AddLog(string.Format("{0}", e.Error.Message));
 				MessageBox.Show(e.Error.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
 				return;
 			}
 			this.cmdEsci.Enabled = false;
-			this.AddLog("Download completato", new object[0]);
-			this.AddLog("Estrazione in corso...", new object[0]);
+			this.AddLog("Download completato");
+			this.AddLog("Estrazione in corso...");
 			DirectoryInfo directoryInfo = new DirectoryInfo(Path.Combine(Path.GetTempPath(), "Obterex.Update"));
 			if (directoryInfo.Exists)
 			{
@@ -171,16 +171,16 @@ namespace Obterex.Update
 			}
 			catch (Exception ex)
 			{
-				this.AddLog(ex.Message, new object[0]);
+				this.AddLog(ex.Message);
 				this.cmdEsci.Enabled = true;
 				return;
 			}
-			this.AddLog("Estrazione completata.", new object[0]);
+			this.AddLog("Estrazione completata.");
 			if (this.IsRunApplication())
 			{
-				if (MessageBox.Show(this.Traduci("Alcune applicazioni Obterex risultano aperte.\r\n\r\nPremere 'Ok' per chiuderle automaticamente\r\n oppure premere 'Annulla' se si vuole completare l'aggiornamento in un secondo momento.", new object[0]), "", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) == DialogResult.Cancel)
+				if (MessageBox.Show(this.Traduci("Alcune applicazioni Obterex risultano aperte.\r\n\r\nPremere 'Ok' per chiuderle automaticamente\r\n oppure premere 'Annulla' se si vuole completare l'aggiornamento in un secondo momento."), "", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) == DialogResult.Cancel)
 				{
-					this.AddLog("Interrotto da utente.", new object[0]);
+					this.AddLog("Interrotto da utente.");
 					this.cmdEsci.Enabled = true;
 					return;
 				}
@@ -188,9 +188,9 @@ namespace Obterex.Update
 			}
 			while (this.IsRunApplication())
 			{
-				if (MessageBox.Show(this.Traduci("Alcune applicazioni Obterex risultano aperte, per completare l'aggiornamento occorre chiuderle tutte.\r\n\r\nPremere 'Ok' quando tutte le applicazioni sono state chiuse.\r\n oppure premere 'Annulla' se si vuole completare l'aggiornamento in un secondo momento.", new object[0]), "", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) == DialogResult.Cancel)
+				if (MessageBox.Show(this.Traduci("Alcune applicazioni Obterex risultano aperte, per completare l'aggiornamento occorre chiuderle tutte.\r\n\r\nPremere 'Ok' quando tutte le applicazioni sono state chiuse.\r\n oppure premere 'Annulla' se si vuole completare l'aggiornamento in un secondo momento."), "", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) == DialogResult.Cancel)
 				{
-					this.AddLog("Interrotto da utente.", new object[0]);
+					this.AddLog("Interrotto da utente.");
 					this.cmdEsci.Enabled = true;
 					return;
 				}
@@ -201,17 +201,11 @@ namespace Obterex.Update
 				try
 				{
 					File.Copy(fileInfo.FullName, Path.Combine(directoryName, fileInfo.Name), true);
-					this.AddLog("Copia file {0}", new object[]
-					{
-						fileInfo.Name
-					});
+					this.AddLog("Copia file {0}", fileInfo.Name);
 				}
 				catch
 				{
-					this.AddLog("Errore copia file {0}", new object[]
-					{
-						fileInfo.Name
-					});
+					this.AddLog("Errore copia file {0}", fileInfo.Name);
 					this.Errori = true;
 				}
 			}
@@ -236,18 +230,18 @@ namespace Obterex.Update
 			}
 			if (this.Errori)
 			{
-				this.AddLog("", new object[0]);
-				this.AddLog("Aggiornamento completato con errori", new object[0]);
-				MessageBox.Show(this.Traduci("Aggiornamento completato con errori", new object[0]), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
+				this.AddLog("");
+				this.AddLog("Aggiornamento completato con errori");
+				MessageBox.Show(this.Traduci("Aggiornamento completato con errori"), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation);
 			}
 			else
 			{
-				this.AddLog("", new object[0]);
-				this.AddLog("Aggiornamento completato", new object[0]);
+				this.AddLog("");
+				this.AddLog("Aggiornamento completato");
 				string fileAggiornamenti = Path.Combine(Environment.CurrentDirectory, "aggiornamenti.txt");
 				if (File.Exists(fileAggiornamenti))
 				{
-					if (MessageBox.Show(this.Traduci("Aggiornamento completato. Visualizzare il file con le modifiche?", new object[0]), "", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk) == DialogResult.Yes)
+					if (MessageBox.Show(this.Traduci("Aggiornamento completato. Visualizzare il file con le modifiche?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk) == DialogResult.Yes)
 					{
 						try
 						{
@@ -260,7 +254,7 @@ namespace Obterex.Update
 				}
 				else
 				{
-					MessageBox.Show(this.Traduci("Aggiornamento completato", new object[0]), "", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
+					MessageBox.Show(this.Traduci("Aggiornamento completato"), "", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
 				}
 			}
 			this.cmdEsci.Enabled = true;
@@ -274,7 +268,7 @@ namespace Obterex.Update
 		{
 			if (e.Error != null)
 			{
-				this.AddLog(string.Format("{0}\r\n", e.Error.Message), new object[0]);
+				this.AddLog(string.Format("{0}\r\n", e.Error.Message));
 				return;
 			}
 			this.Files.Clear();
@@ -288,22 +282,15 @@ namespace Obterex.Update
 					base.Close();
 					return;
 				}
-				this.AddLog("", new object[0]);
-				this.AddLog(this.Traduci("Nessun aggiornamento disponibile.", new object[0]), new object[0]);
+				this.AddLog("");
+				this.AddLog(this.Traduci("Nessun aggiornamento disponibile."));
 				this.cmdEsci.Enabled = true;
 				return;
 			}
 			else
 			{
-				this.AddLog("Nuova versione '{0}' disponibile", new object[]
-				{
-					versione
-				});
-				if (MessageBox.Show(this.Traduci("Nuova versione '{0}' disponibile, scaricare ({1} Mb)?", new object[]
-				{
-					versione,
-					dimensione
-				}), this.Traduci("Aggiornamento", new object[0]), MessageBoxButtons.YesNo) != DialogResult.Yes)
+				this.AddLog("Nuova versione '{0}' disponibile", versione);
+				if (MessageBox.Show(this.Traduci("Nuova versione '{0}' disponibile, scaricare ({1} Mb)?", versione, dimensione), this.Traduci("Aggiornamento"), MessageBoxButtons.YesNo) != DialogResult.Yes)
 				{
 					base.Close();
 					return;
@@ -326,12 +313,8 @@ namespace Obterex.Update
 				base.Close();
 				return;
 			}
-			this.AddLog("", new object[0]);
-			this.AddLog("inizio scaricamento aggiornamento {0}/{1}", new object[]
-			{
-				this.FilesCount - this.Files.Count + 1,
-				this.FilesCount
-			});
+			this.AddLog("");
+			this.AddLog("inizio scaricamento aggiornamento {0}/{1}", this.FilesCount - this.Files.Count + 1, this.FilesCount);
 			this.PercorsoZipFile = Path.GetTempFileName();
 			try
 			{
@@ -339,7 +322,7 @@ namespace Obterex.Update
 			}
 			catch (Exception ex)
 			{
-				this.AddLog(string.Format("{0}\r\n", ex.Message), new object[0]);
+				this.AddLog(string.Format("{0}\r\n", ex.Message));
 			}
 		}
 
@@ -357,9 +340,8 @@ namespace Obterex.Update
 			{
 				return false;
 			}
-			foreach (object obj in xmlDocument.SelectNodes("versions/version"))
+			foreach (XmlNode xmlNode in xmlDocument.SelectNodes("versions/version"))
 			{
-				XmlNode xmlNode = (XmlNode)obj;
 				if (xmlNode.Attributes["type"] != null && !(xmlNode.Attributes["type"].Value != tipoAggiornamento))
 				{
 					string value;
@@ -416,14 +398,8 @@ namespace Obterex.Update
 			{
 				return -1;
 			}
-			string[] oldParts = oldversion.Split(new char[]
-			{
-				'.'
-			});
-			string[] newParts = newversion.Split(new char[]
-			{
-				'.'
-			});
+			string[] oldParts = oldversion.Split('.');
+			string[] newParts = newversion.Split('.');
 			if (oldParts.Length < 4 || newParts.Length < 4)
 			{
 				return -1;
@@ -483,18 +459,12 @@ namespace Obterex.Update
 					try
 					{
 						dllRegServer.Register();
-						this.AddLog("Registrato file '{0}'", new object[]
-						{
-							file
-						});
+						this.AddLog("Registrato file '{0}'", file);
 					}
 					catch (Exception ex)
 					{
-						this.AddLog("Errore registrazione file '{0}'", new object[]
-						{
-							file
-						});
-						this.AddLog(ex.Message, new object[0]);
+						this.AddLog("Errore registrazione file '{0}'", file);
+						this.AddLog(ex.Message);
 					}
 				}
 			}
