@@ -5,7 +5,7 @@ Imports Obterex.Engine.Managers
 Imports Xunit
 
 ''' <summary>
-''' Results, help and activation windows (issue 15), opened by the main window's own handlers.
+''' Results, help and activation windows, opened by the main window's own handlers.
 ''' </summary>
 Public Class FormsCTests
 
