@@ -1,5 +1,5 @@
 // Stand-in for the Extended WPF Toolkit's ColorPicker (Xceed.Wpf.Toolkit), which no registry serves:
-// only what 022_ObterexTV uses, a drop-down list of its AvailableColors, each shown as a swatch.
+// only what Obterex.TV uses, a drop-down list of its AvailableColors, each shown as a swatch.
 using System.Collections.ObjectModel;
 using System.Windows;
 using System.Windows.Controls;
