@@ -143,9 +143,9 @@ Partial Friend Class FrmMain
                 ' one.
                 imgLogo = Nothing
                 If File.Exists(Impostazioni.Logo) Then
-                    Dim objStream As FileStream = New FileStream(Impostazioni.Logo, FileMode.Open)
+                    ' The bitmap keeps reading its stream, so it gets an in-memory copy left open.
+                    Dim objStream As New MemoryStream(File.ReadAllBytes(Impostazioni.Logo))
                     imgLogo = New Bitmap(objStream)
-                    objStream.Dispose()
                 Else
                     ' Without the configured file, the embedded default image is used.
                     imgLogo = Evnovo.Image.ImgLib.GetResImage(GetType(DatiProgetto).Assembly, "Obterex.Engine.Immagini.Pdf.bmp")

@@ -262,9 +262,9 @@ ErrTrap:
                 ' Cleared first so that a failed load leaves no logo rather than the previous one.
                 imgLogo = Nothing
                 If File.Exists(Impostazioni.Logo) Then
-                    Dim fs As New FileStream(Impostazioni.Logo, FileMode.Open)
+                    ' The bitmap keeps reading its stream, so it gets an in-memory copy left open.
+                    Dim fs As New MemoryStream(File.ReadAllBytes(Impostazioni.Logo))
                     imgLogo = New Bitmap(fs)
-                    fs.Dispose()
                 Else
                     ' With no logo file, the embedded default picture is printed instead.
                     imgLogo = Evnovo.Image.ImgLib.GetResImage(GetType(DatiProgetto).Assembly, "Obterex.Engine.Immagini.Pdf.bmp")
