@@ -329,7 +329,7 @@ Partial Friend Class frmMain
         ' or in slave mode.
         If MyEngine.Instance.ProgettoModificato AndAlso Not Gara Is Nothing AndAlso Gara.StatoGara <> Engine.Enums.TypeStatoGara.FileNonAperto AndAlso Not Slave Then
             ' OkCancel (1) Or AbortRetryIgnore (2) gives style 3, which is YesNoCancel. Yes saves,
-            ' No closes without saving, and Cancel keeps the form open.
+            ' No closes without saving, and Cancel keeps the form open, as does a save that fails.
             msg = MsgBox(LM.T("Il File {0} è stato modificato. Salvare le modifiche?", MyEngine.Instance.NomeFile), MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question, LM.T("Salvare?"))
         End If
 
@@ -338,6 +338,10 @@ Partial Friend Class frmMain
             Return
         ElseIf msg = MsgBoxResult.Yes Then
             mnuFileSave_Click(mnuFileSave, New EventArgs)
+            If MyEngine.Instance.ProgettoModificato Then
+                eventArgs.Cancel = True
+                Return
+            End If
         End If
 
         ' Cleanup runs only when closing goes ahead. The file lock is released last, after options

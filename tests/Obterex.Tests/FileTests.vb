@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports Obterex.Engine.Enums
 Imports Xunit
@@ -72,5 +73,26 @@ Public Class FileTests
                       main.Close()
                   End Using
               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ChiusuraConSalvataggioNonRiuscitoLasciaLaGaraAperta()
+        Dim chiusa As Boolean
+        ConFinestra(Sub(main, r)
+                        main.mnuFileNew_Click(Nothing, EventArgs.Empty)
+                        MyEngine.Instance.ProgettoModificato = True
+                        AddHandler main.FormClosed, Sub() chiusa = True
+                        ' Yes to saving, then Save As is cancelled: nothing is written.
+                        r.Risposta = DialogResult.Yes
+                        main.Close()
+                        Assert.False(chiusa)
+                        Assert.Equal(TypeStatoGara.FileNuovo, MyEngine.Instance.Gara.StatoGara)
+                    End Sub,
+                    Function(f) InfoGara(f, "Non salvata"),
+                    Function(f)
+                        If TypeOf f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f) IsNot FileDialog Then Return False
+                        f.Close()
+                        Return True
+                    End Function)
     End Sub
 End Class
