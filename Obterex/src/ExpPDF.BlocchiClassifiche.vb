@@ -194,7 +194,7 @@ Partial Public Class ExpPDF
                 End If
                 If modo = TrailMode.Sprint Then
                     Dim ts = TimeSpan.FromMinutes(atl.TempoTrail)
-                    ScriviDestra(doc, 18.4, yy, String.Format("{0}.{1:D2}", ts.Hours * 60 + ts.Minutes, ts.Seconds))
+                    ScriviDestra(doc, 18.4, yy, String.Format("{0}.{1:D2}", (ts.Days * 24 + ts.Hours) * 60 + ts.Minutes, ts.Seconds))
                     ScriviDestra(doc, 19.4, yy, String.Format("{0}%", atl.CompensazioneTrail * 100), 8)
                 Else
                     ScriviDestra(doc, 18.4, yy, atl.TempoTrail.ToString)
