@@ -90,9 +90,10 @@ Friend Class FrmBunner
     Private Function LoadImageBunner() As Boolean
         Try
             ' Any failure, such as a missing file, a locked file or data that is not an image,
-            ' returns False and leaves the previous picture on screen.
-            Using oIn As New IO.FileStream(MyEngine.Instance.Progetto.ImmagineBunner, IO.FileMode.Open)
-                ImgBunner.Image = New Bitmap(oIn)
+            ' returns False and leaves the previous picture on screen. A Bitmap keeps reading from
+            ' its stream, so the picture shown is a copy that does not need the closed file.
+            Using oIn As New IO.FileStream(MyEngine.Instance.Progetto.ImmagineBunner, IO.FileMode.Open), immagine As New Bitmap(oIn)
+                ImgBunner.Image = New Bitmap(immagine)
             End Using
         Catch
             Return False
@@ -102,8 +103,8 @@ Friend Class FrmBunner
 
     Private Function LoadImagePdf() As Boolean
         Try
-            Using oIn As New IO.FileStream(MyEngine.Instance.Progetto.ImmaginePdf, IO.FileMode.Open)
-                imgPdf.Image = New Bitmap(oIn)
+            Using oIn As New IO.FileStream(MyEngine.Instance.Progetto.ImmaginePdf, IO.FileMode.Open), immagine As New Bitmap(oIn)
+                imgPdf.Image = New Bitmap(immagine)
             End Using
         Catch
             Return False
@@ -113,8 +114,8 @@ Friend Class FrmBunner
 
     Private Function LoadImageRicevuta() As Boolean
         Try
-            Using oIn As New IO.FileStream(MyEngine.Instance.Progetto.ImmagineRicevuta, IO.FileMode.Open)
-                imgRicevuta.Image = New Bitmap(oIn)
+            Using oIn As New IO.FileStream(MyEngine.Instance.Progetto.ImmagineRicevuta, IO.FileMode.Open), immagine As New Bitmap(oIn)
+                imgRicevuta.Image = New Bitmap(immagine)
             End Using
 
         Catch
@@ -125,8 +126,8 @@ Friend Class FrmBunner
 
     Private Function LoadImageCartellino() As Boolean
         Try
-            Using oIn As New IO.FileStream(MyEngine.Instance.Progetto.ImmagineCartellino, IO.FileMode.Open)
-                imgCartellino.Image = New Bitmap(oIn)
+            Using oIn As New IO.FileStream(MyEngine.Instance.Progetto.ImmagineCartellino, IO.FileMode.Open), immagine As New Bitmap(oIn)
+                imgCartellino.Image = New Bitmap(immagine)
             End Using
         Catch
             Return False
@@ -137,8 +138,8 @@ Friend Class FrmBunner
 
     Private Function LoadImageRicevutaFirma() As Boolean
         Try
-            Using oIn As New IO.FileStream(MyEngine.Instance.Progetto.ImmagineRicevutaFirma, IO.FileMode.Open)
-                imgRicevutaFirma.Image = New Bitmap(oIn)
+            Using oIn As New IO.FileStream(MyEngine.Instance.Progetto.ImmagineRicevutaFirma, IO.FileMode.Open), immagine As New Bitmap(oIn)
+                imgRicevutaFirma.Image = New Bitmap(immagine)
             End Using
         Catch
             Return False
