@@ -159,7 +159,7 @@ Partial Friend Class frmMain
                 AddHandler TcpSocket.MessageEvent, AddressOf MessageChat
             End If
             If Process.GetProcessesByName("Obterex.Chat").Length <= 0 Then
-                Process.Start("Obterex.Chat.exe", $"{TcpSocket.Port}")
+                Process.Start(Path.Combine(My.Application.Info.DirectoryPath, "Obterex.Chat.exe"), $"{TcpSocket.Port}")
                 ' The two short sleeps with DoEvents keep the window pumping messages for about
                 ' 200 ms after the launch.
                 Threading.Thread.Sleep(100)
