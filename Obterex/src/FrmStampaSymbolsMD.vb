@@ -38,6 +38,7 @@ Public Class FrmStampaSymbolsMD
       End If
       Griglia.Item(2, idx).Value = "..."
     Next
+    Griglia.RefreshEdit()
   End Sub
 
   Private Sub cmdSocieta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSocieta.Click

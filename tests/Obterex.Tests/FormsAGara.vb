@@ -244,4 +244,29 @@ Public Class FormsAGara
         Assert.True(File.Exists(Path.Combine(cartella, "classifica.json")))
     End Sub
 
+    ''' <summary>
+    ''' Stampe › Stampe Segreteria › Descrizione Punti of a multi-day race: each stage's row shows its number,
+    ''' the first too, though under Mono the grid (EditOnEnter) is already editing it as it is filled.
+    ''' </summary>
+    <Fact>
+    Public Sub DescrizionePuntiMD_OgniTappaMostraIlSuoNumero()
+        Dim mostrati As String = Nothing
+        ConFinestra(Sub(main, r)
+                        Dim p As New DatiProgetto(TypeProgetto.MultiDays)
+                        MyEngine.Instance.NuovoProgetto(p)
+                        p.FileCorrente = Path.Combine(StartEnv.Root, Guid.NewGuid().ToString("N") & ".og4")
+                        p.GaraMain = p.CreaGaraMain()
+                        p.Gara = p.GaraMain
+                        p.Gare.Add(p.CreaNuovaGaraHeader())
+                        p.Gare.Add(p.CreaNuovaGaraHeader())
+                        Scegli(main, main.mnuDescrizionePuntiMD)
+                    End Sub,
+                    Su(Of FrmStampaSymbolsMD)(Sub(f)
+                                                  Dim griglia = Ctl(Of DataGridView)(f, "Griglia")
+                                                  griglia.EndEdit()
+                                                  mostrati = String.Join(",", griglia.Rows.Cast(Of DataGridViewRow).Select(Function(riga) riga.Cells(0).Value))
+                                              End Sub))
+        Assert.Equal("1,2", mostrati)
+    End Sub
+
 End Class
