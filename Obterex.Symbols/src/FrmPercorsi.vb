@@ -23,6 +23,7 @@ Public Class FrmPercorsi
       Griglia(0, indice).Value = Percorso.Points(i)
       Griglia(1, indice).Value = "..."
     Next i
+    Griglia.RefreshEdit()
   End Sub
 
   Private Sub OnEditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs)

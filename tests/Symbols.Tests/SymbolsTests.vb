@@ -267,6 +267,29 @@ Public Class SymbolsTests
     End Sub
 
     ''' <summary>
+    ''' An existing course opened in the course editor keeps all its points, the first one too,
+    ''' when Ok is pressed without changes: the focus moving to Ok ends the edit of the first
+    ''' cell (a blank cell would stop at a message box).
+    ''' </summary>
+    <Fact>
+    Public Sub PercorsoRiapertoTieneIlPrimoPunto()
+        RunUi(Sub()
+                  Dim doc As New frmDocument("")
+                  Dim fl = Lista()
+                  doc.File.Points.AddRange(fl.Points)
+                  Dim c = fl.Courses(0)
+                  Using f As New FrmPercorsi(doc, c)
+                      f.Show()
+                      f.cmdOk.Select()
+                      Assert.Equal("S1", f.Griglia(0, 0).Value)
+                      Clic(f.cmdOk)
+                      Assert.Equal(DialogResult.OK, f.DialogResult)
+                  End Using
+                  Assert.Equal({"S1", "31", "32", "F"}, c.Points)
+              End Sub)
+    End Sub
+
+    ''' <summary>
     ''' The sheet image of the thermal slips and the course preview: below the category row, the
     ''' start row has its symbol in column A, the controls their number, the finish its distance.
     ''' </summary>
