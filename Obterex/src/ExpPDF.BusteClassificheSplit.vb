@@ -417,7 +417,7 @@ Partial Public Class ExpPDF
                                            Optional ByRef tutte As Boolean = True,
                                            Optional ByVal categoria As DatiCategoria = Nothing,
                                            Optional ByVal include As List(Of DatiAtleta) = Nothing) As Boolean
-        Dim dtstampa As DateTime
+        Dim dtstampa As DateTime = DateTime.Now
         Dim YPos As Single
         Dim totDigit As Boolean
         If MyEngine.Instance.Opzioni.StampaUnicode Then
@@ -613,7 +613,7 @@ Partial Public Class ExpPDF
     Public Function ExpPDFSplitSocieta(ByRef StrPercorsoFilePdf As String,
                                        Optional ByRef tutte As Boolean = True,
                                        Optional ByVal societa As DatiSocieta = Nothing) As Boolean
-        Dim dtstampa As DateTime
+        Dim dtstampa As DateTime = DateTime.Now
         Dim YPos As Single
 #Disable Warning IDE0059 ' Il valore assegnato al simbolo non viene utilizzato
         Dim cambioPagina As Boolean

@@ -241,7 +241,7 @@ Partial Public Class ExpPDF
 
         ' Stampa classica
         Dim clPDF As New clsPDFCreator
-        Dim DatiStampa As Date
+        Dim DatiStampa As Date = Date.Now
         Dim blnNuovaPagina As Boolean = True
         Dim sngY As Single = 25.6
 
@@ -316,7 +316,7 @@ Partial Public Class ExpPDF
 
         ' Stampa classica
         Dim clPDF As New clsPDFCreator
-        Dim DatiStampa As Date
+        Dim DatiStampa As Date = Date.Now
         Dim blnNuovaPagina As Boolean = True
         Dim blnNuovaColonna As Boolean = True
         Dim sngY As Single = 25.6
@@ -382,7 +382,7 @@ Partial Public Class ExpPDF
 
         ' Stampa classica
         Dim clPDF As New clsPDFCreator
-        Dim DatiStampa As Date
+        Dim DatiStampa As Date = Date.Now
         Dim blnNuovaPagina As Boolean = True
         Dim sngY As Single = 25.6
         Dim intQta As Integer
@@ -457,7 +457,7 @@ Partial Public Class ExpPDF
 
         ' Stampa classica
         Dim clPDF As New clsPDFCreator
-        Dim DatiStampa As Date
+        Dim DatiStampa As Date = Date.Now
         Dim blnNuovaPagina As Boolean = True
         Dim sngY As Single = 25.6
         Dim dicStatAtleti As List(Of Dictionary(Of String, StatCategoria))

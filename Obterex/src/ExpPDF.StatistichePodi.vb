@@ -16,7 +16,7 @@ Partial Public Class ExpPDF
         If MyEngine.Instance.Opzioni.StampaUnicode Then
             Return Prints.STD.StdPdf.Instance.StampaStatisticheNazioni(StrPercorsoFilePdf)
         End If
-        Dim gen As DateTime
+        Dim gen As DateTime = Date.Now
         Dim DocPDF As New clsPDFCreator
         Dim NuovaPag As Boolean = True
         Dim Y As Single = 25.6
@@ -369,7 +369,7 @@ Partial Public Class ExpPDF
         If MyEngine.Instance.Opzioni.StampaUnicode Then
             Return Prints.STD.StdPdf.Instance.StampaPodi(StrPercorsoFilePdf)
         End If
-        Dim gen As DateTime
+        Dim gen As DateTime = Date.Now
         Dim DocPDF As New clsPDFCreator
         Dim NuovaPag As Boolean = True
         Dim Y As Single = 25.6
@@ -419,7 +419,7 @@ Partial Public Class ExpPDF
         If MyEngine.Instance.Opzioni.StampaUnicode Then
             Return Prints.STD.StdPdf.Instance.StampaStatistichePrimoPunto(StrPercorsoFilePdf)
         End If
-        Dim gen As DateTime
+        Dim gen As DateTime = Date.Now
         Dim DocPDF As New clsPDFCreator
         Dim NuovaPag As Boolean = True
         Dim Y As Single = 25.6
@@ -532,7 +532,7 @@ Partial Public Class ExpPDF
         If MyEngine.Instance.Opzioni.StampaUnicode Then
             Return Prints.STD.StdPdf.Instance.StampaPodiMD(StrPercorsoFilePdf, classificaPunti)
         End If
-        Dim gen As DateTime
+        Dim gen As DateTime = Date.Now
         Dim DocPDF As New clsPDFCreator
         Dim NuovaPag As Boolean = True
         Dim Y As Single = 25.6
