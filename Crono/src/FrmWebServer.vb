@@ -34,8 +34,9 @@ Public Class FrmWebServer
         ' Only synchronous failures such as a malformed URI land here; network errors arrive in
         ' the completion handler.
         Try
-            webclient.DownloadFileAsync(New Uri(url), TempFile)
+            webclient.DownloadFileAsync(New Uri(url), TempFile, TempFile)
         Catch ex As Exception
+            ReleaseTest(webclient, TempFile)
             lblTest.Text = LM.T("Errore collegamento: {0}", ex.Message)
             lblTest.ForeColor = Color.DarkRed
         End Try
@@ -47,6 +48,8 @@ Public Class FrmWebServer
     ''' directly.
     ''' </summary>
     Private Sub XmlDownloadFileCompleted(sender As Object, e As AsyncCompletedEventArgs)
+
+        ReleaseTest(DirectCast(sender, WebClient), TryCast(e.UserState, String))
 
         If e.Error IsNot Nothing Then
             lblTest.Text = LM.T("Errore collegamento: {0}", e.Error.Message)
@@ -62,6 +65,14 @@ Public Class FrmWebServer
         lblTest.Text = LM.T("Server presente all'indirizzo '{0}'", Me.Results.WebServer)
         lblTest.ForeColor = Color.DarkGreen
 
+    End Sub
+
+    Private Sub ReleaseTest(client As WebClient, file As String)
+        client.Dispose()
+        Try
+            If file IsNot Nothing Then IO.File.Delete(file)
+        Catch ex As Exception
+        End Try
     End Sub
 
     Private Sub FrmWebServer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
