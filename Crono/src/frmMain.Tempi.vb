@@ -42,7 +42,7 @@ Partial Friend Class frmMain
     Private Sub VisualizzaTempi()
         If IntTempi = 6 Then
 
-            File.Tempi(Int(LblProg((0)).Text)).Pettorale = -2
+            File.Tempi(Int(LblProg((0)).Text) - 1).Pettorale = -2
 
             For A As Short = 0 To 4
                 LblProg(A).Text = LblProg(A + 1).Text
