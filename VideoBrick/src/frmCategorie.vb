@@ -13,6 +13,7 @@ Public Class frmCategorie
     Private Boxs As New List(Of ListBox)
     Private Loaded As Boolean = False
     Private File As FileVisual
+    Private DragSource As ListBox
 
     Public Sub New(ByVal filevisual As FileVisual)
         InitializeComponent()
@@ -122,9 +123,11 @@ Public Class frmCategorie
         Dim index As Integer = senderBox.IndexFromPoint(e.X, e.Y)
         If index < 0 Then Exit Sub
         Dim textFile As String = senderBox.Items.Item(index).ToString
-        ' The item leaves its source list only when the drop reports All. DragOver always sets
-        ' All, so a drop onto either list moves the item.
+        ' The item leaves its source list only when the drop reports All. DragOver sets All
+        ' only over the other list, so only a drop onto that list moves the item.
+        DragSource = senderBox
         Dim effect As DragDropEffects = Me.DoDragDrop(textFile, DragDropEffects.All)
+        DragSource = Nothing
         If effect = DragDropEffects.All Then
             senderBox.Items.RemoveAt(senderBox.IndexFromPoint(e.X, e.Y))
         End If
@@ -142,7 +145,11 @@ Public Class frmCategorie
     End Sub
 
     Private Sub listBox_DragOver(ByVal sender As Object, ByVal e As DragEventArgs)
-        e.Effect = DragDropEffects.All
+        If sender Is DragSource Then
+            e.Effect = DragDropEffects.None
+        Else
+            e.Effect = DragDropEffects.All
+        End If
     End Sub
 
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
