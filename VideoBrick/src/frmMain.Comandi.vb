@@ -129,7 +129,9 @@ Nessuno:
 			' The path is stored before loading so the error handler below can clear it. File.Logo
 			' never keeps a path whose image failed to load.
 			File.Logo = dlgCommonDialogOpen.FileName
+            Dim vecchioLogo As Drawing.Image = ImgLogo.Image
             ImgLogo.Image = Drawing.Image.FromFile(File.Logo)
+            If vecchioLogo IsNot Nothing Then vecchioLogo.Dispose()
             ' Leaving here keeps the success path from running into the error handler below.
             Exit Sub
 erroreLogo: 
@@ -165,7 +167,9 @@ erroreLogo:
                 ' fails, sponsor.File and the shown image keep their previous values and only the
                 ' text box is cleared. Image.FromFile keeps the file locked while the image is in
                 ' use.
+                Dim vecchiaImmagine As System.Drawing.Image = ImageSponsor.Image
                 ImageSponsor.Image = System.Drawing.Image.FromFile(dlgCommonDialogOpen.FileName)
+                If vecchiaImmagine IsNot Nothing AndAlso vecchiaImmagine IsNot SponsorObterex Then vecchiaImmagine.Dispose()
                 txtFileSponsor.Text = dlgCommonDialogOpen.FileName
                 sponsor.File = dlgCommonDialogOpen.FileName
             Catch ex As Exception
