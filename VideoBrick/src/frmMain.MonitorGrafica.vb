@@ -32,9 +32,9 @@ Partial Friend Class frmMain
             ' gara.og4.
             Dim server = CheckWebServerAddress(File.Http)
             Dim url = String.Format("{0}/gara.og4", server)
-            Dim client As New WebClient
-
-            client.DownloadFile(New Uri(url), temp)
+            Using client As New WebClient
+                client.DownloadFile(New Uri(url), temp)
+            End Using
         Catch ex As Exception
             Throw ex
         End Try
@@ -138,11 +138,12 @@ Partial Friend Class frmMain
     End Sub
 
     Private Sub cmdGraficaCustom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdGraficaCustom.Click
-        Dim ia As New FrmVideo(File.GraficaCustom)
-        ' GraficaCustom is replaced only on OK. Cancel keeps the previous layout.
-        If ia.ShowDialog = Windows.Forms.DialogResult.OK Then
-            File.GraficaCustom = ia.Config
-        End If
+        Using ia As New FrmVideo(File.GraficaCustom)
+            ' GraficaCustom is replaced only on OK. Cancel keeps the previous layout.
+            If ia.ShowDialog = Windows.Forms.DialogResult.OK Then
+                File.GraficaCustom = ia.Config
+            End If
+        End Using
     End Sub
 
 End Class
