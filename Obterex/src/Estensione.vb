@@ -14,6 +14,7 @@ Module Estensione
 
     Private Declare Function RegCreateKey Lib "advapi32.DLL" Alias "RegCreateKeyA" (ByVal hKey As Integer, ByVal lpszSubKey As String, ByRef lphKey As Integer) As Integer
     Private Declare Function RegSetValue Lib "advapi32.DLL" Alias "RegSetValueA" (ByVal hKey As Integer, ByVal lpszSubKey As String, ByVal fdwType As Integer, ByVal lpszValue As String, ByVal dwLength As Integer) As Integer
+    Private Declare Function RegCloseKey Lib "advapi32.DLL" (ByVal hKey As Integer) As Integer
 
     ''' <summary>
     ''' Returns True only when every registry write succeeds. Any failure exits early and leaves the
@@ -44,6 +45,7 @@ Module Estensione
         ' The extension key's default value names the program key created below, which links the
         ' extension to the open command and the icon.
         lret = RegSetValue(Key, "", REG_SZ, RegValue, 0)
+        RegCloseKey(Key)
 
         If lret <> ERROR_SUCCESS Then Exit Function
 
@@ -58,9 +60,13 @@ Module Estensione
 
         lret = RegSetValue(Key, "", REG_SZ, Description, MAX_PATH)
 
-        If lret <> ERROR_SUCCESS Then Exit Function
+        If lret <> ERROR_SUCCESS Then
+            RegCloseKey(Key)
+            Exit Function
+        End If
 
         lret = RegSetValue(Key, "shell\open\command", REG_SZ, cmd, MAX_PATH)
+        RegCloseKey(Key)
 
         If lret <> ERROR_SUCCESS Then
             Exit Function
@@ -78,6 +84,7 @@ Module Estensione
         End If
 
         lret = RegSetValue(Key, "DefaultIcon", REG_SZ, cmd, MAX_PATH)
+        RegCloseKey(Key)
 
         If lret <> ERROR_SUCCESS Then Exit Function
 
