@@ -93,7 +93,7 @@ Module Exp
         Dim prefix As String = "Stampa"
         Dim estensione As String = "pdf"
         If Not MyEngine.Instance.Gara Is Nothing AndAlso Prints.IOC.Instance.Config.PrintNameFile Then
-            Dim frm As New frmStampaOrisNomeFile(reportType)
+            Using frm As New frmStampaOrisNomeFile(reportType)
             If frm.ShowDialog() = DialogResult.OK Then
                 Dim res As String
                 Dim cnt As Short = 1
@@ -112,6 +112,7 @@ Module Exp
                 Loop Until Not FileEsiste(res)
                 Return res
             End If
+            End Using
         End If
         Return GetFreeFile(prefix, estensione)
     End Function
