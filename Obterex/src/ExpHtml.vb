@@ -251,7 +251,7 @@ Public Class ExpHtml
         Catch
         End Try
 
-        PrintLine(FileNum, "<center><a href=""" & Gara.LinkBunner & """><img SRC=""Img.jpg""height=60 width=468></a>")
+        PrintLine(FileNum, "<center><a href=""" & Gara.LinkBunner & """><img SRC=""img.jpg""height=60 width=468></a>")
 
 
         PrintLine(FileNum, String.Format("<p><font size=+1>{0} - OBTEREX {1}</font></center>", intestazione, StrVersione))
