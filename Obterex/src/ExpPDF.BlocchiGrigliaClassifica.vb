@@ -195,6 +195,7 @@ Partial Public Class ExpPDF
                     .DrawText(2, sngY, Helpers.Instance.GetStringSocieta(soc, "..."), "Fnt1", 14, clsPDFCreator.pdfTextAlign.pdfAlignLeft, 0)
                     sngY = sngY - 0.8
                     sngY0 = sngY
+                    blnCambioPagina = False
                 End If
 
                 If stampaQuote Then
