@@ -222,7 +222,7 @@ Partial Public Class ExpPDF
                         PDF.AggiungiNumeroPagina(doc)
 
                         'aggiungiamo l'intestazione
-                        PDF.AggiungiIntestazione(doc, LMP.T("GLIGLIA PARTENZE LIBERE"), Gara.DescrizioneGara, Gara.DataGara, data)
+                        PDF.AggiungiIntestazione(doc, LMP.T("GRIGLIA PARTENZE LIBERE"), Gara.DescrizioneGara, Gara.DataGara, data)
 
                         entroViaGriglia = True
                         PDF.IntestazioneGriglia(doc, entroViaGriglia, multiPercorso, 26)
