@@ -124,15 +124,15 @@ Partial Public Class ExpPDF
                 End If
 
                 ' Labels fill a row left to right, then move down a row. After IntNumeroORI ×
-                ' IntNumeroVER labels the page is closed and a new one begun, so foglio must
-                ' be set for these two types.
+                ' IntNumeroVER labels the page is closed and, unless that was the last label, a
+                ' new one begun, so foglio must be set for these two types.
                 Select Case tipo
                     Case TipoEtichetta.Piccola, TipoEtichetta.Grande
                         intCol += 1
                         If intCol = foglio.IntNumeroORI Then
                             intCol = 0
                             intRow += 1
-                            If intRow = foglio.IntNumeroVER Then
+                            If intRow = foglio.IntNumeroVER AndAlso atleta IsNot listAtleti(listAtleti.Count - 1) Then
                                 intRow = 0
                                 .EndPage()
                                 .BeginPage()
@@ -144,7 +144,7 @@ Partial Public Class ExpPDF
                         ' and 188.
                         Cartellino(clPDF, atleta, 10, CShort(10 + (89 * intY)), stampaQR)
                         intY += 1
-                        If intY = 3 Then
+                        If intY = 3 AndAlso atleta IsNot listAtleti(listAtleti.Count - 1) Then
                             intY = 0
                             .EndPage()
                             .BeginPage()
@@ -181,7 +181,7 @@ Partial Public Class ExpPDF
                 ' The step here is 90 rather than 89, so cards start at y = 10, 100 and 190.
                 Cartellino(clPDF, atleta, 10, CShort(10 + (90 * intY)), qr)
                 intY += 1
-                If intY = 3 Then
+                If intY = 3 AndAlso atleti.IndexOf(atleta) < atleti.Count - 1 Then
                     intY = 0
                     .EndPage()
                     .BeginPage()
@@ -225,6 +225,10 @@ Partial Public Class ExpPDF
                 bmp.Save(imgPath, System.Drawing.Imaging.ImageFormat.Bmp)
                 clPDF.LoadImgFromBMPFile(String.Format("QR{0}", atleta.Pettorale), imgPath)
             Catch ex As Exception
+            Finally
+                If bmp IsNot Nothing Then bmp.Dispose()
+                bmp = Nothing
+                If imgQr IsNot Nothing Then imgQr.Dispose()
             End Try
         Next
 
@@ -293,6 +297,13 @@ Partial Public Class ExpPDF
                 End If
             Next
 
+            If blnNuovaPagina Then
+                .BeginPage()
+                AggiungiNumeroPagina(clPDF)
+                AggiungiIntestazione(clPDF, LMP.T("STATISTICHE"), Gara, DatiStampa)
+                sngY = 25.1
+                blnNuovaPagina = False
+            End If
             sngY -= 0.5
 
             ' Totale
@@ -431,8 +442,15 @@ Partial Public Class ExpPDF
                 End If
             Next
 
-            ' The total row goes 0.7 below the last category, even when that lands on a page
-            ' just closed.
+            ' The total row goes 0.7 below the last category; if the last category closed the
+            ' page, a new page is begun first.
+            If blnNuovaPagina Then
+                .BeginPage()
+                AggiungiNumeroPagina(clPDF)
+                AggiungiIntestazione(clPDF, LMP.T("STATISTICHE"), Gara, DatiStampa)
+                sngY = 25.1
+                blnNuovaPagina = False
+            End If
             sngY -= 0.7
             .DrawText(2, sngY, LMP.T("Totale"), "Fnt2", 12, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
             .DrawText(6, sngY, intTot.ToString, "Fnt2", 12, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
