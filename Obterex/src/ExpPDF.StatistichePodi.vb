@@ -81,20 +81,21 @@ Partial Public Class ExpPDF
                     PDF.AggiungiNumeroPagina(DocPDF)
                     PDF.AggiungiIntestazione(DocPDF, LMP.T("STATISTICHE NAZIONI SOCIETA'"), Gara, gen)
                     NuovaPag = False
+                    X = 1
                     Y = 25.6
                     .DrawText(X + 0.5, Y + 0.4, LMP.T("Tot."), "Fnt2", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
                     .DrawText(X + 1.5, Y + 0.4, LMP.T("Nazione"), "Fnt2", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
                     Y -= 0.4
                 End If
 
-                .DrawText(2, Y, String.Format("{0}", nz.Tot), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight)
-                PDF.StampaNazione(DocPDF, nz.Name, 2.5, Y)
+                .DrawText(X + 1, Y, String.Format("{0}", nz.Tot), "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignRight)
+                PDF.StampaNazione(DocPDF, nz.Name, X + 1.5, Y)
                 Dim elnz As Engine.Dati.ElencoNazione = Nothing
                 ' A nation missing from the list prints its raw code.
                 If Engine.Managers.Elenchi.Instance.Nazioni.TryGetValue(nz.Name, elnz) Then
-                    .DrawText(3, Y, elnz.ToString, "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
+                    .DrawText(X + 2, Y, elnz.ToString, "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
                 Else
-                    .DrawText(3, Y, nz.Name, "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
+                    .DrawText(X + 2, Y, nz.Name, "Fnt1", 10, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
                 End If
 
                 Y -= 0.5
@@ -102,7 +103,7 @@ Partial Public Class ExpPDF
                 ' Rows start at Y = 25.2 and step by 0.5, so 44 rows fit before Y drops below 3.5.
                 If Y < 3.5 Then
                     X += 5
-                    Y += 25.6
+                    Y = 25.2
                     ' Starting from X = 1, the fourth overflow (X = 21) ends the page.
                     If X > 20 Then
                         .EndPage()
@@ -301,14 +302,9 @@ Partial Public Class ExpPDF
                 Else
                     list.Sort(New Compare.OrdinaPerSocieta)
                 End If
+                .BeginPage()
+                BlnNuovaPag = False
                 For Each DatAtl As Engine.Dati.DatiAtleta In list
-                    ' The page is begun before the filter, so a page is open even for an athlete
-                    ' that is then skipped.
-                    If BlnNuovaPag Then
-                        .BeginPage()
-                        BlnNuovaPag = False
-                    End If
-
                     Select Case modalita
                         Case TipoModalitaEtichetta.Tutte
                             BlnStampaAtleta = True
@@ -340,6 +336,13 @@ Partial Public Class ExpPDF
 
 
                     If BlnStampaAtleta Then
+                        ' The page is begun after the filter, so no page is opened for an athlete
+                        ' that is skipped.
+                        If BlnNuovaPag Then
+                            .BeginPage()
+                            BlnNuovaPag = False
+                        End If
+
                         ' On A4 two labels share a page, in slots 0 and 1. On A5 every label is
                         ' drawn in slot 1 and ends its own page.
                         NumeroMTBO(DocPdf, CType(IIf(a5, 1, IntNumeroAtletaPagina), Byte), opzioni, DatAtl)
