@@ -55,7 +55,7 @@ Partial Public Class ExpPDF
             .DrawText(1.5, linea, PDF.TroncaStringa(doc, atleta.GetNome, "Fnt1", 8, 4.0), "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
             .DrawText(5.5, linea, atleta.Nazione, "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
             .DrawText(6.5, linea, PDF.TroncaStringa(doc, atleta.GetNomeSocieta(), "Fnt1", 8, 5.5), "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
-            .DrawText(12, linea, PDF.TroncaStringa(doc, CStr(IIf(p Is Nothing, "", p.Nome)), "Fnt1", 8, 3), "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
+            .DrawText(12, linea, PDF.TroncaStringa(doc, CStr(If(p Is Nothing, "", p.Nome)), "Fnt1", 8, 3), "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
             .DrawText(14, linea, PDF.TroncaStringa(doc, atleta.Categoria, "Fnt1", 8, 2), "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
             .DrawText(16, linea, Utils.Instance.TsToString(atleta.TempoPartenza), "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
             .DrawText(17.5, linea, Utils.Instance.TsToString(atleta.TempoArrivo), "Fnt1", 8, clsPDFCreator.pdfTextAlign.pdfAlignLeft)
