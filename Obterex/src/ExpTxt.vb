@@ -201,6 +201,7 @@ Public Class ExpTxt
                 f.WriteLine()
                 Me.StampaLinea(f, 66)
                 f.Write(WhiteSpace(LM.T("POS."), 5))
+                f.Write(WhiteSpace(LM.T("Naz"), 4))
                 f.Write(WhiteSpace(LM.T("Cod."), 5))
                 f.Write(WhiteSpace(LM.T("Nome"), 36))
                 f.WriteLine(LM.T("Punti"))
