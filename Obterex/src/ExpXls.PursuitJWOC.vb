@@ -185,9 +185,9 @@ Partial Public Class ExpXls
     ''' </summary>
     Public Function ExpXlsPiazzamentiJWOC(ByVal percorsofile As String) As Boolean
         If Gara.TipoGara = Enums.TypeGara.Staffetta Then
-            ExpXlsPiazzamentiJWOCStaffetta(percorsofile)
+            Return ExpXlsPiazzamentiJWOCStaffetta(percorsofile)
         Else
-            ExpXlsPiazzamentiJWOCSingoli(percorsofile)
+            Return ExpXlsPiazzamentiJWOCSingoli(percorsofile)
         End If
     End Function
 
