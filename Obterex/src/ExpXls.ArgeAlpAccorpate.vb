@@ -157,11 +157,11 @@ Partial Public Class ExpXls
         Catch ex As Exception
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore creazione file."),
                                    ex, Windows.Forms.MessageBoxButtons.OK, Evnovo.Windows.ExtendedMessageBoxIcon.Error)
+            Return False
         End Try
 
 
-        ' Also reached after an error has been caught and shown, so the result is True whether
-        ' or not the file was written.
+        ' Reached only when the file was written; a caught error returns False above.
         Return True
 
 
@@ -282,10 +282,11 @@ Partial Public Class ExpXls
         Catch ex As Exception
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore creazione file."),
                                    ex, Windows.Forms.MessageBoxButtons.OK, Evnovo.Windows.ExtendedMessageBoxIcon.Error)
+            Return False
         End Try
 
 
-        ' As in the ArgeAlp export, True is returned after a caught error too.
+        ' As in the ArgeAlp export, a caught error returns False above.
         Return True
 
 
