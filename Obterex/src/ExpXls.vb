@@ -174,7 +174,7 @@ Partial Public Class ExpXls
         Try
             Dim worksheet As New Workbook
             Dim oWs As New Worksheet(LM.T("Griglia"))
-            oWs.Cells(0, 0) = New Cell(String.Format("{1} - OBTEREX {0}", StrVersione, LM.T("GRIGLIA DI PARTENZA COMPLETA")))
+            oWs.Cells(0, 0) = New Cell(String.Format("{1} - OBTEREX {0}", StrVersione, LM.T("GRIGLIA DI PARTENZA")))
             oWs.Cells(1, 0) = New Cell(String.Format("{0}     {2}: {1}", Gara.DescrizioneGara, Gara.DataGara.ToString("D"), LM.T("Data")))
             oWs.Cells(2, 0) = New Cell(String.Format("{1}: {0}", DateTime.Now.ToString("G"), LM.T("Data creazione")))
             oWs.Cells(3, 0) = New Cell("")
