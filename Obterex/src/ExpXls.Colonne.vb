@@ -83,12 +83,11 @@ Partial Class ExpXls
             Case LM.T("PuntiTrail") : Return COL_PUNTI_TRAIL
             Case LM.T("ErroriTrail") : Return COL_ERRORI_TRAIL
             Case LM.T("VarianteTrail") : Return COL_VARIANTE_TRAIL
-            ' A VB Case never falls through, so the first three empty Cases just leave the Select.
-            ' Their keys then go on to the per-race checks below and, unless one of those matches,
-            ' end at 0. Only "{Colonna Vuota 4}" returns COL_COLONNA_VUOTA.
-            Case LM.T("{Colonna Vuota 1}") : ' Inserita solo per evitare che al subentro le colonne vuote devono necessariamente essere inserite con lo stesso indice
-            Case LM.T("{Colonna Vuota 2}") : ' Inserita solo per evitare che al subentro le colonne vuote devono necessariamente essere inserite con lo stesso indice
-            Case LM.T("{Colonna Vuota 3}") : ' Inserita solo per evitare che al subentro le colonne vuote devono necessariamente essere inserite con lo stesso indice
+            ' A VB Case never falls through, so each empty column Case returns COL_COLONNA_VUOTA
+            ' itself.
+            Case LM.T("{Colonna Vuota 1}") : Return COL_COLONNA_VUOTA ' Inserita solo per evitare che al subentro le colonne vuote devono necessariamente essere inserite con lo stesso indice
+            Case LM.T("{Colonna Vuota 2}") : Return COL_COLONNA_VUOTA ' Inserita solo per evitare che al subentro le colonne vuote devono necessariamente essere inserite con lo stesso indice
+            Case LM.T("{Colonna Vuota 3}") : Return COL_COLONNA_VUOTA ' Inserita solo per evitare che al subentro le colonne vuote devono necessariamente essere inserite con lo stesso indice
             Case LM.T("{Colonna Vuota 4}") : Return COL_COLONNA_VUOTA ' Inserita solo per evitare che al subentro le colonne vuote devono necessariamente essere inserite con lo stesso indice
         End Select
 
