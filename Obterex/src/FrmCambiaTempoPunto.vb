@@ -32,9 +32,9 @@ Public Class FrmCambiaTempoPunto
                 conta += 1
 
                 If optPiu.Checked Then atleta.TempoSplit(punto) = atleta.TempoSplit(punto).Add(sfasa) Else atleta.TempoSplit(punto) = atleta.TempoSplit(punto).Subtract(sfasa)
-                ' Hours is a signed component, so a subtraction that goes below zero is moved
+                ' A subtraction that goes below zero is moved
                 ' forward 12 hours, e.g. 01:00 minus 03:00 gives -02:00, which becomes 10:00.
-                If atleta.TempoSplit(punto).Hours < 0 Then atleta.TempoSplit(punto) = atleta.TempoSplit(punto).Add(New TimeSpan(12, 0, 0))
+                If atleta.TempoSplit(punto) < TimeSpan.Zero Then atleta.TempoSplit(punto) = atleta.TempoSplit(punto).Add(New TimeSpan(12, 0, 0))
                 ' Only values of 13 hours or more are wrapped, e.g. 11:00 plus 02:00 becomes
                 ' 01:00; 12:xx stays.
                 If atleta.TempoSplit(punto).Hours > 12 Then atleta.TempoSplit(punto) = atleta.TempoSplit(punto).Add(New TimeSpan(-12, 0, 0))
