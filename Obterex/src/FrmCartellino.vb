@@ -25,6 +25,7 @@ Friend Class FrmCartellino
             TxtSocieta.Text = Frm.Societa.ToString
             Societa = Frm.Societa
         End If
+        Frm.Dispose()
 
     End Sub
 
@@ -47,7 +48,7 @@ Friend Class FrmCartellino
         If OptPettorale.Checked Then
             ' The range check runs only when both boxes are filled; empty boxes are reported by
             ' the two checks below, so only one message is shown.
-            If Continua AndAlso TxtPettoraleMin.Text <> "" AndAlso TxtPettoraleMax.Text <> "" AndAlso Int(TxtPettoraleMin.Text) > Int(TxtPettoraleMax.Text) Then
+            If Continua AndAlso TxtPettoraleMin.Text <> "" AndAlso TxtPettoraleMax.Text <> "" AndAlso (Not IsNumeric(TxtPettoraleMin.Text) OrElse Not IsNumeric(TxtPettoraleMax.Text) OrElse Int(TxtPettoraleMin.Text) > Int(TxtPettoraleMax.Text)) Then
                 MsgBox(LM.T("Controllare i dati pettorale."), MsgBoxStyle.Information, "Obterex")
                 Continua = False
             End If
