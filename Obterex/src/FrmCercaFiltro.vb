@@ -303,7 +303,7 @@ Public Class FrmCercaFiltro
     End Sub
 
     Private Sub cmdCercaSocietà_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCercaSocietà.Click
-        Dim frm As New FrmSocietaEx
+        Using frm As New FrmSocietaEx
         If frm.ShowDialog() = DialogResult.OK Then
             For i As Integer = 0 To cmbSocieta.Items.Count - 1
                 Dim soc As DatiSocieta = TryCast(cmbSocieta.Items(i), DatiSocieta)
@@ -317,6 +317,7 @@ Public Class FrmCercaFiltro
                 End If
             Next
         End If
+        End Using
     End Sub
 
 #End Region
