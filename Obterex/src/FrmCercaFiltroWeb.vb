@@ -334,6 +334,7 @@ Public Class FrmCercaFiltroWeb
         chkNPA.Checked = False
         chkPAR.Checked = False
         chkRIT.Checked = False
+        chkSQU.Checked = False
         chkSituazione.Checked = False
         txtPettorale.Text = ""
         chkPettorale.Checked = False
