@@ -162,7 +162,7 @@ Public Class FrmClassificaArgeAlp
 
             If sf.ShowDialog <> DialogResult.OK Then Exit Sub
 
-            ExpXls.Instance.ExpXLSClassificaArgeAlp(aa, sf.FileName, Me.txtIntestazione.Text)
+            showOpenFile = ExpXls.Instance.ExpXLSClassificaArgeAlp(aa, sf.FileName, Me.txtIntestazione.Text)
 
             If showOpenFile Then
                 MsgBox(LM.T("File '{0}' creato.", System.IO.Path.GetFileName(sf.FileName)), MsgBoxStyle.Information, "Obterex")
