@@ -112,6 +112,7 @@ Public Class FrmClassificaISF
             If sfd.ShowDialog() <> DialogResult.OK Then Return
 
             ExpXls.Instance.ExpXlsClassificaISF(sfd.FileName, GetEngine(), GetTipo(), optStampaCompleta.Checked)
+            Msg = True
 
             If Msg Then
                 MsgBox(LM.T("File '{0}' creato.", System.IO.Path.GetFileName(sfd.FileName)), MsgBoxStyle.Information, "Obterex")
