@@ -164,9 +164,9 @@ Public Class FrmClassificaTrofeoRegioni
             Exit Sub
          End If
 
-         ExpXls.Instance.ExpXLSClassificaTrofeoRegioni(tr, d.FileName)
+         NoMsg = Not ExpXls.Instance.ExpXLSClassificaTrofeoRegioni(tr, d.FileName)
 
-         If NoMsg Then
+         If Not NoMsg Then
             MsgBox(LM.t("File '{0}' creato.", IO.Path.GetFileName(d.FileName)), MsgBoxStyle.Information, "Obterex")
             If MyEngine.Instance.Opzioni.ApriFileDopoCreazione Then
                OpenLink(d.FileName)
