@@ -338,7 +338,7 @@ Partial Friend Class FrmControlloSI
                 txtNoteAuto.Text = ""
             Case 1, 2
                 CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.ERR)
-            Case Is > 3
+            Case Is > 2
                 CmbSituazione.SelectedIndex = GetStatoIndex(Enums.TypeSituazione.RIT)
         End Select
     End Sub
@@ -507,8 +507,8 @@ errore:
                 End If
             End If
         End If
-        ' The status stored is the one read before the automatic change above.
-        Atleta.Situazione = situazione
+        ' The status stored is the one in the combo, including the automatic change above.
+        Atleta.Situazione = GetStato(CmbSituazione.SelectedIndex)
         ' An empty arrival or total keeps the stored value, while bonus and penalty are always
         ' overwritten.
         If Trim(TxtArrivo.Text) <> "" Then
