@@ -34,8 +34,8 @@ Friend Class FrmCrono
 
 
 
-        ' Start only checks the path in the text box; the tick imports Gara.PercorsoCrono.
-        If Not IO.File.Exists(Me.TxtPercorso.Text) Then
+        ' Start checks the same path the tick imports, Gara.PercorsoCrono.
+        If Not IO.File.Exists(Gara.PercorsoCrono) Then
             MessageBox.Show(LM.T("Selezionare un file."), "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
