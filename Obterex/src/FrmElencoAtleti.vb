@@ -13,9 +13,10 @@ Partial Friend Class FrmElencoAtleti
             doc.Close()
             doc = Nothing
         Catch ex As Exception
-            ' Close raises FormClosing, which runs Save. Griglie may hold only the sheets read
-            ' before the failure.
+            ' Close raises FormClosing, which runs Save. Griglie is cleared first, so Save leaves
+            ' the file as it is.
             MessageBox.Show(ex.Message)
+            Me.Griglie.Clear()
             Me.Close()
         End Try
     End Sub
@@ -251,6 +252,7 @@ Partial Friend Class FrmElencoAtleti
 
     Private Sub ImportaExcel(ByVal file As String)
 
+        If Me.Griglia Is Nothing Then Exit Sub
         Dim Inizio As Integer
         Dim res As MsgBoxResult = MsgBox(LM.T("Cancellare l'elenco degli atleti già inseriti?"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Importa Elenco Excel")
         ' Inizio is the grid row that receives sheet row 0. Yes writes from row 1, over the
@@ -264,6 +266,7 @@ Partial Friend Class FrmElencoAtleti
         Cursor.Current = Cursors.WaitCursor
 
         Dim doc As ExcelLibrary.CompoundDocumentFormat.CompoundDocument = ExcelLibrary.CompoundDocumentFormat.CompoundDocument.Open(file)
+        Try
 
         Dim bytes As Byte() = doc.GetStreamData("Workbook")
         If bytes Is Nothing Then
@@ -306,9 +309,11 @@ Partial Friend Class FrmElencoAtleti
 
         Next
 
+        Finally
         doc.Close()
 
         doc = Nothing
+        End Try
 
     End Sub
 
@@ -323,7 +328,10 @@ Partial Friend Class FrmElencoAtleti
             Exit Sub
         End If
 
-        If Me.Griglia Is Nothing Then Exit Sub
+        If Me.Griglia Is Nothing Then
+            CmdImportaOrigare.Enabled = True
+            Exit Sub
+        End If
 
         Dim res As MsgBoxResult = MsgBox(LM.T("Cancellare l'elenco degli atleti già inseriti?"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Importa Elenco Excel")
         If res = MsgBoxResult.Yes Then
@@ -405,6 +413,8 @@ Partial Friend Class FrmElencoAtleti
 
         Exit Sub
 err_:
+        If dbreader IsNot Nothing Then dbreader.Close()
+        If cn IsNot Nothing Then cn.Close()
         MsgBox(LM.T("Errore importazione elenco atleti."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 30))
         Cursor.Current = Cursors.Default
         CmdImportaOrigare.Enabled = True
@@ -480,6 +490,11 @@ err_:
         If (e.Error IsNot Nothing) Then
             frmMain.Instance.ResetWaitForm()
             MessageBox.Show(LM.T("Errore collegamento: {0}", e.Error.Message), LM.T("Errore"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Try
+                IO.File.Delete(TempFile)
+            Catch ex As Exception
+
+            End Try
             Exit Sub
         End If
 
