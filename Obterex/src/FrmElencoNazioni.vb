@@ -12,8 +12,11 @@ Friend Class FrmElencoNazioni
             ' If opening or decoding fails, the form closes. When no grid was added yet, Griglie
             ' is empty and Save on closing returns without writing the file.
             Dim doc As ExcelLibrary.CompoundDocumentFormat.CompoundDocument = ExcelLibrary.CompoundDocumentFormat.CompoundDocument.Open(Engine.Managers.Elenchi.Instance.FileNazioni)
-            LoadExcelSheets(doc)
-            doc.Close()
+            Try
+                LoadExcelSheets(doc)
+            Finally
+                doc.Close()
+            End Try
             doc = Nothing
         Catch ex As Exception
             MessageBox.Show(ex.Message)
