@@ -45,9 +45,11 @@ Friend Class FrmElencoSocieta
     Private Sub Open()
         Try
             Dim doc As CompoundDocument = CompoundDocument.Open(Elenchi.Instance.FileSocieta)
-            LoadExcelSheets(doc)
-
-            doc.Close()
+            Try
+                LoadExcelSheets(doc)
+            Finally
+                doc.Close()
+            End Try
             doc = Nothing
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -297,10 +299,14 @@ Friend Class FrmElencoSocieta
 
             End If
         Loop
+        dr.Close()
+        conn.Close()
         Cursor.Current = Cursors.Default
         Exit Sub
 
 errore:
+        If Not dr Is Nothing Then dr.Close()
+        If Not conn Is Nothing Then conn.Close()
         MsgBox(LM.T("Errore importazione elenco società."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 32))
         Cursor.Current = Cursors.Default
     End Sub
@@ -337,6 +343,7 @@ errore:
         Cursor.Current = Cursors.WaitCursor
 
         Dim doc As CompoundDocument = CompoundDocument.Open(file)
+        Try
         Dim data As Byte() = doc.GetStreamData("Workbook")
         ' Returning here leaves the wait cursor on. The caller resets it afterwards.
         If data Is Nothing Then Return
@@ -353,7 +360,9 @@ errore:
         For Each pair As QiHe.CodeLib.Pair(Of QiHe.CodeLib.Pair(Of Integer, Integer), ExcelLibrary.SpreadSheet.Cell) In sheet.Cells
             Griglia(pair.Left.Left + RowAdd, pair.Left.Right) = New Cell(pair.Right.Value, pair.Right.Value.GetType())
         Next
-        doc.Close()
+        Finally
+            doc.Close()
+        End Try
         doc = Nothing
     End Sub
     Private Sub cmdMinuscolo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdMinuscolo.Click
@@ -619,6 +628,7 @@ errore:
 
         page.Controls.Add(gr)
         tabControlSheets.TabPages.Add(page)
+        tabControlSheets.SelectedTab = page
 
         ' The new list becomes current. Its nation code is both the dictionary key and the tab
         ' text.
