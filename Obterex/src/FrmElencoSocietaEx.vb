@@ -397,12 +397,16 @@ Friend Class FrmElencoSocietaEx
             End If
         End While
 
+        oleReader.Close()
+        connessione.Close()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Exit Sub
 
 ErrParser:
         ' The title reads "Errore N°32" (20 + 12).
         MsgBox(LM.T("Errore importazione elenco società."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 20 + 12))
+        If oleReader IsNot Nothing Then oleReader.Close()
+        If connessione IsNot Nothing Then connessione.Close()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Exit Sub
 
@@ -455,6 +459,7 @@ ErrParser:
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
         Dim document As ExcelLibrary.CompoundDocumentFormat.CompoundDocument = ExcelLibrary.CompoundDocumentFormat.CompoundDocument.Open([file])
+        Try
         Dim WorkbookData() As Byte = document.GetStreamData("Workbook")
 
         If WorkbookData Is Nothing Then Return
@@ -479,17 +484,27 @@ ErrParser:
 
                 ' Rows with no name in column 1 are skipped.
                 If workSheet.Cells(index, 1).Value Is Nothing Then
+                    If index + riga < Griglia.RowsCount Then
+                        Griglia.Item(index + riga, 0) = New SourceGrid.Cells.Cell(0, GetType(Integer))
+                        For j As Integer = 1 To 5
+                            Griglia.Item(index + riga, j) = New SourceGrid.Cells.Cell("", GetType(String))
+                        Next
+                    End If
                     Continue For
                 End If
 
                 For j As Integer = 0 To 5
                     Dim val As Object = workSheet.Cells(index, j).Value
                     If val Is Nothing Then
-                        val = ""
+                        If j = 0 Then
+                            val = 0
+                        Else
+                            val = ""
+                        End If
                     End If
                     If j = 0 Then
                         ' Sheet columns 0..5 map directly onto the grid columns. Empty cells
-                        ' become "".
+                        ' become "", or 0 for the code.
                         Griglia.Item(index + riga, j) = New SourceGrid.Cells.Cell(val, GetType(Integer))
                     Else
                         Griglia.Item(index + riga, j) = New SourceGrid.Cells.Cell(val, GetType(String))
@@ -501,6 +516,11 @@ ErrParser:
             document.Close()
             document = Nothing
         End If
+        Finally
+            If document IsNot Nothing Then
+                document.Close()
+            End If
+        End Try
 
     End Sub
 
