@@ -149,7 +149,7 @@ Public Class FrmEsportaANTConfig
         Dim addrHOSTNAME As IPAddress() = System.Net.Dns.GetHostAddresses(strHostName)
 
         Dim port As String = ""
-        If MyEngine.Instance.Opzioni.ServerPort <> 80 Then port = String.Format(":{0}", MyEngine.Instance.Opzioni.WebServerPort)
+        If MyEngine.Instance.Opzioni.WebServerPort <> 80 Then port = String.Format(":{0}", MyEngine.Instance.Opzioni.WebServerPort)
 
         For Each lP As IPAddress In addrHOSTNAME
             ' IPv6 link-local, multicast and site-local addresses are skipped, and only an
