@@ -79,6 +79,11 @@ Public Class FrmEstrazioneUG
       MessageBox.Show(LM.T("Errore collegamento: {0}", e.Error.Message), LM.T("Errore"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       ' Setting DialogResult closes the form when it is shown modally.
       DialogResult = DialogResult.Cancel
+      Try
+        File.Delete(DownloadFile)
+      Catch ex As Exception
+        'non posso fare niente
+      End Try
       Return
     End If
 
@@ -94,6 +99,12 @@ Public Class FrmEstrazioneUG
       frmMain.Instance.ResetWaitForm()
       MessageBox.Show(LM.T("Errore collegamento: {0}", e.Error.Message), LM.T("Errore"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       DialogResult = DialogResult.Cancel
+      Try
+        File.Delete(DownloadFile)
+        File.Delete(DownloadFile3)
+      Catch ex As Exception
+        'non posso fare niente
+      End Try
       Return
     End If
 
