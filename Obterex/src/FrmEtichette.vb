@@ -7,6 +7,7 @@ Partial Friend Class FrmEtichette
     ''' index into this list.
     ''' </summary>
     Private Etichette As New List(Of FoglioEtichette)
+    Private LetturaFallita As Boolean = False
 
     Private ReadOnly Property Gara() As Engine.Dati.DatiGara
         Get
@@ -72,12 +73,14 @@ Partial Friend Class FrmEtichette
         ' Cleared first so that reloading does not duplicate sheets. If the load fails, the list
         ' stays empty.
         Etichette.Clear()
+        LetturaFallita = False
 
         Dim Dq As New Xml.XmlDocument
         Try
             Dq.Load(IO.Path.Combine(MyEngine.Instance.CartellaCfg, "Et01.xml"))
         Catch ex As Exception
             Evnovo.Windows.MsgBoxEx.ShowException(ex.Message, LM.T("Errore apertura file etichette."), ex, MessageBoxButtons.OK, Evnovo.Windows.ExtendedMessageBoxIcon.Error)
+            LetturaFallita = True
             Exit Sub
         End Try
 
@@ -203,6 +206,7 @@ Partial Friend Class FrmEtichette
 
     Private Sub FrmEtichette_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' New sheets are written to disk only here or on a deletion.
+        If LetturaFallita AndAlso Etichette.Count = 0 Then Exit Sub
         SalvaLaser()
     End Sub
 
