@@ -444,8 +444,12 @@ Friend Class FrmGriglie
         If r < 2 Then Exit Sub
 
         ' codice per spostare la riga selezionata su
+        Dim oraInizio As Object = g(1, 2).Value
+        Dim minInizio As Object = g(1, 3).Value
         g.Selection.SelectRow(r, False)
         g.Rows.Move(r, r - 1)
+        g(1, 2).Value = oraInizio
+        g(1, 3).Value = minInizio
         g.Selection.SelectRow(r - 1, True)
         ' Times are recomputed because each start depends on the categories above it.
         AssegnaTempiAuto(Tabs.SelectedTab.Text)
@@ -463,8 +467,12 @@ Friend Class FrmGriglie
         End If
 
         ' codice per spostare la riga selezionata giù
+        Dim oraInizio As Object = g(1, 2).Value
+        Dim minInizio As Object = g(1, 3).Value
         g.Selection.SelectRow(r, False)
         g.Rows.Move(r, r + 1)
+        g(1, 2).Value = oraInizio
+        g(1, 3).Value = minInizio
         g.Selection.SelectRow(r + 1, True)
         AssegnaTempiAuto(Tabs.SelectedTab.Text)
     End Sub
