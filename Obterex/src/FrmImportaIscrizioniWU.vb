@@ -20,11 +20,12 @@ Public Class FrmImportaIscrizioniWU
     End Sub
 
     Private Sub cmdFolder_Click(sender As Object, e As EventArgs) Handles cmdFolder.Click
-        Dim fb As New FolderBrowserDialog()
+        Using fb As New FolderBrowserDialog()
 
-        If fb.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            txtFolder.Text = fb.SelectedPath
-        End If
+            If fb.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                txtFolder.Text = fb.SelectedPath
+            End If
+        End Using
 
     End Sub
 
@@ -56,7 +57,7 @@ Public Class FrmImportaIscrizioniWU
         Dim n As Integer = 0
         For Each ath In athletes
 
-            If ath.Sex = "F" AndAlso catF Is Nothing Then
+            If ath.Sex <> "M" AndAlso catF Is Nothing Then
                 Continue For
             End If
 
