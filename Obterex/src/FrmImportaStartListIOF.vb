@@ -94,11 +94,12 @@ Public Class FrmImportaStartListIOF
          For Each person In cls.Athletes
             Dim datiAtleta As DatiAtleta = Nothing
             Dim gareSu2 As Boolean = False
+            Dim nuovo As Boolean = False
             datiAtleta = GetAtletaEsistente(person)
             If datiAtleta Is Nothing Then
                If chkCreaAtletiMancanti.Checked Then
                   datiAtleta = GetAtleta(person, nomeBreve, type)
-                  creatiAtleti += 1
+                  nuovo = True
                Else
                   ' Without creation enabled, unmatched competitors are skipped and not counted.
                   Continue For
@@ -122,6 +123,10 @@ Public Class FrmImportaStartListIOF
             ' Start times are stored relative to the event start, e.g. an event starting at 10:00
             ' and a competitor starting at 10:12 gives 12 minutes.
             datiAtleta.TempoPartenza = person.StartTime - Gara.TempoPartenza
+            If nuovo Then
+               Gara.AddAtleta(datiAtleta)
+               creatiAtleti += 1
+            End If
             ' Returning here ends the whole import, so neither the summary nor the log is shown.
             If Gara.Atleti.Count > MaxAtleti Then
                MsgBox(LM.T("Impossibile inserire ulteriori concorrenti."), MsgBoxStyle.Exclamation, LM.T("Iscrizioni"))
@@ -202,8 +207,7 @@ Public Class FrmImportaStartListIOF
       If a.CalleRo = 0 AndAlso Gara.Sistema >= TypeSistema.SportIdent Then
          a.Noleggio0 = True
       End If
-      ' The athlete joins the event here, before the caller checks whether its category exists.
-      Gara.AddAtleta(a)
+      ' The caller adds the athlete to the event once its category exists.
       Return a
    End Function
 
