@@ -267,8 +267,7 @@ Friend Class FrmImpostazioniGriglie
             ' a 2-minute interval that is 24 minutes, so after a 9:50 start the next category gets
             ' 10:14.
             Dim numerocorsie As Integer = g(i, COL_VACANTI).Value + g(i, COL_VACANTIFINE).Value + g(i, COL_ISCRITTI).Value + 1
-            minuti += intervallo * numerocorsie
-            minuti = Math.Ceiling(minuti)
+            minuti = CInt(Math.Ceiling(minuti + intervallo * numerocorsie))
             ' Carries whole hours out of the minute count, so the minute stays within 0-59.
             While minuti > 59
                 minuti -= 60
