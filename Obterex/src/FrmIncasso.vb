@@ -52,7 +52,7 @@ Partial Friend Class FrmIncasso
             Grid(i, 1) = New SourceGrid.Cells.Cell(s.Nome)
 
             Dim ricevute = Gara.GetRicevuteSocieta(s)
-            If ricevute.Count < 0 Then
+            If ricevute.Count = 0 Then
                 Grid(i, 2) = New SourceGrid.Cells.Cell(LM.T("ND"))
             Else
                 Dim ri = "", ric As Engine.Dati.DatiRicevuta
