@@ -164,7 +164,7 @@ Public Class FrmIscrizioniDaGara
         ' because the rules below compare each athlete's Posizione against their ranges.
         If usaregole Then
             For Each cat As DatiCategoria In GaraSorgente.Categorie.Values
-                Gara.GetPosizioni(cat, False)
+                GaraSorgente.GetPosizioni(cat, False)
             Next
         End If
 
