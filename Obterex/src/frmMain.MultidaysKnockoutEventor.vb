@@ -491,7 +491,7 @@ Partial Class frmMain
 
             For Each atl In lst
                 Dim ea = New Dati.ElencoAtleta
-                ea.Tessera = ea.Tessera
+                ea.Tessera = atl.Tessera
                 If String.IsNullOrEmpty(ea.Tessera) Then
                     ea.Tessera = atl.WRE
                 End If
