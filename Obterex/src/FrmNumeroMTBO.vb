@@ -54,7 +54,9 @@ ExitFromCommand:
 	
     Private Sub Anteprima()
         Try
+            Dim precedente As Image = PicAnteprima.Image
             PicAnteprima.Image = CreaAnteprima()
+            If precedente IsNot Nothing Then precedente.Dispose()
         Catch ex As Exception
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore creazione anteprima."), ex, MessageBoxButtons.OK, ExtendedMessageBoxIcon.Error)
         End Try
@@ -84,7 +86,9 @@ ExitFromCommand:
     Private Sub CreaAnteprimaHelper(ByVal g As Graphics, ByVal img As Bitmap)
         'Carico lo sfodo
         If ChkSfondo.Checked And System.IO.File.Exists(StrNomeFile) Then
-            g.DrawImage(Image.FromFile(StrNomeFile), 0, 0, img.Width, img.Height)
+            Using sfondo As Image = Image.FromFile(StrNomeFile)
+                g.DrawImage(sfondo, 0, 0, img.Width, img.Height)
+            End Using
         Else
             g.FillRectangle(Brushes.White, 0, 0, img.Width, img.Height)
         End If
@@ -115,7 +119,10 @@ ExitFromCommand:
             Dim BarCodeSize As SizeF = g.MeasureString(str, BarCodeFont)
             Dim x As Integer = CInt((img.Width - BarCodeSize.Width) / 2)
             Dim y As Integer = CInt(img.Height - BarCodeSize.Height - 5)
-            g.DrawString(str, BarCodeFont, New SolidBrush(Color.Black), x, y)
+            Using pennelloBarcode As New SolidBrush(Color.Black)
+                g.DrawString(str, BarCodeFont, pennelloBarcode, x, y)
+            End Using
+            BarCodeFont.Dispose()
         End If
 
         'Stampa Società
@@ -142,13 +149,17 @@ ExitFromCommand:
     ''' is converted back to Boolean.
     ''' </summary>
     Private Sub StampaLabel(ByVal g As Graphics, ByVal img As Image, ByVal nomefont As String, ByVal sizefont As Integer, ByVal bold As String, ByVal text As String, ByVal xoffset As Integer, ByVal yoffset As Integer, ByVal color As Color)
-        Dim font As New Font(nomefont, CType(sizefont, Single))
-        font = Vb6.FontChangeBold(font, CType(bold, Boolean))
+        Dim fontBase As New Font(nomefont, CType(sizefont, Single))
+        Dim font As Font = Vb6.FontChangeBold(fontBase, CType(bold, Boolean))
+        If font IsNot fontBase Then fontBase.Dispose()
 
         Dim textsize As SizeF = g.MeasureString(text, font)
         Dim x As Integer = CInt((img.Width - textsize.Width) / 2 + xoffset)
         Dim y As Integer = CInt((img.Height - textsize.Height) / 2 + yoffset)
-        g.DrawString(text, font, New SolidBrush(color), x, y)
+        Using pennello As New SolidBrush(color)
+            g.DrawString(text, font, pennello, x, y)
+        End Using
+        font.Dispose()
     End Sub
 
     Private Sub CmdFont_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdFont.Click
@@ -263,6 +274,7 @@ ExitFromCommand:
 
 ExitFromCommand:
         MsgBox(LM.T("Errore salvataggio modello."), MsgBoxStyle.Critical, LM.T("Errore N°{0}", 12))
+        FileClose(FileN)
     End Sub
 
     ''' <summary>
@@ -354,9 +366,13 @@ ExitFromCommand:
 
             Else
                 MsgBox(LM.T("File creato con una versione diversa da questa. Contattare il fornitore per avere l'aggiornamento."), MsgBoxStyle.Information, LM.T("Versione da aggiornare"))
+                FileClose(FileN)
+                Exit Sub
             End If
         Else
             MsgBox(LM.T("File non riconosciuto."), MsgBoxStyle.Critical, "Errore")
+            FileClose(FileN)
+            Exit Sub
         End If
         FileClose(FileN)
         ' These assignments raise ValueChanged, which writes the same sizes back into Carattere. A
@@ -383,6 +399,7 @@ ExitFromCommand:
 	Private Sub TestSfondo(ByRef StrSfondo As String)
 		Try
 			Dim sf As Image = Image.FromFile(StrSfondo)
+			sf.Dispose()
 			StrNomeFile = StrSfondo
 		Catch ex As Exception
 			MsgBox(LM.T("Il file sfondo impostato in questo modello non è stato trovato.") & vbCr & LM.T("Selezionare modifica per impostare uno sfondo diverso."), MsgBoxStyle.Critical, LM.T("Errore"))
@@ -564,7 +581,7 @@ ExitFromCommand:
 		Dim btn As Windows.Forms.Button = TryCast(sender, Windows.Forms.Button)
 		If btn Is Nothing Then Exit Sub
 		Dim dlg As New ColorDialog
-		If dlg.ShowDialog() Then
+		If dlg.ShowDialog() = DialogResult.OK Then
 			btn.BackColor = dlg.Color
 		End If
 		' The preview is redrawn whatever the dialog returned.
