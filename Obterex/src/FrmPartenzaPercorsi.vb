@@ -49,8 +49,8 @@ Public Class FrmPartenzaPercorsi
         Labels.Add(Label10)
 
 
-        Me.optPariDispari.Checked = PariDispari
         Me.UDIntervalloPercorsi.Value = Minuti
+        Me.optPariDispari.Checked = PariDispari
         Loaded = True
         UpdateListe()
         CaricaPercorsi(IIf(PariDispari, 2, Minuti))
