@@ -19,7 +19,7 @@ Partial Friend Class FrmPunti
 
     Private Sub ChkTempoLimite_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ChkTempoLimite.CheckStateChanged
         BlnModifica = True
-        If ChkTempoLimite.CheckState = System.Windows.Forms.CheckState.Checked Then
+        If ChkTempoLimite.CheckState = System.Windows.Forms.CheckState.Checked AndAlso Gara.TipoGara = Enums.TypeGara.Score Then
             CartellaLimite.Visible = True
         Else
             CartellaLimite.Visible = False
@@ -130,6 +130,7 @@ Partial Friend Class FrmPunti
             percorso.SequenzaPunti(I) = 0
             percorso.PuntiScore(I) = 0
             ChkObbligatorio(I).Checked = False
+            percorso.LanterneObbligatorie(I) = False
         Next
         ' Time limit, penalty and the checkbox are stored whatever the event type.
         percorso.TempoLimite = Utils.Instance.StringToTs(txtTempoLimite.Text)
