@@ -26,7 +26,7 @@ Friend Class FrmPuntiExtended
 
     Private Sub ChkTempoLimite_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles ChkTempoLimite.CheckStateChanged
         BlnModifica = True
-        If Me.ChkTempoLimite.CheckState = CheckState.Checked Then
+        If Me.ChkTempoLimite.CheckState = CheckState.Checked AndAlso Gara.TipoGara = TypeGara.Score Then
             Me.CartellaLimite.Visible = True
         Else
             Me.CartellaLimite.Visible = False
