@@ -76,7 +76,7 @@ Public Class FrmPuntiOverview
             Dim per As Dati.DatiPercorso
             per = Gara.GetPercorso(A)
             If per Is Nothing Then
-                Exit Sub
+                Continue For
             End If
             Dim PuntiInseriti As New Dictionary(Of Integer, Integer)
 
