@@ -52,6 +52,7 @@ Public Class FrmPuntiRadio
             lstPunti.Refresh()
 
         End If
+        NewPunto.Dispose()
     End Sub
 
     Private Sub cmdModifica_Click(sender As System.Object, e As System.EventArgs) Handles cmdModifica.Click
@@ -77,6 +78,7 @@ Public Class FrmPuntiRadio
                 lstPunti.Refresh()
 
             End If
+            FRM.Dispose()
         End If
 
 
@@ -132,6 +134,7 @@ Public Class FrmPuntiRadio
 		Dim FRM As New FrmAlertTimes
 
 		FRM.ShowDialog()
+		FRM.Dispose()
 
 	End Sub
 
