@@ -58,7 +58,7 @@ Public Class FrmPuntiRadioModifica
             Griglia.Item(0, intRiga).Tag = d
 
             Dim percorso As Dati.DatiPercorso = Gara.GetPercorso(d)
-            If percorso Is Nothing Then Exit Sub
+            If percorso Is Nothing Then Continue For
 
             Dim nTemp As New Dictionary(Of Integer, Integer) ' PuntoRadio > colonna
             Dim intColumn As Integer = 1
@@ -72,11 +72,11 @@ Public Class FrmPuntiRadioModifica
                     Griglia.Columns(intColumn).SortMode = DataGridViewColumnSortMode.NotSortable
                 End If
                 Dim tPassaggio As TimeSpan = d.PuntiRadio(tPunto)
-                ' The key packs the physical point in the low 16 bits and the pass in bit 16. Only
-                ' that one bit is read, so the pass shown is 1 or 2. For example, key 65539 gives
+                ' The key packs the physical point in the low 16 bits and the pass index in the
+                ' upper bits. For example, key 65539 gives
                 ' point 3, pass 2.
                 Dim nFisico As Integer = (tPunto And 65535)
-                Dim nPassaggio As Integer = tPunto And 65536
+                Dim nPassaggio As Integer = tPunto And Not 65535
                 nPassaggio = (nPassaggio >> 16) + 1
                 Griglia.Item(intColumn, intRiga).Value = $"{nFisico} ({nPassaggio}){ControlChars.NewLine}{utils.Instance.TsToString(tPassaggio)}"
                 Griglia.Item(intColumn, intRiga).Style.BackColor = Color.LightGreen
