@@ -129,7 +129,7 @@ Public Class FrmPunzonatureToePunch
     Private Sub cmdCancella_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancella.Click
         Dim dres As Windows.Forms.DialogResult
         dres = MessageBox.Show("Cancellare tutti gli avvertimenti?", LM.T("Cancella"), MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        If dres = Windows.Forms.DialogResult.Yes Then
+        If dres = Windows.Forms.DialogResult.Yes AndAlso Atleta IsNot Nothing Then
             ' Reload afterwards so the icons and error texts show the cleared flags.
             For Each pt As Engine.Dati.DatiPuntoTrail In Atleta.PuntiTrail
                 pt.Doppia = False
