@@ -37,12 +37,16 @@ Public Class FrmRankingIof
     End Sub
 
     Private Sub XmlDownloadFileCompleted(ByVal sender As Object, ByVal e As AsyncCompletedEventArgs)
+        Dim client As WebClient = DirectCast(sender, WebClient)
+        RemoveHandler client.DownloadFileCompleted, AddressOf XmlDownloadFileCompleted
+        client.Dispose()
         ' On failure the button is enabled again so the user can retry.
         If e.Error IsNot Nothing Then
+            IO.File.Delete(DownloadFile)
             frmMain.Instance.ResetWaitForm()
             MessageBox.Show(LM.T("Errore collegamento: {0}", e.Error.Message), LM.T("Errore"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
             cmdScarica.Enabled = True
-            DialogResult = Windows.Forms.DialogResult.Cancel
+            DialogResult = Windows.Forms.DialogResult.None
             Return
         End If
         frmMain.Instance.ResetWaitForm()
