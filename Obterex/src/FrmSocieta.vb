@@ -51,7 +51,7 @@ Friend Class FrmSocieta
     End Sub
 
     Private Sub CmdSeleziona_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdSeleziona.Click
-        If CmbSocieta.Text <> "" Then
+        If CmbSocieta.Text <> "" AndAlso CmbSocieta.SelectedItem IsNot Nothing Then
             Societa = CmbSocieta.SelectedItem
             Me.Close()
         Else
