@@ -39,6 +39,10 @@ Public Class FrmSottoClassifiche
         dlg.FileName = "SottoClassifiche.xml"
         If dlg.ShowDialog <> DialogResult.OK Then Return
         Try
+            Elenchi.Instance.SottoClassifiche.Clear()
+            For Each sottoclass As DatiSottoclassifica In classifiche
+                Elenchi.Instance.SottoClassifiche.Add(sottoclass)
+            Next
             Elenchi.Instance.SalvaSottoclassifiche(dlg.FileName)
         Catch ex As Exception
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore salvataggio file."), ex, MessageBoxButtons.OK, ExtendedMessageBoxIcon.Error)
@@ -71,11 +75,12 @@ Public Class FrmSottoClassifiche
     End Sub
 
     Private Sub cmdAggiungi_Click(sender As Object, e As EventArgs) Handles cmdAggiungi.Click
-        Dim nSottoClass As New FrmSottoClassifica(Nothing)
-        If nSottoClass.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            lstSottoClassifiche.Items.Add(nSottoClass.SottoClassifica)
-            lstSottoClassifiche.Refresh()
-        End If
+        Using nSottoClass As New FrmSottoClassifica(Nothing)
+            If nSottoClass.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                lstSottoClassifiche.Items.Add(nSottoClass.SottoClassifica)
+                lstSottoClassifiche.Refresh()
+            End If
+        End Using
     End Sub
 
     Private Sub cmdModifica_Click(sender As Object, e As EventArgs) Handles cmdModifica.Click
@@ -85,15 +90,16 @@ Public Class FrmSottoClassifiche
         End If
         Dim sottoclass As DatiSottoclassifica = TryCast(lstSottoClassifiche.SelectedItem, DatiSottoclassifica)
         If sottoclass Is Nothing Then Return
-        Dim modificaSottClass As New FrmSottoClassifica(sottoclass)
-        If modificaSottClass.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Dim index As Integer = lstSottoClassifiche.SelectedIndex
-            ' Removing and reinserting the same object makes the list redraw its text after the
-            ' edit. Nothing but that object is taken back from the dialog.
-            lstSottoClassifiche.Items.RemoveAt(index)
-            lstSottoClassifiche.Items.Insert(index, sottoclass)
-            lstSottoClassifiche.SelectedIndex = index
-        End If
+        Using modificaSottClass As New FrmSottoClassifica(sottoclass)
+            If modificaSottClass.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Dim index As Integer = lstSottoClassifiche.SelectedIndex
+                ' Removing and reinserting the same object makes the list redraw its text after the
+                ' edit. Nothing but that object is taken back from the dialog.
+                lstSottoClassifiche.Items.RemoveAt(index)
+                lstSottoClassifiche.Items.Insert(index, sottoclass)
+                lstSottoClassifiche.SelectedItem = sottoclass
+            End If
+        End Using
     End Sub
 
     Private Sub cmdElimina_Click(sender As Object, e As EventArgs) Handles cmdElimina.Click
