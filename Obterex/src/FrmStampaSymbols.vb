@@ -231,7 +231,7 @@ Public Class FrmStampaSymbols
             End If
             i += 1
         Next
-        Return True
+        Return i = p1.NumeroPunti
     End Function
 
 #End Region
