@@ -48,6 +48,7 @@ Public Class FrmStampaSymbolsMD
       Me.Societa = form.Societa
       Me.optStampaSocieta.Checked = True
     End If
+    form.Dispose()
   End Sub
 
   Private Sub FrmStampaSymbols_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -88,6 +89,7 @@ Public Class FrmStampaSymbolsMD
       If errors.Count > 0 Then
         Dim log As New FrmLog(errors)
         log.ShowDialog()
+        log.Dispose()
       End If
     End If
   End Sub
