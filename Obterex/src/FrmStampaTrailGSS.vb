@@ -80,13 +80,13 @@ Public Class FrmStampaTrailGSS
         End If
         If Me.chkEsporta1.Checked Then
             ' An enabled group needs an Open category plus at least one para class.
-            If Me.cmbOpen1.SelectedIndex < 0 OrElse (Me.cmbParaH1.SelectedIndex < 0 AndAlso Me.cmbParaD1.SelectedIndex < 0) Then
+            If Me.cmbOpen1.SelectedIndex < 1 OrElse (Me.cmbParaH1.SelectedIndex < 1 AndAlso Me.cmbParaD1.SelectedIndex < 1) Then
                 MessageBox.Show(LM.T("Selezionare le categorie da stampare"), "CS", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
         End If
         If Me.chkEsporta2.Checked Then
-            If Me.cmbOpen2.SelectedIndex < 0 OrElse (Me.cmbParaH2.SelectedIndex < 0 AndAlso Me.cmbParaD2.SelectedIndex < 0) Then
+            If Me.cmbOpen2.SelectedIndex < 1 OrElse (Me.cmbParaH2.SelectedIndex < 1 AndAlso Me.cmbParaD2.SelectedIndex < 1) Then
                 MessageBox.Show(LM.T("Selezionare le categorie da stampare"), "CS", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
