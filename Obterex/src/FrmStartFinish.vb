@@ -15,7 +15,7 @@ Public Class FrmStartFinish
   End Sub
 
   Private Sub optNoStart_CheckedChanged(sender As Object, e As EventArgs) Handles optNoStart.CheckedChanged
-    udStart.Enabled = True
+    udStart.Enabled = optNoStart.Checked
   End Sub
 
   Private Sub optFinish_CheckedChanged(sender As Object, e As EventArgs) Handles optFinish.CheckedChanged
@@ -23,7 +23,7 @@ Public Class FrmStartFinish
   End Sub
 
   Private Sub optNoFinish_CheckedChanged(sender As Object, e As EventArgs) Handles optNoFinish.CheckedChanged
-    udFinish.Enabled = True
+    udFinish.Enabled = optNoFinish.Checked
   End Sub
 
   Private Sub Frm_HelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested
