@@ -60,7 +60,7 @@ Friend Class FrmTrovaSostituisci
         If R > 0 Then
           Current = i
           If (.Griglia.RowsCount > 1) Then
-            .Griglia.Selection.FocusRow(1)
+            .Griglia.Selection.FocusRow(i)
 
 
             ' Only the latest match stays highlighted.
@@ -98,7 +98,7 @@ Friend Class FrmTrovaSostituisci
   Private Sub FrmTrovaSostituisci_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
     LM.Translate(Me, Me.ToolTip1)
 
-    Current = 1
+    Current = 0
   End Sub
 
   Private Sub FrmTrovaSostituisci_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
