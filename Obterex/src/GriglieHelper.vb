@@ -77,7 +77,7 @@ Public Class GriglieHelper
       Dim Numeri As Integer = categoria.Vacanti + categoria.VacantiFine + MyEngine.Instance.Gara.GetAtletiIscritti(categoria)
       ' For example, a gap of 1 with 12 entrants, 2 vacant and 1 vacant at the end moves the
       ' next category 15 minutes later.
-      Minuto += intervallo * Numeri
+      Minuto = CInt(Math.Ceiling(Minuto + intervallo * Numeri))
       Minuto = Math.Ceiling(Minuto)
       ' Minutes past 59 carry into the hour, so 75 becomes hour +1 minute 15. The hour is not
       ' wrapped at 24.
@@ -127,12 +127,16 @@ Public Class HFonts
   ''' <summary>
   ''' This bitmap exists only to supply a Graphics for measuring and its DPI.
   ''' </summary>
-  Private G As Graphics = Graphics.FromImage(New Bitmap(800, 100))
+  Private B As New Bitmap(800, 100)
+  Private G As Graphics = Graphics.FromImage(B)
 
   Public Sub AggiungiFont(tipo As FontStampaPettorale, nomefont As String, size As Single, bold As Boolean)
     ' Replaces any font already stored for this type.
-    fonts(tipo) = New Font(nomefont, size)
-    fonts(tipo) = Microsoft.VisualBasic.Compatibility.VB6.Support.FontChangeBold(fonts(tipo), bold)
+    Dim vecchio As Font = Nothing
+    If fonts.TryGetValue(tipo, vecchio) AndAlso vecchio IsNot Nothing Then vecchio.Dispose()
+    Dim base As New Font(nomefont, size)
+    fonts(tipo) = Microsoft.VisualBasic.Compatibility.VB6.Support.FontChangeBold(base, bold)
+    If fonts(tipo) IsNot base Then base.Dispose()
   End Sub
 
   Public Function GetSize(text As String, tipo As FontStampaPettorale) As SizeF
@@ -157,6 +161,14 @@ Public Class HFonts
       G.Dispose()
       G = Nothing
     End If
+    If B IsNot Nothing Then
+      B.Dispose()
+      B = Nothing
+    End If
+    For Each f In fonts.Values
+      If f IsNot Nothing Then f.Dispose()
+    Next
+    fonts.Clear()
   End Sub
 End Class
 
@@ -247,6 +259,9 @@ Public Structure StampaPettorale
   ''' </summary>
   Function ToCS() As Prints.STD.StampaPettorale
     Dim o As New Prints.STD.StampaPettorale
+    o.IntDimCarNumero = Me.IntDimCarNumero
+    o.IntDimCarTempo = Me.IntDimCarTempo
+    o.IntDimCarNome = Me.IntDimCarNome
     o.IntDimCarIntestazione = Me.IntDimCarIntestazione
     o.IntDimCarBarcode = Me.IntDimCarBarcode
     o.BlnBoldNumero = Me.BlnBoldNumero
