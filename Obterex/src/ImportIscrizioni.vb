@@ -36,6 +36,7 @@ Public Class ImportIscrizioni
         Dim di As New DirectoryInfo(Path.Combine(Gara.PercorsoIscrizioni, "Iscrizioni"))
 
         Dim aResult As New List(Of DatiAtleta)
+        If di.Exists = False Then Return aResult
 
         ' TempAtleti collects the athletes accepted so far in this run and is reset to Nothing
         ' when all files are read.
