@@ -58,7 +58,7 @@ Public Class Stampa
         Me.EtichettaVer = verticale
         Dim doc As New PrintDocument
         AddHandler doc.PrintPage, AddressOf OnPrintPageEtichetta
-        StartPrint(doc)
+        StampaEtichetta(doc)
     End Sub
 
     Public Sub StampaEtichette(lista As List(Of DatiAtleta), marX As Single, marY As Single,
@@ -121,6 +121,7 @@ Public Class Stampa
         Dim fontFoot As New Drawing.Font("Times New Roman", 3.5F, FontStyle.Regular, GraphicsUnit.Millimeter)
 
         e.Graphics.DrawImage(img, 20, 10, 36, 9)
+        img.Dispose()
 
         Dim Y As Integer = 20
 
@@ -204,12 +205,16 @@ Public Class Stampa
         Dim h As Single = 48 * Img.Height / Img.Width
 
         e.Graphics.DrawImage(Img, 16, 5, 48, h)
-        e.Graphics.DrawRectangle(New Pen(Color.Black, 0.5F), 16, 5, 48, h)
+        Using pn As New Pen(Color.Black, 0.5F)
+            e.Graphics.DrawRectangle(pn, 16, 5, 48, h)
+        End Using
+        Img.Dispose()
 
         ' No unit is given, so the size is 7 points rather than 7 mm.
         Dim fontPiede As New Drawing.Font("Arial", 7)
         ' The footer sits just below the image, which starts at y = 5 and is h tall.
         e.Graphics.DrawString(PIE_PAGINA_STAMPA, fontPiede, Brushes.Black, 16, h + 5)
+        fontPiede.Dispose()
 
         ' Esiste una riga successiva ?
         e.HasMorePages = False
@@ -349,6 +354,15 @@ Public Class Stampa
         End If
 
 
+        fontPett.Dispose()
+        fontNorm.Dispose()
+        fontSoc.Dispose()
+        fontAss.Dispose()
+        fontCat.Dispose()
+        fontPart.Dispose()
+        fontBar.Dispose()
+        fontPartD.Dispose()
+
         ' Advancing the index here makes the next PrintPage call draw the next athlete.
         ' HasMorePages stays true until the last athlete is printed.
         AtletaIndex += 1
@@ -420,6 +434,14 @@ Public Class Stampa
         End If
         Y += 4
 
+        fontPett.Dispose()
+        fontNorm.Dispose()
+        fontSoc.Dispose()
+        fontAss.Dispose()
+        fontCat.Dispose()
+        fontPart.Dispose()
+        fontBar.Dispose()
+        fontPartD.Dispose()
 
         AtletaIndex += 1
 
