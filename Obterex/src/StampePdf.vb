@@ -30,7 +30,7 @@ Public Class StampePdf
     ''' returns without creating a file.
     ''' </summary>
     Public Sub StampaGrigliaStaffetteCategoria()
-        Dim frm As New FrmSelCategorie
+        Using frm As New FrmSelCategorie
 
         If frm.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
         If frm.Categoria Is Nothing Then Exit Sub
@@ -38,6 +38,7 @@ Public Class StampePdf
         ' tutte False limits the print to the chosen category. The page-per-category choice
         ' comes from the global option, not from the dialog.
         StampaGrigliaStaffette(False, frm.Categoria, MyEngine.Instance.Opzioni.UnaCategoriaPerPagina)
+        End Using
 
     End Sub
 
