@@ -16,6 +16,9 @@ Public Class OrdinaStatNazioni
     ''' </summary>
     Public Function Compare(x As StatNazioni, y As StatNazioni) As Integer Implements IComparer(Of StatNazioni).Compare
         If x Is Nothing Then
+            If y Is Nothing Then
+                Return 0
+            End If
             Return -1
         End If
         If y Is Nothing Then
