@@ -41,6 +41,7 @@ Public Overrides Sub OnValueChanged(ByVal sender As SG.CellContext, ByVal e As S
 	UpdateCategoria()
 	
 	Catch Ex as exception
+		System.Windows.Forms.MessageBox.Show(Ex.Message)
 	
 	End try
 End Sub
