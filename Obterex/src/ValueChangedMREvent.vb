@@ -13,10 +13,9 @@ Public Class ValueChangedMREvent
                     UpdateTessera(sender.Value.ToString)
                 Case 3
                     UpdateVacante(sender.Value.ToString)
-                ' VB Select Case does not fall through, so column 8 runs nothing here and skips
-                ' UpdateQuota. UpdateCategoria runs for every column.
-                Case 8
-                Case 9
+                ' VB Select Case does not fall through, so the rental columns 8 to 10 share one
+                ' Case to run UpdateQuota. UpdateCategoria runs for every column.
+                Case 8, 9, 10
                     UpdateQuota()
             End Select
             UpdateCategoria()
