@@ -85,6 +85,7 @@ Public Class frmControlloCardPercorsi
         Next
 
         If SenzaPercorso.Count <= 0 AndAlso SenzaCalleRo.Count <= 0 AndAlso Errori.Count <= 0 AndAlso Avvertimenti.Count <= 0 AndAlso NonConosciuta.Count <= 0 Then
+            Griglia.Rows.Clear()
             MsgBox(LM.T("Controllo Percorsi OK"), MsgBoxStyle.Information, LM.T("Controllo"))
         Else
             UpdateGriglia()
