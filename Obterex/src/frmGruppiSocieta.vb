@@ -86,5 +86,6 @@ Public Class frmGruppiSocieta
 
     Private Sub cmdCancellaSocieta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancellaSocieta.Click
         Gara.GruppiGrigliaRimuoviSocieta()
+        LoadGrid()
     End Sub
 End Class
