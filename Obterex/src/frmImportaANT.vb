@@ -109,6 +109,10 @@ Public Class frmImportaANT
         If e.Error IsNot Nothing Then
             frmMain.Instance.ResetWaitForm()
             MsgBoxEx.ShowException(LM.T("Errore collegamento"), "", e.Error)
+            Try
+                System.IO.File.Delete(file)
+            Catch
+            End Try
             Timer.Enabled = True
             Exit Sub
         End If
@@ -156,6 +160,10 @@ Public Class frmImportaANT
         Catch ex As Exception
             label.Text = String.Format("[{0}] Errore importazione: {1}", Date.Now.ToLongTimeString(), ex.Message)
             label.ForeColor = Color.DarkRed
+            Try
+                System.IO.File.Delete(file)
+            Catch
+            End Try
         End Try
 
         Timer.Enabled = True
