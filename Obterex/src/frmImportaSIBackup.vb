@@ -46,9 +46,10 @@ Public Class frmImportaSIBackup
             ImportCallero.Instance.CaricaSportIdent(res, errori, ModalitaCaricaSI.RicaricaTutto, Nothing)
 
             If errori.Count > 0 Then
-                Dim frm As New FrmControlloSI
-                frm.UpdateErrori(errori)
-                frm.ShowDialog()
+                Using frm As New FrmControlloSI
+                    frm.UpdateErrori(errori)
+                    frm.ShowDialog()
+                End Using
             End If
         Catch ex As Exception
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore importazione."), ex, MessageBoxButtons.OK, ExtendedMessageBoxIcon.Error)
