@@ -323,8 +323,9 @@ Public Class FrmIscrizioniKnockOut
         ' Import errors are listed, but the dialog still closes with OK because the import has
         ' already run.
         If errori.Count > 0 Then
-            Dim f As New FrmLog(errori)
-            f.ShowDialog()
+            Using f As New FrmLog(errori)
+                f.ShowDialog()
+            End Using
         End If
 
         Me.DialogResult = DialogResult.OK
@@ -642,7 +643,7 @@ Public Class FrmIscrizioniKnockOut
         cmbSelQ2.Enabled = chkQualificazione3Batterie.Checked
         cmbSelQ3.Enabled = chkQualificazione3Batterie.Checked
 
-        cmbSFConsolazione.Enabled = chkQualificazione3Batterie.Checked
+        cmbSFConsolazione.Enabled = Not chkCreaCategorieSF.Checked
     End Sub
 
     Private Sub chkQualificazioniSFUnaGara_CheckedChanged(sender As Object, e As EventArgs) Handles chkQualificazioniSFUnaGara.CheckedChanged
