@@ -252,14 +252,16 @@ L0:
 
             Dim files As String = Exp.GetFreeFile("Stampa", "pdf")
 
-            ExpPDF.Instance.ExpPDFClassifica(files, True, Nothing, MyEngine.Instance.Opzioni.UnaCategoriaPerPagina, True)
-
-            'Ripristziono il flag Modificata
-            For Each cat In Gara.Categorie.Values
-                ' Puts back every category's original flag, so the project's modified state is
-                ' unchanged once the print is done.
-                cat.Modificata = originalModif(cat)
-            Next
+            Try
+                ExpPDF.Instance.ExpPDFClassifica(files, True, Nothing, MyEngine.Instance.Opzioni.UnaCategoriaPerPagina, True)
+            Finally
+                'Ripristziono il flag Modificata
+                For Each cat In Gara.Categorie.Values
+                    ' Puts back every category's original flag, so the project's modified state is
+                    ' unchanged once the print is done.
+                    cat.Modificata = originalModif(cat)
+                Next
+            End Try
 
             OpenLink(files)
 
@@ -560,8 +562,8 @@ L0:
                 dato.Nazione = strNazione
             End If
             dato.NazioneSocieta = strNazioneSocieta
-            ' A non-numeric card number gives CalleRo 0, while RFID always keeps the raw string.
-            If TestNumeroLong(strCalleRo) Then
+            ' A non-numeric or out-of-range card number gives CalleRo 0, while RFID always keeps the raw string.
+            If TestNumeroLong(strCalleRo) AndAlso CLng(strCalleRo) >= Integer.MinValue AndAlso CLng(strCalleRo) <= Integer.MaxValue Then
                 dato.CalleRo = CInt(strCalleRo)
             Else
                 dato.CalleRo = 0
@@ -772,8 +774,9 @@ L0:
 
 
     Private Sub ContribuisciToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ContribuisciToolStripMenuItem.Click, MnuMDHelpContribuisci.Click
-        Dim frm As New frmContribuisci2()
-        frm.ShowDialog()
+        Using frm As New frmContribuisci2()
+            frm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub tsRefresh_Click(sender As Object, e As EventArgs) Handles tsRefresh.Click
