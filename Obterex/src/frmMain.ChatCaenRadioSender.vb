@@ -154,8 +154,9 @@ Partial Friend Class frmMain
     Private Sub StartChat()
         Try
             If TcpSocket Is Nothing Then
-                TcpSocket = New TcpIp
-                TcpSocket.OpenPort(2200, False, True)
+                Dim sock As New TcpIp
+                sock.OpenPort(2200, False, True)
+                TcpSocket = sock
                 AddHandler TcpSocket.MessageEvent, AddressOf MessageChat
             End If
             If Process.GetProcessesByName("Obterex.Chat").Length <= 0 Then
