@@ -22,8 +22,8 @@ Partial Friend Class frmMain
             MsgBox(LM.T("Impossibile esportare file, non è ancora stata data la partenza."), MsgBoxStyle.Exclamation, "Obterex")
             Exit Sub
         End If
-        ' Any error from here on jumps to Err_Renamed, which closes the wait window and resets the
-        ' cursor without showing a message or the success box.
+        ' Any error from here on jumps to Err_Renamed, which closes the wait window, resets the
+        ' cursor and shows the error instead of the success box.
         On Error GoTo Err_Renamed
         i = FreeFile()
         SaveFileDialog1.FileName = LM.T("Classifica.txt")
@@ -50,6 +50,7 @@ Err_Renamed:
             FrmWait.Close()
         End If
         Cursor.Current = Cursors.Default
+        Evnovo.Windows.MsgBoxEx.ShowException(Err.Description, LM.T("Errore creazione file."), Err.GetException(), MessageBoxButtons.OK, Evnovo.Windows.ExtendedMessageBoxIcon.Error)
     End Sub
     ''' <summary>
     ''' Exports the club ranking. There is no error handler here, so only a False result from the
@@ -106,6 +107,7 @@ Err_Renamed:
 ' This handler never shows FrmWait, so only the cursor needs resetting.
 Err_Renamed:
         Cursor.Current = Cursors.Default
+        Evnovo.Windows.MsgBoxEx.ShowException(Err.Description, LM.T("Errore creazione file."), Err.GetException(), MessageBoxButtons.OK, Evnovo.Windows.ExtendedMessageBoxIcon.Error)
     End Sub
     Public Sub MnuExpTxtGrigliaTempi_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MnuExpTxtGrigliaTempi.Click
         ExpTxtGrigliaTempi()
