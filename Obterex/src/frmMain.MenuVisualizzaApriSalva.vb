@@ -390,7 +390,8 @@ Partial Friend Class frmMain
 			End If
 
 			' Releases the lock of the race being replaced before the engine switches project.
-			RemoveLock(MyEngine.Instance.PercorsoFile)
+			Dim oldPercorso As String = MyEngine.Instance.PercorsoFile
+			RemoveLock(oldPercorso)
 
 			Dim oldProgetto As DatiProgetto = eng.Progetto
 			Dim newProgetto As New DatiProgetto(oldType)
@@ -430,6 +431,7 @@ Partial Friend Class frmMain
 				eng.ChiudiProgetto()
 				If (oldProgetto IsNot Nothing) Then
 					eng.ApriProgetto(oldProgetto)
+					If Not String.IsNullOrEmpty(oldPercorso) Then LockFile(oldPercorso)
 				End If
 			End If
 
