@@ -92,8 +92,9 @@ Partial Class frmMain
             ' The race file is always fetched as gara.og4 under the address returned by
             ' CheckWebServerAddress, never under the address as typed.
             Dim str As String = String.Format("{0}/gara.og4", indirizzoAP)
-            Dim wc As New WebClient
-            wc.DownloadFile(New Uri(str), webserverfile)
+            Using wc As New WebClient
+                wc.DownloadFile(New Uri(str), webserverfile)
+            End Using
 
             ' ModoWebServer and UrlWebServer are set only after the download and Apri both
             ' succeed, so a failure leaves the previous web server mode unchanged.
@@ -222,7 +223,7 @@ L0:
         MnuPercorsi.Enabled = stato >= 1 And stato < 8
         MnuCategorieAccorpate.Enabled = stato >= 3 And stato < 8
         If Gara IsNot Nothing Then
-            If Gara.TipoGara = Obterex.Engine.Enums.TypeGara.Trail Then MnuCategorieAccorpate.Visible = False
+            MnuCategorieAccorpate.Visible = Gara.TipoGara <> Obterex.Engine.Enums.TypeGara.Trail
         End If
         MnuPreGaraPunteggio.Enabled = stato >= 3 And stato < 8
         MnuPreGaraSequenzaPunti.Enabled = stato >= 2 And stato < 8
