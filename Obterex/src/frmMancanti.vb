@@ -13,10 +13,13 @@ Public Class frmMancanti
   End Sub
 
   Public Sub RefreshStat()
-    ' With no race, lblSJ and lblSJh keep their last visibility and text.
+    ' With no race, lblSJ and lblSJh are hidden and lblSJ shows zero.
     If Gara Is Nothing Then
       lblArrivati.Text = "0/0"
       lblMancanti.Text = "0"
+      lblSJ.Visible = False
+      lblSJh.Visible = False
+      lblSJ.Text = "0"
     Else
       Dim tot, arr, miss, sj As Integer
       Gara.GetStatistiche(tot, arr, miss, sj)
