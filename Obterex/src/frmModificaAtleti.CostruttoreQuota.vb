@@ -109,7 +109,7 @@ Partial Public Class frmModificaAtleti
     ''' picked and the form is left unchanged.
     ''' </summary>
     Private Sub cmdCerca_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdCerca.Click
-        Dim f As New frmCercaAtleti(TryCast(cmbElenco.SelectedItem, Dati.ElencoNazione))
+        Using f As New frmCercaAtleti(TryCast(cmbElenco.SelectedItem, Dati.ElencoNazione))
         f.ShowDialog()
         If Not f.Atleta Is Nothing Then
             If Not f.Elenco Is Nothing Then
@@ -120,6 +120,7 @@ Partial Public Class frmModificaAtleti
             End If
             CaricaDati(f.Atleta)
         End If
+        End Using
     End Sub
 
 End Class
