@@ -374,6 +374,8 @@ Partial Public Class frmModificaAtleti
         If per.MaxIscrizioni = 0 Then Return True
         ' Same thresholds as the category check, applied to the course that the category maps to.
         Dim cnt As Integer = Gara.GetCountAtleti(per) + 1
+        ' An entrant already counted on this course is not counted twice.
+        If If(Gara.TempAtleti IsNot Nothing, Gara.TempAtleti.Contains(Atleta) AndAlso Gara.GetPercorso(Atleta) Is per, Gara.GetAtletiPercorso(per).Contains(Atleta)) Then cnt -= 1
         If cnt > per.MaxIscrizioni Then
             If MessageBox.Show(LM.T("Raggiunto il numero massimo di iscrizioni possibile per questa percorso ({0}), iscrivere lo stesso?", per.MaxIscrizioni), "Obterex", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.No Then
                 Return False
