@@ -170,7 +170,7 @@ Partial Public Class frmModificaAtleti
 	End Sub
 
 	Private Sub TxtPettorale_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtPettorale.TextChanged
-		If Not IsNumeric(TxtPettorale.Text) Then MsgBox(LM.T("Immettere un codice numerico."), MsgBoxStyle.Exclamation, LM.T("Pettorale")) : TxtPettorale.Text = ""
+		If TxtPettorale.Text <> "" AndAlso Not IsNumeric(TxtPettorale.Text) Then MsgBox(LM.T("Immettere un codice numerico."), MsgBoxStyle.Exclamation, LM.T("Pettorale")) : TxtPettorale.Text = ""
 	End Sub
 	
 	Private Sub CaricaTessera()
@@ -315,7 +315,7 @@ Partial Public Class frmModificaAtleti
 	End Sub
 	
 	Private Sub TxtNome_KeyUp(sender As Object, e As KeyEventArgs) Handles txtCognome.KeyUp
-		If e.KeyCode = Keys.Return Then CaricaNome() : CmbCategoria.Focus()
+		If e.KeyCode = Keys.Return AndAlso Not CmbCategoria.Focus() Then CaricaNome()
 	End Sub
 	
 	Private Sub TxtNome_Leave(sender As Object, e As EventArgs) Handles txtCognome.Leave
@@ -509,8 +509,8 @@ Partial Public Class frmModificaAtleti
         If ChkM.Checked And chkF.Checked Then ChkM.Checked = False
     End Sub
 
-    Private Sub lstGare_SelectedValueChanged(sender As Object, e As EventArgs) Handles lstGare.SelectedValueChanged
-        CalcolaQuota()
+    Private Sub lstGare_SelectedValueChanged(sender As Object, e As EventArgs) Handles lstGare.SelectedValueChanged, lstGare.ItemCheck
+        If Not LoadInProgress Then BeginInvoke(New MethodInvoker(AddressOf CalcolaQuota))
     End Sub
     Private Sub cmdVacante_Click(sender As Object, e As EventArgs) Handles cmdVacante.Click
         ' This fills the form with a free-slot placeholder: club and card 0, birth date 1 January
