@@ -54,8 +54,8 @@ Public Class frmModificaGriglie
         Dim stringEditor As New SourceGrid.Cells.Editors.TextBox(GetType(System.String))
         stringEditor.EnableEdit = False
 
-        ' The BoundList wraps AtletiList itself, so clearing and refilling that list changes the
-        ' grid rows without rebinding.
+        ' The BoundList wraps AtletiList itself; after each refill of that list the grid is bound
+        ' to it again, so its rows follow the list.
         AtletiBindingList = New BoundList(Of DatiAtleta)(AtletiList)
         AtletiBindingList.AllowDelete = False
         AtletiBindingList.AllowEdit = True
@@ -95,6 +95,7 @@ Public Class frmModificaGriglie
             End If
         End If
 
+        GridAtleti.DataSource = AtletiBindingList
         Me.Refresh()
     End Sub
 
@@ -118,6 +119,8 @@ Public Class frmModificaGriglie
         frmSchema.ShowAtleti = True
 
         frmSchema.ShowDialog()
+
+        frmSchema.Dispose()
     End Sub
 
     Private Sub frmModificaGriglie_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
