@@ -400,7 +400,7 @@ Partial Public Class frmModificaGriglieEx
         LoadGrigliaCategorie()
         LoadGrigliaPercorsi()
         LoadAtleti()
-        If Gara.Atleti.Count > 600 Then frmMain.Instance.ResetWaitForm()
+        If Gara.Atleti.Count > 400 Then frmMain.Instance.ResetWaitForm()
     End Sub
 
 
@@ -478,7 +478,8 @@ Partial Public Class frmModificaGriglieEx
         Dim cellaTrascinata As DragCell = CType(e.Data.GetData(GetType(DragCell)), DragCell)
         Dim clientPoint As Point = Griglia.PointToClient(New Point(e.X, e.Y))
         Dim hti As DataGridView.HitTestInfo = Griglia.HitTest(clientPoint.X, clientPoint.Y)
-        Dim _cell As DragCell = DirectCast(Griglia.Item(hti.ColumnIndex, hti.RowIndex).Value, DragCell)
+        If hti.RowIndex < 0 OrElse hti.ColumnIndex < 1 Then Exit Sub
+        Dim _cell As DragCell = TryCast(Griglia.Item(hti.ColumnIndex, hti.RowIndex).Value, DragCell)
         If _cell IsNot Nothing Then
             _cell.Col = hti.ColumnIndex
             _cell.Row = hti.RowIndex
@@ -511,7 +512,8 @@ Partial Public Class frmModificaGriglieEx
     Private Sub Griglia_DragOver(sender As Object, e As DragEventArgs) Handles Griglia.DragOver
         Dim clientPoint As Point = Griglia.PointToClient(New Point(e.X, e.Y))
         Dim hti As DataGridView.HitTestInfo = Griglia.HitTest(clientPoint.X, clientPoint.Y)
-        Dim selCell = TryCast(Griglia.Item(hti.ColumnIndex, hti.RowIndex).Value, DragCell)
+        Dim selCell As DragCell = Nothing
+        If hti.RowIndex >= 0 AndAlso hti.ColumnIndex >= 0 Then selCell = TryCast(Griglia.Item(hti.ColumnIndex, hti.RowIndex).Value, DragCell)
         ' These drop rules match the handlers. Shift allows a drop only onto an athlete of the
         ' dragged category. Ctrl allows a drop only onto an empty cell.
         If Control.ModifierKeys = Keys.Shift Then 'SHIFT LEGATO
@@ -616,7 +618,7 @@ Partial Public Class frmModificaGriglieEx
         Dim dy As Integer = 1
         If sourceCell.Row > destCell.Row Then dy = -1
         Dim newRow As Integer = destCell.Row, oldRow As Integer = sourceCell.Row, oldCol As Integer = sourceCell.Col
-        For row As Integer = sourceCell.Row + 1 To newRow Step dy
+        For row As Integer = sourceCell.Row + dy To newRow Step dy
 
             For col As Integer = 1 To Griglia.ColumnCount - 1
                 Dim portato = TryCast(Griglia.Item(col, row).Value, DragCell)
@@ -633,7 +635,7 @@ Partial Public Class frmModificaGriglieEx
         Next
 
         ' The dragged athlete ends in the last freed slot.
-        Griglia.Item(oldCol, oldRow).Value = sourceCell
+        ImpostaPosizione(sourceCell, oldCol, oldRow)
 
     End Sub
 
@@ -665,7 +667,11 @@ Partial Public Class frmModificaGriglieEx
         ' Each cell goes to the first free column of its target row, scanning from column 1. A
         ' cell of the list that has not moved yet still counts as occupied.
         For Each c In list
-            For Col As Integer = 1 To Griglia.ColumnCount - 1
+            While c.Row + offset >= Griglia.RowCount
+                Dim idx = Griglia.Rows.Add
+                Griglia.Item(0, idx).Value = Obterex.Engine.Utils.Instance.TsToString(New TimeSpan(0, idx, 0))
+            End While
+            For Col As Integer = 1 To Griglia.ColumnCount
                 Dim old = TryCast(Griglia.Item(Col, c.Row + offset).Value, DragCell)
                 If old Is Nothing Then
                     ' The origin is cleared before the cell is placed, so the athlete never shows
