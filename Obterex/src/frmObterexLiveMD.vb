@@ -25,7 +25,7 @@ Partial Public Class frmObterexLiveMD
     Private Function SendFile(evento As String, password As String) As Boolean
         Dim client = New WebClient
 
-        File = Path.GetTempFileName()
+        File = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Dim hashedPassword = Evnovo.Utils.Instance.CalculateMD5Hash(password)
 
         Dim url = String.Format("http://localhost:59146/Obterex/live/Upload.aspx?event={0}&type={1}&auth={2}", evento, ID_CLASSIFICA, hashedPassword)
@@ -39,7 +39,7 @@ Partial Public Class frmObterexLiveMD
 
                 'Copy to existing byte[]
                 Dim sourceArray = stream.GetBuffer()
-                Dim destinationArray(len) As Byte
+                Dim destinationArray(len - 1) As Byte
                 System.Array.Copy(sourceArray, destinationArray, len)
 
                 client.UploadDataAsync(New Uri(url), destinationArray)
