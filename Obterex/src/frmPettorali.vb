@@ -462,7 +462,7 @@ Friend Class frmPettorali
 		Dim L As New List(Of Engine.Dati.DatiAtleta)
 		L.AddRange(Gara.Atleti.Values)
 		'fare un controllo se sono 0 oppure 1
-		If L.Count <= 1 Then Exit Sub
+		If L.Count = 0 Then Exit Sub
 		L.Sort(New Engine.Compare.OrdinaTempiGriglia())
 		For Each At As Engine.Dati.DatiAtleta In L
 			While Mancanti.Contains(indice)
@@ -630,8 +630,9 @@ Friend Class frmPettorali
 	Public Sub AssegnaPettoraliExcel(ByVal file As String)
 		Dim Mancanti As List(Of Integer) = PettoraliMancante(txtNonDisponibili.Text)
 		
+		Dim doc As ExcelLibrary.CompoundDocumentFormat.CompoundDocument = Nothing
 		Try
-			Dim doc As ExcelLibrary.CompoundDocumentFormat.CompoundDocument = ExcelLibrary.CompoundDocumentFormat.CompoundDocument.Open(file)
+			doc = ExcelLibrary.CompoundDocumentFormat.CompoundDocument.Open(file)
 			Dim buffer() As Byte = doc.GetStreamData("Workbook")
 			If buffer Is Nothing Then
 				Exit Sub
@@ -722,6 +723,8 @@ Friend Class frmPettorali
 			doc = Nothing
 		Catch ex As Exception
 			Evnovo.Windows.MsgBoxEx.ShowException(ex.Message, LM.T("Errore importazione file."), ex, MessageBoxButtons.OK, Evnovo.Windows.ExtendedMessageBoxIcon.Error)
+		Finally
+			If doc IsNot Nothing Then doc.Close()
 		End Try
 		
 	End Sub
