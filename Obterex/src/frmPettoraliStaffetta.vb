@@ -72,7 +72,7 @@ Public Class frmPettoraliStaffetta
             cr += 1
         Next
 
-        Grid.SelectionMode = SourceGrid.GridSelectionMode.Column
+        Grid.SelectionMode = SourceGrid.GridSelectionMode.Row
         Grid.Selection.EnableMultiSelection = False
     End Sub
 
