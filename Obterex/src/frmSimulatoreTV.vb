@@ -35,6 +35,7 @@ Public Class frmSimulatoreTV
     ''' with Button4.
     ''' </summary>
     Private Sub Tick(sender As Object, e As EventArgs)
+        If Atleti.Count = 0 Then Return
         If Index >= Atleti.Count Then
             Index = 0
         End If
@@ -69,10 +70,19 @@ Public Class frmSimulatoreTV
         Atleti.AddRange(MyEngine.Instance.Gara.Atleti.Values)
     End Sub
 
+    Private Sub frmSimulatoreTV_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        StopTimer()
+        If Timer IsNot Nothing Then
+            Timer.Dispose()
+            Timer = Nothing
+        End If
+    End Sub
+
     ''' <summary>
     ''' Same rotation as Tick, but sent as an entry update instead of a result.
     ''' </summary>
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        If Atleti.Count = 0 Then Return
         If Index >= Atleti.Count Then
             Index = 0
         End If
