@@ -42,7 +42,7 @@ Public Class frmStampaBuste
 
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
         Dim p As String = Path.Combine(MyEngine.Instance.CartellaDati, "Loghi")
-        If Not Directory.Exists(p) Then
+        If mStampaLoghi AndAlso Not Directory.Exists(p) Then
             ' Answering No still goes on to print.
             If (MessageBox.Show(LM.T("Loghi non presenti, scaricarli da internet?"), "", MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes) Then
                 cmdScarica_Click(Nothing, Nothing)
@@ -56,7 +56,7 @@ Public Class frmStampaBuste
                 StampePdf.Instance.StampaBusteSocieta(chkTotale.Checked, chkNazione.Checked, chkTaglierina.Checked)
             End If
 
-            OpenLink(nomeFile)
+            If mStampaLoghi Then OpenLink(nomeFile)
         Catch ex As Exception
             MsgBoxEx.ShowException(ex.Message, LM.T("Impossibile creare il file di stampa pdf."), ex, MessageBoxButtons.OK, ExtendedMessageBoxIcon.Exclamation)
         End Try
