@@ -353,6 +353,11 @@ Partial Friend Class frmTempoArrivo
             End If
         End If
 
+        ' A status picked by hand other than PAR, CLA or GAR is kept; otherwise the rules above decide.
+        Select Case intStato
+            Case Enums.TypeSituazione.PAR, Enums.TypeSituazione.CLA, Enums.TypeSituazione.GAR
+                intStato = GetStato(CmbSituazione.SelectedIndex)
+        End Select
         Atleta.Situazione = intStato
 
         Atleta.TempoArrivo = Utils.Instance.StringToTs(TxtArrivo.Text)
