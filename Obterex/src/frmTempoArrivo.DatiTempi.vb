@@ -100,6 +100,7 @@ Partial Friend Class frmTempoArrivo
             TxtAltrePenalita.Text = "0"
             TxtMinutiTempoLimite.Text = "0"
             TxtPenalitaTempo.Text = "0"
+            Percorso = Nothing
             CaricaCategoria(at.Categoria)
             ' Percorso is set only by CaricaCategoria. When the category or course is missing, a
             ' message has already been shown and the controls stay disabled.
@@ -285,9 +286,11 @@ Partial Friend Class frmTempoArrivo
         On Error GoTo L0
 
         ' Input typed without separators is read as H MM SS digits. For example, "10532" becomes
-        ' 1, 05 and 32 joined by strSeparatore. The split is built for exactly five digits.
+        ' 1, 05 and 32 joined by strSeparatore. Five or six digits are accepted; fewer are refused.
         If Not TxtArrivo.Text.Contains(":") And Not TxtArrivo.Text.Contains(".") Then
-            TxtArrivo.Text = Microsoft.VisualBasic.Left(TxtArrivo.Text, 1) & strSeparatore & Mid(TxtArrivo.Text, 2, 2) & strSeparatore & Microsoft.VisualBasic.Right(TxtArrivo.Text, 2)
+            Dim Lung As Int32 = TxtArrivo.Text.Length
+            If Lung > 0 AndAlso Lung < 5 Then Err.Raise(5)
+            TxtArrivo.Text = Microsoft.VisualBasic.Left(TxtArrivo.Text, Math.Max(Lung - 4, 1)) & strSeparatore & Mid(TxtArrivo.Text, Math.Max(Lung - 3, 2), 2) & strSeparatore & Microsoft.VisualBasic.Right(TxtArrivo.Text, 2)
         End If
 
         TempoTempo = Engine.Utils.Instance.StringToTs(TxtPartenza.Text)
@@ -366,7 +369,7 @@ L0:
         If Atleta Is Nothing Then Exit Sub
         ' The dialog starts from the current label texts. Only on OK are they replaced and the net
         ' time recomputed.
-        Dim FrmPenalita As New FrmPenalita(lblPenalita.Text, lblAbbuono.Text, lblAttraversamenti.Text)
+        Using FrmPenalita As New FrmPenalita(lblPenalita.Text, lblAbbuono.Text, lblAttraversamenti.Text)
         Dim ris As DialogResult = FrmPenalita.ShowDialog
         If ris <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         lblPenalita.Text = FrmPenalita.Penalita
@@ -375,6 +378,7 @@ L0:
         ShowHidePenalita(True)
         BlnModifica = True
         CalcolaTempoFinale()
+        End Using
     End Sub
   
 
