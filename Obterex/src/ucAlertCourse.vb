@@ -127,9 +127,18 @@ Public Class ucAlertCourse
     Sub Clear()
         Dim temp As Control = lblNome
         Dim temp1 As Control = picStart
+        Dim removed As New System.Collections.Generic.List(Of Control)
+        For Each c As Control In Me.Controls
+            If c IsNot temp AndAlso c IsNot temp1 Then removed.Add(c)
+        Next
         Me.Controls.Clear()
         Me.Controls.Add(temp)
         Me.Controls.Add(temp1)
+        For Each c As Control In removed
+            Dim f As Font = If(TypeOf c Is Label AndAlso c.Name.StartsWith("text"), c.Font, Nothing)
+            c.Dispose()
+            If f IsNot Nothing Then f.Dispose()
+        Next
     End Sub
 
 
