@@ -88,7 +88,7 @@ Public Class ucAtletaStaffetta
     Private Sub cmdDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDown.Click
         If Staffetta Is Nothing Or Atleta Is Nothing Then Exit Sub
         Dim index As Integer = Staffetta.Atleti.IndexOf(Atleta.MyId)
-        If index >= Staffetta.Atleti.Count - 1 Then Exit Sub
+        If index < 0 OrElse index >= Staffetta.Atleti.Count - 1 Then Exit Sub
         Staffetta.Atleti.RemoveAt(index)
         ' Removing first shifts the next runner into this index, so the swap is made with the
         ' runner below before the index moves on.
@@ -191,6 +191,7 @@ Public Class ucAtletaStaffetta
         Dim oldC As String = Atleta.Categoria
         Dim frm As frmModificaAtleti = New frmModificaAtleti(Atleta, False, True)
         frm.ShowDialog()
+        frm.Dispose()
         ' The dialog can change the category, so it is put back and the fee is worked out again
         ' for the restored category.
         If oldC <> Atleta.Categoria Then
