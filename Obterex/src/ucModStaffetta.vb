@@ -28,12 +28,12 @@ Public Class ucModStaffetta
     Public Percorso As String
 
     ''' <summary>
-    ''' Header fields are filled only when this slot already holds a runner; the details panel is
+    ''' Header fields are filled only when a master runner is given; the details panel is
     ''' refreshed either way.
     ''' </summary>
     Public Sub ImpostaAtletaMaster(ByVal atleta As Dati.DatiAtleta)
 
-        If Me.Atleta IsNot Nothing Then
+        If atleta IsNot Nothing Then
             Pettorale = atleta.Pettorale
             Tempo = atleta.TempoPartenza
 
@@ -46,7 +46,7 @@ Public Class ucModStaffetta
             lblPartenza.Text = Utils.Instance.TsToString(atleta.TempoPartenza)
         End If
 
-        VisualizzaAtleta(atleta)
+        VisualizzaAtleta(Me.Atleta)
 
     End Sub
 
@@ -97,6 +97,7 @@ Public Class ucModStaffetta
 
         Staffetta.Atleti.Add(idAtleta)
         Me.Atleta = atleta
+        VisualizzaAtleta(Me.Atleta)
     End Sub
 
     Private Sub Box_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
