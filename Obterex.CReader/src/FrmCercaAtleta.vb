@@ -79,6 +79,7 @@ Public Class FrmCercaAtleta
             txtCategoria.Text = ""
             TxtNome.Text = ""
             TxtSocieta.Text = ""
+            Atleta = Nothing
             InProgress = False
             Exit Sub
         End If
@@ -94,6 +95,7 @@ Public Class FrmCercaAtleta
             txtCategoria.Text = ""
             TxtNome.Text = ""
             TxtSocieta.Text = ""
+            Atleta = Nothing
             InProgress = False
             Exit Sub
         End If
