@@ -112,7 +112,10 @@ Partial Friend Class FrmMain
 			' loaded.
 			If IsLockFile(StrPercorsoFile) Then
 				Dim fml As New frmMessaggioLock
-				If fml.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+				If fml.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+					If Not String.IsNullOrEmpty(CurrentFile) Then LockFile(CurrentFile)
+					Return
+				End If
 			End If
 			
 			' The open project is closed before a new FileReader replaces FileGara.
