@@ -300,6 +300,10 @@ Partial Friend Class FrmMain
 
         Catch ex As Exception
             fdlg.Close()
+            Try
+                IO.File.Delete(fileTemp)
+            Catch
+            End Try
 
             AddLog(LM.T("Errore Apertura file WebServer: ") & ex.Message, Color.Red, True, False)
 
@@ -340,6 +344,10 @@ Partial Friend Class FrmMain
 
     Private Sub DownloadWebServerCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)
         If e.Error IsNot Nothing Then
+            Try
+                IO.File.Delete(TempFileWebServer)
+            Catch
+            End Try
             AddLog(LM.T("Errore Apertura file WebServer: ") & e.Error.Message, Color.Red, True, False)
 
             If IO.File.Exists(ServerFile) Then
@@ -409,6 +417,7 @@ Partial Friend Class FrmMain
         ' the status, so later records for that card find the athlete already moved on and leave
         ' it alone.
         For Each Tempo In FileGara.Dati
+            If Tempo.Disable Then Continue For
             For Each Atleta In Gara.Atleti.Values
                 If Atleta.CalleRo = Tempo.Callero Then
                     If Atleta.Situazione = TypeSituazione.PAR OrElse Atleta.Situazione = TypeSituazione.GAR Then
@@ -441,6 +450,7 @@ Partial Friend Class FrmMain
 
         If CustomQR Then
             Dim atleta = GetAtletaFromScarico(tempi)
+            imgQR = Nothing
             If atleta IsNot Nothing Then
                 Try
                     ' Cleared first so a failed image build leaves no QR rather than the previous
