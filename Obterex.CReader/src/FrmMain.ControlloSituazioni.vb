@@ -425,7 +425,7 @@ Partial Friend Class FrmMain
 
         'Segno le lanterne obbligatorie passate
         For i = 0 To CShort(percorso.NumeroPunti - 1)
-            For n = 0 To CShort(percorso.NumeroPunti - 1)
+            For n = 0 To CShort(tempi.NumeroPunzonature - 1)
                 If tempi.CodicePunto(n) = percorso.SequenzaPunti(i) Then
                     arrayObbligatori(i) = True
                 End If
