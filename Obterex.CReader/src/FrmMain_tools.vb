@@ -596,7 +596,7 @@ Partial Class FrmMain
     Private Sub FormVerificaClosed(sender As Object, e As EventArgs)
         FormVerifica = Nothing
     End Sub
-    Private Sub TestPercorsiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TestPercorsiToolStripMenuItem.Click
+    Private Async Sub TestPercorsiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TestPercorsiToolStripMenuItem.Click
         '/// Carico il file percorsi
         ApriFileSymbols(FileGara.FilePercorsi)
 
@@ -621,7 +621,7 @@ Partial Class FrmMain
 
             CheckAllenamento(tempi)
             ' Waits 3 s between cards so each result can be seen before the next.
-            Thread.Sleep(3000)
+            Await System.Threading.Tasks.Task.Delay(3000)
         Next
 
     End Sub
