@@ -43,8 +43,10 @@ Public Class FrmWebServer
         ' Only errors raised before the request starts, such as a malformed address, land here;
         ' network failures arrive in e.Error.
         Try
-            wc.DownloadFileAsync(New System.Uri(descargaOK), Me.TempFile)
+            wc.DownloadFileAsync(New System.Uri(descargaOK), Me.TempFile, Me.TempFile)
         Catch ex As Exception
+            wc.Dispose()
+            System.IO.File.Delete(Me.TempFile)
             Me.lblTest.Text = LM.T("Errore collegamento: {0}", ex.Message)
             Me.lblTest.ForeColor = Color.DarkRed
         End Try
@@ -63,6 +65,8 @@ Public Class FrmWebServer
             End If
             Me.lblTest.ForeColor = Color.DarkRed
         End If
+        DirectCast(sender, System.Net.WebClient).Dispose()
+        System.IO.File.Delete(CStr(e.UserState))
     End Sub
 
     Private Sub FrmWebServer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
