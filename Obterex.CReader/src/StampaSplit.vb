@@ -107,7 +107,7 @@ Public Class StampaSplit
     If F58 Then ColBase = 2
 
     Dim fontI5 As New Font("Arial", 3.52F, FontStyle.Regular, GraphicsUnit.Millimeter)
-    Dim fontI6 As New Font("Arial", CInt(IIf(F58, 2.6, 3)), FontStyle.Regular, GraphicsUnit.Millimeter)
+    Dim fontI6 As New Font("Arial", CType(IIf(F58, 2.6, 3), Single), FontStyle.Regular, GraphicsUnit.Millimeter)
     Dim fontB6 As New Font("Arial", 3.0F, FontStyle.Bold, GraphicsUnit.Millimeter)
     Dim fontI65 As New Font("Arial", 2.3F, FontStyle.Bold, GraphicsUnit.Millimeter)
     Dim fontI65N As New Font("Arial", 2.3F, FontStyle.Regular, GraphicsUnit.Millimeter)
@@ -809,7 +809,7 @@ Public Class StampaSplit
     Else
       isAtleta = False
     End If
-    StampaIntestazione(e.Graphics, Gara, Logo)
+    StampaIntestazione(e.Graphics, Gara, If(Impostazioni.UsaLogo, Logo, Nothing))
 
     UpdatePartenza(Tempi, Atleta, tempoPartenzaGara)
     e.Graphics.DrawString(Impostazioni.Traduci("Card"), fontI9, System.Drawing.Brushes.Black, 12, 23)
@@ -1061,7 +1061,7 @@ Public Class StampaSplit
           e.Graphics.DrawString(Impostazioni.Traduzioni("Situazione") & ": ", fontI55, Brushes.Black, OffsetX, OffsetY)
           colDD = IIf(Impostazioni.StampaColori, Brushes.Red, Brushes.Black)
           e.Graphics.DrawString(Impostazioni.Traduzioni("PE - Punzonatura Errata"), fontB55, colDD, OffsetX, OffsetY + 4)
-          If Not String.IsNullOrEmpty(stringaErrore) Then e.Graphics.DrawString(stringaErrore, fontI55, Brushes.Black, 15, OffsetY + 4)
+          If Not String.IsNullOrEmpty(stringaErrore) Then e.Graphics.DrawString(stringaErrore, fontI55, Brushes.Black, 15, OffsetY + 8)
 
       End Select
 
@@ -1073,7 +1073,7 @@ Public Class StampaSplit
       End If
 
       If Gara IsNot Nothing AndAlso Gara.TipoGara = TypeGara.Staffetta Then
-        If Atleta IsNot Nothing AndAlso Atleta.Frazione > 1 AndAlso Atleta.TempoPartenza.TotalSeconds = 0 Then
+        If Atleta IsNot Nothing AndAlso Atleta.Frazione > 1 AndAlso Atleta.TempoPartenza.TotalSeconds = 0 AndAlso Not Atleta.StaffettaLancio Then
           colDD = IIf(Impostazioni.StampaColori, Brushes.Red, Brushes.Black)
           e.Graphics.DrawString(Impostazioni.Traduci("TEMPO PARTENZA NON PRESENTE"), fontI5, colDD, 120, OffsetY + 8)
         End If
@@ -1091,7 +1091,7 @@ Public Class StampaSplit
 
     ' Battery and birthday blocks share the 118 mm band. Battery starts at x = 160 mm (plus 10
     ' mm), birthday at x = 5 mm.
-    StampaBattery(e.Graphics, Tempi, 160, 118)
+    If Impostazioni.StampaBatteria Then StampaBattery(e.Graphics, Tempi, 160, 118)
     StampaCompleanno(e.Graphics, Atleta, 118)
 
     If Impostazioni.UseMsgCustom Then
@@ -1188,7 +1188,7 @@ Public Class StampaSplit
     ' measured from race start plus athlete start.
     For i = 0 To tempi.NumeroPunzonatureEx - 1
 
-      atleta.CodicePunto(i) = tempi.CodicePunto(i)
+      atleta.CodicePunto(i) = tempi.CodicePuntoEx(i)
       atleta.TempoSplit(i) = CalcolaIntermedio(tempi.TempoSplitEx(i), TempoPartenzaGara, atleta.TempoPartenza)
 
     Next i
@@ -1968,7 +1968,7 @@ Public Class StampaSplit
     ElseIf att.Punto2Finish AndAlso indicePunto1 >= 0 Then
       Return tempi.TempoFinale - tempi.TempoSplitEx(indicePunto1)
     ElseIf (indicePunto1 >= 0) AndAlso (indicePunto2 >= 0) Then
-      Return tempi.TempoSplit(indicePunto2) - tempi.TempoSplit(indicePunto1)
+      Return tempi.TempoSplitEx(indicePunto2) - tempi.TempoSplitEx(indicePunto1)
     Else
       ' If either point is missing, zero is returned, so nothing is deducted.
       Return New TimeSpan(0, 0, 0)
@@ -1981,7 +1981,7 @@ Public Class StampaSplit
   ''' </summary>
   Private Function TempoAttraversamentoNT(att As DatiAttraversamento, tempi As DatiSITempi) As TimeSpan
     ' Parte dal punto2
-    If att.Punto1Start AndAlso (tempi.NumeroPunzonatureEx > 0) AndAlso (tempi.CodicePuntoEx(0) = att.Punto2Ex) Then Return tempi.TempoSplit(0)
+    If att.Punto1Start AndAlso (tempi.NumeroPunzonatureEx > 0) AndAlso (tempi.CodicePuntoEx(0) = att.Punto2Ex) Then Return tempi.TempoSplitEx(0)
 
     ' When the card has no punches this is −1, and the loop below does not run.
     Dim maxIndex As Integer = tempi.NumeroPunzonatureEx - 1
