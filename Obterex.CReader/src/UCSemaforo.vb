@@ -62,6 +62,9 @@ Friend Class UCSemaforo
                 g.FillEllipse(pennello, colorira)
                 g.DrawEllipse(p, colorira)
             Next
+            p.Dispose()
+            back.Dispose()
+            pennello.Dispose()
             g.Flush()
 
             g.Dispose()
