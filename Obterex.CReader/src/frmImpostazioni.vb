@@ -94,7 +94,9 @@ Friend Class FrmImpostazioni
             ' saving.
             FrmMain.blnFileModificato = True
 
-            FrmMain.Stato = FrmMain.ReaderStato.FileAperto
+            If FrmMain.Stato <> FrmMain.ReaderStato.Connesso Then
+                FrmMain.Stato = FrmMain.ReaderStato.FileAperto
+            End If
             FrmMain.AbilitaMenu()
             FrmMain.blnFileModificato = True
             Me.Close()
@@ -253,14 +255,12 @@ Friend Class FrmImpostazioni
         End If
     End Function
 
-    Private Sub OptFile_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OptFile.CheckedChanged
-        If eventSender.Checked Then
-            If OptFile.Checked = True Then
-                OptOraObterex.Enabled = True
-            Else
-                If OptOraObterex.Checked = True Then OptOraManuale.Checked = True
-                OptOraObterex.Enabled = False
-            End If
+    Private Sub OptFile_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OptFile.CheckedChanged, optWebServer.CheckedChanged
+        If OptFile.Checked OrElse optWebServer.Checked Then
+            OptOraObterex.Enabled = True
+        Else
+            If OptOraObterex.Checked = True Then OptOraManuale.Checked = True
+            OptOraObterex.Enabled = False
         End If
 
     End Sub
