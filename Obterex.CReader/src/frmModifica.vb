@@ -87,6 +87,7 @@ Public Class FrmModifica
             Dim fdup As New FrmCardDoppia(Gara, duplicati)
             fdup.ShowDialog()
             AB = fdup.Atleta
+            fdup.Dispose()
         End If
 
         If AB Is Nothing Then
