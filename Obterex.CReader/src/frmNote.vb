@@ -83,7 +83,7 @@ Public Class frmNote
     Private Sub cmdPdf_Click(sender As Object, e As EventArgs) Handles cmdPdf.Click
         ' No file means no note has been saved for this event yet.
         If IO.File.Exists(Me.File) = False Then
-            MessageBox.Show(LM.T("Lista note vuota.", "", MessageBoxButtons.OK, MessageBoxIcon.Information))
+            MessageBox.Show(LM.T("Lista note vuota."), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
         Try
