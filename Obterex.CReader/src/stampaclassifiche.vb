@@ -44,7 +44,7 @@ Public Class StampaClassifiche
       Dim pos As Integer = IIf(F58,2,5)
       Dim fntTprg As New Font("Arial", 3.52, FontStyle.Regular, GraphicsUnit.Millimeter)
       Dim fntTprgB As New Font("Arial", 3.52, FontStyle.Bold, GraphicsUnit.Millimeter)
-      Dim fntNome As New Font("Arial", CInt(IIf(F58,2.6,3)), FontStyle.Regular, GraphicsUnit.Millimeter)
+      Dim fntNome As New Font("Arial", CSng(IIf(F58,2.6,3)), FontStyle.Regular, GraphicsUnit.Millimeter)
       Dim fntCognomeB As New Font("Arial", 3.00, FontStyle.Bold, GraphicsUnit.Millimeter)
       Dim fntSocieta As New Font("Arial", 2.3, FontStyle.Bold, GraphicsUnit.Millimeter)
       Dim fntlogo As New Font("Arial", 2.3, FontStyle.Regular, GraphicsUnit.Millimeter)
@@ -61,7 +61,7 @@ Public Class StampaClassifiche
       
       For each cat As DatiCategoria in Gara.Categorie.Values
           ' A Nothing category ends the page, skipping all later categories.
-          If cat is Nothing then Return
+          If cat is Nothing then Exit For
           ' Reference comparison: only the exact instance passed to Stampa is printed.
           If Not(Categoria is Nothing) AndAlso Not(Categoria Is cat ) then Continue For
               offsetY = offsetY + 5
@@ -87,6 +87,8 @@ Public Class StampaClassifiche
                   offsetY = offsetY + 6
               Next
       Next    
+      fntTprg.Dispose() : fntTprgB.Dispose() : fntNome.Dispose() : fntCognomeB.Dispose() : fntSocieta.Dispose()
+      fntlogo.Dispose() : fntTitolo.Dispose() : fntTitoloB.Dispose() : fntNote.Dispose() : fntFooter.Dispose()
   End Sub
   
 Private Sub StampaIntestazioneMini(g As Graphics, gara As DatiGara, logo As Image, ByRef offsetY As Single)
@@ -103,8 +105,8 @@ Private Sub StampaIntestazioneMini(g As Graphics, gara As DatiGara, logo As Imag
       End Try
       Dim pos As Integer = IIF(F58,2,5)
       Dim fntTitolo As New Font("Arial", 3.5, FontStyle.Regular, GraphicsUnit.Millimeter)
-      Dim fntGara As New Font("Arial", CInt(IIf(F58,2.82,3.17)), FontStyle.Regular, GraphicsUnit.Millimeter)
-      Dim fntNome As New Font("Arial", CInt(IIf(F58,2,3.17)), FontStyle.Bold, GraphicsUnit.Millimeter)
+      Dim fntGara As New Font("Arial", CSng(IIf(F58,2.82,3.17)), FontStyle.Regular, GraphicsUnit.Millimeter)
+      Dim fntNome As New Font("Arial", CSng(IIf(F58,2,3.17)), FontStyle.Bold, GraphicsUnit.Millimeter)
       Dim fntInfoGara As New Font("Arial", 2.82, FontStyle.Italic, GraphicsUnit.Millimeter)
       Dim strTemp as string
       strTemp = Obterex.CReader.FrmMain.Impostazioni.Traduci("CLASSIFICA")
@@ -118,6 +120,7 @@ Private Sub StampaIntestazioneMini(g As Graphics, gara As DatiGara, logo As Imag
           g.DrawString(strTemp, fntInfoGara, Brushes.Black, pos, offsetY)
           offsetY = offsetY + 3.3
       End If
+      fntTitolo.Dispose() : fntGara.Dispose() : fntNome.Dispose() : fntInfoGara.Dispose()
   End Sub
   
   
