@@ -264,8 +264,8 @@ Public Class Description
       Case 10009 : descr = LMD.T("{0}{1} ultimo punto-arrivo", punto.Dim1, IIf(punto.Dim1.Contains("m"), "", " m"))
       Case 10010 : descr = LMD.T("{0}{1} ultimo punto-arrivo", punto.Dim1, IIf(punto.Dim1.Contains("m"), "", " m"))
 
-      Case 10011 : descr = "Attraversamento obbligatorio"
-      Case 10012 : descr = "Passaggio obbligatorio (in area proibita)"
+      Case 10011 : descr = LMD.T("Attraversamento obbligatorio")
+      Case 10012 : descr = LMD.T("Passaggio obbligatorio (in area proibita)")
       Case 10013 : descr = LMD.T("Distanza triangolo partenza {0}{1}", punto.Dim1, IIf(punto.Dim1.Contains("m"), "", " m"))
 
     End Select
