@@ -106,11 +106,12 @@ Public Class FrmPercorsi
   End Sub
 
   Private Sub Griglia_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles Griglia.CellClick
-    If e.ColumnIndex = 1 Then
-      Dim s As New frmSelPunti(Doc)
-      If s.ShowDialog() = DialogResult.OK Then
-        Griglia(0, e.RowIndex).Value = s.Punto.Name
-      End If
+    If e.ColumnIndex = 1 AndAlso e.RowIndex >= 0 Then
+      Using s As New frmSelPunti(Doc)
+        If s.ShowDialog() = DialogResult.OK Then
+          Griglia(0, e.RowIndex).Value = s.Punto.Name
+        End If
+      End Using
     End If
   End Sub
 
@@ -187,8 +188,9 @@ Public Class FrmPercorsi
                                                              per.Name,
                                                              per.Lenght,
                                                              per.Climb, False, "", "", "", False)
-    Dim frm As New FrmAnteprima(img)
-    frm.ShowDialog()
+    Using frm As New FrmAnteprima(img)
+      frm.ShowDialog()
+    End Using
   End Sub
 
   Private Sub FrmModificaGara_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
