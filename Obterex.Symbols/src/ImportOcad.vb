@@ -12,12 +12,23 @@ Public Class ImportOcad
 	Private PuntiExtra As New Dictionary(Of String, DatiPunto)
 	Private ControlPoints As List(Of OcadControlPoint)
 	Private Arrivi As New Dictionary(Of String, DatiPunto)
+	Private NomiUsati As New List(Of String)
+
+	Private Function NomeLibero(ByVal prefisso As String, ByVal numero As Integer) As String
+		Dim nome As String = String.Format("{0}{1}", prefisso, numero)
+		While NomiUsati.Contains(nome)
+			numero += 1
+			nome = String.Format("{0}{1}", prefisso, numero)
+		End While
+		NomiUsati.Add(nome)
+		Return nome
+	End Function
 
 	Public Shared ReadOnly Instance As New ImportOcad
 
 	Public Sub ImportaOcad(ByVal symFile As FileSymbols, ByVal file As String)
 		' Clearing here means special, extra and finish points are numbered again from 1 for
-		' each imported file.
+		' each imported file, skipping names already used by existing points.
 		Cambi.Clear()
 		Arrivi.Clear()
 		PuntiExtra.Clear()
@@ -31,6 +42,10 @@ Public Class ImportOcad
 				symFile.Courses.Clear()
 			End If
 		End If
+		NomiUsati.Clear()
+		For Each pEsistente As DatiPunto In symFile.Points
+			NomiUsati.Add(pEsistente.Name)
+		Next
 
 		Dim f As New OcadFile(file)
 		Try
@@ -848,12 +863,11 @@ Public Class ImportOcad
 		Return 1003
 	End Function
 	''' <summary>
-	''' Only the "12." prefix is removed. Text starting with "13." reaches ConvertTo with its
-	''' prefix still in place.
+	''' Both the "12." and the "13." prefixes are removed before ConvertTo.
 	''' </summary>
 	Private Function GetImmagineColonnaH(ByVal text As String) As Integer
 
-		Dim iTipoCl As Integer = Utils.Instance.ConvertTo(text.Replace("12.", ""), -1)
+		Dim iTipoCl As Integer = Utils.Instance.ConvertTo(text.Replace("12.", "").Replace("13.", ""), -1)
 
 		Select Case iTipoCl
 			Case 1
@@ -865,9 +879,9 @@ Public Class ImportOcad
 			Case 4
 				Return 903
 			Case Else
-				' Values above 100 use the same keys as the "11." table, so the full text goes
-				' on to GetImmagineColonnaG12.
-				If iTipoCl > 100 Then Return GetImmagineColonnaG12(text)
+				' Values above 100 use the same keys as the "11." table, so the text, with a
+				' "13." prefix read as "12.", goes on to GetImmagineColonnaG12.
+				If iTipoCl > 100 Then Return GetImmagineColonnaG12(text.Replace("13.", "12."))
 
 		End Select
 
@@ -1286,7 +1300,7 @@ Public Class ImportOcad
 
 	''' <summary>
 	''' Creates one point per instruction type, shared by every course. Names follow creation
-	''' order: the first type used is S1, the second S2. ImgA stores the enum value itself.
+	''' order, skipping names in use: the first type used is S1, the second S2. ImgA stores the enum value itself.
 	''' </summary>
 	Private Function GetPuntoSpeciale(ByVal type As TypeIstruzioniSpeciali) As DatiPunto
 		Dim p As DatiPunto = Nothing
@@ -1294,7 +1308,7 @@ Public Class ImportOcad
 			Return p
 		Else
 			p = New DatiPunto
-			p.Name = String.Format("S{0}", Cambi.Count + 1)
+			p.Name = NomeLibero("S", Cambi.Count + 1)
 			p.ImgA = type
 			p.Type = TypePunto.Special
 			p.Dim1 = "0"
@@ -1340,7 +1354,7 @@ Public Class ImportOcad
 				p.Type = TypePunto.Finish
 				' Count includes plain finishes. If one plain finish already exists, the first
 				' finish reached through a marker is named AS2.
-				p.Name = String.Format("AS{0}", Arrivi.Count + 1)
+				p.Name = NomeLibero("AS", Arrivi.Count + 1)
 				' Funnel tapes on the marked control pick a different image, and its route
 				' length becomes Dim1.
 				If pOcad.isFunnelTapes Then
@@ -1357,14 +1371,14 @@ Public Class ImportOcad
 	End Function
 	''' <summary>
 	''' Creates one extra point per control and marker pair, named X1, X2 and so on in creation
-	''' order. Courses that repeat the same pair reuse the same point.
+	''' order, skipping names in use. Courses that repeat the same pair reuse the same point.
 	''' </summary>
 	Private Function AggiungiPuntiExtra(ByVal controlA As Impex.OcadCourse.Element, ByVal controlTratto As Impex.OcadCourse.Element) As String
 		Dim code As String = String.Format("{0}{1}", controlA.value, controlTratto.value)
 		If PuntiExtra.ContainsKey(code) Then Return PuntiExtra(code).Name
 
 		Dim ex As New DatiPunto
-		ex.Name = String.Format("X{0}", PuntiExtra.Count + 1)
+		ex.Name = NomeLibero("X", PuntiExtra.Count + 1)
 		ex.Type = TypePunto.Special
 		ex.ImgA = 10001
 
