@@ -37,8 +37,9 @@ Public Class LDImage
     Public Function CreaLista(fl As FileSymbols, categoria As String) As String
 
         ' GetTempFileName creates an empty .tmp file on disk. The .png path from ChangeExtension
-        ' is a separate file, so the .tmp file stays behind.
+        ' is a separate file, so the .tmp file is deleted first.
         Dim path As String = IO.Path.GetTempFileName()
+        IO.File.Delete(path)
         path = IO.Path.ChangeExtension(path, "png")
 
         Using bmp As Bitmap = Me.CreaImmagine(fl, categoria)
@@ -55,6 +56,7 @@ Public Class LDImage
     Public Function CreaLista(bmp As Bitmap) As String
 
         Dim path As String = IO.Path.GetTempFileName()
+        IO.File.Delete(path)
         path = IO.Path.ChangeExtension(path, "png")
         bmp.Save(path, Imaging.ImageFormat.Png)
 
@@ -79,7 +81,7 @@ Public Class LDImage
 
         Dim list As List(Of DatiPunto) = per.GetPoints(fl.Points)
 
-        Return Me.CreaImmagine(list, fl.ListType, fl.Description, categoria, per.Lenght, per.Climb, cat.UseText)
+        Return Me.CreaImmagine(list, fl.ListType, fl.Description, categoria, per.Lenght, per.Climb, testuale:=cat.UseText)
 
     End Function
 
@@ -306,9 +308,10 @@ Public Class LDImage
                 g.DrawString(punto.Dim2, Me.FontBox2, Brushes.Black, 500 + w + (w - sz.Width) / 2, y + h + (h - sz.Height) / 2)
 
                 If punto.Dimension = TypeDimensioni.AltezzaPendio Then
-                    Dim p As Pen = New Pen(Color.Black, 2)
-                    ' The diagonal runs from the bottom-left to the top-right of column F.
-                    g.DrawLine(p, 500, y + PIXEL_BOX, 600, y)
+                    Using p As Pen = New Pen(Color.Black, 2)
+                        ' The diagonal runs from the bottom-left to the top-right of column F.
+                        g.DrawLine(p, 500, y + PIXEL_BOX, 600, y)
+                    End Using
                 End If
 
         End Select
@@ -466,9 +469,9 @@ Public Class LDImage
         Dim sz As SizeF
         sz = g.MeasureString(text, f)
 
-        ' The fallback threshold is 800 px whatever w is, so in the 600 px point area text between
-        ' 600 and 800 px wide keeps the large font.
-        If sz.Width > 800 Then
+        ' The fallback threshold is the area width w, so text wider than its area switches to the
+        ' smaller font.
+        If sz.Width > w Then
             sz = g.MeasureString(text, Font1B)
             f = Font1B
         End If
