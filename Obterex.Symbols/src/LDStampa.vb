@@ -253,11 +253,15 @@ Public Class LDStampa
         End If
         Dim h As Single = w * bmp.Height / bmp.Width
         e.Graphics.DrawImage(bmp, x, y, w, h)
-        e.Graphics.DrawRectangle(New Pen(Color.Black, 0.5), x, y, w, h)
+        bmp.Dispose()
+        Using bordo As New Pen(Color.Black, 0.5)
+            e.Graphics.DrawRectangle(bordo, x, y, w, h)
+        End Using
 
         Dim font As Font = New Font("Arial", 7)
         ' y = h + 5 puts the footer directly under the sheet, because the sheet starts at y = 5.
         e.Graphics.DrawString("www.listedescrittive.example", font, Brushes.Black, x, h + 5)
+        font.Dispose()
 
         e.HasMorePages = False
     End Sub
