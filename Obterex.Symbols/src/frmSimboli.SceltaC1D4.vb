@@ -250,6 +250,9 @@ Partial Friend Class frmSimboli
                 Case 16
                     punti.ImgE.Image = My.Resources.Resources.bmp116
                     punti.SelectE = 116
+                Case 17
+                    punti.ImgE.Image = My.Resources.Resources.bmp117
+                    punti.SelectE = 117
             End Select
         End If
     End Sub
@@ -545,6 +548,12 @@ Partial Friend Class frmSimboli
                 Case 12
                     punti.ImgE.Image = My.Resources.Resources.bmp412
                     punti.SelectE = 412
+                Case 13
+                    punti.ImgE.Image = My.Resources.Resources.bmp413
+                    punti.SelectE = 413
+                Case 14
+                    punti.ImgE.Image = My.Resources.Resources.bmp414
+                    punti.SelectE = 414
             End Select
         End If
     End Sub
