@@ -173,6 +173,9 @@ Partial Friend Class frmSimboli
                 Case 23
                     Punti.ImgE.Image = My.Resources.bmp523
                     Punti.SelectE = 523
+                Case 24
+                    Punti.ImgE.Image = My.Resources.bmp524
+                    Punti.SelectE = 524
             End Select
         End If
     End Sub
