@@ -43,9 +43,9 @@ Public Class FrmCercaAtleta
 
         If atx Is Nothing Then
             txtCategoria.Text = ""
-            ' Only the displayed card number is cleared; Card keeps the value passed in and is
+            ' The displayed card number stays as passed in; Card keeps that value and is
             ' still what gets assigned.
-            txtCalleRo.Text = ""
+            txtCalleRo.Text = Card
 
             TxtSocieta.Text = ""
             txtPettorale.Text = ""
