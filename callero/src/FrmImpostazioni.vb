@@ -209,16 +209,14 @@ Partial Friend Class FrmImpostazioni
 
     End Function
 
-    Private Sub OptFile_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OptFile.CheckedChanged
-        If eventSender.Checked Then
-            If OptFile.Checked Then
-                OptOraObterex.Enabled = True
-            Else
-                If OptOraObterex.Checked Then
-                    OptOraManuale.Checked = True
-                End If
-                OptOraObterex.Enabled = False
+    Private Sub OptFile_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OptFile.CheckedChanged, optWebServer.CheckedChanged
+        If OptFile.Checked OrElse optWebServer.Checked Then
+            OptOraObterex.Enabled = True
+        Else
+            If OptOraObterex.Checked Then
+                OptOraManuale.Checked = True
             End If
+            OptOraObterex.Enabled = False
         End If
     End Sub
 End Class
