@@ -300,14 +300,9 @@ Partial Friend Class FrmMain
         Dim tempo As Obterex.Engine.Dati.DatiSITempi = Nothing
         Try
             ' Marks the first record of this card that is still enabled as disabled, so the
-            ' reading about to be stored replaces it. The loop never assigns tempo, so a new
-            ' record is always created below.
-            For Each tempoVecchio As Obterex.Engine.Dati.DatiSITempi In FileGara.Dati
-                If tempoVecchio.Callero = lngNumero And Not tempoVecchio.Disable Then
-                    tempoVecchio.Disable = True
-                    Exit For
-                End If
-            Next
+            ' reading about to be stored replaces it. Shared and practice-course cards are left
+            ' alone. tempo is never assigned here, so a new record is always created below.
+            DisabilitaTempoVecchio(lngNumero)
 
             If tempo Is Nothing Then
                 tempo = New Obterex.Engine.Dati.DatiSITempi
@@ -345,11 +340,11 @@ Partial Friend Class FrmMain
 
 
             If Impostazioni.FinestraTest Then
-                Dim bytPunti As Byte
+                Dim bytPunti As Byte = tempo.NumeroPunzonature
                 TxtTest.Text = TxtTest.Text & "CALLERO: " & tempo.Callero.ToString() & vbCrLf
                 TxtTest.Text = TxtTest.Text & "TEMPO START : " & Obterex.Engine.Utils.Instance.TsToString(tempo.TempoPartenzaSportident) & vbCrLf
                 TxtTest.Text = TxtTest.Text & "TEMPO FINISH: " & Obterex.Engine.Utils.Instance.TsToString(tempo.TempoArrivoSportIdent) & vbCrLf
-                For i = 1 To bytPunti - 1
+                For i = 0 To bytPunti - 1
                     TxtTest.Text = TxtTest.Text & "PUNTO " & Trim(Str(i)) & ":" & tempo.CodicePunto(i).ToString() & " TEMPO: " & Obterex.Engine.Utils.Instance.TsToString(tempo.TempoSplit(i)) & vbCrLf
 
                 Next
@@ -652,11 +647,14 @@ Partial Friend Class FrmMain
             Return
         End If
 
-        ' For each record, only the first athlete with the same card is updated, and only while
+        ' For each enabled record, only the first athlete with the same card is updated, and only while
         ' that athlete is NessunaSituazione or Pronto. Once one record has set the situation,
         ' later records of the same card no longer change it.
         For Each tempo As Obterex.Engine.Dati.DatiSITempi In Me.FileGara.Dati
             'IMPORTANTE elaborare gli errori!!!
+            If tempo.Disable Then
+                Continue For
+            End If
             For Each Atleta As Obterex.Engine.Dati.DatiAtleta In Me.Gara.Atleti.Values
                 If Atleta.CalleRo = tempo.Callero Then
                     ' Stato CLA, ERR and MAN become the athlete's state. Any other value gives -1, a
