@@ -302,11 +302,11 @@ Partial Friend Class FrmMain
             AddLog(LM.T("Tempo: {0} Pos: {1}   ", Utils.Instance.TsToString(tempi.TempoFinale, Not tempi.TempoFinale.Milliseconds = 0), strPosizione), 0, Not Impostazioni.LogUnaRiga, Impostazioni.LogUnaRiga)
             Select Case situazione
                 Case SituazioneType.SituazioneCLA
-                    AddLog(LM.T("Situazione: CL - Classificato"), RGB(14, 127, 0))
+                    AddLog(LM.T("Situazione: CL - Classificato"), Color.FromArgb(14, 127, 0).ToArgb)
                 Case SituazioneType.SituazioneERR
-                    AddLog(LM.T("Situazione: PE - Punzonatura Errata") + GetStringaErrore(tempi), RGB(0, 106, 255))
+                    AddLog(LM.T("Situazione: PE - Punzonatura Errata") + GetStringaErrore(tempi), Color.FromArgb(0, 106, 255).ToArgb)
                 Case SituazioneType.SituazioneMAN
-                    AddLog(LM.T("Situazione: PM - Punzonatura Mancante") + GetStringaErrore(tempi), RGB(0, 106, 255))
+                    AddLog(LM.T("Situazione: PM - Punzonatura Mancante") + GetStringaErrore(tempi), Color.FromArgb(0, 106, 255).ToArgb)
             End Select
 
             If Impostazioni.NotificaNoleggioPopup AndAlso atleta.Noleggi(0) Then
@@ -449,7 +449,7 @@ Partial Friend Class FrmMain
         End If
 
         For indexPercorso = 0 To percorso.NumeroPunti - 1
-            For indexPunti = 0 To percorso.NumeroPunti - 1
+            For indexPunti = 0 To tempi.NumeroPunzonature - 1
                 If tempi.CodicePunto(indexPunti) = percorso.SequenzaPunti(indexPercorso) Then
                     puntimancanti(indexPercorso) = True
                 End If
