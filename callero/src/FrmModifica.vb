@@ -80,7 +80,7 @@ Public Class FrmModifica
 
         If attleta Is Nothing Then
             txtCategoria.Text = ""
-            txtNuovaCard.Text = ""
+            txtCardAttuale.Text = ""
             TxtSocieta.Text = ""
             txtPettorale.Text = ""
             Atleta = Nothing
