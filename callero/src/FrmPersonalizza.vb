@@ -15,7 +15,7 @@ Friend Class FrmPersonalizza
     ''' While the "Spegni stazione" message option is checked, the shutdown option cannot be
     ''' changed.
     ''' </summary>
-    Private Sub chkMessaggio_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkMessaggio.CheckStateChanged
+    Private Sub chkMessaggio_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkMessaggio.CheckedChanged
         If chkMessaggio.CheckState = CheckState.Checked Then
             chkSpegniInChiusura.Enabled = False
         Else
@@ -88,7 +88,6 @@ Friend Class FrmPersonalizza
         If TestNumero(txtFont.Text) Then FrmMain.LblMsg.Font = Microsoft.VisualBasic.Compatibility.VB6.FontChangeSize(FrmMain.LblMsg.Font, Int(CDbl(txtFont.Text)))
 
 
-        FrmMain.SalvaImpostazioniFileXML(Path.Combine(FrmMain.CartellaDati, "setting220.xml"))
         If chkRowLog.CheckState = CheckState.Checked Then
             FrmMain.Impostazioni.LogUnaRiga = True
         Else
@@ -197,6 +196,8 @@ Friend Class FrmPersonalizza
 
         FrmMain.Impostazioni.ExportCSV = chkExportCSV.Checked
         FrmMain.Impostazioni.FileCSV = txtFileCSV.Text
+
+        FrmMain.SalvaImpostazioniFileXML(Path.Combine(FrmMain.CartellaDati, "setting220.xml"))
 
         Me.Close()
     End Sub
