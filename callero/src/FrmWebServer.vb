@@ -33,10 +33,12 @@ Public Class FrmWebServer
         Try
             ' Only errors raised before the download starts, such as a malformed address, are
             ' caught here. Network errors arrive in e.Error.
-            w.DownloadFileAsync(New Uri(filepath), TempFile)
+            w.DownloadFileAsync(New Uri(filepath), TempFile, TempFile)
         Catch ex As Exception
             lblTest.Text = LM.T("Errore collegamento: {0}", ex.Message)
             lblTest.ForeColor = Color.DarkRed
+            w.Dispose()
+            File.Delete(TempFile)
         End Try
     End Sub
 
@@ -53,6 +55,10 @@ Public Class FrmWebServer
             lblTest.Text = LM.T("Server presente all'indirizzo '{0}'", Results.WebServer)
             lblTest.ForeColor = Color.DarkGreen
         End If
+        Dim tmp As String = TryCast(e.UserState, String)
+        If tmp IsNot Nothing Then File.Delete(tmp)
+        Dim client As WebClient = TryCast(sender, WebClient)
+        If client IsNot Nothing Then client.Dispose()
 
 
     End Sub
