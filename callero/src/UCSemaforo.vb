@@ -56,5 +56,6 @@ Friend Class UCSemaforo
         Led.Add(_Led_0)
         Led.Add(_Led_1)
         Led.Add(_Led_2)
+        UCSemaforo_Resize(Me, System.EventArgs.Empty)
     End Sub
 End Class
