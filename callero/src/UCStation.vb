@@ -51,7 +51,7 @@ Friend Class UCStation
     If Not FormInizializzato Then Exit Sub
 
     Dim station As Rectangle = GetDimStazione()
-    SetStationPosition(Card, station, X_CARD, Y_CARD, W_CARD, H_CARD)
+    SetStationPosition(Card, station, If(blnIn <> 0, X_CARD, X_CARD_OUT), Y_CARD, W_CARD, H_CARD)
 
     SetStationPosition(LedGiallo(0), station, X_LED1, Y_LED1, W_LED1, H_LED1)
     SetStationPosition(LedRosso(0), station, X_LED1, Y_LED1, W_LED1, H_LED1)
@@ -140,7 +140,7 @@ Friend Class UCStation
   Public Sub CardOut()
     If Card IsNot Nothing Then SetStationPosition(Card, GetDimStazione(), X_CARD_OUT, Y_CARD, W_CARD, H_CARD)
 
-    blnIn = True
+    blnIn = False
   End Sub
 
   Public Sub MostraFrecciaUP()
