@@ -580,12 +580,12 @@ Partial Friend Class FrmMain
         If (Not Me.Gara Is Nothing) Then
             If (Me.Gara.UsaPuntoFinish) Then
                 Dim tempoFinish As TimeSpan = Funzioni.GetTempo(tempi, Me.Gara.PuntoFinish)
-                tempoArrivoSportident = tempoFinish
+                tempoArrivoSportident = Me.GetFormato12(tempoFinish)
             Else
                 If (Me.Gara.UsaUltimoPuntoFinish) Then
                     If (tempi.NumeroPunzonature > 0) Then
                         Dim tempoFinish As TimeSpan = tempi.TempoSplit(tempi.NumeroPunzonature - 1)
-                        tempoArrivoSportident = tempoFinish
+                        tempoArrivoSportident = Me.GetFormato12(tempoFinish)
                     End If
                 End If
             End If
@@ -623,7 +623,7 @@ Partial Friend Class FrmMain
         Dim tempoPartenza, tempoSi As TimeSpan
 
         tempoPartenza = Me.GetFormato12(tempi.TempoPartenzaSportident)
-        tempoSi = GetFormato12(tempi.TempoSplit(indexPunto))
+        tempoSi = GetFormato12(tempi.TempoSplitEx(indexPunto))
 
         If tempoPartenza > tempoSi Then
             tempoSi = tempoSi.Add(New TimeSpan(12, 0, 0))
