@@ -57,7 +57,8 @@ Public Class frmTestWebServer
                     System.Threading.Thread.Sleep(500)
                 Loop
             Next
-        Loop
+            Application.DoEvents()
+        Loop While Me.Execute
     End Sub
 
     Private Sub AddLog(ByVal msg As String, Optional ByVal color As Integer = 0, Optional ByVal newline As Boolean = True, Optional ByVal usatab As Boolean = False)
