@@ -49,6 +49,7 @@ Public Class FrmCercaAtleta
             Dim frm As New FrmCardDoppia(Gara, lista)
             frm.ShowDialog()
             atl = frm.Atleta
+            frm.Dispose()
         End If
         If atl Is Nothing Then
             txtCategoria.Text = ""
