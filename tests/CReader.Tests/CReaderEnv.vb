@@ -78,9 +78,10 @@ Friend Module CReaderEnv
 
     ''' <summary>
     ''' A race saved as .og4: course A (31-32-33), category M21 on it, start 10:00; Rossi (bib 101)
-    ''' with card 123456, Verdi (102) with card 234567, Bianchi (103) with no card.
+    ''' with card 123456, Verdi (102) with card 234567, Bianchi (103) with no card. In a score race
+    ''' each control is worth 10 points.
     ''' </summary>
-    Friend Function NuovaGara() As String
+    Friend Function NuovaGara(Optional tipo As TypeGara = TypeGara.Normale) As String
         Dim file = Path.Combine(Root, Guid.NewGuid().ToString("N") & ".og4")
         Dim max = MyEngine.Instance.MaxAtleti
         MyEngine.Instance.MaxAtleti = 10
@@ -90,10 +91,12 @@ Friend Module CReaderEnv
         Dim g = p.Gara
         g.DescrizioneGara = "Prova"
         g.TempoPartenza = New TimeSpan(10, 0, 0)
+        g.TipoGara = tipo
         Dim per As New DatiPercorso With {.Nome = "A", .NumeroPunti = 3}
         per.SequenzaPunti(0) = 31
         per.SequenzaPunti(1) = 32
         per.SequenzaPunti(2) = 33
+        If tipo = TypeGara.Score Then per.PuntiScore = {10, 10, 10}
         g.AddPercorso(per)
         g.AddCategoria(New DatiCategoria With {.Nome = "M21", .Percorso = "A"})
         For Each a In {New DatiAtleta With {.Cognome = "Rossi", .Pettorale = 101, .CalleRo = 123456},

@@ -117,6 +117,11 @@ Public Class CReaderTests
         Return True
     End Function
 
+    Private Shared Function Annulla(d As Form) As Boolean
+        d.Close()
+        Return True
+    End Function
+
     <Fact>
     Public Sub FileNuovoApriSalvaDelleLetture()
         RunUi(Sub()
@@ -145,6 +150,52 @@ Public Class CReaderTests
                   letto.ApriFile(ord)
                   Assert.Empty(letto.Dati)
                   Assert.True(File.Exists(Path.Combine(f.CartellaBackup, Path.GetFileNameWithoutExtension(ord) & ".bak1")))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub InUnaGaraScoreContaOgniPunzonaturaDellaCard()
+        RunUi(Sub()
+                  Dim f = Principale()
+                  Apri(f, NuovoFileLetture(NuovaGara(Engine.Enums.TypeGara.Score)))
+                  ' 40 is no control of the course; 31, 32 and 33 come after it.
+                  Stazione("no=123456 start=10:00:00 finish=10:31:15 punches=40@10:02:00,31@10:05:00,32@10:12:30,33@10:20:00")
+                  f.MnuStazioneConnetti_Click(Nothing, EventArgs.Empty)
+                  Assert.True(Attendi(Function() Lettura(f, 123456)?.Stato = "CLA", 30), f.Log.Text)
+                  f.MnuStazioneChiudi_Click(Nothing, EventArgs.Empty)
+                  Assert.Equal(30, Lettura(f, 123456).Punti)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LaConfigurazioneConfermataDaConnessoLasciaLaStazioneConnessa()
+        RunUi(Sub()
+                  Dim f = Principale()
+                  Apri(f, NuovoFileLetture(NuovaGara()))
+                  Stazione()
+                  f.MnuStazioneConnetti_Click(Nothing, EventArgs.Empty)
+                  Using r As New Risponditore(Function(d) TypeOf d Is FrmImpostazioni AndAlso Conferma(DirectCast(d, FrmImpostazioni)))
+                      f.MnuModficaConfig_Click(Nothing, EventArgs.Empty)
+                  End Using
+                  Assert.Equal(FrmMain.ReaderStato.Connesso, f.Stato)
+                  Assert.True(f.MnuStazioneChiudi.Enabled)
+                  f.MnuStazioneChiudi_Click(Nothing, EventArgs.Empty)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ApriAnnullatoSuUnFileInUsoLasciaBloccatoIlFileAperto()
+        RunUi(Sub()
+                  Dim f = Principale()
+                  Dim aperto = NuovoFileLetture(Nothing)
+                  Apri(f, aperto)
+                  Dim inUso = NuovoFileLetture(Nothing)
+                  File.WriteAllText(inUso & ".lock", "1")
+                  Using r As New Risponditore(Function(d) SceltaFile(d, inUso) OrElse TypeOf d Is frmMessaggioLock AndAlso Annulla(d))
+                      f.MnuFileApri_Click(f.MnuFileApri, EventArgs.Empty)
+                  End Using
+                  Assert.EndsWith(Path.GetFileName(aperto), f.Text)
+                  Assert.True(File.Exists(aperto & ".lock"))
               End Sub)
     End Sub
 
