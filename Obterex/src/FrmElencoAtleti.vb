@@ -9,8 +9,11 @@ Partial Friend Class FrmElencoAtleti
     Private Sub Open()
         Try
             Dim doc As ExcelLibrary.CompoundDocumentFormat.CompoundDocument = ExcelLibrary.CompoundDocumentFormat.CompoundDocument.Open(Elenchi.Instance.FileAtleti)
-            LoadExcelSheets(doc)
-            doc.Close()
+            Try
+                LoadExcelSheets(doc)
+            Finally
+                doc.Close()
+            End Try
             doc = Nothing
         Catch ex As Exception
             ' Close raises FormClosing, which runs Save. Griglie is cleared first, so Save leaves
@@ -680,6 +683,7 @@ err_:
 
         page.Controls.Add(grid)
         Me.tabControlSheets.TabPages.Add(page)
+        Me.tabControlSheets.SelectedTab = page
         ' The new list becomes the target of the add, delete and import buttons.
         Me.IdGriglia = nome
         Me.Griglie.Item(nome) = grid
