@@ -254,6 +254,7 @@ Friend Class FrmElencoAtletiEx
 
         ' An .xls file is a compound document. The workbook is read from its "Workbook" stream.
         Dim xls = ExcelLibrary.CompoundDocumentFormat.CompoundDocument.Open(file)
+        Try
         Dim arr = xls.GetStreamData("Workbook")
         If arr Is Nothing Then
             Exit Sub
@@ -331,7 +332,9 @@ Friend Class FrmElencoAtletiEx
             AtletiList(IdGriglia).Add(Atleta)
         Next
 
-        xls.Close()
+        Finally
+            xls.Close()
+        End Try
         xls = Nothing
         RefreshGrid()
 
@@ -352,6 +355,7 @@ Friend Class FrmElencoAtletiEx
             Exit Sub
         End If
         If Griglia Is Nothing Then
+            Me.CmdImportaOrigare.Enabled = True
             Exit Sub
         End If
         Dim Ris As MsgBoxResult = MsgBox(Module1.LM.T("Cancellare l'elenco degli atleti già inseriti?"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Importa Elenco Excel")
@@ -423,6 +427,8 @@ Friend Class FrmElencoAtletiEx
         Exit Sub
 
 ErrHandler:
+        If reader IsNot Nothing Then reader.Close()
+        If Connection IsNot Nothing Then Connection.Close()
         MsgBox(Module1.LM.T("Errore importazione elenco atleti."), MsgBoxStyle.Critical, Module1.LM.T("Errore N°{0}", 30))
         System.Windows.Forms.Cursor.Current = Cursors.Default
         Me.CmdImportaOrigare.Enabled = True
@@ -649,6 +655,7 @@ ErrHandler:
         Dim grid As SourceGrid.DataGrid = CreaGriglia(nome)
         page.Controls.Add(grid)
         tabControlSheets.TabPages.Add(page)
+        tabControlSheets.SelectedTab = page
         IdGriglia = nome
     End Sub
 
