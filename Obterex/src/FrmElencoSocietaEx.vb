@@ -849,6 +849,7 @@ ErrParser:
 
         tab.Controls.Add(nuovaGriglia)
         tabControlSheets.TabPages.Add(tab)
+        tabControlSheets.SelectedTab = tab
         IdGriglia = nome
         Griglie(nome) = nuovaGriglia
 
