@@ -234,8 +234,8 @@ Friend Class FrmImpostazioniGriglie
 
     ''' <summary>
     ''' Start times on one course run on from the first row. Row 1 keeps the hour and minute typed
-    ''' in it and seeds the chain; every later row is overwritten. Moving a category into row 1
-    ''' makes its own time the new seed.
+    ''' in it and seeds the chain; every later row is overwritten. Moving a category keeps the
+    ''' time in row 1.
     ''' </summary>
     Private Sub AssegnaTempiAuto(nomePercorso As String)
         Dim g As Grid = Griglie(nomePercorso)
@@ -284,8 +284,12 @@ Friend Class FrmImpostazioniGriglie
         If g Is Nothing Then Return
         Dim rowIndex As Integer = GetSelectedRow(g)
         If rowIndex < 2 Then Return
+        Dim oraInizio As Object = g(1, COL_ORA).Value
+        Dim minInizio As Object = g(1, COL_MIN).Value
         g.Selection.SelectRow(rowIndex, False)
         g.Rows.Move(rowIndex, rowIndex - 1)
+        g(1, COL_ORA).Value = oraInizio
+        g(1, COL_MIN).Value = minInizio
         g.Selection.SelectRow(rowIndex - 1, True)
         ' Order decides start times, so the course is recalculated after every move.
         AssegnaTempiAuto(Tabs.SelectedTab.Text)
@@ -298,8 +302,12 @@ Friend Class FrmImpostazioniGriglie
         If rowIndex < 0 Then Return
         ' The last row cannot move further down.
         If rowIndex >= (g.RowsCount - 1) Then Return
+        Dim oraInizio As Object = g(1, COL_ORA).Value
+        Dim minInizio As Object = g(1, COL_MIN).Value
         g.Selection.SelectRow(rowIndex, False)
         g.Rows.Move(rowIndex, rowIndex + 1)
+        g(1, COL_ORA).Value = oraInizio
+        g(1, COL_MIN).Value = minInizio
         g.Selection.SelectRow(rowIndex + 1, True)
         AssegnaTempiAuto(Tabs.SelectedTab.Text)
     End Sub
