@@ -310,6 +310,33 @@ Public Class FormsAPreGara
     End Sub
 
     <Fact>
+    Public Sub GriglieAvanzate_CategoriaSpostataInSu_OraDiPartenzaDelPercorsoResta()
+        Dim orari As String = ""
+        ConFinestra(Sub(main, r)
+                        Dim g = NuovaGara(TypeStatoGara.AtletiInseriti)
+                        Percorso(g, "A")
+                        Dim m21 = Categoria(g, "M21", "A")
+                        Dim w21 = Categoria(g, "W21", "A")
+                        m21.Ora = 10 : m21.Intervallo = 2
+                        w21.Ora = 10 : w21.Min = 4 : w21.Intervallo = 2
+                        Atleta(g, "Primo", "M21")
+                        Atleta(g, "Secondo", "M21")
+                        Atleta(g, "Terza", "W21")
+                        Using f As New FrmGriglie
+                            f.ShowDialog()
+                        End Using
+                    End Sub,
+                    Su(Of FrmGriglie)(Sub(f)
+                                          Dim grid = Ctl(Of TabControl)(f, "Tabs").SelectedTab.Controls.OfType(Of SourceGrid.Grid)().First()
+                                          grid.Selection.SelectRow(2, True)
+                                          Clic(f, "cmdCategoriaSu")
+                                          orari = String.Join("|", {1, 2}.Select(Function(i) $"{grid(i, 1).Value} {grid(i, 2).Value}:{grid(i, 3).Value}"))
+                                      End Sub))
+        ' The course still starts at 10:00, now with W21; M21 follows W21's one runner.
+        Assert.Equal("W21 10:0|M21 10:2", orari)
+    End Sub
+
+    <Fact>
     Public Sub SchemaGriglia_DuePartenzeNelloStessoMinuto_Segnalate()
         Dim schema As frmSchemaGriglia = Nothing
         RunUi(Sub()
