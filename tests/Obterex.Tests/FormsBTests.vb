@@ -138,6 +138,32 @@ Public Class FormsBTests
     End Sub
 
     <Fact>
+    Public Sub GrigliaIOF30_CategoriaMancante_ConcorrenteNonAggiunto()
+        Dim g As DatiGara = Nothing
+        Dim testi As New List(Of String)
+        Dim persona = "<ClassStart><Class><Id>{0}</Id><Name>{0}</Name></Class><PersonStart><Person><Id>{1}</Id><Name><Family>{1}</Family><Given>Ugo</Given></Name></Person>" &
+                      "<Organisation><Id>12</Id><Name>Club Dodici</Name><Country code=""ITA""/></Organisation><Start><StartTime>2026-06-01T10:05:00+02:00</StartTime></Start></PersonStart></ClassStart>"
+        Dim file = Path.Combine(StartEnv.Root, "griglia.xml")
+        IO.File.WriteAllText(file, "<StartList xmlns=""http://www.orienteering.org/datastandard/3.0"" iofVersion=""3.0"">" &
+                             String.Format(persona, "M21", "Neri") & String.Format(persona, "H99", "Rossi") & "</StartList>")
+        ConFinestra(Sub(main, r)
+                        Manuale()
+                        g = FormsAComune.NuovaGara(TypeStatoGara.CategorieInserite)
+                        Percorso(g, "A")
+                        Categoria(g, "M21", "A")
+                        Scegli(main, main.mnuImportaIofGrigliaDiPartenza)
+                    End Sub,
+                    Su(Of FrmImportaStartListIOF)(Sub(f)
+                                                      Ctl(Of CheckBox)(f, "chkCreaCategorie").Checked = False
+                                                      Clic(f, "cmdImporta")
+                                                  End Sub),
+                    Function(f) SceltaFile(f, file),
+                    Registra(testi))
+        Assert.Equal("Neri", Assert.Single(g.Atleti.Values).Cognome)
+        Assert.Contains(testi, Function(t) t.Contains("Categoria Mancante 'H99'"))
+    End Sub
+
+    <Fact>
     Public Sub IscrizioniOOL_GiornataScelta_RispostaDiErroreRifiutata()
         Dim g As DatiGara = Nothing
         Dim file = Path.Combine(StartEnv.Root, "ool.xml")
