@@ -353,6 +353,7 @@ namespace Obterex.Engine.Managers
             }
             // Legge lo stream del workbook
             byte[] blockAdd = doc.GetStreamData("Workbook");
+            doc.Close();
             if (blockAdd == null)
             {
                 return;
@@ -396,9 +397,6 @@ namespace Obterex.Engine.Managers
                 // Aggiungo l'atleta all'elenco.
                 Nazioni[at.Codice] = at;
             }
-
-            // Chiudo il file.
-            doc.Close();
         }
 
         /// <summary>
@@ -427,6 +425,7 @@ namespace Obterex.Engine.Managers
             }
             // Legge lo stream del workbook
             byte[] blockAdd = doc.GetStreamData("Workbook");
+            doc.Close();
             if (blockAdd == null)
             {
                 return;
@@ -492,9 +491,6 @@ namespace Obterex.Engine.Managers
                     Atleti[ws.Name] = elenco;
                 }
             }
-
-            // .Chiudo il file.
-            doc.Close();
         }
 
         /// <summary>
@@ -524,6 +520,7 @@ namespace Obterex.Engine.Managers
 
             // Legge lo stream del workbook
             byte[] blockAdd = doc.GetStreamData("Workbook");
+            doc.Close();
             if (blockAdd == null)
             {
                 return;
@@ -581,9 +578,6 @@ namespace Obterex.Engine.Managers
                     Societa[ws.Name] = elenco;
                 }
             }
-
-            // Chiudo il file.
-            doc.Close();
         }
 
         /// <summary>
@@ -605,6 +599,7 @@ namespace Obterex.Engine.Managers
             }
             // Legge lo stream del workbook
             byte[] blockAdd = doc.GetStreamData("Workbook");
+            doc.Close();
             if (blockAdd == null)
             {
                 return;
@@ -663,9 +658,6 @@ namespace Obterex.Engine.Managers
                     ListeBase[ws.Name] = elenco;
                 }
             }
-
-            // Chiudo il file.
-            doc.Close();
         }
 
         /// <summary>
