@@ -1,7 +1,9 @@
 Imports System.Collections.Concurrent
 Imports System.IO
 Imports callero
+Imports Obterex
 Imports Obterex.Engine.Dati
+Imports Obterex.Engine.Enums
 Imports Xunit
 
 Public Class CalleroTests
@@ -54,6 +56,22 @@ Public Class CalleroTests
                   salvato.ApriFile(osc)
                   Assert.Equal({123456, 654321}, salvato.Dati.Select(Function(t) t.Callero))
                   Assert.Contains(";123456;101;Rossi;Anna;M21;", File.ReadAllText(csv))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReloadedRaceTakesTheCardsNewestReading()
+        RunUi(Sub()
+                  Dim f = Principale()
+                  Stazione("no=123456 start=10:00:00 finish=10:31:15 punches=31@10:05:00,32@10:12:30",
+                           "no=123456 start=10:00:00 finish=10:31:15 punches=31@10:05:00,32@10:12:30,33@10:20:00")
+                  Apri(f, NuovoFile(NuovaGara()))
+                  f.MnuStazioneConnetti.PerformClick()
+                  Assert.True(Attendi(Function() f.FileGara.Dati.Count = 2 AndAlso f.FileGara.Dati(1).Stato = "CLA", 30), f.Log.Text)
+                  f.MnuStazioneChiudi.PerformClick()
+                  ' The first reading, missing control 33, was replaced by the second one.
+                  f.MnuRicaricaGara.PerformClick()
+                  Assert.Equal(TypeSituazione.CLA, MyEngine.Instance.Gara.Atleti.Values.Single().Situazione)
               End Sub)
     End Sub
 
