@@ -203,6 +203,24 @@ Public Class CalleroTests
     End Sub
 
     <Fact>
+    Public Sub SettingsOkSavesTheChangedOptions()
+        RunUi(Sub()
+                  Dim f = Principale()
+                  Dim reset = Not f.Impostazioni.MostraReset
+                  Using r As New Risponditore(Function(d)
+                                                  Dim frm = TryCast(d, FrmPersonalizza)
+                                                  If frm Is Nothing Then Return False
+                                                  frm.chkMostraReset.Checked = reset
+                                                  frm.CmdOk.PerformClick()
+                                                  Return True
+                                              End Function)
+                      f.ImpostazioniToolStripMenuItem.PerformClick()
+                  End Using
+                  Assert.Contains(String.Format("<MostraReset>{0}</MostraReset>", reset), File.ReadAllText(Path.Combine(f.CartellaDati, "setting220.xml")))
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ResizeGivesTheImageAndMessageTheirShares()
         RunUi(Sub()
                   Dim f = Principale()
