@@ -53,7 +53,7 @@ Public Class FrmCercaAtleta
         End If
         If atl Is Nothing Then
             txtCategoria.Text = ""
-            txtCalleRo.Text = ""
+            txtCalleRo.Text = Card.ToString
             TxtSocieta.Text = ""
             txtPettorale.Text = ""
             Atleta = Nothing
