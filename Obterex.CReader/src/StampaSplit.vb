@@ -1604,7 +1604,7 @@ Public Class StampaSplit
   Private Function GetSITimeSenzaGara(tempi As DatiSITempi, indexPunto As Integer) As TimeSpan
 
     Dim TempoPartenzaAtleta As TimeSpan = GetFormato12(tempi.TempoPartenzaSportident)
-    Dim tempoSplit As TimeSpan = GetFormato12(tempi.TempoSplit(indexPunto))
+    Dim tempoSplit As TimeSpan = GetFormato12(tempi.TempoSplitEx(indexPunto))
     If TempoPartenzaAtleta > tempoSplit Then tempoSplit = tempoSplit.Add(New TimeSpan(12, 0, 0))
 
     Return tempoSplit - TempoPartenzaAtleta
