@@ -89,7 +89,7 @@ Public Class frmObterexLive
 
     Private Sub SendFile(ByVal evento As String, ByVal password As String, ByVal type As Integer)
         Dim wClient As New WebClient()
-        File = Path.GetTempFileName()
+        File = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         ' Only the MD5 hash of the password goes into the query string.
         Dim auth As String = Evnovo.Utils.Instance.CalculateMD5Hash(password)
         Dim uri As String = String.Format("https://www.live-results.example/live/Upload.aspx?event={0}&type={1}&auth={2}", evento, type, auth)
