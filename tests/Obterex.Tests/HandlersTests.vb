@@ -356,6 +356,30 @@ Public Class HandlersTests
         Assert.Equal(New TimeSpan(0, 10, 31, 15, 400), rossi.TempoPartenza)
     End Sub
 
+    ''' <summary>
+    ''' An athlete already entered on a course that has reached its limit counts once when saved
+    ''' again: no limit question, and the change is kept.
+    ''' </summary>
+    <Fact>
+    Public Sub SchedaAtleta_PercorsoAlLimite_ModificaSalvata()
+        Dim rossi As DatiAtleta = Nothing
+        ConFinestra(Sub(main, r)
+                        Dim g = GaraConFile()
+                        g.GetPercorso("A").MaxIscrizioni = 1
+                        rossi = Atleta(g, "Rossi", "M21")
+                        Scegli(main, main.MnuIscrizioni)
+                    End Sub,
+                    Su(Of frmAtleti)(Sub(f)
+                                         Seleziona(f, rossi)
+                                         Clic(f, "cmdApri")
+                                     End Sub),
+                    Su(Of frmModificaAtleti)(Sub(f)
+                                                 Scrivi(f, "TxtNome", "Giulia")
+                                                 Clic(f, "CmdSalva")
+                                             End Sub))
+        Assert.Equal("Giulia", rossi.Nome)
+    End Sub
+
     <Fact>
     Public Sub SchedaAtleta_CategoriaMultidaysSbloccataEBloccata()
         Dim stati As New List(Of Boolean)
