@@ -31,6 +31,32 @@ Public Class FormsAGara
         Assert.Contains("10", totale.Substring(totale.IndexOf("-")))
     End Sub
 
+    ''' <summary>
+    ''' An arrival after ten o'clock typed as six digits without separators is HH MM SS.
+    ''' </summary>
+    <Fact>
+    Public Sub TempoArrivo_SeiCifre_OraDopoLeDieci()
+        Dim a As DatiAtleta = Nothing
+        ConFinestra(Sub(main, r)
+                        Dim g = NuovaGara(TypeStatoGara.Partenza)
+                        Percorso(g, "A")
+                        Categoria(g, "M21", "A")
+                        a = Atleta(g, "Rossi", "M21")
+                        a.Pettorale = 5
+                        a.TempoPartenza = New TimeSpan(10, 0, 0)
+                        Scegli(main, main.MnuTempi)
+                    End Sub,
+                    Su(Of frmTempoArrivo)(Sub(f)
+                                              f.TxtPettorale.Text = "5"
+                                              f.TxtPettorale.Focus()
+                                              f.TxtArrivo.Focus()
+                                              f.TxtArrivo.Text = "110532"
+                                              f.cmdSalva.Focus()
+                                              f.cmdSalva.PerformClick()
+                                          End Sub))
+        Assert.Equal(New TimeSpan(11, 5, 32), a.TempoArrivo)
+    End Sub
+
     <Fact>
     Public Sub ModificheRapide_CardECategoria_CardDiAltriRifiutata()
         Dim a1 As DatiAtleta = Nothing
