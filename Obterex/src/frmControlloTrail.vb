@@ -287,8 +287,10 @@ Friend Class frmControlloTrail
 
         If Not TxtArrivo.Text Like "*:*" And Not TxtArrivo.Text Like "*.*" Then
             ' An entry with no separator is split by position as H MM SS, so five digits such as
-            ' 12345 become 1, 23 and 45 joined by strSeparatore.
-            TxtArrivo.Text = Microsoft.VisualBasic.Left(TxtArrivo.Text, 1) & strSeparatore & Mid(TxtArrivo.Text, 2, 2) & strSeparatore & Microsoft.VisualBasic.Right(TxtArrivo.Text, 2)
+            ' 12345 become 1, 23 and 45 joined by strSeparatore; six digits give HH MM SS, fewer are refused.
+            Dim Lung As Int32 = TxtArrivo.Text.Length
+            If Lung > 0 AndAlso Lung < 5 Then Err.Raise(5)
+            TxtArrivo.Text = Microsoft.VisualBasic.Left(TxtArrivo.Text, Math.Max(Lung - 4, 1)) & strSeparatore & Mid(TxtArrivo.Text, Math.Max(Lung - 3, 2), 2) & strSeparatore & Microsoft.VisualBasic.Right(TxtArrivo.Text, 2)
         End If
         TempoPartenza = Utils.Instance.StringToTs(TxtPartenza.Text)
         TempoArrivo = Utils.Instance.StringToTs(TxtArrivo.Text)
