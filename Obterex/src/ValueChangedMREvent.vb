@@ -20,7 +20,7 @@ Public Class ValueChangedMREvent
             End Select
             UpdateCategoria()
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
