@@ -58,4 +58,31 @@ Public Class RaceSettingsTests
         Assert.Equal(TimeSpan.FromMinutes(2), (a1.TempoPartenza - a2.TempoPartenza).Duration())
     End Sub
 
+    <Fact>
+    Public Sub Griglie_MezzoMinutoConCinqueAtleti_CategoriaSeguenteNonSiSovrappone()
+        Dim c2 As DatiCategoria = Nothing
+        ConFinestra(Sub(main, r)
+                        Dim g = NuovaGara(TypeStatoGara.AtletiInseriti)
+                        g.TipoGriglia = GrigliaType.Griglia
+                        Percorso(g, "A")
+                        Categoria(g, "M21", "A")
+                        c2 = Categoria(g, "W21", "A")
+                        For i = 1 To 5
+                            Atleta(g, "Uomo" & i, "M21")
+                        Next
+                        Atleta(g, "Donna", "W21")
+                        Scegli(main, main.MnuGriglie)
+                    End Sub,
+                    Su(Of FrmGriglieWizard)(Sub(f)
+                                                Ctl(Of CheckBox)(f, "chkUsaIntervallo30Sec").Checked = True
+                                                Ctl(Of CheckBox)(f, "chkOrdineAutomaticoCategorie").Checked = True
+                                                While Ctl(Of Button)(f, "cmdAvanti").Enabled
+                                                    Clic(f, "cmdAvanti")
+                                                End While
+                                                Clic(f, "cmdFine")
+                                            End Sub))
+        ' Five starts 30 seconds apart take 2.5 minutes, so W21 starts at minute 3, not 2.
+        Assert.Equal(3, c2.Min)
+    End Sub
+
 End Class
