@@ -360,4 +360,28 @@ Public Class FormsAPreGara
               End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ElencoSocieta_TrovaPoiSostituisci_CambiaLaPrimaRigaTrovata()
+        Dim nomi As String = Nothing
+        ConFinestra(Sub(main, r)
+                        NuovaGara(TypeStatoGara.CategorieInserite)
+                        Elenchi.Instance.Societa("ITA") = New Dictionary(Of Integer, ElencoSocieta) From {
+                            {1, New ElencoSocieta With {.Codice = 1, .Nome = "Orient Club", .Nazione = "ITA"}},
+                            {2, New ElencoSocieta With {.Codice = 2, .Nome = "Club Nord", .Nazione = "ITA"}}}
+                        Scegli(main, main.MnuOpzioniSocieta)
+                    End Sub,
+                    Su(Of FrmElencoSocietaEx)(Sub(f)
+                                                  Clic(f, "cmdSostituisci")
+                                                  nomi = f.Griglia(1, 1).Value & "|" & f.Griglia(2, 1).Value
+                                              End Sub),
+                    Su(Of FrmTrovaSostituisci)(Sub(f)
+                                                   Scrivi(f, "txtTrova", "Club")
+                                                   Scrivi(f, "txtSostituisci", "Gruppo")
+                                                   Clic(f, "cmdSuccessivo")
+                                                   Clic(f, "CmdSostituisci")
+                                               End Sub))
+        ' Find next stops on row 1, the first match, so Replace changes that row.
+        Assert.Equal("Orient Gruppo|Club Nord", nomi)
+    End Sub
+
 End Class
