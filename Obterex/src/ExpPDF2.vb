@@ -142,7 +142,7 @@ Public Class ExpPDF2
         Else
             Scrivi(doc, 1.4, cima - 2.2, atl.GetPettorale(Gara) & "  " & atl.GetNome(), 14, "Fnt6")
             Scrivi(doc, 1.4, cima - 3, atl.Societa, 11)
-            Scrivi(doc, 19.6, cima - 2.2, IIf(categoria OrElse p Is Nothing, atl.Categoria, p.Nome), 14, "Fnt6", clsPDFCreator.pdfTextAlign.pdfAlignRight)
+            Scrivi(doc, 19.6, cima - 2.2, If(categoria OrElse p Is Nothing, atl.Categoria, p.Nome), 14, "Fnt6", clsPDFCreator.pdfTextAlign.pdfAlignRight)
         End If
         Dim punti = If(p Is Nothing, 10, p.NumeroPunti)
         For i = 0 To punti - 1
