@@ -273,6 +273,7 @@ Public Class FrmCercaFiltro
         chkNPA.Checked = False
         chkPAR.Checked = False
         chkRIT.Checked = False
+        chkSQU.Checked = False
         chkSJ.Checked = False
         chkSituazione.Checked = False
 
