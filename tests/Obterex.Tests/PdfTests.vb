@@ -142,4 +142,25 @@ Public Class PdfTests
                 End Sub)
         Assert.Contains("Sequenza", String.Join(" ", Pagine(file)))
     End Sub
+
+    <Fact>
+    Public Sub LaSequenzaPuntiSiStampaAncheSenzaPercorso()
+        Dim file = Path.Combine(Root, "sequenza-senza-percorso.pdf")
+        ConGara(Sub(main, c)
+                    Dim a = Atleta("Smarrito", 6, tempo:=1000)
+                    a.Categoria = "W21"
+                    Assert.True(ExpPDF.Instance.StampaSequenza(file, a, New DatiSITempi()))
+                End Sub)
+        Assert.Contains("Smarrito", Pagine(file).Single())
+    End Sub
+
+    <Fact>
+    Public Sub TreCartelliniRiempionoUnaSolaPagina()
+        Dim file = Path.Combine(Root, "cartellini.pdf")
+        ConGara(Sub(main, c)
+                    Dim atleti = Enumerable.Range(1, 3).Select(Function(i) Atleta("Cartellino" & i, i)).ToList()
+                    Assert.True(ExpPDF.Instance.StampaCartellino(file, atleti))
+                End Sub)
+        Assert.Contains("Cartellino3", Pagine(file).Single())
+    End Sub
 End Class

@@ -61,4 +61,13 @@ Public Class XlsTests
             Assert.Contains("Verdi", riga.GetCell(2).StringCellValue)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub IPiazzamentiJWOCRiferisconoIlFileCreato()
+        Dim file = Path.Combine(Root, "piazzamenti.xls")
+        ConGara(Sub(main)
+                    Assert.True(ExpXls.Instance.ExpXlsPiazzamentiJWOC(file))
+                End Sub)
+        Assert.True(IO.File.Exists(file))
+    End Sub
 End Class
