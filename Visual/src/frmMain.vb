@@ -98,7 +98,9 @@ L0:
         ' The path is stored before the image is loaded. On failure, the handler below resets it
         ' to empty so no unreadable logo is kept.
         File.Logo = dlgCommonDialogOpen.FileName
+        Dim vecchioLogo As Drawing.Image = ImgLogo.Image
         ImgLogo.Image = Drawing.Image.FromFile(File.Logo)
+        If vecchioLogo IsNot Nothing Then vecchioLogo.Dispose()
         Return
 L0:
         MsgBox(LM.T("Formato non riconosciuto o file dannegiato."), MsgBoxStyle.Critical, LM.T("Errore"))
@@ -120,7 +122,9 @@ L0:
         dlgCommonDialogOpen.ShowReadOnly = False
         If dlgCommonDialogOpen.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
         Try
+            Dim vecchiaImmagine As Drawing.Image = ImageSponsor.Image
             ImageSponsor.Image = Drawing.Image.FromFile(dlgCommonDialogOpen.FileName)
+            If vecchiaImmagine IsNot Nothing AndAlso vecchiaImmagine IsNot SponsorObterex Then vecchiaImmagine.Dispose()
             txtFileSponsor.Text = dlgCommonDialogOpen.FileName
             sponsor.File = dlgCommonDialogOpen.FileName
         Catch ex As Exception
