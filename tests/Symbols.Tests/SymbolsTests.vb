@@ -114,6 +114,35 @@ Public Class SymbolsTests
               End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A second OCAD file added to the first (No to clearing) names its special point apart from
+    ''' the first file's, so its course keeps its own symbol.
+    ''' </summary>
+    <Fact>
+    Public Sub SecondoOcadAggiuntoNonRipeteINomi()
+        Dim uno = SymbolsEnv.File("uno.ocd"), due = SymbolsEnv.File("due.ocd")
+        ScriviOcd(uno, Tuple.Create(1, "31" & vbTab & "Yc"), Tuple.Create(2, "A" & vbTab & "c31" & vbTab & "k"))
+        ScriviOcd(due, Tuple.Create(1, "32" & vbTab & "Yc"), Tuple.Create(2, "B" & vbTab & "c32" & vbTab & "g"))
+        RunUi(Sub()
+                  Dim doc As New frmDocument("")
+                  doc.ImportaOcad(uno)
+                  Using t As New Timer With {.Interval = 100}
+                      AddHandler t.Tick, Sub()
+                                             For Each m In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                                 m.DialogResult = DialogResult.No
+                                                 m.Close()
+                                             Next
+                                         End Sub
+                      t.Start()
+                      doc.ImportaOcad(due)
+                  End Using
+                  Dim fl = doc.File
+                  Assert.Equal({"31", "S1", "32", "S2"}, fl.Points.Select(Function(p) p.Name))
+                  Assert.Equal({"32", "S2"}, fl.GetPercorso("B").Points)
+                  Assert.Equal(CInt(TypeIstruzioniSpeciali.CambioCarta), fl.GetPunto("S2").ImgA)
+              End Sub)
+    End Sub
+
     <Fact>
     Public Sub PurplePenDaiPuntiAiPercorsi()
         Dim ppen = SymbolsEnv.File("corsa.ppen")
@@ -220,6 +249,29 @@ Public Class SymbolsTests
                       f.Close()
                   End Using
                   Assert.Empty(Application.OpenForms.OfType(Of frmSimboli)())
+              End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' In column E mode the picker takes the column D symbols of every set, the last ones too.
+    ''' </summary>
+    <Fact>
+    Public Sub ColonnaEPrendeGliUltimiSimboliDellaColonnaD()
+        RunUi(Sub()
+                  Dim doc As New frmDocument("")
+                  Using f As New FrmPunti(doc, Nothing)
+                      f.Show()
+                      Clic(f.ImgE)
+                      Dim simboli = Application.OpenForms.OfType(Of frmSimboli)().Single()
+                      Clic(simboli._ImgD1_17)
+                      Assert.Equal(117, f.SelectE)
+                      Clic(simboli._ImgD4_13)
+                      Assert.Equal(413, f.SelectE)
+                      Clic(simboli._ImgD5_24)
+                      Assert.Equal(524, f.SelectE)
+                      simboli.Close()
+                      f.Close()
+                  End Using
               End Sub)
     End Sub
 
