@@ -181,9 +181,9 @@ Friend Class FrmVisual
             Dim server = CheckWebServerAddress(File.Http)
             Dim url = String.Format("{0}/gara.og4", server)
 
-            Dim http As New Net.WebClient
-
-            http.DownloadFile(New Uri(url), temp)
+            Using http As New Net.WebClient
+                http.DownloadFile(New Uri(url), temp)
+            End Using
         Catch ex As Exception
             Throw ex
         End Try
