@@ -72,69 +72,69 @@ public class DatiKhockoutStampa
 	{
 		List<DatiAtleta> list = new List<DatiAtleta>();
 		Dictionary<string, DatiPosizioneKO> posizioni = new Dictionary<string, DatiPosizioneKO>();
-		List<DatiAtleta> posizioni2 = GetPosizioni(GaraFinali, CatFinale);
-		AggiornaPosizioni(posizioni, posizioni2, Fase.F);
-		List<DatiAtleta> posizioni3 = GetPosizioni(GaraSemifinali, CatSF1);
-		List<DatiAtleta> posizioni4 = GetPosizioni(GaraSemifinali, CatSF2);
-		List<DatiAtleta> posizioni5 = GetPosizioni(GaraSemifinali, CatSF3);
+		List<DatiAtleta> claFinale = GetPosizioni(GaraFinali, CatFinale);
+		AggiornaPosizioni(posizioni, claFinale, Fase.F);
+		List<DatiAtleta> claSF1 = GetPosizioni(GaraSemifinali, CatSF1);
+		List<DatiAtleta> claSF2 = GetPosizioni(GaraSemifinali, CatSF2);
+		List<DatiAtleta> claSF3 = GetPosizioni(GaraSemifinali, CatSF3);
 		// Non-classified athletes in every semi-final heat get the largest heat size as position,
 		// so they rank equally across heats.
-		int max = Math.Max(posizioni3.Count, posizioni4.Count);
-		max = Math.Max(max, posizioni5.Count);
-		AggiornaPosizioni(posizioni, posizioni3, Fase.SF, max);
-		AggiornaPosizioni(posizioni, posizioni4, Fase.SF, max);
-		AggiornaPosizioni(posizioni, posizioni5, Fase.SF, max);
-		List<DatiAtleta> posizioni6 = null;
-		List<DatiAtleta> posizioni7 = null;
-		List<DatiAtleta> posizioni8 = null;
-		List<DatiAtleta> posizioni9 = null;
-		List<DatiAtleta> posizioni10 = null;
-		List<DatiAtleta> posizioni11 = null;
-		List<DatiAtleta> posizioni12 = null;
-		List<DatiAtleta> posizioni13 = null;
-		List<DatiAtleta> posizioni14 = null;
-		List<DatiAtleta> posizioni15 = null;
+		int max = Math.Max(claSF1.Count, claSF2.Count);
+		max = Math.Max(max, claSF3.Count);
+		AggiornaPosizioni(posizioni, claSF1, Fase.SF, max);
+		AggiornaPosizioni(posizioni, claSF2, Fase.SF, max);
+		AggiornaPosizioni(posizioni, claSF3, Fase.SF, max);
+		List<DatiAtleta> claQF1 = null;
+		List<DatiAtleta> claQF2 = null;
+		List<DatiAtleta> claQF3 = null;
+		List<DatiAtleta> claQF4 = null;
+		List<DatiAtleta> claQF5 = null;
+		List<DatiAtleta> claQF6 = null;
+		List<DatiAtleta> claQ1 = null;
+		List<DatiAtleta> claQ2 = null;
+		List<DatiAtleta> claQ3 = null;
+		List<DatiAtleta> claQ = null;
 		if (!NoQuarti)
 		{
-			posizioni6 = GetPosizioni(GaraQuarti, CatQF1);
-			posizioni7 = GetPosizioni(GaraQuarti, CatQF2);
-			posizioni8 = GetPosizioni(GaraQuarti, CatQF3);
-			posizioni9 = GetPosizioni(GaraQuarti, CatQF4);
-			posizioni10 = GetPosizioni(GaraQuarti, CatQF5);
-			posizioni11 = GetPosizioni(GaraQuarti, CatQF6);
-			max = Math.Max(posizioni6.Count, posizioni7.Count);
-			max = Math.Max(max, posizioni8.Count);
-			max = Math.Max(max, posizioni9.Count);
-			max = Math.Max(max, posizioni10.Count);
-			max = Math.Max(max, posizioni10.Count);
-			max = Math.Max(max, posizioni11.Count);
-			AggiornaPosizioni(posizioni, posizioni6, Fase.QF, max);
-			AggiornaPosizioni(posizioni, posizioni7, Fase.QF, max);
-			AggiornaPosizioni(posizioni, posizioni8, Fase.QF, max);
-			AggiornaPosizioni(posizioni, posizioni9, Fase.QF, max);
-			AggiornaPosizioni(posizioni, posizioni10, Fase.QF, max);
-			AggiornaPosizioni(posizioni, posizioni11, Fase.QF, max);
+			claQF1 = GetPosizioni(GaraQuarti, CatQF1);
+			claQF2 = GetPosizioni(GaraQuarti, CatQF2);
+			claQF3 = GetPosizioni(GaraQuarti, CatQF3);
+			claQF4 = GetPosizioni(GaraQuarti, CatQF4);
+			claQF5 = GetPosizioni(GaraQuarti, CatQF5);
+			claQF6 = GetPosizioni(GaraQuarti, CatQF6);
+			max = Math.Max(claQF1.Count, claQF2.Count);
+			max = Math.Max(max, claQF3.Count);
+			max = Math.Max(max, claQF4.Count);
+			max = Math.Max(max, claQF5.Count);
+			max = Math.Max(max, claQF5.Count);
+			max = Math.Max(max, claQF6.Count);
+			AggiornaPosizioni(posizioni, claQF1, Fase.QF, max);
+			AggiornaPosizioni(posizioni, claQF2, Fase.QF, max);
+			AggiornaPosizioni(posizioni, claQF3, Fase.QF, max);
+			AggiornaPosizioni(posizioni, claQF4, Fase.QF, max);
+			AggiornaPosizioni(posizioni, claQF5, Fase.QF, max);
+			AggiornaPosizioni(posizioni, claQF6, Fase.QF, max);
 		}
 		// Qualifying positions are recorded so tie-breaks between lower groups can use them.
 		if (StampaCompletaConQualificazioni)
 		{
 			if (Qualificazione3Batterie)
 			{
-				posizioni12 = GaraQualificazione.GetPosizioni(CatQ1, false);
-				posizioni13 = GaraQualificazione.GetPosizioni(CatQ2, false);
-				posizioni14 = GaraQualificazione.GetPosizioni(CatQ3, false);
-				max = Math.Max(posizioni12.Count, Math.Max(posizioni13.Count, posizioni14.Count));
-				AggiornaPosizioni(posizioni, posizioni12, Fase.Q, max);
-				AggiornaPosizioni(posizioni, posizioni13, Fase.Q, max);
-				AggiornaPosizioni(posizioni, posizioni14, Fase.Q, max);
+				claQ1 = GaraQualificazione.GetPosizioni(CatQ1, false);
+				claQ2 = GaraQualificazione.GetPosizioni(CatQ2, false);
+				claQ3 = GaraQualificazione.GetPosizioni(CatQ3, false);
+				max = Math.Max(claQ1.Count, Math.Max(claQ2.Count, claQ3.Count));
+				AggiornaPosizioni(posizioni, claQ1, Fase.Q, max);
+				AggiornaPosizioni(posizioni, claQ2, Fase.Q, max);
+				AggiornaPosizioni(posizioni, claQ3, Fase.Q, max);
 			}
 			else
 			{
-				posizioni15 = GaraQualificazione.GetPosizioni(CatQ1, false);
-				AggiornaPosizioni(posizioni, posizioni15, Fase.Q);
+				claQ = GaraQualificazione.GetPosizioni(CatQ1, false);
+				AggiornaPosizioni(posizioni, claQ, Fase.Q);
 			}
 		}
-		foreach (DatiAtleta item in posizioni2)
+		foreach (DatiAtleta item in claFinale)
 		{
 			item.PosizioneKO = item.Posizione;
 			item.TempoKO = item.TempoTotale;
@@ -142,14 +142,14 @@ public class DatiKhockoutStampa
 		}
 		// Positions after the final continue from its size, e.g. an 8-athlete final makes the
 		// semi-final group start at 9.
-		int pos = posizioni2.Count + 1;
+		int pos = claFinale.Count + 1;
 		// Semi-final places start from 3rd, as the first two of each heat are taken to be in the
 		// final; max here is the semi-final maximum, or the quarter-final one when quarters ran.
-		AggiungiPosizioniSF(list, posizioni, posizioni3, posizioni4, posizioni5, 3, max, ref pos);
+		AggiungiPosizioniSF(list, posizioni, claSF1, claSF2, claSF3, 3, max, ref pos);
 		if (!NoQuarti)
 		{
 			// Quarter-final places start from 4th in each heat.
-			AggiungiPosizioniQF(list, posizioni, posizioni6, posizioni7, posizioni8, posizioni9, posizioni10, posizioni11, 4, max, ref pos);
+			AggiungiPosizioniQF(list, posizioni, claQF1, claQF2, claQF3, claQF4, claQF5, claQF6, 4, max, ref pos);
 		}
 		if (!StampaCompletaConQualificazioni)
 		{
@@ -161,33 +161,33 @@ public class DatiKhockoutStampa
 			// Qualifying rows before this index are skipped as already promoted: 6 with three
 			// heats straight to semi-finals, 12 when quarters were held.
 			int start = (NoQuarti ? 6 : 12);
-			AggiungiPosizioniQ(list, posizioni, posizioni12, posizioni13, posizioni14, start, ref pos);
+			AggiungiPosizioniQ(list, posizioni, claQ1, claQ2, claQ3, start, ref pos);
 		}
 		else
 		{
 			// With a single qualifying heat, rows are taken from index equal to the athletes
 			// already listed, and tied positions share the rank of the first in the tie.
 			pos = list.Count;
-			int num = -1;
-			int num2 = 0;
-			for (int i = pos; i < posizioni15.Count; i++)
+			int posizionePrecedente = -1;
+			int pariMerito = 0;
+			for (int i = pos; i < claQ.Count; i++)
 			{
-				DatiAtleta datiAtleta = posizioni15[i];
+				DatiAtleta datiAtleta = claQ[i];
 				if (!list.Contains(datiAtleta))
 				{
-					if (num == datiAtleta.Posizione)
+					if (posizionePrecedente == datiAtleta.Posizione)
 					{
-						num2++;
+						pariMerito++;
 					}
 					else
 					{
-						num2 = 0;
+						pariMerito = 0;
 					}
 					// e.g. rows at index 20 and 21 with the same Posizione both get PosizioneKO
 					// 21.
-					datiAtleta.PosizioneKO = i + 1 - num2;
+					datiAtleta.PosizioneKO = i + 1 - pariMerito;
 					list.Add(datiAtleta);
-					num = datiAtleta.Posizione;
+					posizionePrecedente = datiAtleta.Posizione;
 				}
 			}
 		}
@@ -227,59 +227,59 @@ public class DatiKhockoutStampa
 
 	private void AggiungiPosizioniSF(List<DatiAtleta> list, Dictionary<string, DatiPosizioneKO> posizioni, List<DatiAtleta> claSF1, List<DatiAtleta> claSF2, List<DatiAtleta> claSF3, int posizioneAtletaDa, int posizioneAtletaA, ref int pos)
 	{
-		List<DatiAtleta> list2 = new List<DatiAtleta>();
+		List<DatiAtleta> gruppo = new List<DatiAtleta>();
 		// Takes the same place from each heat in turn, skipping heats that have fewer athletes.
 		for (int num = posizioneAtletaDa; num <= posizioneAtletaA; num++)
 		{
 			if (num <= claSF1.Count)
 			{
-				list2.Add(claSF1[num - 1]);
+				gruppo.Add(claSF1[num - 1]);
 			}
 			if (num <= claSF2.Count)
 			{
-				list2.Add(claSF2[num - 1]);
+				gruppo.Add(claSF2[num - 1]);
 			}
 			if (num <= claSF3.Count)
 			{
-				list2.Add(claSF3[num - 1]);
+				gruppo.Add(claSF3[num - 1]);
 			}
 		}
-		List<DatiAtleta> claSF = GetClassificaParziale(list2, posizioni, pos);
+		List<DatiAtleta> claSF = GetClassificaParziale(gruppo, posizioni, pos);
 		list.AddRange(claSF);
 		pos += claSF.Count;
 	}
 
 	private void AggiungiPosizioniQF(List<DatiAtleta> list, Dictionary<string, DatiPosizioneKO> posizioni, List<DatiAtleta> claQF1, List<DatiAtleta> claQF2, List<DatiAtleta> claQF3, List<DatiAtleta> claQF4, List<DatiAtleta> claQF5, List<DatiAtleta> claQF6, int posizioneAtletaDa, int posizioneAtletaA, ref int pos)
 	{
-		List<DatiAtleta> list2 = new List<DatiAtleta>();
+		List<DatiAtleta> gruppo = new List<DatiAtleta>();
 		for (int num = posizioneAtletaDa; num <= posizioneAtletaA; num++)
 		{
 			if (num <= claQF1.Count)
 			{
-				list2.Add(claQF1[num - 1]);
+				gruppo.Add(claQF1[num - 1]);
 			}
 			if (num <= claQF2.Count)
 			{
-				list2.Add(claQF2[num - 1]);
+				gruppo.Add(claQF2[num - 1]);
 			}
 			if (num <= claQF3.Count)
 			{
-				list2.Add(claQF3[num - 1]);
+				gruppo.Add(claQF3[num - 1]);
 			}
 			if (num <= claQF4.Count)
 			{
-				list2.Add(claQF4[num - 1]);
+				gruppo.Add(claQF4[num - 1]);
 			}
 			if (num <= claQF5.Count)
 			{
-				list2.Add(claQF5[num - 1]);
+				gruppo.Add(claQF5[num - 1]);
 			}
 			if (num <= claQF6.Count)
 			{
-				list2.Add(claQF6[num - 1]);
+				gruppo.Add(claQF6[num - 1]);
 			}
 		}
-		List<DatiAtleta> claQF = GetClassificaParziale(list2, posizioni, pos);
+		List<DatiAtleta> claQF = GetClassificaParziale(gruppo, posizioni, pos);
 		list.AddRange(claQF);
 		pos += claQF.Count;
 	}
@@ -296,7 +296,7 @@ public class DatiKhockoutStampa
 
 	private void AggiungiPosizioniQ(List<DatiAtleta> list, Dictionary<string, DatiPosizioneKO> posizioni, List<DatiAtleta> claQ1, List<DatiAtleta> claQ2, List<DatiAtleta> claQ3, int start, ref int pos)
 	{
-		List<DatiAtleta> list2 = new List<DatiAtleta>();
+		List<DatiAtleta> gruppo = new List<DatiAtleta>();
 		int num = Math.Max(claQ1.Count, Math.Max(claQ2.Count, claQ3.Count));
 		// Athletes already placed in an earlier phase are matched by key, not by reference, and
 		// skipped.
@@ -304,19 +304,19 @@ public class DatiKhockoutStampa
 		{
 			if (i < claQ1.Count && !AlreadyExist(list, claQ1[i]))
 			{
-				list2.Add(claQ1[i]);
+				gruppo.Add(claQ1[i]);
 			}
 			if (i < claQ2.Count && !AlreadyExist(list, claQ2[i]))
 			{
-				list2.Add(claQ2[i]);
+				gruppo.Add(claQ2[i]);
 			}
 			if (i < claQ3.Count && !AlreadyExist(list, claQ3[i]))
 			{
-				list2.Add(claQ3[i]);
+				gruppo.Add(claQ3[i]);
 			}
 		}
 		// Qualifying groups always compare on qualifying position, whatever the flag says.
-		List<DatiAtleta> claQ = GetClassificaParziale(list2, posizioni, pos, controllaPosizioneQualificazione: true);
+		List<DatiAtleta> claQ = GetClassificaParziale(gruppo, posizioni, pos, controllaPosizioneQualificazione: true);
 		list.AddRange(claQ);
 		pos += claQ.Count;
 	}
