@@ -49,10 +49,10 @@ public class DatiAlertTime : DatiSalvaBase
 	{
 		writer.WriteStartElement("alert");
 		base.ToXml(writer);
-		TimeSpan[] array = Tempi.ToArray();
-		WriterArray(writer, "times", array, array.Length);
-		int[] array2 = Codici.ToArray();
-		WriterArray(writer, "codes", array2, array2.Length);
+		TimeSpan[] tempi = Tempi.ToArray();
+		WriterArray(writer, "times", tempi, tempi.Length);
+		int[] codici = Codici.ToArray();
+		WriterArray(writer, "codes", codici, codici.Length);
 		writer.WriteEndElement();
 	}
 
@@ -64,21 +64,21 @@ public class DatiAlertTime : DatiSalvaBase
 		{
 			if (id < AutoTempi.Count)
 			{
-				double num = AutoTempi[id].TotalSeconds;
+				double secondi = AutoTempi[id].TotalSeconds;
 				// A missing or zero automatic time falls back to 30 minutes, not DEFAULT_TIME.
-				if (num <= 0.0)
+				if (secondi <= 0.0)
 				{
 					return new TimeSpan(0, 30, 0);
 				}
-				double num2 = (double)(100 + gara.AlertTimePercent) / 100.0;
-				num *= num2;
+				double fattore = (double)(100 + gara.AlertTimePercent) / 100.0;
+				secondi *= fattore;
 				// Reached only when the percent is -100 or lower, which zeroes or flips the scaled
 				// time.
-				if (num <= 0.0)
+				if (secondi <= 0.0)
 				{
 					return DEFAULT_TIME;
 				}
-				return TimeSpan.FromSeconds(num);
+				return TimeSpan.FromSeconds(secondi);
 			}
 		}
 		else if (gara.AlertTimeMode == AlertTimeMode.Manual)
