@@ -175,9 +175,9 @@ namespace Obterex.Impex
 			foreach (var obj in courseObjects) {
 				// After this scan, lastMarkedRouteCode holds the code of the last top-level "m"
 				// element. The scan is repeated for every outer element with the same result.
-				foreach (var obj2 in courseObjects) {
-					if (obj2.type.Equals ("m")) {
-						lastMarkedRouteCode = (string)obj2.value;
+				foreach (var courseObject in courseObjects) {
+					if (courseObject.type.Equals ("m")) {
+						lastMarkedRouteCode = (string)courseObject.value;
 					}
 				}
 				if (obj.type.Equals ("r") || obj.type.Equals ("l")) {
