@@ -82,7 +82,6 @@ Public Class LDStampa
 
             If fd.Copie <= 0 Then Continue For
 
-            Dim list2 As List(Of DatiPunto) = per.GetPoints(fl.Points)
             fd.Points = per.GetPoints(fl.Points)
             fd.Categoria = cat.Name
             fd.Length = per.Lenght
