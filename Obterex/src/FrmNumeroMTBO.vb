@@ -285,7 +285,7 @@ ExitFromCommand:
     Private Sub ApriFile(ByRef StrPercorsoFile As String)
         Dim I As Object
         Dim StrFonts As String = ""
-        Dim str1 As String = ""
+        Dim firmaFile As String = ""
         Dim str As String = ""
         Dim FileN As Short
         Dim Vecchia As Boolean = False
@@ -295,8 +295,8 @@ ExitFromCommand:
         'Avvio le routine di gestione errori
         On Error GoTo ExitFromCommand
         FileOpen(FileN, StrPercorsoFile, OpenMode.Input)
-        Input(FileN, str1)
-        If Trim(str1) = "OBTEREX MTBO Utility" Then
+        Input(FileN, firmaFile)
+        If Trim(firmaFile) = "OBTEREX MTBO Utility" Then
             Input(FileN, str)
             ' Version "100" files have no nazione or colour lines, so those settings fall back to
             ' defaults instead of being read.
