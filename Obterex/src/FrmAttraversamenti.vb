@@ -63,7 +63,7 @@ Public Class FrmAttraversamenti
         End If
     End Sub
 
-    Private Sub FrmSottoClassifiche_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmAttraversamenti_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Runs on every close, including Esci, and rebuilds the race list from the list box, so
         ' the saved order is the box's sorted order.
         Gara.Attraversamenti.Clear()

@@ -57,7 +57,7 @@ Public Class FrmAttraversamento
 
     End Function
 
-    Private Sub FrmSottoClassifica_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub FrmAttraversamento_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' The save prompt appears only when the form is closed without Ok or Annulla. If saving
         ' fails, the close is cancelled and the form stays open.

@@ -131,7 +131,7 @@ Public Class FrmBattery
         Return s
     End Function
 
-    Private Sub FrmPuntiOverview_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmBattery_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Close the search window too, so it does not outlive this form.
         If FrmCerca IsNot Nothing Then FrmCerca.Close()
     End Sub
@@ -140,7 +140,7 @@ Public Class FrmBattery
         UpdateFiltro()
     End Sub
 
-    Private Sub FrmPuntiOverview_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmBattery_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LM.Translate(Me)
         cmdRefresh.Enabled = False
 

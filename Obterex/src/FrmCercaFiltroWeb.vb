@@ -70,7 +70,7 @@ Public Class FrmCercaFiltroWeb
     ''' The reset at the end runs the first search, so the owner gets a filled list and an update
     ''' event once the combos are loaded.
     ''' </summary>
-    Private Sub FrmCercaFiltro_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmCercaFiltroWeb_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         LM.Translate(Me)
         LoadCombobox()
         txtNome.Focus()

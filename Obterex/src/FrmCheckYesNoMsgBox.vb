@@ -17,7 +17,7 @@ Public Class FrmCheckYesNoMsgBox
         lblMessaggio.Text = LM.T(text)
     End Sub
 
-    Private Sub FrmCheckMsgBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmCheckYesNoMsgBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
     End Sub
 End Class

@@ -15,7 +15,7 @@ Public Class FrmClassificaISF
         End Get
     End Property
 
-    Private Sub FrmClassificaArgeAlp_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmClassificaISF_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
     End Sub
 

@@ -10,7 +10,7 @@ Public Class FrmClassificaTrofeoRegioni
       End Get
    End Property
 
-   Private Sub FrmClassificaArgeAlp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+   Private Sub FrmClassificaTrofeoRegioni_Load(sender As Object, e As EventArgs) Handles MyBase.Load
       LM.Translate(Me)
 
       For Each soc As DatiSocieta In Gara.GetSocietaIscritte

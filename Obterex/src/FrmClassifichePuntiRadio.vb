@@ -32,7 +32,7 @@ Friend Class FrmClassifichePuntiRadio
 		frmMain.Instance.StampaPDF(PDF.TipoStampaPDF.ClassificaFinale, Categoria, Nothing, False, False)
 	End Sub
 
-	Private Sub FrmClassifiche_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+	Private Sub FrmClassifichePuntiRadio_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		LM.Translate(Me, ToolTip1)
 
 		IntestazioneGriglia()

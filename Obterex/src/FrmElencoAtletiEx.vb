@@ -436,7 +436,7 @@ ErrHandler:
 
     End Sub
 
-    Private Sub FrmElencoAtleti_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmElencoAtletiEx_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         ' Translation runs before the grids are built, so the column captions are already
         ' translated by LM.T.
@@ -449,7 +449,7 @@ ErrHandler:
 
     End Sub
 
-    Private Sub FrmElencoAtleti_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmElencoAtletiEx_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The wait form is shown and DoEvents lets it paint before Save blocks the UI thread.
         ' Closing always saves.
         FrmWait.Show()

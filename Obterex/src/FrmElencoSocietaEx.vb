@@ -549,7 +549,7 @@ ErrParser:
     End Sub
 
 
-    Private Sub FrmElencoSocieta_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmElencoSocietaEx_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         LM.Translate(Me, ToolTip1)
 
@@ -565,7 +565,7 @@ ErrParser:
     End Sub
 
 
-    Private Sub FrmElencoSocieta_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmElencoSocietaEx_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Saves on every close; there is no discard path. The autocomplete reset follows so it
         ' picks up the rebuilt lists.
         Save()

@@ -15,7 +15,7 @@ Partial Public Class FrmEsportaGPS
         End Get
     End Property
 
-    Private Sub FrmCerca_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmEsportaGPS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         LM.Translate(Me, ToolTip1)
         LoadCombobox()
         LoadGridAtleti()
@@ -218,7 +218,7 @@ Partial Public Class FrmEsportaGPS
         MessageBox.Show(LM.T("Modificati {0} Atleta/i", conta), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    Private Sub FrmModifiche_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmEsportaGPS_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The controller is detached from the grid before the form goes away.
         valueChangedController.Grid = Nothing
         ' Runs on every close, even if nothing was edited.

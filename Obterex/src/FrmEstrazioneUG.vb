@@ -16,7 +16,7 @@ Public Class FrmEstrazioneUG
     End Get
   End Property
 
-  Private Sub FrmElencoWRE_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub FrmEstrazioneUG_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     LM.Translate(Me)
     ' A saved jury is shown only when it has all five entries; with fewer, the boxes stay empty.
     If (Gara.Giuria.Count >= 5) Then

@@ -72,7 +72,7 @@ Friend Class FrmEtichetteDymo
 
     End Sub
 
-    Private Sub FrmEtichette_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub FrmEtichetteDymo_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         LM.Translate(Me, ToolTip1)
 
         ' For single-course races the option is unchecked as well as hidden, so no course is

@@ -123,7 +123,7 @@ Inherits System.Windows.Forms.Form
 
     End Sub
 
-    Private Sub FrmEtichette_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmEtichetteStaffetta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         LM.Translate(Me, ToolTip1)
 

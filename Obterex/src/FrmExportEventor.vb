@@ -8,7 +8,7 @@ Public Class FrmExportEventor
     End Property
 
 
-    Private Sub FrmExportWREXml_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmExportEventor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
         chkExportRaceNumber.Checked = Gara.IofExportRaceNumber
         ' NumericUpDown throws if the stored number is below Minimum 1 or above Maximum.

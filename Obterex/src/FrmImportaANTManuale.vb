@@ -89,7 +89,7 @@ Public Class FrmImportaANTManuale
 
 	End Sub
 
-	Private Sub FrmImportaANTConfig_Load(sender As Object, e As EventArgs) Handles Me.Load
+	Private Sub FrmImportaANTManuale_Load(sender As Object, e As EventArgs) Handles Me.Load
 		LM.Translate(Me)
 
 		cmbVersion.Items.Add("4.8")

@@ -22,7 +22,7 @@ Public Class FrmImportaMicrogate
     End If
   End Sub
 
-  Private Sub FrmImportaCaen_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+  Private Sub FrmImportaMicrogate_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
     LM.Translate(Me)
   End Sub
 
@@ -53,7 +53,7 @@ Public Class FrmImportaMicrogate
 
 #End Region
 
-  Private Sub FrmImportaCaen_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+  Private Sub FrmImportaMicrogate_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     ' Runs on every close, including when nothing was imported or the import failed.
     frmMain.Instance.ModificaFile()
   End Sub

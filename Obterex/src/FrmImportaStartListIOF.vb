@@ -250,7 +250,7 @@ Public Class FrmImportaStartListIOF
       Return cat
    End Function
 
-   Private Sub FrmIscrizioniIOF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+   Private Sub FrmImportaStartListIOF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
       LM.Translate(Me)
       ' The short-name option is shown only for entry lists.
       chkImportaDaNomeBreve.Visible = (IofType = CType(-1, IofExtension))

@@ -66,7 +66,7 @@ Friend Class FrmImpostazioniGriglie
         Next
     End Sub
 
-    Private Sub FrmGriglie_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmImpostazioniGriglie_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Module1.LM.Translate(Me, ToolTip1)
         ' Translation runs before the tabs are built, so the course-name tab pages are created
         ' after it.

@@ -61,7 +61,7 @@ Public Class FrmIscrizioneDoppia
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
-    Private Sub FrmCardDoppia_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmIscrizioneDoppia_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
     End Sub
 End Class

@@ -55,7 +55,7 @@ Public Class FrmIscrizioniDaGara
     ''' The designer places both pages side by side. At runtime the form narrows to one page and
     ''' page two is stacked on page one.
     ''' </summary>
-    Private Sub FrmAssegnaPercorsi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmIscrizioniDaGara_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me, ToolTip1)
         Me.Width = 458
         GroupBox2.Left = GroupBox1.Left

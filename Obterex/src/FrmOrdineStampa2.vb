@@ -14,7 +14,7 @@ Public Class FrmOrdineStampa2
 
     End Sub
 
-    Private Sub FrmOrdineStampa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmOrdineStampa2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
     End Sub
 

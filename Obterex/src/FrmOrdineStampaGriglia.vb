@@ -61,7 +61,7 @@ Public Class FrmOrdineStampaGriglia
         DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
-    Private Sub FrmOrdineStampa_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FrmOrdineStampaGriglia_Load(sender As Object, e As EventArgs) Handles Me.Load
         LM.Translate(Me)
         optPettorale.Checked = (SaveOrdine = StartListOrder.Pettorale)
         optTempoPartenza.Checked = (SaveOrdine = StartListOrder.TempoPartenza)

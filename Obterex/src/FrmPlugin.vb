@@ -57,7 +57,7 @@ Public Class FrmPlugin
         Return True
     End Function
 
-    Private Sub FrmSottoClassifica_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub FrmPlugin_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Only a close not started by Ok or Annulla asks to save. Answering Yes while a field is
         ' empty cancels the close so the user can fill it in.
         If Not ChiusoDaUtente AndAlso MessageBox.Show(LM.T("Salvare le modifiche?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then

@@ -22,7 +22,7 @@ Public Class FrmPlugins
 
     End Sub
 
-    Private Sub FrmPlugin_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmPlugins_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LM.Translate(Me)
         ' The list box is the working copy; the plugin manager is updated only in FormClosing.
         For Each p As DatiPlugin In Plugins.PluginManager.Instance.Plugins

@@ -96,7 +96,7 @@ Friend Class FrmPuntiExtended
     End Sub
 
 
-    Private Sub FrmPuntiScore_Load(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MyBase.Load
+    Private Sub FrmPuntiExtended_Load(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MyBase.Load
         ' Aggiornamento lingua
         LM.Translate(Me, ToolTip1)
 
@@ -210,7 +210,7 @@ ERRORE:
     ''' Saves the course on screen before main is told the file changed and the points are checked
     ''' again.
     ''' </summary>
-    Private Sub FrmPunti_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmPuntiExtended_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         SalvaModifiche(DirectCast(Me.CmbPercorsi.SelectedItem, DatiPercorso))
         frmMain.Instance.ModificaFile()
         frmMain.Instance.ControlloPuntiGara()

@@ -6,7 +6,7 @@ Public Class FrmPuntiRadio
 		End Get
 	End Property
 
-    Private Sub FrmPlugin_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmPuntiRadio_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 		LM.Translate(Me)
 
 		RefreshList()

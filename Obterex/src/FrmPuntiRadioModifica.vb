@@ -99,7 +99,7 @@ Public Class FrmPuntiRadioModifica
     End Sub
 
 #Region "Gestione Form"
-    Private Sub FrmPuntiOverview_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmPuntiRadioModifica_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim tempCerca = FrmCerca
         If tempCerca IsNot Nothing Then
             ' Cleared before Close so that CercaFormClosing lets the search form really close
@@ -113,7 +113,7 @@ Public Class FrmPuntiRadioModifica
         UpdateFiltro()
     End Sub
 
-    Private Sub FrmPuntiOverview_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmPuntiRadioModifica_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Module1.LM.Translate(Me)
         cmdRefresh.Enabled = False
 

@@ -38,7 +38,7 @@ Public Class FrmPuntoRadio
         Punto.Descrizione = txtDesc.Text
         Return True
     End Function
-    Private Sub FrmSottoClassifica_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmPuntoRadio_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Ok and Annulla set this before the form closes, so only other ways of closing ask
         ' whether to save.
         If ChiusoDaUtente Then Exit Sub

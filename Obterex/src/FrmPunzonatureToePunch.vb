@@ -118,7 +118,7 @@ Public Class FrmPunzonatureToePunch
         Next
     End Sub
 
-    Private Sub FrmPunzonatureTrail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmPunzonatureToePunch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CaricaListPunti(Atleta)
     End Sub
 

@@ -75,7 +75,7 @@ Public Class FrmSocietaEx
         cmdOk_Click(Nothing, Nothing)
     End Sub
 
-    Private Sub FrmSelezionaSocieta_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmSocietaEx_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
 
         ' Carica la combo con le nazioni

@@ -35,7 +35,7 @@ Public Class FrmStampaKnockout
         End Get
     End Property
 
-    Private Sub FrmStampaPuntiRadio_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub FrmStampaKnockout_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         LM.Translate(Me)
         ' Step two sits on top of step one. The form is 377 wide and holds only one group, while
         ' grpCategorie is designed at x=393.

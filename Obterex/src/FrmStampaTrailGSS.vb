@@ -6,7 +6,7 @@ Public Class FrmStampaTrailGSS
             Return MyEngine.Instance.Gara
         End Get
     End Property
-    Private Sub FrmExportFPG_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmStampaTrailGSS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
         ' A blank first entry lets the user clear a choice. GetValue turns it into an empty name.
         Me.cmbOpen1.Items.Add("")

@@ -49,7 +49,7 @@ Public Class FrmTratta
         Return True
     End Function
 
-    Private Sub FrmSottoClassifica_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmTratta_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Only closing by the title bar or Alt+F4 asks to save; Ok and Annulla set the flag first.
         If Not Me.ChiusoDaUtente Then
             If MessageBox.Show(LM.T("Salvare le modifiche?"), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -75,7 +75,7 @@ Public Class FrmTratta
     Private Sub Frm_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Help.ShowHelp(Me, FileGuida, HelpNavigator.TopicId, "1108")
     End Sub
-    Private Sub FrmAttraversamento_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmTratta_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LM.Translate(Me)
     End Sub
 

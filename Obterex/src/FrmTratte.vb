@@ -73,7 +73,7 @@ Public Class FrmTratte
     ''' Runs on every close, Esci or otherwise: the race's list is always replaced with the list box
     ''' contents and the file marked modified, even if nothing changed.
     ''' </summary>
-    Private Sub FrmSottoClassifiche_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmTratte_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Gara.TratteMinime.Clear()
         For Each tratta As Engine.Dati.DatiTrattaMinima In lstTratte.Items
             Gara.TratteMinime.Add(tratta)

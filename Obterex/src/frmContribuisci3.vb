@@ -11,7 +11,7 @@ Public Class frmContribuisci3
     ''' <summary>
     ''' The handler name does not matter; Handles MyBase.Load binds it.
     ''' </summary>
-    Private Sub frmContribuisci2_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmContribuisci3_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
     End Sub
 

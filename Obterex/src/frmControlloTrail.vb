@@ -115,7 +115,7 @@ Friend Class frmControlloTrail
         End If
     End Sub
 
-    Private Sub frmTempiScore_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmControlloTrail_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me, ToolTip1)
         ' Item order is tied to GetStatoIndex and GetStato; change all three together.
         CmbSituazione.Items.Add(LM.T("CL - Classificato"))

@@ -13,7 +13,7 @@ Public Class frmExportBranevan
 #End Region
 
 #Region "Form"
-    Private Sub frmPuntiRadioObterex_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub frmExportBranevan_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         LM.Translate(Me)
 
         'Settings

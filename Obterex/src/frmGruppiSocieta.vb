@@ -55,7 +55,7 @@ Public Class frmGruppiSocieta
         End If
 
     End Sub
-    Private Sub frmGare_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmGruppiSocieta_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         LM.Translate(Me)
         Gara.GruppiGrigliaCercaNuoveSocieta()
@@ -67,7 +67,7 @@ Public Class frmGruppiSocieta
         Me.Close()
     End Sub
 
-    Private Sub frmGare_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmGruppiSocieta_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Rebuilt from the grid's list so the dictionary holds exactly the rows shown; with a
         ' duplicate key the last row wins.
         Gara.GruppiSocieta.Clear()

@@ -190,7 +190,7 @@ Public Class frmImportaANT
         End If
     End Sub
 
-    Private Sub frmPuntiRadioObterex_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmImportaANT_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         lblStatus.Text = ""
         lblStatusCP.Text = ""
     End Sub

@@ -87,7 +87,7 @@ Public Class FrmIscrizioniKnockOut
     ''' All phase pages are moved on top of the first page and hidden. The fixed client size only
     ''' fits one page, and the buttons switch which page is visible.
     ''' </summary>
-    Private Sub FrmAssegnaPercorsi_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmIscrizioniKnockOut_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me, ToolTip1)
 
         grpQuarti.Left = GroupBox1.Left

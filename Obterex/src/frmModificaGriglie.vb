@@ -31,7 +31,7 @@ Public Class frmModificaGriglie
         End If
     End Sub
 
-    Private Sub frmAtleti_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmModificaGriglie_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
 
         ' The grid must be bound to AtletiList before SelectedIndex is set below, because that

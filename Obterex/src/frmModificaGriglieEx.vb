@@ -368,7 +368,7 @@ Partial Public Class frmModificaGriglieEx
     End Function
 
 
-    Private Sub frmSchemaGriglia_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmModificaGriglieEx_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
         ' Course colouring is disabled for multi-course races.
         If Gara.MultiPercorso Then optColorePercorso.Enabled = False

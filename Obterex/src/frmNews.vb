@@ -4,7 +4,7 @@ Public Class frmNews
         Me.Close()
     End Sub
 
-    Private Sub frmContribuisci2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmNews_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LM.Translate(Me)
     End Sub
 

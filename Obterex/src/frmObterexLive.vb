@@ -184,7 +184,7 @@ Public Class frmObterexLive
         End If
     End Sub
 
-    Private Sub frmPuntiRadioObterex_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmObterexLive_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LM.Translate(Me)
 
         lblStatus.Text = ""

@@ -74,7 +74,7 @@ Partial Public Class frmObterexLiveMD
 
         Return SendFile(txtEvento.Text, txtPassword.Text)
     End Function
-    Private Sub frmPuntiRadioObterex_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmObterexLiveMD_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LM.Translate(Me)
 
         If GaraMain Is Nothing Then Return
@@ -82,7 +82,7 @@ Partial Public Class frmObterexLiveMD
         Me.txtEvento.Text = GaraMain.LiveEvent
         Me.txtPassword.Text = GaraMain.LivePassword
     End Sub
-    Private Sub frmObterexLive_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmObterexLiveMD_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If GaraMain Is Nothing Then Return
 
         GaraMain.LiveEvent = Me.txtEvento.Text

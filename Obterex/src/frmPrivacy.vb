@@ -13,7 +13,7 @@ Friend Class frmPrivacy
 		Me.Close()
     End Sub
 	
-    Private Sub frmLicenza_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPrivacy_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me, ToolTip1)
     End Sub
 End Class

@@ -12,7 +12,7 @@ Public Class frmRegioni
     Private NazioniList As New List(Of DatiNazione)
     Private NazioniBindingList As DevAge.ComponentModel.BoundList(Of DatiNazione)
 
-    Private Sub frmNazioniIso_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmRegioni_Load(sender As Object, e As EventArgs) Handles Me.Load
         LM.Translate(Me)
         cmbFiltro.Items.Add(LM.T("Tutte"))
         cmbFiltro.Items.Add(LM.T("Italiane"))

@@ -44,7 +44,7 @@ Public Class frmSocietaAbbuoni
         Griglia.DataSource = BindingList
     End Sub
 
-    Private Sub frmGare_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub frmSocietaAbbuoni_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         LM.Translate(Me)
         ' The list must be filled before LoadGrid binds it to the grid.
         LoadAbbuoni()

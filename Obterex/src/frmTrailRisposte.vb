@@ -14,7 +14,7 @@ Public Class frmTrailRisposte
     ''' <summary>
     ''' Setting Checked here raises CheckedChanged, which writes the same value back to Gara.
     ''' </summary>
-    Private Sub frmScambiaDatiStaffette_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmTrailRisposte_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LM.Translate(Me)
         Me.chkRisposteTempo.Checked = Gara.TrailNonCompilareRisposteTempo
         Me.chkNonCompilare.Checked = Gara.TrailNonCompilare
