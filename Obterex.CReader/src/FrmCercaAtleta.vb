@@ -144,7 +144,7 @@ Public Class FrmCercaAtleta
         Me.DialogResult = DialogResult.OK
     End Sub
 
-    Private Sub FrmModifica_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmCercaAtleta_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LM.Translate(Me)
     End Sub
 

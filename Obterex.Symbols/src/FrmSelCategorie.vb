@@ -14,7 +14,7 @@ Friend Class FrmSelCategorie
         ' Categoria is Nothing when the list is empty.
         Categoria = CType(CmbCategorie.SelectedItem, DatiCategoriaLista)
     End Sub
-    Private Sub FrmCategorie_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmSelCategorie_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
         ' Doc must be set before Load; the constructor taking a document does this.
         For Each s As DatiCategoriaLista In Doc.File.Classes

@@ -25,7 +25,7 @@ Public Class frmCategorie
 
 #Region "Loading Form"
 
-    Private Sub frmMultiPercorso_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCategorie_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
         ' Boxs must be filled before AddHandlers, because the drag handlers are attached only to
         ' the lists it holds.

@@ -154,7 +154,7 @@ Public Class FrmCercaAtleta
     End Sub
 
 
-    Private Sub FrmModifica_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmCercaAtleta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LM.Translate(Me)
     End Sub
 

@@ -135,7 +135,7 @@ namespace Obterex.Engine.UI
 
         }
 
-        private void frmSelectCategoria_Load(object sender, EventArgs e)
+        private void frmSelectCategorie_Load(object sender, EventArgs e)
         {
             MyEngine.Instance.LM.Translate(this);
         }
@@ -218,7 +218,7 @@ namespace Obterex.Engine.UI
             this.Name = "frmSelectCategorie";
             this.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen;
             this.Text = "Seleziona Categoria/e";
-            this.Load += new System.EventHandler(this.frmSelectCategoria_Load);
+            this.Load += new System.EventHandler(this.frmSelectCategorie_Load);
             this.ResumeLayout(false);
 
         }
