@@ -70,7 +70,7 @@ public class DatiAlertTime : DatiSalvaBase
 				{
 					return new TimeSpan(0, 30, 0);
 				}
-				double fattore = (double)(100 + gara.AlertTimePercent) / 100.0;
+				double fattore = (100 + gara.AlertTimePercent) / 100.0;
 				secondi *= fattore;
 				// Reached only when the percent is -100 or lower, which zeroes or flips the scaled
 				// time.
