@@ -78,7 +78,6 @@ Public Class GriglieHelper
       ' For example, a gap of 1 with 12 entrants, 2 vacant and 1 vacant at the end moves the
       ' next category 15 minutes later.
       Minuto = CInt(Math.Ceiling(Minuto + intervallo * Numeri))
-      Minuto = Math.Ceiling(Minuto)
       ' Minutes past 59 carry into the hour, so 75 becomes hour +1 minute 15. The hour is not
       ' wrapped at 24.
       Do While Minuto > 59
