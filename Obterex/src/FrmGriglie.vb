@@ -46,7 +46,7 @@ Friend Class FrmGriglie
 		For Each g As SourceGrid.Grid In Griglie.Values
 			If g.RowsCount <= 1 Then Continue For
 			For i As Integer = 1 To g.RowsCount - 1
-				Dim c As DatiCategoria = g(i, 0).Value
+				Dim c As DatiCategoria = g(i, COL_CATEGORIA).Value
 				g(i, col).Value = val
 			Next
 		Next
@@ -235,15 +235,15 @@ Friend Class FrmGriglie
             ' times computed by AssegnaTempiAuto.
             If g.RowsCount <= 1 Then Continue For
             For i As Integer = 1 To g.RowsCount - 1
-                Dim c As DatiCategoria = g(i, 0).Value
-                c.Ora = g(i, 2).Value
-                c.Min = g(i, 3).Value
-                c.Vacanti = g(i, 4).Value
-                c.VacantiFine = g(i, 5).Value
-                c.Intervallo = g(i, 6).Value
-				c.ListaBase = g(i, 8).Value
+                Dim c As DatiCategoria = g(i, COL_CATEGORIA).Value
+                c.Ora = g(i, COL_ORA).Value
+                c.Min = g(i, COL_MIN).Value
+                c.Vacanti = g(i, COL_VACANTI).Value
+                c.VacantiFine = g(i, COL_VACANTIFINE).Value
+                c.Intervallo = g(i, COL_INTERVALLO).Value
+				c.ListaBase = g(i, COL_LISTABASE).Value
 
-				c.MyData("Griglie.Iscritti") = g(i, 7).Value
+				c.MyData("Griglie.Iscritti") = g(i, COL_ISCRITTI).Value
 
 			Next
         Next
@@ -288,14 +288,14 @@ Friend Class FrmGriglie
 			' 1° riga impostata da utente
 			' le successive in base al tempo di sfasamento
 			If i = 1 Then
-				h = g(i, 2).Value  ' 2 = colonna dell'ora della gara
-				m = g(i, 3).Value  ' 3 = colonna del minuto della gara
+				h = g(i, COL_ORA).Value  ' 2 = colonna dell'ora della gara
+				m = g(i, COL_MIN).Value  ' 3 = colonna del minuto della gara
 			Else
-				g(i, 2).Value = h
-				g(i, 3).Value = m
+				g(i, COL_ORA).Value = h
+				g(i, COL_MIN).Value = m
 			End If
 
-			Dim interv As Double = g(i, 6).Value
+			Dim interv As Double = g(i, COL_INTERVALLO).Value
 
 			' With the 30-second option the interval column is hidden and ignored, and every row
 			' uses half a minute.
@@ -306,7 +306,7 @@ Friend Class FrmGriglie
 
 			' Each category takes one slot per empty start, end slot and entry, so its length in
 			' minutes is n times the interval.
-			Dim n As Integer = g(i, 4).Value + g(i, 5).Value + g(i, 7).Value
+			Dim n As Integer = g(i, COL_VACANTI).Value + g(i, COL_VACANTIFINE).Value + g(i, COL_ISCRITTI).Value
 
 			' Example: start minute 10, n = 7, interval 0.5 gives 13.5, so the next category
 			' starts at minute 14.
@@ -444,12 +444,12 @@ Friend Class FrmGriglie
         If r < 2 Then Exit Sub
 
         ' codice per spostare la riga selezionata su
-        Dim oraInizio As Object = g(1, 2).Value
-        Dim minInizio As Object = g(1, 3).Value
+        Dim oraInizio As Object = g(1, COL_ORA).Value
+        Dim minInizio As Object = g(1, COL_MIN).Value
         g.Selection.SelectRow(r, False)
         g.Rows.Move(r, r - 1)
-        g(1, 2).Value = oraInizio
-        g(1, 3).Value = minInizio
+        g(1, COL_ORA).Value = oraInizio
+        g(1, COL_MIN).Value = minInizio
         g.Selection.SelectRow(r - 1, True)
         ' Times are recomputed because each start depends on the categories above it.
         AssegnaTempiAuto(Tabs.SelectedTab.Text)
@@ -467,12 +467,12 @@ Friend Class FrmGriglie
         End If
 
         ' codice per spostare la riga selezionata giù
-        Dim oraInizio As Object = g(1, 2).Value
-        Dim minInizio As Object = g(1, 3).Value
+        Dim oraInizio As Object = g(1, COL_ORA).Value
+        Dim minInizio As Object = g(1, COL_MIN).Value
         g.Selection.SelectRow(r, False)
         g.Rows.Move(r, r + 1)
-        g(1, 2).Value = oraInizio
-        g(1, 3).Value = minInizio
+        g(1, COL_ORA).Value = oraInizio
+        g(1, COL_MIN).Value = minInizio
         g.Selection.SelectRow(r + 1, True)
         AssegnaTempiAuto(Tabs.SelectedTab.Text)
     End Sub
