@@ -328,6 +328,10 @@ Friend Class FrmVisual
         Categorie = GetListaCategorie()
 
         If IntContCat > Categorie.Count - 1 Then
+            ' A reload with fewer categories, or none, starts a new cycle one step later.
+            IntContCat = 0
+            TimerMain.Interval = File.Tempo * 1000
+            TimerMain.Enabled = True
             Exit Sub
         End If
 

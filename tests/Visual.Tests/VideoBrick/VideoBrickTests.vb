@@ -46,6 +46,26 @@ Public Class VideoBrickTests
     End Sub
 
     <Fact>
+    Public Sub UnaGaraNonAncoraPresenteAllAvvioSiMostraQuandoArriva()
+        RunUi(Sub()
+                  Using New Risponditore()
+                      Dim f = Impostazioni()
+                      f.ListePartenza = False
+                      Dim gara = f.NomeGara
+                      f.NomeGara = Path.Combine(Root, "arriva.og4")
+                      MyEngine.Instance.ChiudiProgetto()
+                      Dim main = ApriFinestra(f)
+                      f.Tempo = 1
+                      main.CmdVisual.PerformClick()
+                      Dim frm = Application.OpenForms.OfType(Of VB.FrmVisual)().Single()
+                      Assert.Null(frm.ImgClass1.Image)
+                      IO.File.Copy(gara, f.NomeGara)
+                      Assert.True(Attendi(Function() frm.ImgClass1.Image IsNot Nothing, 15))
+                  End Using
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub IlPannelloDiControlloSceglieLaSchermataDelVideoManuale()
         RunUi(Sub()
                   MyEngine.Instance.Opzioni.Extra.Add(281979)
