@@ -182,6 +182,27 @@ Public Class FrmCercaFiltroWeb
             _ret = _ret AndAlso CheckPettorale(at)
         End If
 
+        ' Course, leg and rental are not in the web copy, so they are read from the race's competitor.
+        Dim a As DatiAtleta = Nothing
+        If (chkPercorso.Checked OrElse chkFrazione.Checked OrElse chkNoleggio.Checked) AndAlso Not Gara.Atleti.TryGetValue(at.MyId, a) Then
+            Return False
+        End If
+
+        ' filtro sul Percorso
+        If chkPercorso.Checked Then
+            _ret = _ret AndAlso cmbPercorso.SelectedItem IsNot Nothing AndAlso a.Percorso = CType(cmbPercorso.SelectedItem, DatiPercorso).Nome
+        End If
+
+        ' filtro sulla Frazione
+        If chkFrazione.Checked Then
+            _ret = _ret AndAlso a.Frazione = udFrazione.Value
+        End If
+
+        ' filtro sul Noleggio
+        If chkNoleggio.Checked Then
+            _ret = _ret AndAlso a.Noleggio0
+        End If
+
         Return _ret
     End Function
 

@@ -295,4 +295,29 @@ Public Class FormsAGara
         Assert.Equal("1,2", mostrati)
     End Sub
 
+    <Fact>
+    Public Sub CercaWeb_PercorsoENoleggioFiltrano()
+        Dim perPercorso As String = Nothing, perNoleggio As String = Nothing
+        ConFinestra(Sub(main, r)
+                        Dim g = NuovaGara(TypeStatoGara.AtletiInseriti)
+                        g.OneManRelay = True
+                        Percorso(g, "A")
+                        Dim b = Percorso(g, "B")
+                        Categoria(g, "M21", "")
+                        Atleta(g, "Rossi", "M21").Percorso = "A"
+                        Atleta(g, "Bianchi", "M21").Percorso = "B"
+                        g.Atleti.Values.First().Noleggio0 = True
+                        Using f As New FrmCercaFiltroWeb(g.Atleti.Values.Select(Function(a) New DatiAtletaWeb(a)).ToList())
+                            f.Show()
+                            f.cmbPercorso.SelectedItem = b
+                            perPercorso = String.Join(",", f.AtletiFiltrati.Select(Function(a) a.Cognome))
+                            Clic(f, "cmdReset")
+                            f.chkNoleggio.Checked = True
+                            perNoleggio = String.Join(",", f.AtletiFiltrati.Select(Function(a) a.Cognome))
+                        End Using
+                    End Sub)
+        Assert.Equal("Bianchi", perPercorso)
+        Assert.Equal("Rossi", perNoleggio)
+    End Sub
+
 End Class
