@@ -286,7 +286,7 @@ Friend Class FrmElencoAtletiEx
             Atleta.NazioneSocieta = IdGriglia
             For x As Integer = 0 To 12
                 Dim Obj As Object = Sheet.Cells(i, x).Value
-                ' Empty cells become "" so each assignment gets a value.
+                ' Empty cells become "" so each assignment gets a value (0 for the card and club).
                 If Obj Is Nothing Then
 
                     Obj = ""
@@ -305,9 +305,9 @@ Friend Class FrmElencoAtletiEx
                             Atleta.Data = Date.Now
                         End If
                     Case 4
-                        Atleta.CalleRo = Obj
+                        Atleta.CalleRo = Val(Obj)
                     Case 5
-                        Atleta.CodiceSocieta = Obj
+                        Atleta.CodiceSocieta = Val(Obj)
                     Case 6
                         Atleta.Nazione = Obj
                     Case 7

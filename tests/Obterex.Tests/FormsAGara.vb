@@ -320,4 +320,31 @@ Public Class FormsAGara
         Assert.Equal("Rossi", perNoleggio)
     End Sub
 
+    <Fact>
+    Public Sub ElencoAtleti_ExcelConCardVuota_AtletaImportato()
+        Dim file = Path.Combine(StartEnv.Root, "elenco-atleti.xls")
+        ConFinestra(Sub(main, r)
+                        NuovaGara(TypeStatoGara.CategorieInserite)
+                        Dim foglio As New Worksheet("Atleti")
+                        Dim righe = {New String() {"Tessera", "Cognome", "Nome"}, New String() {"T9", "Blu", "Ugo"}}
+                        For i As Integer = 0 To 1
+                            For c As Integer = 0 To 2
+                                foglio.Cells(i, c) = New Cell(righe(i)(c))
+                            Next
+                        Next
+                        ' The card (column 4) is left empty; the club is given.
+                        foglio.Cells(1, 5) = New Cell(12)
+                        Dim libro As New Workbook
+                        libro.Worksheets.Add(foglio)
+                        libro.Save(file)
+                        Scegli(main, main.MnuUtilitaElencoAtleti)
+                    End Sub,
+                    Su(Of FrmElencoAtletiEx)(Sub(f) Clic(f, "CmdImportaExcel")),
+                    Function(f) SceltaFile(f, file))
+        Dim a = Engine.Managers.Elenchi.Instance.Atleti("ITA")("T9")
+        Assert.Equal("Blu", a.Cognome)
+        Assert.Equal(0, a.CalleRo)
+        Assert.Equal(12, a.CodiceSocieta)
+    End Sub
+
 End Class
