@@ -407,9 +407,8 @@ namespace Obterex.Impex
                     person.Organisation = mainOrganization;
                 else
                 {
-                    // A member's own Organisation element is not read here. The member gets an
-                    // empty organisation object.
                     var org = new IofOrganisation();
+                    LoadOrganisationData(org, node, manager, type);
                     person.Organisation = org;
                 }
 
@@ -776,12 +775,13 @@ namespace Obterex.Impex
                     var person = new IofPersonStart();
                     LoadPersonData(person, node4, manager, type);
                     // As with team entries, a member with no Organisation shares the team's first
-                    // organisation, which may be null. A member with one gets an empty object.
+                    // organisation, which may be null. A member with one gets its own.
                     if (node4.SelectSingleNode("ns:Organisation", manager) == null)
                         person.Organisation = main;
                     else
                     {
                         var org = new IofOrganisation();
+                        LoadOrganisationData(org, node4, manager, type);
                         person.Organisation = org;
                     }
 

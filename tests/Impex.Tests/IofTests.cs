@@ -65,6 +65,22 @@ namespace Impex.Tests
         }
 
         [Fact]
+        public void TeamMemberWithItsOwnOrganisationKeepsIt()
+        {
+            string membro = "<Person><Name><Family>Neri</Family><Given>Ugo</Given></Name></Person><Organisation><Id>0034</Id><Name>Club Tre</Name><Country code=\"SUI\"/></Organisation>";
+            string entries = TestEnv.File("teams.xml", "<EntryList " + Ns + "><Event><Name>Gara</Name></Event><TeamEntry><Name>Squadra</Name>" +
+                "<Organisation><Id>0012</Id><Name>Club Dodici</Name></Organisation><TeamEntryPerson>" + membro + "</TeamEntryPerson><Class><Name>M21</Name></Class></TeamEntry></EntryList>");
+            string start = TestEnv.File("teamstart.xml", "<StartList " + Ns + "><Event><Name>Gara</Name></Event><ClassStart><Class><Name>M21</Name></Class><TeamStart>" +
+                "<Organisation><Id>0012</Id><Name>Club Dodici</Name></Organisation><TeamMemberStart>" + membro + "</TeamMemberStart></TeamStart></ClassStart></StartList>");
+
+            IofOrganisation org = Assert.Single(Assert.Single(ImportIof30.Instance.ImportEntryListTeam(entries, IofExtension.Standard)).Persons).Organisation;
+            IofOrganisation org2 = Assert.Single(Assert.Single(Assert.Single(ImportIof30.Instance.ImportStartListTeam(start, IofExtension.Standard)).Teams).Persons).Organisation;
+
+            Assert.Equal(new[] { "0034", "Club Tre", "SUI" }, new[] { org.Id, org.Name, org.Country });
+            Assert.Equal(new[] { "0034", "Club Tre", "SUI" }, new[] { org2.Id, org2.Name, org2.Country });
+        }
+
+        [Fact]
         public void ResultListExportedIsValidAndReadsBack()
         {
             DatiGara g = TestEnv.NuovaGara();
