@@ -58,6 +58,17 @@ namespace Engine.Tests
         }
 
         [Fact]
+        public void EntryMarkedRegisteredIsCheckedAndUncheckingCancelsIt()
+        {
+            DatiIscrizione d = new DatiIscrizione(new ElencoAtleta { Cognome = "Rossi", Nome = "Ada" });
+            d.Iscrivi = true;
+            d.Iscritto();
+            Assert.True(d.Iscrivi);
+            d.Iscrivi = false;
+            Assert.Equal(Obterex.Engine.Enums.TypeStatoIscrizione.DaCancellare, d.StatoIscrizione);
+        }
+
+        [Fact]
         public void AbsentElementTakesTheSavedDefault()
         {
             XmlDocument doc = new XmlDocument();

@@ -203,7 +203,7 @@ namespace Obterex.Engine.Dati
     public void Iscritto()
     {
       StatoIscrizione = TypeStatoIscrizione.Iscritto;
-      _Iscrivi = false;
+      _Iscrivi = true;
     }
 
     public void Cancellato()
