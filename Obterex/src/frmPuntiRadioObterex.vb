@@ -55,7 +55,7 @@ Public Class frmPuntiRadioObterex
 
     Private Sub RecuperaTimes(evento As String, lastId As Integer)
         ' The timer stays off while a download is in flight so ticks never overlap; the completion
-        ' handler turns it back on.
+        ' handler turns it back on unless the polling was stopped or the window closed.
         Timer.Enabled = False
 
         Dim Client As New WebClient
@@ -78,8 +78,9 @@ Public Class frmPuntiRadioObterex
         If e.Error IsNot Nothing Then
             frmMain.Instance.ResetWaitForm()
             Evnovo.Windows.MsgBoxEx.ShowException(LM.T("Errore collegamento"), "", e.Error)
-            ' After a connection error polling resumes with the same lastId.
-            Timer.Enabled = True
+            ' After a connection error polling resumes with the same lastId, unless Stop was pressed
+            ' or the window closed meanwhile.
+            Timer.Enabled = cmdStop.Enabled And Not IsDisposed
             Exit Sub
         End If
 
@@ -118,8 +119,9 @@ Public Class frmPuntiRadioObterex
             lblStatus.ForeColor = Color.DarkRed
         End Try
 
-        ' Polling resumes whether the import succeeded or failed.
-        Timer.Enabled = True
+        ' Polling resumes whether the import succeeded or failed, unless Stop was pressed or the
+        ' window closed meanwhile.
+        Timer.Enabled = cmdStop.Enabled And Not IsDisposed
     End Sub
 
     Private Sub cmdReloaded_Click(sender As Object, e As EventArgs) Handles cmdReloaded.Click

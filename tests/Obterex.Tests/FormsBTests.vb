@@ -332,4 +332,45 @@ Public Class FormsBTests
         Assert.True(IO.File.Exists(Path.Combine(cartella, "Importati", "a.xml")))
     End Sub
 
+    ''' <summary>
+    ''' Importa › Punti Radio (licence-gated, so the window is opened here directly): a download that
+    ''' ends after Stop does not start the polling again.
+    ''' </summary>
+    <Fact>
+    Public Sub PuntiRadio_DownloadFinitoDopoStop_NonRiprendeIlPolling()
+        Dim attivo As Boolean = True
+        RunUi(Sub()
+                  Using f As New frmPuntiRadioObterex
+                      f.Show()
+                      f.txtEvento.Text = "12"
+                      f.cmdStart.PerformClick()
+                      f.cmdStop.PerformClick()
+                      Dim file = Path.Combine(StartEnv.Root, "times.xml")
+                      IO.File.WriteAllText(file, "<times/>")
+                      f.GetType().GetField("File", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, file)
+                      f.GetType().GetMethod("XmlDownloadFileCompleted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, New System.ComponentModel.AsyncCompletedEventArgs(Nothing, False, Nothing)})
+                      attivo = f.Timer.Enabled
+                  End Using
+              End Sub)
+        Assert.False(attivo)
+    End Sub
+
+    ''' <summary>
+    ''' Nor does one that ends after the window is closed.
+    ''' </summary>
+    <Fact>
+    Public Sub PuntiRadio_DownloadFinitoDopoChiusura_NonRiprendeIlPolling()
+        Dim attivo As Boolean = True
+        RunUi(Sub()
+                  Dim f As New frmPuntiRadioObterex
+                  f.Show()
+                  f.txtEvento.Text = "12"
+                  f.cmdStart.PerformClick()
+                  f.Close()
+                  f.GetType().GetMethod("XmlDownloadFileCompleted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, New System.ComponentModel.AsyncCompletedEventArgs(Nothing, False, Nothing)})
+                  attivo = f.Timer.Enabled
+              End Sub)
+        Assert.False(attivo)
+    End Sub
+
 End Class
