@@ -70,8 +70,11 @@ Friend Class frmControlloTrail
             Return False
         End If
 
-        If Atleta.Situazione = TypeSituazione.PAR Or Atleta.Situazione = TypeSituazione.GAR Then
+        ' A running athlete still shown as running is classified once an arrival is given, as
+        ' Classificato needs one; a status picked by hand is kept.
+        If (Atleta.Situazione = TypeSituazione.PAR Or Atleta.Situazione = TypeSituazione.GAR) And (situ = TypeSituazione.PAR Or situ = TypeSituazione.GAR) And Utils.Instance.IsValidStringTs(TxtArrivo.Text) Then
             CmbSituazione.SelectedIndex = GetStatoIndex(TypeSituazione.CLA)
+            situ = TypeSituazione.CLA
         End If
         Atleta.Situazione = situ
         Atleta.TempoArrivo = Utils.Instance.StringToTs(TxtArrivo.Text)

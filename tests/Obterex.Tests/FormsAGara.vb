@@ -347,4 +347,30 @@ Public Class FormsAGara
         Assert.Equal(12, a.CodiceSocieta)
     End Sub
 
+    ''' <summary>
+    ''' Trail-O time entry: saving a runner still shown as In Gara, with an arrival, stores Classificato.
+    ''' </summary>
+    <Fact>
+    Public Sub ControlloTrail_InGaraConArrivo_SalvatoClassificato()
+        Dim a As DatiAtleta = Nothing
+        ConFinestra(Sub(main, r)
+                        Dim g = NuovaGara(TypeStatoGara.Partenza, TypeGara.Trail)
+                        Percorso(g, "A")
+                        Categoria(g, "M21", "A")
+                        a = Atleta(g, "Rossi", "M21")
+                        a.Pettorale = 5
+                        a.TempoPartenza = New TimeSpan(10, 0, 0)
+                        a.TempoArrivo = New TimeSpan(10, 40, 0)
+                        a.Situazione = TypeSituazione.GAR
+                        Scegli(main, main.MnuTempi)
+                    End Sub,
+                    Su(Of frmControlloTrail)(Sub(f)
+                                                 f.TxtPettorale.Text = "5"
+                                                 f.TxtPettorale.Focus()
+                                                 f.cmdSalva.Focus()
+                                                 f.cmdSalva.PerformClick()
+                                             End Sub))
+        Assert.Equal(TypeSituazione.CLA, a.Situazione)
+    End Sub
+
 End Class
