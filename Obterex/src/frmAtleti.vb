@@ -29,8 +29,7 @@ Partial Public Class frmAtleti
             End If
 
             Select Case Managers.FisoWeb.Instance.VerificaCertificato(atleta.Tessera, Gara, atleta.Categoria, atleta.NazioneSocieta, message)
-                Case CType(-1, Enums.CertificatoStatus), _
-                     CType(-1, Enums.CertificatoStatus)
+                Case Enums.CertificatoStatus.Scaduto
                     agonAgon.Add(i)
                 Case Enums.CertificatoStatus.NonDisponibile
                     novelli.Add(i)
@@ -66,7 +65,7 @@ Partial Public Class frmAtleti
         message = ""
 
         If agonNoAgon.Count > 0 Then
-            message = String.Format("{0} atleta/i con certificato scaduto alla data della gara", agonNoAgon.Count)
+            message = String.Format("{0} atleta/i iscritti in categoria agonistica ma con certificato non agonistico", agonNoAgon.Count)
         End If
 
         If novelli.Count > 0 Then
@@ -74,7 +73,7 @@ Partial Public Class frmAtleti
         End If
 
         If agonAgon.Count > 0 Then
-            message = String.Format("{0}{1}{2} atleta/i iscritti in categoria agonistica ma con certificato non agonistico", message, IIf(String.IsNullOrEmpty(message), "", ", "), agonAgon.Count)
+            message = String.Format("{0}{1}{2} atleta/i con certificato scaduto alla data della gara", message, IIf(String.IsNullOrEmpty(message), "", ", "), agonAgon.Count)
         End If
 
         ' An unavailable certificate database replaces the whole summary, so the counts are not
