@@ -373,4 +373,32 @@ Public Class FormsAGara
         Assert.Equal(TypeSituazione.CLA, a.Situazione)
     End Sub
 
+    ''' <summary>
+    ''' Inserimento Tempi: a runner saved past the time limit is stored Fuori Tempo Massimo, as the combo shows.
+    ''' </summary>
+    <Fact>
+    Public Sub TempoArrivo_OltreIlTempoMassimo_SalvatoFuoriTempo()
+        Dim a As DatiAtleta = Nothing
+        ConFinestra(Sub(main, r)
+                        Dim g = NuovaGara(TypeStatoGara.Partenza)
+                        g.TempoMassimo = New TimeSpan(1, 0, 0)
+                        Percorso(g, "A")
+                        Categoria(g, "M21", "A")
+                        a = Atleta(g, "Rossi", "M21")
+                        a.Pettorale = 5
+                        a.TempoPartenza = New TimeSpan(10, 0, 0)
+                        a.Situazione = TypeSituazione.PAR
+                        Scegli(main, main.MnuTempi)
+                    End Sub,
+                    Su(Of frmTempoArrivo)(Sub(f)
+                                              f.TxtPettorale.Text = "5"
+                                              f.TxtPettorale.Focus()
+                                              f.TxtArrivo.Focus()
+                                              f.TxtArrivo.Text = "11:30:00"
+                                              f.cmdSalva.Focus()
+                                              f.cmdSalva.PerformClick()
+                                          End Sub))
+        Assert.Equal(TypeSituazione.FTM, a.Situazione)
+    End Sub
+
 End Class
