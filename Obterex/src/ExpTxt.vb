@@ -115,10 +115,10 @@ Public Class ExpTxt
     End Function
 
     ''' <summary>
-    ''' Errors are reported in a message box and not rethrown, so the caller cannot tell whether
-    ''' the export succeeded.
+    ''' Errors are reported in a message box and not rethrown; False is returned then, True once
+    ''' the file has been written.
     ''' </summary>
-    Public Sub ExpTxtClassifica(ByVal percorsofile As String, Optional ByVal cat As Engine.Dati.DatiCategoria = Nothing)
+    Public Function ExpTxtClassifica(ByVal percorsofile As String, Optional ByVal cat As Engine.Dati.DatiCategoria = Nothing) As Boolean
         Cursor.Current = Cursors.WaitCursor
         Try
             Using sw As New System.IO.StreamWriter(percorsofile)
@@ -184,9 +184,11 @@ Public Class ExpTxt
         Catch ex As Exception
             Cursor.Current = Cursors.Default
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore creazione file."), ex, MessageBoxButtons.OK, ExtendedMessageBoxIcon.Error)
+            Return False
         End Try
         Cursor.Current = Cursors.Default
-    End Sub
+        Return True
+    End Function
 
     ''' <summary>
     ''' Returns False after reporting an error, and True otherwise.

@@ -441,8 +441,8 @@ L0:
     If Not SincronizzaFile() Then Exit Sub
     FrmWait.Show()
     ' lRet gates both the success message and the optional opening of the file. A False result
-    ' ends the command silently.
-    Dim lRet = ExpTxt.Instance.ExpTxtGrigliaCategorie(sdlg.FileName, sel.Categoria)
+    ' ends the command after the export's own error box.
+    Dim lRet = ExpTxt.Instance.ExpTxtClassifica(sdlg.FileName, sel.Categoria)
     FrmWait.Close()
     If lRet Then
       MsgBox(LM.T("File '{0}' creato.", IO.Path.GetFileName(sdlg.FileName)), vbInformation + vbOKOnly, "Obterex")

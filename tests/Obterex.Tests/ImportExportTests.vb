@@ -23,7 +23,8 @@ Public Class ImportExportTests
         Return a
     End Function
 
-    Private Shared Sub Esporta(voce As Func(Of frmMain, Windows.Forms.ToolStripMenuItem), dati As String, Optional prima As Action(Of frmMain) = Nothing)
+    Private Shared Sub Esporta(voce As Func(Of frmMain, Windows.Forms.ToolStripMenuItem), dati As String, Optional prima As Action(Of frmMain) = Nothing,
+                               Optional gestore As Func(Of Windows.Forms.Form, Boolean) = Nothing)
         ConFinestra(Sub(main, r)
                         MyEngine.Instance.Opzioni.SalvataggioAutomatico = False
                         Dim g = FormsAComune.NuovaGara(TypeStatoGara.Partenza)
@@ -38,7 +39,7 @@ Public Class ImportExportTests
                         prima?.Invoke(main)
                         Scegli(main, voce(main))
                     End Sub,
-                    Function(f) SceltaFile(f, dati))
+                    Function(f) SceltaFile(f, dati) OrElse (gestore IsNot Nothing AndAlso gestore(f)))
     End Sub
 
     ''' <summary>
@@ -74,6 +75,19 @@ Public Class ImportExportTests
                 Assert.Contains("Secondo", xml)
             End Using
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Esporta › Formato Txt › Classifica Categoria: the ranking of the chosen category.
+    ''' </summary>
+    <Fact>
+    Public Sub TxtClassificaCategoria_ScriveLaClassifica()
+        Dim dati = Path.Combine(Root, "classifica-m21.txt")
+        Esporta(Function(m) m.MnuExpTxtClassCategorie, dati, gestore:=Su(Of FrmSelCategorie)(Sub(f)
+                                                                                                 Ctl(Of Windows.Forms.ComboBox)(f, "CmbCategoria").SelectedIndex = 0
+                                                                                                 Clic(f, "CmdOk")
+                                                                                             End Sub))
+        Assert.StartsWith(LM.T("CLASSIFICA") & " - OBTEREX", File.ReadAllLines(dati)(0))
     End Sub
 
 End Class
