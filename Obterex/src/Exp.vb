@@ -19,16 +19,12 @@ Module Exp
         Return intRighe
     End Function
 
-    Public Sub StampaRigaCentro(ByRef StrTemp As String, ByRef intStart As Short, ByRef intLunghezza As Short)
-        Dim Prn As New Printer
-
-        Prn.CurrentX = StartPosition(StrTemp, intStart, intLunghezza)
+    Public Sub StampaRigaCentro(ByVal Prn As Printer, ByRef StrTemp As String, ByRef intStart As Short, ByRef intLunghezza As Short)
+        Prn.CurrentX = StartPosition(Prn, StrTemp, intStart, intLunghezza)
         Prn.Print(StrTemp)
     End Sub
 
-    Public Function StartPosition(ByRef StrTemp As String, ByRef intStart As Short, ByRef intLunghezza As Short) As Short
-        Dim Prn As New Printer
-
+    Public Function StartPosition(ByVal Prn As Printer, ByRef StrTemp As String, ByRef intStart As Short, ByRef intLunghezza As Short) As Short
         ' Centres the text in a field intLunghezza wide starting at intStart: a field of 1000 and
         ' text of 400 give intStart + 300. Text wider than the field starts left of intStart.
         Dim intDifferenza As Short = Int((intLunghezza - Prn.TextWidth(StrTemp)) / 2)
@@ -36,24 +32,18 @@ Module Exp
         Return intStart + intDifferenza
     End Function
 
-    Public Sub StampaRigaCentroSingle(ByRef StrTemp As String, ByRef intStart As Single, ByRef intLunghezza As Short)
-        Dim Prn As New Printer
-
-        Prn.CurrentX = StartPositionSingle(StrTemp, intStart, intLunghezza)
+    Public Sub StampaRigaCentroSingle(ByVal Prn As Printer, ByRef StrTemp As String, ByRef intStart As Single, ByRef intLunghezza As Short)
+        Prn.CurrentX = StartPositionSingle(Prn, StrTemp, intStart, intLunghezza)
         Prn.Print(StrTemp)
     End Sub
 
-    Public Function StartPositionSingle(ByRef StrTemp As String, ByRef intStart As Single, ByRef intLunghezza As Short) As Single
-        Dim Prn As New Printer
-
+    Public Function StartPositionSingle(ByVal Prn As Printer, ByRef StrTemp As String, ByRef intStart As Single, ByRef intLunghezza As Short) As Single
         Dim intDifferenza As Single = (intLunghezza - Prn.TextWidth(StrTemp)) / 2
 
         Return intStart + intDifferenza
     End Function
 
-    Public Function TroncaStringa(ByRef StrTemp As String, ByRef intLunghezza As Short) As String
-        Dim Prn As New Printer
-
+    Public Function TroncaStringa(ByVal Prn As Printer, ByRef StrTemp As String, ByRef intLunghezza As Short) As String
         Dim intLenghtStringa As Short = Len(StrTemp)
 
         ' Cuts until the text is strictly narrower than intLunghezza, so text of exactly that

@@ -90,4 +90,14 @@ Public Class ImportExportTests
         Assert.StartsWith(LM.T("CLASSIFICA") & " - OBTEREX", File.ReadAllLines(dati)(0))
     End Sub
 
+    ''' <summary>
+    ''' A centred line goes to the caller's printer, one line down its page.
+    ''' </summary>
+    <Fact>
+    Public Sub RigaCentrataSullaStampanteDelChiamante()
+        Dim prn As New Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6.Printer With {.FontSize = 20}
+        Exp.StampaRigaCentro(prn, "Prova", 0, 4000)
+        Assert.True(prn.CurrentY > 0)
+    End Sub
+
 End Class
