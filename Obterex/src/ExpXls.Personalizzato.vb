@@ -413,7 +413,7 @@ Partial Public Class ExpXls
                             ' A start value below zero is written as the localized "Libera" text
                             ' instead of a time.
                             Dim po As TimeSpan = New TimeSpan(0, 0, 0)
-                            If atleta.Partenze.TryGetValue(garaScarto.IdGara, po) Then
+                            If atleta.Partenze IsNot Nothing AndAlso atleta.Partenze.TryGetValue(garaScarto.IdGara, po) Then
                                 If po.TotalMilliseconds < 0 Then
                                     foglio.Cells(idx, jdx) = New Cell(LMP.T("Libera"))
                                 Else

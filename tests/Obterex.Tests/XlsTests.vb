@@ -70,4 +70,26 @@ Public Class XlsTests
                 End Sub)
         Assert.True(IO.File.Exists(file))
     End Sub
+
+    ''' <summary>
+    ''' The main race's own columns with the start of a day not set up yet: that cell stays empty.
+    ''' </summary>
+    <Fact>
+    Public Sub LaPartenzaDiUnGiornoNonPreparatoEVuota()
+        Dim file = Path.Combine(Root, "partenze-md.xls")
+        ConFinestra(Sub(main, r)
+                        Dim p As New DatiProgetto(TypeProgetto.MultiDays)
+                        MyEngine.Instance.NuovoProgetto(p)
+                        p.GaraMain = p.CreaGaraMain()
+                        p.Gara = p.GaraMain
+                        Categoria(p.GaraMain, "M21", "A")
+                        Atleta(p.GaraMain, "Rossi", "M21")
+                        p.Gare.Add(p.CreaNuovaGaraHeader())
+                        ExpXls.Instance.ExpXlsPersonalizzatoHelper(file, False, New List(Of String) From {LM.T("Cognome"), LM.T("TempoPartenza Gara {0}", 1)})
+                    End Sub)
+        Using st = IO.File.OpenRead(file)
+            Dim riga = WorkbookFactory.Create(st).GetSheetAt(0).GetRow(0)
+            Assert.Equal({"Rossi", ""}, {riga.GetCell(0).StringCellValue, riga.GetCell(1).StringCellValue})
+        End Using
+    End Sub
 End Class
