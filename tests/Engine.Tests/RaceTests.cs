@@ -221,5 +221,33 @@ namespace Engine.Tests
             Assert.Same(y, ris[0]);
             Assert.Equal(2, x.Posizione);
         }
+
+        [Fact]
+        public void StageStartsAreCopiedToTheMainRace()
+        {
+            MyEngine.Instance.NuovoProgetto(TestEnv.File("md-partenze.og4"), TypeProgetto.MultiDays);
+            DatiProgetto p = MyEngine.Instance.Progetto;
+            p.GaraMain = p.CreaGaraMain();
+            p.Gara = p.GaraMain;
+            DatiMultiGara main = p.GaraMain;
+            main.AddPercorso(new DatiPercorso { Nome = "A" });
+            main.AddCategoria(new DatiCategoria { Nome = "M21", Percorso = "A" });
+            DatiAtleta x = new DatiAtleta { Cognome = "X", Categoria = "M21" };
+            main.AddAtleta(x);
+            DatiGaraHeader h = p.CreaNuovaGaraHeader();
+            p.Gare.Add(h);
+            x.Iscrizioni.Add(h.IdGara);
+            DatiGara tappa = p.CreaNuovaGara(h);
+            p.CopiaDatiGara(tappa, main);
+            tappa.Atleti[x.MyId].TempoPartenza = TimeSpan.FromMinutes(5);
+            p.Gara = tappa;
+            p.SalvaGaraMain = true;
+            p.Salva();
+            p.Gara = main;
+
+            p.CaricaTempiPartenzaMD();
+
+            Assert.Equal(TimeSpan.FromMinutes(5), x.Partenze[h.IdGara]);
+        }
     }
 }

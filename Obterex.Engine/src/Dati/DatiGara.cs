@@ -5108,6 +5108,7 @@ namespace Obterex.Engine.Dati
                 if (atlmd == null) continue;
                 DatiAtleta atlparent = atlmd.MyAtleta;
                 if (atlparent == null) continue;
+                if (atlparent.Partenze == null) atlparent.Partenze = new Dictionary<int, TimeSpan>();
 
                 DatiCategoria cat = GetCategoria(atlmd.Categoria);
                 if (cat != null && cat.PartenzaLibera)
