@@ -180,6 +180,31 @@ public class EvnovoTests
     }
 
     [Fact]
+    public void SocketWrapperReadEndsWithNoMessageWhenTheReceiveFails()
+    {
+        var gone = new Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp);
+        gone.Bind(new IPEndPoint(IPAddress.Loopback, 0));
+        var goneEndPoint = gone.LocalEndPoint;
+        gone.Close();
+        using (var socket = new Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp))
+        using (var peer = new Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp))
+        {
+            socket.Bind(new IPEndPoint(IPAddress.Loopback, 0));
+            peer.SendTo(Encoding.UTF8.GetBytes("ciao"), socket.LocalEndPoint);
+            // A datagram to a closed port: the refusal comes back on the next receive.
+            socket.Connect(goneEndPoint);
+            socket.Send(new byte[1]);
+            Thread.Sleep(300);
+
+            var wrapper = new SocketWrapper(socket);
+            var read = new Thread(wrapper.Read) { IsBackground = true };
+            read.Start();
+            Assert.True(read.Join(5000));
+            Assert.Null(wrapper.Message);
+        }
+    }
+
+    [Fact]
     public void CryptDecryptsWhatItEncrypts()
     {
         string secret = Crypt.Encrypt("statistica d'uso", "k3y-8byt");

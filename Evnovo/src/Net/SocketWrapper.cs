@@ -81,10 +81,9 @@ namespace Evnovo.Net
 		/// <param name="result">Identificador de leitura.</param>
 		private void ReadCallback(IAsyncResult result)
 		{
-			// If EndReceive throws, WaitCallback is never cleared and Read spins forever.
-			MySocket.EndReceive(result);
 			try
 			{
+				MySocket.EndReceive(result);
 				byte[] b = (byte[])result.AsyncState;
 				// Decodes the whole buffer, not the count received; a multibyte UTF-8 character
 				// cut at the 20480 limit decodes as a replacement character.
