@@ -10,7 +10,7 @@ namespace Obterex.UanStation
     public class Config
     {
         public string Server { get; private set; }
-        public Dictionary<string, int> Ports { get; private set; }
+        public List<KeyValuePair<string, int>> Ports { get; private set; }
 
         public static Config CreateConfig(string file)
         {
@@ -44,9 +44,8 @@ namespace Obterex.UanStation
                             }
                             if (!string.IsNullOrEmpty(port))
 							{
-								// Add throws on a duplicate port name, which makes two "auto"
-								// entries impossible. Use distinct names.
-								c.Ports.Add(port, baudrate);
+								// Kept as a list, so that several "auto" entries can stand.
+								c.Ports.Add(new KeyValuePair<string, int>(port, baudrate));
 							}
                             break;
                     }
@@ -56,7 +55,7 @@ namespace Obterex.UanStation
         }
         private Config()
         {
-            Ports = new Dictionary<string, int>();
+            Ports = new List<KeyValuePair<string, int>>();
         }
     }
 }

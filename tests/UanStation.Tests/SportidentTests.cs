@@ -59,10 +59,11 @@ public class SportidentTests
 		string file = Path.GetTempFileName();
 		try
 		{
-			File.WriteAllText(file, ";;comment\n;server\nhttp://127.0.0.1:8080\n;port\n/dev/ttyS1\nfast\n\n;port\n/dev/ttyS2\n9600\n");
+			File.WriteAllText(file, ";;comment\n;server\nhttp://127.0.0.1:8080\n;port\nauto\nfast\n;port\nauto\n9600\n\n;port\n/dev/ttyS2\n9600\n");
 			var config = Config.CreateConfig(file);
 			Assert.Equal("http://127.0.0.1:8080", config.Server);
-			Assert.Equal(new Dictionary<string, int> { { "/dev/ttyS1", 38400 } }, config.Ports);
+			// Each "auto" entry stays, for the program to give it a port of its own.
+			Assert.Equal(new[] { new KeyValuePair<string, int>("auto", 38400), new KeyValuePair<string, int>("auto", 9600) }, config.Ports);
 		}
 		finally
 		{
