@@ -150,25 +150,36 @@ namespace Obterex.UanStation
         
         void OnDataReceived(object sender, SerialDataReceivedEventArgs e)
         {
-            // Reads at most 256 bytes per poll. The rest stays buffered for the next pass.
-            byte[] read = new byte[256];
+            // Reads at most 256 bytes per poll. The rest stays buffered for the next pass. The
+            // buffer is 20 bytes longer, so ParseAutoSend also sees a frame cut short at its end.
+            byte[] read = new byte[256 + 20];
             int readlen = Port.BytesToRead;
             if (readlen == 0)
                 return;
-            // The buffer is always 256 long, so the length checks in ParseAutoSend see 256, not
-            // the number of bytes read.
-            Port.Read(read, 0, Math.Min(readlen, read.Length));
-            ParseAutoSend(read);
+            ParseAutoSend(read, Port.Read(read, 0, Math.Min(readlen, 256)));
         }
 
+        /// <summary>
+        /// The start of a frame that the last read cut short. It goes before the next read.
+        /// </summary>
+        byte[] Held = new byte[0];
 
-        void ParseAutoSend(byte[] buffer)
+        void ParseAutoSend(byte[] buffer, int length)
         {
         	// 19 bytes is the smallest buffer that can hold one frame up to the time bytes.
         	if (buffer.Length < 19) 
 			{
 				return;
 			}
+        	if (Held.Length > 0)
+        	{
+        		byte[] joined = new byte[Held.Length + buffer.Length];
+        		Held.CopyTo(joined, 0);
+        		buffer.CopyTo(joined, Held.Length);
+        		buffer = joined;
+        		length += Held.Length;
+        		Held = new byte[0];
+        	}
         	
             try 
 			{
@@ -188,7 +199,8 @@ namespace Obterex.UanStation
         	
         	int i = 0;
         	// Frames are taken as 20 bytes after optional 0xff prefixes. Parsing stops at the
-        	// first position that does not start with 0x02 0xd3, including zero padding.
+        	// first position that does not start with 0x02 0xd3, or at the end of the bytes read,
+        	// where the start of a frame cut short is kept for the next read.
         	while(i + 19 < buffer.Length)
         	{
         		if (buffer[i] == 0xff) 
@@ -198,6 +210,15 @@ namespace Obterex.UanStation
                 if (buffer[i] == 0xff) 
 				{
                     ++i;
+                }
+                if (i + 18 >= length)
+                {
+                    if (i < length && buffer[i] == 0x02 && (i + 1 == length || buffer[i + 1] == 0xd3))
+                    {
+                        Held = new byte[length - i];
+                        Array.Copy(buffer, i, Held, 0, Held.Length);
+                    }
+                    return;
                 }
 		        if (buffer[i] != 0x02 || buffer[i + 1] != 0xd3) 
 		        {

@@ -1,3 +1,4 @@
+using System;
 using System.Collections.Generic;
 using System.Diagnostics;
 using System.IO;
@@ -36,16 +37,46 @@ public class SportidentTests
 		{
 			var server = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port + template;
 			var si = new Sportident("COM1", server, finish, 38400);
-			typeof(Sportident).GetMethod("ParseAutoSend", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(si, new object[] { Frame(station, td) });
-			Assert.True(listener.Server.Poll(10000000, SelectMode.SelectRead), "no request reached the server");
-			using (var client = listener.AcceptTcpClient())
-			{
-				var stream = client.GetStream();
-				string request = new StreamReader(stream).ReadLine();
-				var ok = Encoding.ASCII.GetBytes("HTTP/1.1 200 OK\r\nContent-Length: 0\r\nConnection: close\r\n\r\n");
-				stream.Write(ok, 0, ok.Length);
-				Assert.Equal("GET " + expected + " HTTP/1.1", request);
-			}
+			typeof(Sportident).GetMethod("ParseAutoSend", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(si, new object[] { Frame(station, td), 20 });
+			Assert.Equal("GET " + expected + " HTTP/1.1", NextRequest(listener));
+		}
+		finally
+		{
+			listener.Stop();
+		}
+	}
+
+	static string NextRequest(TcpListener listener)
+	{
+		Assert.True(listener.Server.Poll(10000000, SelectMode.SelectRead), "no request reached the server");
+		using (var client = listener.AcceptTcpClient())
+		{
+			var stream = client.GetStream();
+			string request = new StreamReader(stream).ReadLine();
+			var ok = Encoding.ASCII.GetBytes("HTTP/1.1 200 OK\r\nContent-Length: 0\r\nConnection: close\r\n\r\n");
+			stream.Write(ok, 0, ok.Length);
+			return request;
+		}
+	}
+
+	// A frame read in two polls (Mono's serial port opens no pseudo-terminal, so the parser is fed
+	// as OnDataReceived feeds it: a zero-padded buffer and the count of bytes read).
+	[Fact]
+	public void PunchFrameSplitAcrossReadsIsSentWhole()
+	{
+		var listener = new TcpListener(IPAddress.Loopback, 0);
+		listener.Start();
+		try
+		{
+			var si = new Sportident("COM1", "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port, false, 38400);
+			var parse = typeof(Sportident).GetMethod("ParseAutoSend", BindingFlags.NonPublic | BindingFlags.Instance);
+			var frame = Frame(31, 0);
+			var rest = new byte[256];
+			Array.Copy(frame, 9, rest, 0, 11);
+			Array.Clear(frame, 9, 11);
+			parse.Invoke(si, new object[] { frame, 9 });
+			parse.Invoke(si, new object[] { rest, 11 });
+			Assert.Equal("GET /radiotime.html?card=300256&time=10.00.00.5&point=31 HTTP/1.1", NextRequest(listener));
 		}
 		finally
 		{
