@@ -363,8 +363,9 @@ L0:
         End If
         If intResp = 7 Then
             ' A fresh FileVisual replaces the settings object that every handler in this form
-            ' writes to.
+            ' writes to; its path is forgotten, so that Save asks for a new one.
             File = New FileVisual
+            StrPercorsoFile = ""
             FileNuovo()
             CaricaDati()
         End If

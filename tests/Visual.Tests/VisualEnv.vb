@@ -116,6 +116,22 @@ Friend Module VisualEnv
         Return condizione()
     End Function
 
+    ''' <summary>
+    ''' Answers Mono's own open or save dialog: types the path and confirms it, or cancels the
+    ''' dialog when the path is Nothing.
+    ''' </summary>
+    Friend Sub SceltaFile(f As Form, percorso As String)
+        Dim dlg = TryCast(f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f), FileDialog)
+        If dlg Is Nothing Then Return
+        Dim campo = Function(nome As String) GetType(FileDialog).GetField(nome, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)
+        If percorso Is Nothing Then
+            DirectCast(campo("cancelButton"), Button).PerformClick()
+        Else
+            DirectCast(campo("fileNameComboBox"), ComboBox).Text = percorso
+            DirectCast(campo("openSaveButton"), Button).PerformClick()
+        End If
+    End Sub
+
     ''' <summary>The pixels of an image, as PNG bytes.</summary>
     Friend Function Pixel(img As Image) As Byte()
         Using m As New MemoryStream

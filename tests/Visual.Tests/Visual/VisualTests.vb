@@ -156,4 +156,29 @@ Public Class VisualTests
               End Sub)
     End Sub
 
+    ''' <summary>
+    ''' After Nuovo, Salva asks for a new file instead of writing over the one opened before.
+    ''' </summary>
+    <Fact>
+    Public Sub NuovoNonSovrascriveIlFileAperto()
+        Dim ov2 = Path.Combine(Root, "aperto.ov2")
+        Dim aperto As New VS.FileVisual With {.NomeGara = "aperto.og4"}
+        aperto.SalvaFile(ov2)
+        Dim prima = IO.File.ReadAllText(ov2)
+        RunUi(Sub()
+                  Dim scelta = ov2
+                  Using r As New Risponditore(Sub(frm) SceltaFile(frm, scelta))
+                      Dim main = ApriFinestra(New VS.FileVisual)
+                      main.mnuFileOpen.PerformClick()
+                      Assert.Equal("aperto.og4", main.File.NomeGara)
+                      scelta = Nothing
+                      r.Risposta = DialogResult.No
+                      main.mnuFileNew.PerformClick()
+                      main.File.NomeGara = "nuova.og4"
+                      main.mnuFileSave.PerformClick()
+                      Assert.Equal(prima, IO.File.ReadAllText(ov2))
+                  End Using
+              End Sub)
+    End Sub
+
 End Class
