@@ -355,11 +355,12 @@ L0:
         intResp = 7
         If File.FileModificato Then intResp = CShort(MsgBox(LM.T("Salvare le modifiche?"), MsgBoxStyle.YesNoCancel, LM.T("Salva")))
 
-        ' After saving, the answer is turned into No so the reset below still runs. Cancel (2)
-        ' falls through both checks and leaves the current settings untouched.
+        ' After a save that went through, the answer is turned into No so the reset below still
+        ' runs. Cancel (2), or a Save As that was cancelled, falls through both checks and leaves
+        ' the current settings untouched.
         If intResp = 6 Then
             mnuFileSave_Click(Me.mnuFileSave, New System.EventArgs())
-            intResp = 7
+            If Not File.FileModificato Then intResp = 7
         End If
         If intResp = 7 Then
             ' A fresh FileVisual replaces the settings object that every handler in this form

@@ -157,10 +157,11 @@ Public Class VisualTests
     End Sub
 
     ''' <summary>
-    ''' After Nuovo, Salva asks for a new file instead of writing over the one opened before.
+    ''' After Nuovo, Salva asks for a new file instead of writing over the one opened before, and
+    ''' a Save As cancelled from Nuovo's "save changes?" keeps the edited settings.
     ''' </summary>
     <Fact>
-    Public Sub NuovoNonSovrascriveIlFileAperto()
+    Public Sub NuovoNonSovrascriveIlFileApertoNePerdeLeModifiche()
         Dim ov2 = Path.Combine(Root, "aperto.ov2")
         Dim aperto As New VS.FileVisual With {.NomeGara = "aperto.og4"}
         aperto.SalvaFile(ov2)
@@ -177,6 +178,11 @@ Public Class VisualTests
                       main.File.NomeGara = "nuova.og4"
                       main.mnuFileSave.PerformClick()
                       Assert.Equal(prima, IO.File.ReadAllText(ov2))
+
+                      Dim modificato = main.File
+                      r.Risposta = DialogResult.Yes
+                      main.mnuFileNew.PerformClick()
+                      Assert.Same(modificato, main.File)
                   End Using
               End Sub)
     End Sub
