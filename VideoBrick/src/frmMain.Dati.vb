@@ -290,6 +290,7 @@ ErrHandler:
 
         If intScelta = 7 Then
             File = New FileVisual()
+            StrPercorsoFile = ""
             FileNuovo()
 
             CaricaDati()

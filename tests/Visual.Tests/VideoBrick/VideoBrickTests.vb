@@ -167,4 +167,29 @@ Public Class VideoBrickTests
               End Sub)
     End Sub
 
+    ''' <summary>
+    ''' After Nuovo, Salva asks for a new file instead of writing over the one opened before.
+    ''' </summary>
+    <Fact>
+    Public Sub NuovoNonSovrascriveIlFileAperto()
+        Dim ov3 = Path.Combine(Root, "aperto.ov3")
+        Dim aperto As New VB.FileVisual With {.NomeGara = "aperto.og4"}
+        aperto.SalvaFile(ov3)
+        Dim prima = IO.File.ReadAllText(ov3)
+        RunUi(Sub()
+                  Dim scelta = ov3
+                  Using r As New Risponditore(Sub(frm) SceltaFile(frm, scelta))
+                      Dim main = ApriFinestra(New VB.FileVisual)
+                      main.mnuFileOpen.PerformClick()
+                      Assert.Equal("aperto.og4", main.File.NomeGara)
+                      scelta = Nothing
+                      r.Risposta = DialogResult.No
+                      main.mnuFileNew.PerformClick()
+                      main.File.NomeGara = "nuova.og4"
+                      main.mnuFileSave.PerformClick()
+                      Assert.Equal(prima, IO.File.ReadAllText(ov3))
+                  End Using
+              End Sub)
+    End Sub
+
 End Class
