@@ -277,14 +277,15 @@ ErrHandler:
 
 
         ' 7 is MsgBoxResult.No. It is the default when there are no unsaved changes, and Yes is
-        ' turned into it after saving, so only Cancel keeps the current file.
+        ' turned into it after a save that went through, so Cancel, or a cancelled Save As, keeps
+        ' the current file.
         intScelta = 7
         If File.FileModificato = True Then intScelta = MsgBox(LM.T("Salvare le modifiche?"), MsgBoxStyle.YesNoCancel, LM.T("Salva"))
 
 
         If intScelta = MsgBoxResult.Yes Then
             mnuFileSave_Click(mnuFileSave, New System.EventArgs())
-            intScelta = 7
+            If Not File.FileModificato Then intScelta = 7
         End If
 
 

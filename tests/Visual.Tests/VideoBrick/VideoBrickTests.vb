@@ -168,10 +168,11 @@ Public Class VideoBrickTests
     End Sub
 
     ''' <summary>
-    ''' After Nuovo, Salva asks for a new file instead of writing over the one opened before.
+    ''' After Nuovo, Salva asks for a new file instead of writing over the one opened before, and
+    ''' a Save As cancelled from Nuovo's "save changes?" keeps the edited settings.
     ''' </summary>
     <Fact>
-    Public Sub NuovoNonSovrascriveIlFileAperto()
+    Public Sub NuovoNonSovrascriveIlFileApertoNePerdeLeModifiche()
         Dim ov3 = Path.Combine(Root, "aperto.ov3")
         Dim aperto As New VB.FileVisual With {.NomeGara = "aperto.og4"}
         aperto.SalvaFile(ov3)
@@ -188,6 +189,11 @@ Public Class VideoBrickTests
                       main.File.NomeGara = "nuova.og4"
                       main.mnuFileSave.PerformClick()
                       Assert.Equal(prima, IO.File.ReadAllText(ov3))
+
+                      Dim modificato = main.File
+                      r.Risposta = DialogResult.Yes
+                      main.mnuFileNew.PerformClick()
+                      Assert.Same(modificato, main.File)
                   End Using
               End Sub)
     End Sub
