@@ -115,7 +115,9 @@ Partial Friend Class frmMain
             msgbox1 = MsgBox(LM.T("L'ultima gara non è stata chiusa correttamente.") & vbCr & LM.T("Caricare l'ultima gara?"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Obterex Crono")
             If msgbox1 = MsgBoxResult.Yes Then
                 Call Apri(strPercorso)
-                If (Date.Now - File.TempoPartenza).TotalSeconds > 0 Then
+                If Not File.GaraAperta Then
+                    ' Apri's own restart question was answered No: the race is closed and stays stopped.
+                ElseIf (Date.Now - File.TempoPartenza).TotalSeconds > 0 Then
                     Timer1.Enabled = True
                     CmdStart.Enabled = False
                     CmdStop.Enabled = True

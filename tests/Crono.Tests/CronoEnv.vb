@@ -110,6 +110,8 @@ Friend Class Risponditore
     Public ReadOnly Messaggi As New List(Of String)
     Public ReadOnly Finestre As New List(Of String)
     Public Risposta As DialogResult = DialogResult.Yes
+    ''' <summary>Answers for the next message boxes, in order, before Risposta.</summary>
+    Public ReadOnly Risposte As New Queue(Of DialogResult)
 
     Public Sub New(Optional gestore As Func(Of Form, Boolean) = Nothing)
         Me.Gestore = gestore
@@ -122,7 +124,7 @@ Friend Class Risponditore
             Dim testo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If testo IsNot Nothing Then
                 Messaggi.Add(CStr(testo.GetValue(f)))
-                f.DialogResult = Risposta
+                f.DialogResult = If(Risposte.Count > 0, Risposte.Dequeue(), Risposta)
                 f.Close()
                 Continue For
             End If

@@ -236,6 +236,32 @@ Public Class CronoTests
               End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A race left open is reloaded at start; answered No to "Far ripartire il tempo?", it is
+    ''' closed and the stopwatch stays stopped.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaGaraNonChiusaRicaricataSenzaRipartireRestaFerma()
+        RunUi(Sub()
+                  Using r As New Risponditore()
+                      r.Risposte.Enqueue(DialogResult.Yes)
+                      r.Risposta = DialogResult.No
+                      Dim main = ApriFinestra(Sub(m)
+                                                  Dim gara As New FileCrono With {.GaraAperta = True, .TempoPartenza = Date.Now.AddHours(-1)}
+                                                  Using w = gara.GetWriter(TimeCfg(m))
+                                                      gara.ToXml(w)
+                                                  End Using
+                                              End Sub)
+                      Assert.Contains(r.Messaggi, Function(m) m.Contains("Far ripartire il tempo?"))
+                      Assert.False(Leggi(TimeCfg(main)).GaraAperta)
+                      Assert.False(main.Timer1.Enabled)
+                      Assert.True(main.CmdStart.Enabled)
+                      Assert.False(main.CmdSplint.Enabled)
+                      main.Close()
+                  End Using
+              End Sub)
+    End Sub
+
     <Fact>
     Public Sub IlBarcodePrendeSplitEPettoraliConIlCarattereScelto()
         RunUi(Sub()
