@@ -70,7 +70,10 @@ Public Class ImportIof
 
             ' The server can answer with the plain text "Nessun Iscritto" instead of XML, so the
             ' file is checked before parsing and the import stops with a message.
-            If CheckFile(TempFile) = False Then Return False
+            If CheckFile(TempFile) = False Then
+                frmMain.Instance.ResetWaitForm()
+                Return False
+            End If
 
             LoadFileIOF(TempFile, CancellaDati, IofExtension.Fiso)
 

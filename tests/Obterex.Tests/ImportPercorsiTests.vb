@@ -120,4 +120,48 @@ Public Class ImportPercorsiTests
         Assert.Equal("A", g.GetCategoria("W21").Percorso)
     End Sub
 
+    ''' <summary>
+    ''' Categories from the federation's site (here a local proxy in its place): an answer that is
+    ''' not XML, "Nessun Iscritto", is told to the user and the wait window is closed.
+    ''' </summary>
+    <Fact>
+    Public Sub CategorieInternet_RispostaNonXml_ChiudeLaFinestraDiAttesa()
+        Dim server As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
+        server.Start()
+        Threading.Tasks.Task.Run(Sub()
+                                                 Using c = server.AcceptTcpClient(), s = c.GetStream()
+                                                     Dim b(8191) As Byte
+                                                     s.Read(b, 0, b.Length)
+                                                     Dim r = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & vbCrLf & "Nessun Iscritto")
+                                                     s.Write(r, 0, r.Length)
+                                                 End Using
+                                             End Sub)
+        Dim proxy = System.Net.WebRequest.DefaultWebProxy
+        System.Net.WebRequest.DefaultWebProxy = New System.Net.WebProxy("127.0.0.1", CType(server.LocalEndpoint, System.Net.IPEndPoint).Port)
+        Dim esito As Boolean = True, attesa As Boolean = True
+        Dim messaggi As List(Of String) = Nothing
+        Try
+            ConFinestra(Sub(main, r)
+                            FormsAComune.NuovaGara(TypeStatoGara.PercorsiInseriti)
+                            esito = ImportIof.Instance.ImportaCategorieInternet()
+                            attesa = Application.OpenForms.OfType(Of FrmWait)().Any(Function(f) f.Visible)
+                            messaggi = r.Messaggi
+                        End Sub,
+                        Function(f)
+                            ' The number of the race, asked by an InputBox.
+                            Dim numero = f.Controls.OfType(Of TextBox)().FirstOrDefault()
+                            If f.GetType() IsNot GetType(Form) OrElse numero Is Nothing Then Return False
+                            numero.Text = "20137"
+                            DirectCast(f.AcceptButton, Button).PerformClick()
+                            Return True
+                        End Function)
+        Finally
+            System.Net.WebRequest.DefaultWebProxy = proxy
+            server.Stop()
+        End Try
+        Assert.False(esito)
+        Assert.Contains("Categorie non presenti.", messaggi)
+        Assert.False(attesa)
+    End Sub
+
 End Class
