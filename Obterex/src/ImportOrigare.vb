@@ -249,6 +249,8 @@ Public Class ImportOrigare
         If blnGriglia And Gara.StatoGara < TypeStatoGara.Griglie And ok Then
             Gara.StatoGara = TypeStatoGara.Griglie
         End If
+
+        Return True
     End Function
 
     Public Function CaricaOrigareCategorie(ByRef StrPercorso As String, Optional ByRef Giorno As Short = 1, Optional staffetta As Boolean = False) As Boolean
@@ -348,6 +350,8 @@ Public Class ImportOrigare
             End If
             Gara.AddStaffetta(staffetta)
         End While
+
+        Return True
     End Function
 
     Public Function VerificaFileStaffetta(StrPercorso As String) As Boolean
