@@ -111,9 +111,9 @@ Partial Public Class frmAtleti
         atleta.Categoria = sel.Categoria.Nome
         atleta.CodiceSocieta = 0
         atleta.Societa = LM.T("Senza Società")
-        ' The new entry is a real entry with no club, not a vacant slot, so the other routines
-        ' here do not skip it.
-        atleta.Vacante = False
+        ' A vacant slot, as the engine makes them, so the other routines here skip it.
+        atleta.Cognome = "{Libero}"
+        atleta.Vacante = True
         atleta.RicalcolaQuota(Gara)
 
         ' A grid type not listed here leaves TempoPartenza at its default value.

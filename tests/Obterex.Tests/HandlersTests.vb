@@ -228,6 +228,8 @@ Public Class HandlersTests
         Dim a = g.Atleti.Values.Single()
         Assert.Equal("M21", a.Categoria)
         Assert.Equal(LM.T("Senza Società"), a.Societa)
+        Assert.True(a.Vacante)
+        Assert.Equal("{Libero}", a.Cognome)
     End Sub
 
     <Fact>
