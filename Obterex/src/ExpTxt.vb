@@ -297,9 +297,10 @@ Public Class ExpTxt
     End Function
 
     ''' <summary>
-    ''' Semicolon-separated federation file. The header line is fixed and not translated.
+    ''' Semicolon-separated federation file. The header line is fixed and not translated. Errors
+    ''' are reported in a message box; False is returned then, True once the file is written.
     ''' </summary>
-    Public Sub ExpTxtFileFiso(ByVal percorsofile As String)
+    Public Function ExpTxtFileFiso(ByVal percorsofile As String) As Boolean
         Cursor.Current = Cursors.WaitCursor
         Try
             Using sw As New System.IO.StreamWriter(percorsofile)
@@ -319,10 +320,13 @@ Public Class ExpTxt
                 Next
             End Using
         Catch ex As Exception
+            Cursor.Current = Cursors.Default
             MsgBoxEx.ShowException(ex.Message, LM.T("Errore creazione file."), ex, MessageBoxButtons.OK, ExtendedMessageBoxIcon.Error)
+            Return False
         End Try
         Cursor.Current = Cursors.Default
-    End Sub
+        Return True
+    End Function
 
     ''' <summary>
     ''' Writes one "category&lt;TAB&gt;count" line per category, then a blank line and a

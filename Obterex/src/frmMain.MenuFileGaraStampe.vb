@@ -15,6 +15,7 @@ Partial Friend Class frmMain
     Public Sub MnuExpTxtClassifica_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MnuExpTxtClassifica.Click
         Dim SaveFileDialog1 As New SaveFileDialog 'save file dialog
         Dim i As Short
+        Dim esito As Boolean
         ' The state checks here and elsewhere compare TypeStatoGara values with < and >, so they
         ' rely on the enum values rising from A_ProgettoNonOk to F_GaraIniziata. An export of
         ' rankings is refused until the race has been started.
@@ -23,7 +24,8 @@ Partial Friend Class frmMain
             Exit Sub
         End If
         ' Any error from here on jumps to Err_Renamed, which closes the wait window, resets the
-        ' cursor and shows the error instead of the success box.
+        ' cursor and shows the error instead of the success box. An error of the export itself is
+        ' shown by ExpTxtClassifica, whose False result likewise ends the command.
         On Error GoTo Err_Renamed
         i = FreeFile()
         SaveFileDialog1.FileName = LM.T("Classifica.txt")
@@ -35,8 +37,9 @@ Partial Friend Class frmMain
         If Not SincronizzaFile() Then Exit Sub
 
         FrmWait.Show()
-        ExpTxt.Instance.ExpTxtClassifica(SaveFileDialog1.FileName, Nothing)
+        esito = ExpTxt.Instance.ExpTxtClassifica(SaveFileDialog1.FileName, Nothing)
         FrmWait.Close()
+        If Not esito Then Exit Sub
         MsgBox(LM.T("File '{0}' creato.", IO.Path.GetFileName(SaveFileDialog1.FileName)), MsgBoxStyle.Information, "Obterex")
 
         ' The new file is opened only when the ApriFileDopoCreazione option is set.
@@ -99,7 +102,7 @@ Err_Renamed:
         SaveFileDialog1.OverwritePrompt = True
         If SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         If Not SincronizzaFile() Then Exit Sub
-        ExpTxt.Instance.ExpTxtFileFiso(SaveFileDialog1.FileName)
+        If Not ExpTxt.Instance.ExpTxtFileFiso(SaveFileDialog1.FileName) Then Exit Sub
         MsgBox(LM.T("File '{0}' creato.", IO.Path.GetFileName(SaveFileDialog1.FileName)), MsgBoxStyle.Information, "Obterex")
         If MyEngine.Instance.Opzioni.ApriFileDopoCreazione Then OpenLink(SaveFileDialog1.FileName)
 

@@ -91,6 +91,32 @@ Public Class ImportExportTests
     End Sub
 
     ''' <summary>
+    ''' Classifica Completa and File per FISO (Formato Txt) to a file that cannot be written (in
+    ''' /proc): each shows its error box, and neither then says the file was created.
+    ''' </summary>
+    <Fact>
+    Public Sub TxtClassificaEFiso_FileNonScrivibile_NessunFileCreato()
+        Dim errori = 0
+        Dim messaggi As New List(Of String)
+        ConFinestra(Sub(main, r)
+                        MyEngine.Instance.Opzioni.SalvataggioAutomatico = False
+                        FormsAComune.NuovaGara(TypeStatoGara.Partenza)
+                        Scegli(main, main.MnuExpTxtClassifica)
+                        Scegli(main, main.MnuExpTxtFileFiso)
+                        messaggi.AddRange(r.Messaggi)
+                    End Sub,
+                    Function(f) SceltaFile(f, "/proc/classifica.txt"),
+                    Function(f)
+                        If f.GetType().Name <> "MsgBoxExDialog" Then Return False
+                        errori += 1
+                        f.Close()
+                        Return True
+                    End Function)
+        Assert.Equal(2, errori)
+        Assert.DoesNotContain(messaggi, Function(m) m.Contains("classifica.txt"))
+    End Sub
+
+    ''' <summary>
     ''' A centred line goes to the caller's printer, one line down its page.
     ''' </summary>
     <Fact>
