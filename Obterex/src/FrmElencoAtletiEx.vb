@@ -42,7 +42,7 @@ Friend Class FrmElencoAtletiEx
     Private Sub CaricaGriglie()
         tabControlSheets.TabPages.Clear()
 
-        Dim first As Boolean = False
+        Dim first As Boolean = True
 
         ' Makes sure the ITA list exists, so the form always shows at least one tab.
         If Not Engine.Managers.Elenchi.Instance.Atleti.ContainsKey("ITA") Then
