@@ -406,8 +406,10 @@ Friend Class FrmGriglie
     End Sub
 
     Private Sub cmdOrdinePercorsi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOrdinePercorsi.Click
-        Dim f As New FrmPartenzaPercorsi(Gara.GrigliePercorsiPariDispari, Gara.GrigliePercorsiMinuti)
+        Dim f As New FrmPartenzaPercorsi(PercorsiPariDispari, PercorsiMinuti)
         If f.ShowDialog = Windows.Forms.DialogResult.OK Then
+            PercorsiPariDispari = f.PariDispari
+            PercorsiMinuti = f.Minuti
             AssegnaTempiAuto()
         End If
     End Sub

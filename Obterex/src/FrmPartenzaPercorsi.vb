@@ -176,6 +176,8 @@ Public Class FrmPartenzaPercorsi
                 percoso.MinPartenza = i
             Next
         Next
+        PariDispari = optPariDispari.Checked
+        Minuti = UDIntervalloPercorsi.Value
         DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 

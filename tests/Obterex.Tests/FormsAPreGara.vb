@@ -336,6 +336,34 @@ Public Class FormsAPreGara
         Assert.Equal("W21 10:0|M21 10:2", orari)
     End Sub
 
+    ''' <summary>
+    ''' Ordine Percorsi: minutes chosen in place of odd/even and confirmed are what the grids
+    ''' window then saves in the race.
+    ''' </summary>
+    <Fact>
+    Public Sub GriglieOrdinePercorsi_MinutiScelti_SalvatiNellaGara()
+        Dim g As DatiGara = Nothing
+        ConFinestra(Sub(main, r)
+                        g = NuovaGara(TypeStatoGara.AtletiInseriti)
+                        g.GrigliePercorsiPariDispari = True
+                        Percorso(g, "A")
+                        Categoria(g, "M21", "A")
+                        Using f As New FrmGriglie
+                            f.ShowDialog()
+                        End Using
+                    End Sub,
+                    Su(Of FrmGriglie)(Sub(f)
+                                          Clic(f, "cmdOrdinePercorsi")
+                                          Clic(f, "cmdAnnulla")
+                                      End Sub),
+                    Su(Of FrmPartenzaPercorsi)(Sub(f)
+                                                   Ctl(Of NumericUpDown)(f, "UDIntervalloPercorsi").Value = 4
+                                                   Clic(f, "cmdOk")
+                                               End Sub))
+        Assert.False(g.GrigliePercorsiPariDispari)
+        Assert.Equal(4, g.GrigliePercorsiMinuti)
+    End Sub
+
     <Fact>
     Public Sub SchemaGriglia_DuePartenzeNelloStessoMinuto_Segnalate()
         Dim schema As frmSchemaGriglia = Nothing
