@@ -521,10 +521,11 @@ L0:
 
 
         ' Order matters here. Setting chkAccorpate runs its handler, which unchecks Liste di
-        ' Partenza and checks Classifiche, overriding the values just loaded. Unchecking
-        ' Classifiche also unchecks Accorpate.
+        ' Partenza and Modalità Staffette and checks Classifiche, overriding the values just
+        ' loaded. Unchecking Classifiche also unchecks Accorpate.
         ChkPartenza.Checked = File.ListePartenza
         ChkClassifiche.Checked = File.Classifiche
+        chkStaffette.Checked = File.Staffette
         chkAccorpate.Checked = File.Accorpate
 
         ChkTitoli.Checked = File.ColoriInvertitiIntestazione
