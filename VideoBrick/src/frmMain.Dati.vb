@@ -440,6 +440,7 @@ ErrHandler:
 
         ChkPartenza.Checked = File.ListePartenza
         ChkClassifiche.Checked = File.Classifiche
+        chkStaffette.Checked = File.Staffette
         ChkTitoli.Checked = File.ColoriInvertitiIntestazione
         chkAbilitaScorrimento.Checked = File.AbilitaScorrimento
 

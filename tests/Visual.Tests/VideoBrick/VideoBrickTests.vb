@@ -147,6 +147,27 @@ Public Class VideoBrickTests
         Assert.Throws(Of Exception)(Sub() h.ApriFile(ov2))
     End Sub
 
+    ''' <summary>File › Apri shows each opened file's relay mode in its Opzioni box.</summary>
+    <Fact>
+    Public Sub ApriMostraLaModalitaStaffetteDelFile()
+        Dim staffette = Path.Combine(Root, "staffette.ov3")
+        Dim singoli = Path.Combine(Root, "singoli.ov3")
+        Call New VB.FileVisual With {.NomeGara = "staffette.og4", .Staffette = True}.SalvaFile(staffette)
+        Call New VB.FileVisual With {.NomeGara = "singoli.og4"}.SalvaFile(singoli)
+        RunUi(Sub()
+                  Dim scelta = staffette
+                  Using New Risponditore(Sub(frm) SceltaFile(frm, scelta))
+                      Dim main = ApriFinestra(New VB.FileVisual)
+                      main.mnuFileOpen.PerformClick()
+                      Assert.True(main.File.Staffette)
+                      Assert.True(main.chkStaffette.Checked)
+                      scelta = singoli
+                      main.mnuFileOpen.PerformClick()
+                      Assert.False(main.chkStaffette.Checked)
+                  End Using
+              End Sub)
+    End Sub
+
     <Fact>
     Public Sub ChiudiChiudeIlFileDopoAverChiestoSeSalvarlo()
         RunUi(Sub()
