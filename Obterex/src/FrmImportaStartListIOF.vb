@@ -201,6 +201,7 @@ Public Class FrmImportaStartListIOF
       End If
       a.CodiceSocieta = Evnovo.Utils.Instance.ConvertTo(person.Organisation.Id, 0)
       a.NazioneSocieta = person.Organisation.Country
+      If String.IsNullOrEmpty(a.NazioneSocieta) Then a.NazioneSocieta = "ITA"
       a.WRE = person.IofId
       a.CalleRo = Evnovo.Utils.Instance.ConvertTo(person.ControlCard, 0)
       ' On systems from Giga upward, a card number of 0 sets Noleggio0.

@@ -143,6 +143,7 @@ Public Class FrmIscrizioniIOF
             a.Societa = p.Organisation.Name
             a.CodiceSocieta = Evnovo.Utils.Instance.ConvertTo(p.Organisation.Id, 0)
             a.NazioneSocieta = p.Organisation.Country
+            If String.IsNullOrEmpty(a.NazioneSocieta) Then a.NazioneSocieta = "ITA"
             ' An empty nationality falls back to the organisation's country.
             If String.IsNullOrEmpty(a.Nazione) Then a.Nazione = p.Organisation.Country
         End If

@@ -164,6 +164,39 @@ Public Class FormsBTests
     End Sub
 
     <Fact>
+    Public Sub IscrizioniEGrigliaIOF30_SocietaSenzaCountry_RicaricaNomeSocietaDallElencoITA()
+        Dim g As DatiGara = Nothing
+        Dim testi As New List(Of String)
+        Dim entries = EntryList(Path.Combine(StartEnv.Root, "entries-nocountry.xml"), {"F", "T100", "Bianchi", "Lia", "123456", "M21"})
+        IO.File.WriteAllText(entries, IO.File.ReadAllText(entries).Replace("<Id>12</Id>", "<Id>77</Id>").Replace("<Country code=""ITA""/>", ""))
+        Dim griglia = Path.Combine(StartEnv.Root, "griglia-nocountry.xml")
+        IO.File.WriteAllText(griglia, "<StartList xmlns=""http://www.orienteering.org/datastandard/3.0"" iofVersion=""3.0""><ClassStart><Class><Id>M21</Id><Name>M21</Name></Class>" &
+                             "<PersonStart><Person><Id>T300</Id><Name><Family>Neri</Family><Given>Ugo</Given></Name></Person><Organisation><Id>77</Id><Name>Club</Name></Organisation>" &
+                             "<Start><StartTime>2026-06-01T10:05:00+02:00</StartTime></Start></PersonStart></ClassStart></StartList>")
+        Dim scelta = entries
+        ConFinestra(Sub(main, r)
+                        Manuale()
+                        g = FormsAComune.NuovaGara(TypeStatoGara.CategorieInserite)
+                        Percorso(g, "A")
+                        Categoria(g, "M21", "A")
+                        Dim ita = Obterex.Engine.Managers.Elenchi.Instance.Societa
+                        If Not ita.ContainsKey("ITA") Then ita("ITA") = New Dictionary(Of Integer, ElencoSocieta)
+                        ita("ITA")(77) = New ElencoSocieta With {.Codice = 77, .Nome = "Club 77 Elenco", .Nazione = "ITA"}
+                        Scegli(main, main.MnuImportaIOF30Iscrizioni)
+                        scelta = griglia
+                        Scegli(main, main.mnuImportaIofGrigliaDiPartenza)
+                        Scegli(main, main.MnuIscrizioni)
+                    End Sub,
+                    Su(Of FrmIscrizioniIOF)(Sub(f) Clic(f, "cmdImporta")),
+                    Su(Of FrmImportaStartListIOF)(Sub(f) Clic(f, "cmdImporta")),
+                    Su(Of frmAtleti)(Sub(f) f.mnuRicaricaNomeSocieta.PerformClick()),
+                    Function(f) SceltaFile(f, scelta),
+                    Registra(testi))
+        ' A club without a country is filed under ITA, as a saved race reads it back.
+        Assert.Equal({"Club 77 Elenco", "Club 77 Elenco"}, g.Atleti.Values.Select(Function(a) a.Societa))
+    End Sub
+
+    <Fact>
     Public Sub IscrizioniOOL_GiornataScelta_RispostaDiErroreRifiutata()
         Dim g As DatiGara = Nothing
         Dim file = Path.Combine(StartEnv.Root, "ool.xml")
