@@ -202,7 +202,9 @@ Public Class ImportOrigare
             End If
 
             atleta.Nazione = "ITA"
-            atleta.CalleRo = drMyReader1("CodeSI")
+            If Not drMyReader1("CodeSI").[GetType]() Is GetType(DBNull) Then
+                atleta.CalleRo = drMyReader1("CodeSI")
+            End If
 
             If blnGriglia Then
                 If drMyReader1("Ora Partenza") IsNot Nothing AndAlso Not drMyReader1("Ora Partenza").[GetType]() Is GetType(DBNull) Then
