@@ -283,6 +283,7 @@ Partial Public Class ExpPDF
         Dim TempiPartenze As New Dictionary(Of TimeSpan, List(Of Engine.Dati.DatiAtleta))
         Dim listaAtleti As New List(Of Engine.Dati.DatiAtleta)
         Dim maxTempo As New TimeSpan(0, 0, 0)
+        Dim minTempo As TimeSpan = TimeSpan.MaxValue
 
         For Each atleta In Gara.OrdinaTempiGrigliaSenzaPartenzaLibera
             ' TryGetValue hands back the list already stored for that time, so the Add below
@@ -295,14 +296,16 @@ Partial Public Class ExpPDF
             If atleta.TempoPartenza > maxTempo Then
                 maxTempo = atleta.TempoPartenza
             End If
+            If atleta.TempoPartenza < minTempo Then
+                minTempo = atleta.TempoPartenza
+            End If
         Next
 
-        If MyEngine.Instance.Opzioni.StampaMinutiMancanti Then
+        If minutiMancanti Then
             'creo i minuti senza atleti
-            Dim i As New TimeSpan(0, 0, 0)
-            ' Empty minutes are added from 0:00:00 in one-minute steps up to the latest start,
-            ' not including it. With a latest start of 0:05:00 this adds 0:00 to 0:04 where
-            ' they are missing. This follows the StampaMinutiMancanti option.
+            Dim i As TimeSpan = minTempo
+            ' Empty minutes are added from the first start in one-minute steps up to the latest
+            ' start, not including it. With starts at 0:02:00 and 0:05:00 this adds 0:03 and 0:04.
             While (i < maxTempo)
                 If Not TempiPartenze.ContainsKey(i) Then
                     TempiPartenze(i) = New List(Of Engine.Dati.DatiAtleta)

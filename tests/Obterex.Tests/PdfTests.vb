@@ -163,4 +163,34 @@ Public Class PdfTests
                 End Sub)
         Assert.Contains("Cartellino3", Pagine(file).Single())
     End Sub
+
+    ''' <summary>
+    ''' The grid by minutes with each minute kept on one page (Opzioni › Stampe), as Stampe ›
+    ''' Griglia per Partenza and the first-leg grid print it.
+    ''' </summary>
+    Private Shared Function GrigliaMinutiStessaPagina(file As String, minutiMancanti As Boolean, partenza As Integer) As String
+        ConGara(Sub(main, c)
+                    c.Partenza = 1
+                    MyEngine.Instance.Gara.AddCategoria(New DatiCategoria With {.Nome = "W21", .Percorso = "A", .Partenza = 2})
+                    Atleta("Primo", 1, minuti:=2)
+                    Atleta("Secondo", 2, minuti:=4)
+                    Atleta("Altraonda", 3, minuti:=6).Categoria = "W21"
+                    MyEngine.Instance.Opzioni.StampaGrigliaMinutiStessaPagina = True
+                    Try
+                        Assert.True(ExpPDF.Instance.EsportaGrigliaPDF2(file, minutiMancanti, False, partenza))
+                    Finally
+                        MyEngine.Instance.Opzioni.StampaGrigliaMinutiStessaPagina = False
+                    End Try
+                End Sub)
+        Return String.Join(" ", Pagine(file))
+    End Function
+
+    <Fact>
+    Public Sub LaGrigliaPerMinutiStessaPaginaSenzaMinutiMancantiNonStampaMinutiVuoti()
+        ' The first-leg print asks for no missing minutes, while the option (on by default) asks for them.
+        Dim testo = GrigliaMinutiStessaPagina(Path.Combine(Root, "minuti-senza-mancanti.pdf"), False, 0)
+        Assert.Contains("00:04:00", testo)
+        Assert.DoesNotContain("00:00:00", testo)
+        Assert.DoesNotContain("00:03:00", testo)
+    End Sub
 End Class

@@ -222,6 +222,41 @@ namespace Prints.Tests
             }
         }
 
+        /// <summary>
+        /// The grid by minutes with each minute kept on one page: M21 (wave 1) starts at minutes 2
+        /// and 4, W21 (wave 2) at minute 6.
+        /// </summary>
+        private static string GrigliaMinutiStessaPagina(string nome, bool minutiMancanti, int partenza)
+        {
+            DatiGara g = TestEnv.NuovaGara();
+            g.GetCategoria("M21").Partenza = 1;
+            g.AddCategoria(new DatiCategoria { Nome = "W21", Percorso = "A", Partenza = 2 });
+            TestEnv.Atleta(g, "Primo", 101, 2, 30);
+            TestEnv.Atleta(g, "Secondo", 102, 4, 30);
+            TestEnv.Atleta(g, "Altraonda", 103, 6, 30).Categoria = "W21";
+            string file = TestEnv.File(nome);
+            MyEngine.Instance.Opzioni.StampaGrigliaMinutiStessaPagina = true;
+            try
+            {
+                Assert.True(StdPdf.Instance.EsportaGrigliaPDF2(file, minutiMancanti, false, partenza));
+            }
+            finally
+            {
+                MyEngine.Instance.Opzioni.StampaGrigliaMinutiStessaPagina = false;
+            }
+            return TestEnv.Testo(file);
+        }
+
+        [Fact]
+        public void MinuteGridOnOnePageWithoutMissingMinutesPrintsNoEmptyMinute()
+        {
+            // The first-leg print asks for no missing minutes, while the option (on by default) asks for them.
+            string t = GrigliaMinutiStessaPagina("minuti-senza-mancanti.pdf", false, 0);
+            Assert.Contains("00:04:00", t);
+            Assert.DoesNotContain("00:00:00", t);
+            Assert.DoesNotContain("00:03:00", t);
+        }
+
         /// <summary>Pixels that differ between the two frames below the given row.</summary>
         private static int Diversi(System.Drawing.Bitmap a, System.Drawing.Bitmap b, int daY)
         {

@@ -243,6 +243,7 @@ namespace Obterex.Prints.STD
             // Starting at zero makes the loop find the latest start time. With no entrants it
             // stays zero and no minutes are filled.
             TimeSpan ultimoTempo = new TimeSpan(0, 0, 0);
+            TimeSpan primoTempo = TimeSpan.MaxValue;
             // Raggruppo gli atleti per tempo di partenza
             foreach (var atleta in Gara.OrdinaTempiGrigliaSenzaPartenzaLibera())
             {
@@ -255,14 +256,17 @@ namespace Obterex.Prints.STD
                 {
                     ultimoTempo = atleta.TempoPartenza;
                 }
+                if (atleta.TempoPartenza < primoTempo)
+                {
+                    primoTempo = atleta.TempoPartenza;
+                }
             }
 
-            if (MyEngine.Instance.Opzioni.StampaMinutiMancanti)
+            if (minutiMancanti)
             {
-                // Adds an empty group for every whole minute from 0:00 up to, but not including,
-                // the latest start. Start times with seconds never match these keys and print as
-                // their own groups.
-                for (TimeSpan i = new TimeSpan(0, 0, 0); i < ultimoTempo; i = i.Add(new TimeSpan(0, 1, 0)))
+                // Adds an empty group for every minute from the first start up to, but not
+                // including, the latest start.
+                for (TimeSpan i = primoTempo; i < ultimoTempo; i = i.Add(new TimeSpan(0, 1, 0)))
                 {
                     if (!atleti.ContainsKey(i))
                     {
