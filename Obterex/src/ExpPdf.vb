@@ -284,8 +284,26 @@ Partial Public Class ExpPDF
         Dim listaAtleti As New List(Of Engine.Dati.DatiAtleta)
         Dim maxTempo As New TimeSpan(0, 0, 0)
         Dim minTempo As TimeSpan = TimeSpan.MaxValue
+        'gestione delle partenze
+        Dim categoriePartenza As New List(Of String)
+        For Each cp In Gara.Categorie.Values
+            If cp.Partenza = partenza Then
+                categoriePartenza.Add(cp.Nome)
+            End If
+        Next
 
         For Each atleta In Gara.OrdinaTempiGrigliaSenzaPartenzaLibera
+            ' Runners of other waves, and later legs when only first legs print, are left out
+            ' here, so their minutes get no block.
+            If partenza > 0 AndAlso Not categoriePartenza.Contains(atleta.Categoria) Then
+                'questa categoria non deve essere stampata
+                Continue For
+            End If
+
+            If stampaSoloPrimiFrazionsti AndAlso Gara.TipoGara = Engine.Enums.TypeGara.Staffetta AndAlso atleta.Frazione >= 2 Then
+                Continue For
+            End If
+
             ' TryGetValue hands back the list already stored for that time, so the Add below
             ' fills the dictionary entry directly.
             If Not TempiPartenze.TryGetValue(atleta.TempoPartenza, listaAtleti) Then
@@ -316,13 +334,6 @@ Partial Public Class ExpPDF
 
         Dim y As Single = 25.6
         Dim primoInMinuto As Boolean = False
-        'gestione delle partenze
-        Dim categoriePartenza As New List(Of String)
-        For Each cp In Gara.Categorie.Values
-            If cp.Partenza = partenza Then
-                categoriePartenza.Add(cp.Nome)
-            End If
-        Next
         'get della lista e la ordino 
         Dim tempi As New List(Of TimeSpan)
         tempi.AddRange(TempiPartenze.Keys)
@@ -333,8 +344,7 @@ Partial Public Class ExpPDF
             listaAtletiMinuto.Sort(New Engine.Compare.OrdinaPettorale)
             ' A minute's block moves whole to a new page when its header (1 cm) plus 0.4 cm
             ' per runner would go below 3. With 55 runners, 25.6 - 1 - 22 = 2.6 would not fit
-            ' even on an empty page, so such blocks are left to split across pages. The count
-            ' includes runners that the wave or leg filter later skips.
+            ' even on an empty page, so such blocks are left to split across pages.
             If y - 1 - (listaAtletiMinuto.Count * 0.4) < 3 And listaAtletiMinuto.Count < 55 Then
                 ' Closes the last block with a rule just above the current row before moving
                 ' to a new page.
@@ -352,14 +362,6 @@ Partial Public Class ExpPDF
             IntestazioneGriglia2(clPDF, tempoPart, y, multiPercorso, Gara)
             y -= 0.4
             For Each atleta In listaAtletiMinuto
-                If partenza > 0 AndAlso Not categoriePartenza.Contains(atleta.Categoria) Then
-                    'questa categoria non deve essere stampata
-                    Continue For
-                End If
-
-                If stampaSoloPrimiFrazionsti AndAlso Gara.TipoGara = Engine.Enums.TypeGara.Staffetta AndAlso atleta.Frazione >= 2 Then
-                    Continue For
-                End If
                 If primoInMinuto Then
                     IntestazioneGriglia2(clPDF, atleta.TempoPartenza, y, multiPercorso, Gara)
                     y -= 0.4

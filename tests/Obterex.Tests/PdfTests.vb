@@ -193,4 +193,15 @@ Public Class PdfTests
         Assert.DoesNotContain("00:00:00", testo)
         Assert.DoesNotContain("00:03:00", testo)
     End Sub
+
+    <Fact>
+    Public Sub LaGrigliaPerMinutiStessaPaginaDiUnaPartenzaHaSoloIMinutiDiQuellaPartenza()
+        Dim testo = GrigliaMinutiStessaPagina(Path.Combine(Root, "minuti-partenza.pdf"), True, 1)
+        ' The missing minute between the wave's starts is there, none before or after them.
+        Assert.Contains("00:03:00", testo)
+        Assert.DoesNotContain("00:01:00", testo)
+        Assert.DoesNotContain("00:05:00", testo)
+        Assert.DoesNotContain("00:06:00", testo)
+        Assert.DoesNotContain("Altraonda", testo)
+    End Sub
 End Class

@@ -257,6 +257,18 @@ namespace Prints.Tests
             Assert.DoesNotContain("00:03:00", t);
         }
 
+        [Fact]
+        public void MinuteGridOnOnePageOfOneWaveHasOnlyThatWavesMinutes()
+        {
+            string t = GrigliaMinutiStessaPagina("minuti-partenza.pdf", true, 1);
+            // The missing minute between the wave's starts is there, none before or after them.
+            Assert.Contains("00:03:00", t);
+            Assert.DoesNotContain("00:01:00", t);
+            Assert.DoesNotContain("00:05:00", t);
+            Assert.DoesNotContain("00:06:00", t);
+            Assert.DoesNotContain("Altraonda", t);
+        }
+
         /// <summary>Pixels that differ between the two frames below the given row.</summary>
         private static int Diversi(System.Drawing.Bitmap a, System.Drawing.Bitmap b, int daY)
         {

@@ -244,9 +244,37 @@ namespace Obterex.Prints.STD
             // stays zero and no minutes are filled.
             TimeSpan ultimoTempo = new TimeSpan(0, 0, 0);
             TimeSpan primoTempo = TimeSpan.MaxValue;
+
+            List<string> categorieDaStampare = new List<string>();
+            if (partenza > 0)
+            {
+                foreach (var item in Gara.Categorie.Values)
+                {
+                    if (item.Partenza == partenza)
+                    {
+                        categorieDaStampare.Add(item.Nome);
+                    }
+                }
+            }
+
             // Raggruppo gli atleti per tempo di partenza
             foreach (var atleta in Gara.OrdinaTempiGrigliaSenzaPartenzaLibera())
             {
+                // Entrants of other start areas, and later legs when only first legs print, are
+                // left out here, so their minutes get no block.
+                if (partenza > 0 && !categorieDaStampare.Contains(atleta.Categoria))
+                {
+                    continue;
+                }
+
+                if (stampaSoloPrimiFrazionisti && Gara.TipoGara == TypeGara.Staffetta)
+                {
+                    if (atleta.Frazione > 1)
+                    {
+                        continue;
+                    }
+                }
+
                 if (!atleti.ContainsKey(atleta.TempoPartenza))
                 {
                     atleti[atleta.TempoPartenza] = new List<DatiAtleta>();
@@ -276,18 +304,6 @@ namespace Obterex.Prints.STD
             }
 
 
-            List<string> categorieDaStampare = new List<string>();
-            if (partenza > 0)
-            {
-                foreach (var item in Gara.Categorie.Values)
-                {
-                    if (item.Partenza == partenza)
-                    {
-                        categorieDaStampare.Add(item.Nome);
-                    }
-                }
-            }
-
             // Dictionary order is not defined, so the keys are sorted to print the minutes in time
             // order.
             var lista = atleti.Keys.ToList();
@@ -305,8 +321,7 @@ namespace Obterex.Prints.STD
                 listaAtleti.Sort(new OrdinaPettorale());
 
                 // Space needed for the block is the entrant count plus two rows; for example, 3
-                // entrants need 5 × ROW_HEIGHT. The count includes entrants that the filters below
-                // may skip.
+                // entrants need 5 × ROW_HEIGHT.
                 var spazio = (listaAtleti.Count + 2) * ROW_HEIGHT;
 
 
@@ -339,19 +354,6 @@ namespace Obterex.Prints.STD
 
                 foreach (var atleta in listaAtleti)
                 {
-                    if (partenza > 0 && !categorieDaStampare.Contains(atleta.Categoria))
-                    {
-                        continue;
-                    }
-
-                    if (stampaSoloPrimiFrazionisti && Gara.TipoGara == TypeGara.Staffetta)
-                    {
-                        if (atleta.Frazione > 1)
-                        {
-                            continue;
-                        }
-                    }
-
                     if (y + ROW_HEIGHT >= STOP_Y_AREA)
                     {
                         CreatePage(document, intestazione, dataStampa, out page, out gfx);
