@@ -66,7 +66,7 @@ Partial Public Class ExpPDF
     Private Sub DrawGrid(doc As clsPDFCreator, grid As SourceGrid.Grid, x As Single, y As Single)
         For r = 0 To grid.RowsCount - 1
             Dim c = 0
-            Do While grid(r, c) IsNot Nothing
+            Do While c < grid.ColumnsCount AndAlso grid(r, c) IsNot Nothing
                 DrawCell(doc, grid(r, c), x + c * 2, y)
                 c += 1
             Loop

@@ -394,9 +394,9 @@ Partial Public Class ExpPDF
                 If y = y0 Then .BeginPage()
 
                 Dim c = 0
-                ' Cells are read left to right until the first empty cell, so a gap in a row ends
-                ' that row.
-                While True
+                ' Cells are read left to right until the first empty cell or the last column, so a
+                ' gap in a row ends that row.
+                While c < griglia.ColumnsCount
                     Dim cella As ICell = griglia(rr, c)
                     If cella Is Nothing Then Exit While
 

@@ -282,8 +282,9 @@ namespace Obterex.Prints.STD
         }
 
         int c = 0;
-        // A row ends at its first null cell, so cells after an empty one are never printed.
-        while (true)
+        // A row ends at its first null cell or its last column, so cells after an empty one are
+        // never printed.
+        while (c < griglia.ColumnsCount)
         {
           var cell = griglia[r, c];
           if (cell == null)
@@ -317,7 +318,7 @@ namespace Obterex.Prints.STD
       for (int r = 0; r < grid.RowsCount; r++)
       {
         int c = 0;
-        while (true)
+        while (c < grid.ColumnsCount)
         {
           var cell = grid[r, c];
           if (cell == null)
