@@ -1,5 +1,6 @@
 using Obterex.Engine;
 using System;
+using System.Globalization;
 using System.Xml;
 
 namespace Obterex.Impex
@@ -670,9 +671,9 @@ namespace Obterex.Impex
             if (name != null)
             {
                 double score = 0;
-                // Double.TryParse uses the current culture, so a decimal point may not parse in
-                // every locale. A failed parse leaves Score unchanged.
-                if (Double.TryParse(name.InnerText, out score))
+                // IOF numbers always use the decimal point, whatever the machine's culture. A
+                // failed parse leaves Score unchanged.
+                if (Double.TryParse(name.InnerText, NumberStyles.Float, CultureInfo.InvariantCulture, out score))
                 {
                     person.Score = score;
                 }

@@ -113,6 +113,26 @@ namespace Impex.Tests
         }
 
         [Fact]
+        public void ResultScoreWithADecimalPointKeepsItsValueWhereThePointGroupsThousands()
+        {
+            string file = TestEnv.File("score.xml", "<ResultList " + Ns + "><Event><Name>Gara</Name></Event>" +
+                "<ClassResult><Class><Name>M21</Name></Class><PersonResult><Person><Name><Family>Rossi</Family><Given>Anna</Given></Name></Person>" +
+                "<Result><Score>12.5</Score></Result></PersonResult></ClassResult></ResultList>");
+            var culture = System.Threading.Thread.CurrentThread.CurrentCulture;
+            System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("de-DE");
+            try
+            {
+                IofResultPerson p = Assert.Single(Assert.Single(ImportIof30.Instance.ImportResult(file).Classes).Athletes);
+
+                Assert.Equal(12.5, p.Score);
+            }
+            finally
+            {
+                System.Threading.Thread.CurrentThread.CurrentCulture = culture;
+            }
+        }
+
+        [Fact]
         public void LiveExportGivesResultsOrStartList()
         {
             DatiGara g = TestEnv.NuovaGara();
