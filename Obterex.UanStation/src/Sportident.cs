@@ -1,4 +1,5 @@
 using System;
+using System.IO;
 using System.IO.Ports;
 using System.Threading;
 using System.Net;
@@ -139,11 +140,20 @@ namespace Obterex.UanStation
 						continue;
 					}
                 }
-                if (Port.BytesToRead > 0)
+                try
                 {
-                    Retry = 0;
-                    // Resets the retry count only when bytes arrive, not when a re-open succeeds.
-                    OnDataReceived(null, null);
+                    if (Port.BytesToRead > 0)
+                    {
+                        Retry = 0;
+                        // Resets the retry count only when bytes arrive, not when a re-open succeeds.
+                        OnDataReceived(null, null);
+                    }
+                }
+                catch (IOException)
+                {
+                    // The device is gone while the port still reports itself open. Closing it hands
+                    // the port to the re-open above.
+                    Port.Close();
                 }
             }
         }

@@ -5,7 +5,10 @@ using System.IO;
 using System.Net;
 using System.Net.Sockets;
 using System.Reflection;
+using System.Runtime.InteropServices;
+using System.Runtime.Serialization;
 using System.Text;
+using System.Threading;
 using Obterex.UanStation;
 using Xunit;
 
@@ -81,6 +84,56 @@ public class SportidentTests
 		finally
 		{
 			listener.Stop();
+		}
+	}
+
+	[DllImport("libc")] static extern int posix_openpt(int flags);
+	[DllImport("libc")] static extern int grantpt(int fd);
+	[DllImport("libc")] static extern int unlockpt(int fd);
+	[DllImport("libc")] static extern IntPtr ptsname(int fd);
+	[DllImport("libc")] static extern int open(string path, int flags);
+	[DllImport("libc")] static extern int close(int fd);
+
+	// A device unplugged while its port stays open: Mono opens no pseudo-terminal as a serial port,
+	// so the port is given the terminal's open descriptor as Open would give it; closing the other
+	// end hangs the terminal up, as the kernel does with a USB serial device pulled out, and every
+	// read then fails while the port still reports itself open.
+	[Fact]
+	public void UnpluggedDeviceClosesThePortInsteadOfEndingTheProgram()
+	{
+		const BindingFlags Any = BindingFlags.NonPublic | BindingFlags.Instance;
+		int master = posix_openpt(2 | 0x100);
+		grantpt(master);
+		unlockpt(master);
+		string name = Marshal.PtrToStringAnsi(ptsname(master));
+		var si = new Sportident(name, "", false, 38400);
+		si.Port.PortName = name;
+		object stream = FormatterServices.GetUninitializedObject(typeof(System.IO.Ports.SerialPort).Assembly.GetType("System.IO.Ports.SerialPortStream"));
+		stream.GetType().GetField("fd", Any).SetValue(stream, open(name, 2 | 0x100 | 0x800));
+		typeof(System.IO.Ports.SerialPort).GetField("stream", Any).SetValue(si.Port, stream);
+		typeof(System.IO.Ports.SerialPort).GetField("is_open", Any).SetValue(si.Port, true);
+		close(master);
+		FieldInfo exit = typeof(Sportident).Assembly.GetType("Obterex.UanStation.Program").GetField("Exit");
+		Exception escaped = null;
+		var polling = new Thread(() =>
+		{
+			try { typeof(Sportident).GetMethod("StartPolling", Any).Invoke(si, null); }
+			catch (TargetInvocationException e) { escaped = e.InnerException; }
+		});
+		polling.Start();
+		try
+		{
+			for (int i = 0; i < 100 && si.Port.IsOpen && escaped == null; i++)
+				Thread.Sleep(50);
+
+			Assert.Null(escaped);
+			Assert.False(si.Port.IsOpen);
+		}
+		finally
+		{
+			exit.SetValue(null, true);
+			polling.Join(20000);
+			exit.SetValue(null, false);
 		}
 	}
 
